@@ -1,0 +1,82 @@
+''' <summary>
+''' Repräsentiert alle von der PRIDARIX Matrix verwalteten Typen als bitweise Enumeration.
+''' </summary>
+<Flags()>
+Public Enum AnlagenTyp
+
+  ''' <summary>
+  ''' Nicht erwartete bzw nicht definierte Anlage
+  ''' </summary>
+  Unbekannt = 0
+
+  ''' <summary>
+  ''' Anlage ist in Spalte Zylinder
+  ''' </summary>
+  SpalteZyl = 1
+
+  ''' <summary>
+  ''' Anlage ist in Spalte Schließung
+  ''' </summary>
+  SpalteSchl = 2
+
+  ''' <summary>
+  ''' Anlage (Zylinder) ist in Spalte Schl.Pos
+  ''' </summary>
+  SpalteSPos = 4
+
+  ''' <summary>
+  ''' Anlage ist in Spalte Marking
+  ''' </summary>
+  SpalteMark = 8
+
+  ''' <summary>
+  ''' Anlage ist in Spalte Org
+  ''' </summary>
+  SpalteOrg = 16
+
+  ''' <summary>
+  ''' Anlage ist eine eSchliessung.
+  ''' </summary>
+  ESchliessung = 32
+
+  ''' <summary>
+  ''' Anlage ist eine mechanische Schließung.
+  ''' </summary>
+  EineMechanischeSchliessung = 64
+
+  ''' <summary>
+  ''' Anlage ist ein Zyl der OnOff-Varianten
+  ''' </summary>
+  ZylOnOff = 128
+
+  ''' <summary>
+  ''' Anlage ist Gruppe mit über Key-Values der Lieferpositionen definiert
+  ''' </summary>
+  GruppeMultiLieferposition = 256
+
+  ''' <summary>
+  ''' PRIDARIX-Matrix Classic, eine Kombination aus SpalteZyl, SpalteSchl, SpalteSPos und SpalteOrg.
+  ''' </summary>
+  MatrixClassic = (SpalteZyl Or SpalteSchl Or SpalteSPos Or SpalteOrg)
+
+  ''' <summary>
+  ''' PRIDARIX-Matrix Plus Cliq, eine Kombination aus SpalteZyl, SpalteSchl, SpalteSPos, SpalteOrg und eSchliessung.
+  ''' </summary>
+  PlusCliq = (SpalteZyl Or SpalteSchl Or SpalteSPos Or SpalteOrg Or ESchliessung)
+
+  ''' <summary>
+  ''' PRIDARIX-Matrix Verso, eine Kombination aus SpalteZyl, SpalteMark, eSchliessung, ZylOnOff und GruppeMultiLieferposition.
+  ''' </summary>
+  Verso = (SpalteZyl Or SpalteMark Or ESchliessung Or ZylOnOff Or GruppeMultiLieferposition)
+
+  ''' <summary>
+  ''' PRIDARIX-Matrix A5, eine Kombination aus SpalteZyl, SpalteMark, eSchliessung und mechanischer Schließung.
+  ''' </summary>
+  A5 = (SpalteZyl Or SpalteMark Or ESchliessung Or EineMechanischeSchliessung)
+
+  ''' <summary>
+  ''' PRIDARIX-Matrix CliqGo.
+  ''' </summary>
+  CliqGo = 513
+
+End Enum

@@ -1,0 +1,66 @@
+Namespace Enums
+    ''' <summary>
+    ''' Values count up from 0, so Neuanlage is 1 and Freischaltantrag is 6. 7 is never assigned.
+    ''' </summary>
+    Public Enum AuftragsArt
+        Schliessplan = 0
+        Neuanlage
+        Erweiterung
+        Nachbestellung
+        Serie
+        Datenanforderung
+        Freischaltantrag
+        ''' <summary>
+        ''' This member must stay at 8. Klonauftrag follows it as 9 and Reklamation as 10, so
+        ''' removing it would renumber both.
+        ''' </summary>
+        <Obsolete("Keine Verwendung mehr ab Version 2.9.2!. Darf erst entfernt werden, wenn keine Versionen < 2.9.2 unterwegs sind. Ersetzt durch AuftragsKopfRow.MayExportSAM.")> SamSchliessplan = 8
+        Klonauftrag
+        Reklamation
+    End Enum
+
+    Public Enum Technologie
+        ''' <summary>
+        ''' Unbekannt is 0, so an unassigned Technologie field reads as Unbekannt.
+        ''' </summary>
+        Unbekannt = 0
+        Keine
+        Mechanik
+        PlusCliq
+        VersoCliq
+        ECliq
+        CliqGo
+    End Enum
+
+    Public Enum ReturnReason
+        Unknown = 0
+        CloneOrReplacement
+        Faltyproduct
+        Scraping
+        WrongDelivery
+        WrongOrdering
+    End Enum
+
+    Public Enum Lizenztyp
+        ''' <summary>
+        ''' Unbekannt is 0, the default of any unassigned Lizenztyp.
+        ''' </summary>
+        Unbekannt = 0
+        Abgelehnt
+        Freigeschaltet
+        HvFreischaltung
+        Endkunde
+        Eingeschränkt
+        Geloescht
+        Training
+        [Blacklisted]
+    End Enum
+
+    Public Enum Frequency
+        Unknown = 0
+        Daily
+        Weekly
+        Monthly
+        Never
+    End Enum
+End Namespace

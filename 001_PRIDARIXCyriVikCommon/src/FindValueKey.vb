@@ -1,0 +1,33 @@
+''' <summary>
+'''   Contains the different "keys" for the generic object code to find values on varies "sender"
+''' </summary>
+Public Enum FindValueKey
+  ''' <summary>
+  '''   No key
+  ''' </summary>
+  None
+  ''' <summary>
+  '''   Schliessungsnummer key in the matrix value collection
+  ''' </summary>
+  ClosureNo
+  ''' <summary>
+  '''   Organisationskennzeichen key on varies sender
+  ''' </summary>
+  Org
+  ''' <summary>
+  '''   Markingskennzeichen key on varies sender
+  ''' </summary>
+  Marking
+  ''' <summary>
+  '''   Markingskennzeichen key on the Plus-Cliq object
+  ''' </summary>
+  MarkingPlusCliq
+  ''' <summary>
+  '''   Markingskennzeichen key on the Verso object
+  ''' </summary>
+  MarkingVerso
+  ''' <summary>
+  '''   Markingskennzeichen key on the E-Cliq object
+  ''' </summary>
+  MarkingECliq
+End Enum

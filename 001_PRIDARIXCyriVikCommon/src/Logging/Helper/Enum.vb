@@ -1,0 +1,68 @@
+Imports System
+Imports System.Security
+
+Namespace Logging.Helper
+    ''' <summary>
+    ''' DoneFailed is 0, so an unset FunctionResult reads as failure.
+    ''' </summary>
+    Public Enum FunctionResult
+        ''' <summary>
+        ''' Aktion ist fehlgeschlagen
+        ''' </summary>
+        ''' <remarks></remarks>
+        DoneFailed
+        ''' <summary>
+        ''' Aktion ist erfolgreich durchgeführt worden
+        ''' </summary>
+        ''' <remarks></remarks>
+        DoneOk
+        ''' <summary>
+        ''' Aktion wurde vom Benutzer abgebrochen
+        ''' </summary>
+        ''' <remarks></remarks>
+        Cancel
+    End Enum
+
+    ''' <summary>
+    ''' Found is 0, so an unset ClosureSearchResult reads as Found.
+    ''' </summary>
+    Public Enum ClosureSearchResult
+        ''' <summary>
+        ''' Schliessung wurde gefunden
+        ''' </summary>
+        ''' <remarks></remarks>
+        Found
+        ''' <summary>
+        ''' Schliessung wurde nicht gefunden
+        ''' </summary>
+        ''' <remarks></remarks>
+        NotFound
+        ''' <summary>
+        ''' Gefundene Schliessung entspricht nicht der Anlage
+        ''' </summary>
+        ''' <remarks></remarks>
+        InstallationMissmatch
+    End Enum
+
+    ''' <summary>
+    ''' None is 0 and is the default for an unassigned customer type.
+    ''' </summary>
+    Public Enum CutomerType
+        None
+        Customer
+        EndCustomer
+        Agent
+        PridarixIntern
+    End Enum
+
+    ''' <summary>
+    ''' The values are None = 0, DatabaseChanged = 1 and RightsChanged = 2, so both reasons together
+    ''' combine to 3.
+    ''' </summary>
+    <Flags()> _
+    Public Enum LogoutReason
+        None
+        DatabaseChanged
+        RightsChanged
+    End Enum
+End Namespace

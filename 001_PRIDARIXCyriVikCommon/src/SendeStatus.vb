@@ -1,0 +1,10 @@
+''' <summary>
+''' Sending an order either reports it sent or reports it as already present.
+''' </summary>
+Public Enum SendeStatus As Integer
+
+  AuftragGesendet = 0
+
+  AuftragBereitsVorhanden = 1
+
+End Enum

@@ -1,0 +1,143 @@
+''' <summary>
+''' In UserToAuftragsAdresse, SenderAddress and EditorAddress both resolve to the branch's main
+''' address.
+''' </summary>
+Public Enum AddressType As Integer
+  EditorAddress = 0
+  DeliveryAddress = 1
+  BillingAddress = 2
+  SenderAddress = 3
+End Enum
+
+Public Enum ArticleParseError As Integer
+  None = 0
+  Syntax = 1
+  Length = 2
+End Enum
+
+Public Enum ArticleTables As Integer
+  AnlagenArt = 0
+  AnlagenSystem = 1
+  ProfilAusfuehrungen = 2
+  SobezS = 3
+  SobezZ = 4
+End Enum
+
+<Flags()>
+Public Enum CopyColumn As Integer
+  None = 0
+  LA = 1
+  LB = 2
+  [OF] = 4
+  Artikel = 8
+  Bezeichnung1 = 16
+  Bezeichnung2 = 32
+  SPos = 64
+  ESchliessung = 128
+  EM = 256
+  AnzahlS = 512
+  AnzahlZ = 1024
+  SchliessungsBezeichnung = 2048
+  ESchliessungsSobez = 4096
+  ESchliessungBezeichnung = 8192
+  SobezZ = 16384
+  SobezS = 32768
+  Marking = 65536
+  RD = 131072
+  Serienprofil = 262144
+  SobezSchliessung = 524288
+  LieferKlammer = 1048576
+  Auftragsdatum = 2097152
+  AuftragsNr = 4194304
+  ''' <summary>
+  ''' All is every flag except SobezSchliessung: 2^23 - 1 = 8388607, minus 524288, gives 7864319.
+  ''' </summary>
+  All = 7864319
+End Enum
+
+Public Enum CopyMode As Integer
+  AllPositions = 0
+  SelectedPositions = 1
+End Enum
+
+<Flags()>
+Public Enum DetailLevel As Integer
+  None = 0
+  Installation = 1
+  Article = 2
+End Enum
+
+Public Enum HandleEditOfSchliessungsInfoResult As Integer
+  Success = 0
+  InstallationMissmatch = 1
+  UserAbort = 2
+End Enum
+
+Public Enum ItemAddPosition As Integer
+  BeforeCurrent = 0
+  EndOfList = 1
+End Enum
+
+Public Enum ItemAddType As Integer
+  Plain = 0
+  PlainWithNewSPos = 1
+  PlainGroupKey = 2
+  CopyWithNewSPos = 3
+  CopyAll = 4
+End Enum
+
+Public Enum ItemDeleteResult As Integer
+  ''' <summary>
+  ''' The zero default reads as not deleted. Only Deleted (2) means the item was removed.
+  ''' </summary>
+  NotDeleted_WrongRowState = 0
+  NotDeleted_WrongItemState = 1
+  Deleted = 2
+End Enum
+
+<Flags()>
+Public Enum LengthPart As Integer
+  None = 0
+  LengthA = 1
+  LengthB = 2
+  ''' <summary>
+  ''' Both is LengthA Or LengthB (1 + 2).
+  ''' </summary>
+  Both = 3
+End Enum
+
+Public Enum OrderMetaKeys As Integer
+  Unknown = 0
+  InstallationId = 1
+End Enum
+
+Public Enum OrderTables As Integer
+  AuftragsStatus = 0
+  VersandArt = 1
+  AuftragsArt = 2
+  SchliessungsArt = 3
+  AuftragsKennzeichen = 4
+End Enum
+
+Public Enum PasteTarget As Integer
+  SourceOrder = 0
+  NewOrder = 1
+  NewOrder_Reorder = 2
+  NewOrder_LockingExtension = 3
+  NewOrder_Reklamation = 4
+  NewOrderDocuOnly = 5
+  NewCloneOrder = 6
+End Enum
+
+Public Enum PasteType As Integer
+  WithClosureInformationSameSpos = 0
+  WithClosureInformationSameSposKeyReorder = 1
+  WithClosureInformationNextFreeSpos = 2
+  PositionsOnly = 3
+End Enum
+
+Public Enum SchliessungsInfoType As Integer
+  SPos = 0
+  SPosWithSPosKennzeichen = 1
+  Schliessungsnummer = 2
+End Enum

@@ -1,0 +1,7 @@
+''' <summary>
+''' Extends the filter specification with an organisation criterion.
+''' </summary>
+Public Interface IFilterSpecificationOrg
+    Inherits IFilterSpecification
+    Property Org() As String
+End Interface

@@ -1,0 +1,8 @@
+''' <summary>
+''' AllLines is 0, so an AutoFillCellActionInfo with Mode unset uses AllLines.
+''' </summary>
+Public Enum AutoFillMode
+    AllLines
+    FromSelected
+    AllSelected
+End Enum

@@ -1,0 +1,16 @@
+''' <summary>
+''' Values 4 to 10 match Hersteller codes; inserting a member shifts them.
+''' </summary>
+Public Enum ArtikelBu
+    Unbekannt   '0
+    Objekt      '1 - Bei Zuordnung analog Nemef und Lips Serie zuordnen 
+    Serie       '2 - Bei Zuordnung analog Nemef und Lips Objekt zuordnen 
+    Sonstiges   '3
+    Nemef       '4
+    Litto       '5
+    Lips        '6
+    Keso        '7
+    EffeffFrance '8
+    Vachette    '9
+    AaAustria   '10
+End Enum

@@ -1,0 +1,19 @@
+''' <summary>
+''' Die möglichen Varianten für Anzahl Key- und Lock-Cylinder eines E-Schlüssels.
+''' </summary>
+''' <remarks>
+''' Folgende Varianten sind prinzipiell möglich:
+''' MM, ME (EM), EE, M und E.
+''' </remarks>
+Public Enum ECylinderType
+    None
+    MM
+    ''' <summary>
+    ''' Brackets are needed because Me is a Visual Basic keyword.
+    ''' </summary>
+    [ME]
+    EM
+    EE
+    M
+    E
+End Enum

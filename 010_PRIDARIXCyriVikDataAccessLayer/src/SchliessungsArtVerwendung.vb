@@ -1,0 +1,14 @@
+''' <summary>
+''' Kapselt die mögliche Verwendungen einer Schließunganlage.
+''' </summary>
+<Flags()>
+Public Enum SchliessungsArtVerwendung
+    ''' <summary>
+    ''' Powers of two, so uses combine: KeyOnly Or XFunction is 10.
+    ''' </summary>
+    None = 0
+    Gruppenschluessel = 1
+    KeyOnly = 2
+    KeyAndLock = 4
+    XFunction = 8
+End Enum
