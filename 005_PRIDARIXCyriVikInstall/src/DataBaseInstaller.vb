@@ -215,17 +215,16 @@ Public Class DataBaseInstaller
   End Function
 
   ''' <summary>
-  ''' Splits a script into blocks of at most 31 lines each, with no regard for statement or GO
-  ''' boundaries. A 70-line script gives 31, 31 and 8 lines.
+  ''' Splits a script into its batches: a line that holds only GO ends a batch. Batches that
+  ''' hold nothing but white space are dropped.
   ''' </summary>
   Public Shared Function GetSqlBatchParts(ByVal script As String) As List(Of String)
     Dim parts As New List(Of String)()
 
     Dim reader As New StringReader(script)
-    While True
+    While reader.Peek() >= 0
       Dim part As String = ReadBlock(reader)
-      If part.Length = 0 Then Exit While
-      parts.Add(part)
+      If part.Trim().Length > 0 Then parts.Add(part)
     End While
 
     Return parts
@@ -245,18 +244,16 @@ Public Class DataBaseInstaller
   Private Shared Function ReadBlock(ByVal reader As System.IO.TextReader) As String
     Dim b As New StringBuilder()
     Dim ready As Boolean = False
-    Dim i As Integer = 0
     Do While Not ready
       Dim line As String = reader.ReadLine()
 
       If line Is Nothing Then
         ready = True
+      ElseIf String.Equals(line.Trim(), "GO", StringComparison.OrdinalIgnoreCase) Then
+        ' The separator itself is no T-SQL and is not sent.
+        ready = True
       Else
         b.AppendLine(line)
-        i += 1
-        ' A block ends after its 31st line. Blank lines still add a line break, so only the end
-        ' of the input gives an empty block.
-        ready = (i > 30)
       End If
     Loop
 
