@@ -156,6 +156,26 @@ namespace PRIDARIX.CyriVik.Localisation.Properties
             get { return ResourceManager.GetString("AssociateClosure_InstallationMissmatch", resourceCulture); }
         }
 
+        public static string AttributeCheckError_RestrictionOperator_Equals
+        {
+            get { return ResourceManager.GetString("AttributeCheckError_RestrictionOperator_Equals", resourceCulture); }
+        }
+
+        public static string AttributeCheckError_RestrictionOperator_EqualsNot
+        {
+            get { return ResourceManager.GetString("AttributeCheckError_RestrictionOperator_EqualsNot", resourceCulture); }
+        }
+
+        public static string AttributeCheckError_RestrictionOperator_SQLLike
+        {
+            get { return ResourceManager.GetString("AttributeCheckError_RestrictionOperator_SQLLike", resourceCulture); }
+        }
+
+        public static string AttributeCheckError_RestrictionOperator_SqlNotLike
+        {
+            get { return ResourceManager.GetString("AttributeCheckError_RestrictionOperator_SqlNotLike", resourceCulture); }
+        }
+
         public static string BackgroundWorkerActive
         {
             get { return ResourceManager.GetString("BackgroundWorkerActive", resourceCulture); }
@@ -1179,6 +1199,81 @@ namespace PRIDARIX.CyriVik.Localisation.Properties
         public static string Drucken_ZA
         {
             get { return ResourceManager.GetString("Drucken_ZA", resourceCulture); }
+        }
+
+        public static string Enum_Lizenztyp_Abgelehnt
+        {
+            get { return ResourceManager.GetString("Enum_Lizenztyp_Abgelehnt", resourceCulture); }
+        }
+
+        public static string Enum_Lizenztyp_Blacklisted
+        {
+            get { return ResourceManager.GetString("Enum_Lizenztyp_Blacklisted", resourceCulture); }
+        }
+
+        public static string Enum_Lizenztyp_Eingeschränkt
+        {
+            get { return ResourceManager.GetString("Enum_Lizenztyp_Eingeschränkt", resourceCulture); }
+        }
+
+        public static string Enum_Lizenztyp_Endkunde
+        {
+            get { return ResourceManager.GetString("Enum_Lizenztyp_Endkunde", resourceCulture); }
+        }
+
+        public static string Enum_Lizenztyp_Freigeschaltet
+        {
+            get { return ResourceManager.GetString("Enum_Lizenztyp_Freigeschaltet", resourceCulture); }
+        }
+
+        public static string Enum_Lizenztyp_Geloescht
+        {
+            get { return ResourceManager.GetString("Enum_Lizenztyp_Geloescht", resourceCulture); }
+        }
+
+        public static string Enum_Lizenztyp_HvFreischaltung
+        {
+            get { return ResourceManager.GetString("Enum_Lizenztyp_HvFreischaltung", resourceCulture); }
+        }
+
+        public static string Enum_Lizenztyp_Training
+        {
+            get { return ResourceManager.GetString("Enum_Lizenztyp_Training", resourceCulture); }
+        }
+
+        public static string Enum_Lizenztyp_Unbekannt
+        {
+            get { return ResourceManager.GetString("Enum_Lizenztyp_Unbekannt", resourceCulture); }
+        }
+
+        public static string Enum_ReturnReason_CloneOrReplacement
+        {
+            get { return ResourceManager.GetString("Enum_ReturnReason_CloneOrReplacement", resourceCulture); }
+        }
+
+        public static string Enum_ReturnReason_Faltyproduct
+        {
+            get { return ResourceManager.GetString("Enum_ReturnReason_Faltyproduct", resourceCulture); }
+        }
+
+        public static string Enum_ReturnReason_Scraping
+        {
+            get { return ResourceManager.GetString("Enum_ReturnReason_Scraping", resourceCulture); }
+        }
+
+        public static string Enum_ReturnReason_Unknown
+        {
+            get { return ResourceManager.GetString("Enum_ReturnReason_Unknown", resourceCulture); }
+        }
+
+        public static string Enum_ReturnReason_WrongDelivery
+        {
+            get { return ResourceManager.GetString("Enum_ReturnReason_WrongDelivery", resourceCulture); }
+        }
+
+        public static string Enum_ReturnReason_WrongOrdering
+        {
+            get { return ResourceManager.GetString("Enum_ReturnReason_WrongOrdering", resourceCulture); }
         }
 
         public static string Error
@@ -2981,9 +3076,9 @@ namespace PRIDARIX.CyriVik.Localisation.Properties
             get { return ResourceManager.GetString("SelectedRowsCount", resourceCulture); }
         }
 
-        public static string SendOrder_16x16
+        public static global::System.Drawing.Icon SendOrder_16x16
         {
-            get { return ResourceManager.GetString("SendOrder_16x16", resourceCulture); }
+            get { return new global::System.Drawing.Icon(new global::System.IO.MemoryStream((byte[])ResourceManager.GetObject("SendOrder_16x16", resourceCulture))); }
         }
 
         public static string SendOrder_CIPExportFailed
@@ -3174,6 +3269,31 @@ namespace PRIDARIX.CyriVik.Localisation.Properties
         public static string TeamViewerExecuteName
         {
             get { return ResourceManager.GetString("TeamViewerExecuteName", resourceCulture); }
+        }
+
+        public static string TechFilter_All
+        {
+            get { return ResourceManager.GetString("TechFilter_All", resourceCulture); }
+        }
+
+        public static string TechFilter_ECliq
+        {
+            get { return ResourceManager.GetString("TechFilter_ECliq", resourceCulture); }
+        }
+
+        public static string TechFilter_Mechanic
+        {
+            get { return ResourceManager.GetString("TechFilter_Mechanic", resourceCulture); }
+        }
+
+        public static string TechFilter_PlucCliq
+        {
+            get { return ResourceManager.GetString("TechFilter_PlucCliq", resourceCulture); }
+        }
+
+        public static string TechFilter_Verso
+        {
+            get { return ResourceManager.GetString("TechFilter_Verso", resourceCulture); }
         }
 
         public static string UnknownException
