@@ -140,14 +140,16 @@ namespace AdvancedControlsTests
                 result = form.ShowDialog();
             }
 
+            string nextText = PRIDARIX.CyriVik.Localisation.Properties.Resources.Buttons_Next;
+            string finishText = PRIDARIX.CyriVik.Localisation.Properties.Resources.Buttons_Finish;
             Assert.Equal(new[]
             {
-                "p1|Step p1|Buttons Next|True|False",
-                "p2|Step p2|Buttons Next|True|True",
-                "p2|Step p2|Buttons Next|False|True",
-                "p2|Step p2|Buttons Next|False|True",
-                "p1|Step p1|Buttons Next|False|False",
-                "p3|Step p3|Buttons Finish|True|True",
+                $"p1|Step p1|{nextText}|True|False",
+                $"p2|Step p2|{nextText}|True|True",
+                $"p2|Step p2|{nextText}|False|True",
+                $"p2|Step p2|{nextText}|False|True",
+                $"p1|Step p1|{nextText}|False|False",
+                $"p3|Step p3|{finishText}|True|True",
             }, seen);
             // Going back loads nothing and does no work; each forward step unloads, loads, works.
             Assert.Equal(new[]
