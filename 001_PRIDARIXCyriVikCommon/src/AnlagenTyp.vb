@@ -79,4 +79,26 @@ Public Enum AnlagenTyp
   ''' </summary>
   CliqGo = 513
 
+  ' System kinds the order code uses by name, each with a bit of its own above the column flags.
+  BTSNL = &H400
+  Cliq = &H800
+  ECliq = &H1000
+  EE = &H2000
+  Elektronik = &H4000
+  ELS = &H8000
+  EMA_Schaefer = &H10000
+  Key = &H20000
+  LikoTec = &H40000
+  MatrixOne = &H80000
+  MSM = &H100000
+  PlusCliqElektronik = &H200000
+  Schliessanlage_425 = &H400000
+  Tresor = &H800000
+  VdsZylinder = &H1000000
+  VersoCliq = &H2000000
+  Verso_R12 = &H4000000
+  Wasserschloss = &H8000000
+  WebHosting = &H10000000
+  Zylinder = &H20000000
+
 End Enum

@@ -17,6 +17,29 @@ Namespace Enums
         <Obsolete("Keine Verwendung mehr ab Version 2.9.2!. Darf erst entfernt werden, wenn keine Versionen < 2.9.2 unterwegs sind. Ersetzt durch AuftragsKopfRow.MayExportSAM.")> SamSchliessplan = 8
         Klonauftrag
         Reklamation
+        ' Kinds the order code uses by name.
+        Aw_Bestell
+        BasisPaket
+        Einzeln
+        Ersatzauftrag
+        Installation
+        Keine
+        Minusliste
+        Neu
+        NeueAnlage
+        NeueSerie
+        PB
+        Pluspostenliste
+        PP
+        Prod
+        ProdErsatz
+        Sonstige
+        Spl
+        SplitInstallation
+        Umlauf
+        Umsteuerung
+        Wartung_Pur
+        Zeitschloss
     End Enum
 
     Public Enum Technologie
@@ -30,6 +53,11 @@ Namespace Enums
         VersoCliq
         ECliq
         CliqGo
+        ' Kinds the order code uses by name.
+        Zylinder
+        Verso
+        Elektronik
+        Dynamic
     End Enum
 
     Public Enum ReturnReason

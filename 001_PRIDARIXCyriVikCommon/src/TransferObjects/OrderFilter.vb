@@ -451,6 +451,8 @@ Namespace TransferObjects
       SchliessungsNr = 5
       Marking = 6
       Org = 7
+      HerstellerNr = 8
+      ObjectName = 9
 
     End Enum
 

@@ -42,6 +42,8 @@ Namespace Logging.Helper
         ''' </summary>
         ''' <remarks></remarks>
         InstallationMissmatch
+        AlreadyExists
+        AnlagenNrNotFoundWithinActualOrder
     End Enum
 
     ''' <summary>
