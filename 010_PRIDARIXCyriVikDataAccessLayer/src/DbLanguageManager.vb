@@ -20,7 +20,7 @@ Public Class DbLanguageManager
 		' set up.
 		ValidationHelper.CheckStringNullOrEmpty(connectionString, NameOf(connectionString))
 
-		Dim database As Database = (New DatabaseFactory).Configure(connectionString)
+		Dim database As DataAbstractionLayer.Database = (New DatabaseFactory).Configure(connectionString)
 		Dim reader As IDataReader = Nothing
 		Dim languages As New Languages()
 

@@ -18,7 +18,7 @@ Public Class DbManager
     Private _orderManager As DbOrderManager = Nothing
     Private _articleManager As DbArticleManager = Nothing
     Private _userManager As DbUserManager = Nothing
-    Private ReadOnly _database As Database = Nothing
+    Private ReadOnly _database As DataAbstractionLayer.Database = Nothing
     Private _CurrentLanguageId As Integer
 
 #End Region
@@ -108,7 +108,7 @@ Public Class DbManager
         CheckStringNullOrEmpty(connectionString, "connectionString")
         Dim con As DbConnection = Nothing
         Try
-            Dim db As Database = New DatabaseFactory().Configure(connectionString)
+            Dim db As DataAbstractionLayer.Database = New DatabaseFactory().Configure(connectionString)
             ' A zero or negative timeout falls back to the overload without a timeout instead
             ' of passing the value on.
             If connectionTimeout <= 0 Then

@@ -14,11 +14,11 @@ Public MustInherit Class DbManagerBase
     Inherits LogBase
 
 
-    Private _Database As Database
+    Private _Database As DataAbstractionLayer.Database
 
     Private _CurrentLanguage As Integer
 
-    Protected Sub New(ByVal database As Database, ByVal languageId As Integer)
+    Protected Sub New(ByVal database As DataAbstractionLayer.Database, ByVal languageId As Integer)
         ' The database is required. languageId is stored without a range check.
         If database Is Nothing Then
             Throw New ArgumentNullException("database")
@@ -28,7 +28,7 @@ Public MustInherit Class DbManagerBase
         _CurrentLanguage = languageId
     End Sub
 
-    Protected ReadOnly Property Database() As Database
+    Protected ReadOnly Property Database() As DataAbstractionLayer.Database
         Get
             Return _Database
         End Get

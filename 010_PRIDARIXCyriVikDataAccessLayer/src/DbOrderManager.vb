@@ -2173,7 +2173,7 @@ Public Class DbOrderManager
 
         Dim orderByStr As String
 
-        For Each filter In sqlFilter.Where(Function(f) f.FilterColumn IsNot Nothing)
+        For Each filter As DataAccessLayer.SqlFilter In sqlFilter.Where(Function(f) f.FilterColumn IsNot Nothing)
             If filter.UseLikeOperator = False AndAlso filter.FilterValueContainsWildCards Then
                 Return Nothing
             End If
@@ -2186,7 +2186,7 @@ Public Class DbOrderManager
                                                                                           Function(current, filter) _
                                                                                           current & _
                                                                                           String.Format("{0} {1}", filter.OrderByColumn.ColumnName, _
-                                                                                                        If(filter.SortOrder = SqlFilter.SortDirection.Descending, "desc", "")))
+                                                                                                        If(filter.SortOrder = DataAccessLayer.SqlFilter.SortDirection.Descending, "desc", "")))
 
         If orderByStr.Length > 0 Then
             cmd.CommandText &= String.Format(" Order By {0}", orderByStr)
@@ -2497,7 +2497,7 @@ Public Class DbOrderManager
 
                     'Suchtext und Kontext pruefen
                     Select Case filter.SearchContext
-                        Case Common.TransferObjects.OrderFilter.SearchContextItem.All
+                        Case Common.TransferObjects.OrderFilter.SearchContextItem.Alles
 
                             If Not searchstr.Trim(New Char() {"%"c}) = "" Then
                                 Dim sqlstat As String = sqlstatAuftr
@@ -2527,7 +2527,7 @@ Public Class DbOrderManager
                                 filtertables = "AAA"
                             End If
 
-                        Case Common.TransferObjects.OrderFilter.SearchContextItem.AnlageNr
+                        Case Common.TransferObjects.OrderFilter.SearchContextItem.AnlagenNr
                             'Filter pruefen
                             If Not searchstr.Trim(New Char() {"%"c}) = "" Then
 

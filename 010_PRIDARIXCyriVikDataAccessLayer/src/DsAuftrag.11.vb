@@ -142,7 +142,7 @@ Partial Public Class DsAuftrag
 
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
-        Public Function NewSchliessungenRow() As SchliessungenRow
+        Public Overloads Function NewSchliessungenRow() As SchliessungenRow
             Return CType(Me.NewRow,SchliessungenRow)
         End Function
 

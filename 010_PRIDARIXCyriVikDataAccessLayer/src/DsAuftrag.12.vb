@@ -299,7 +299,7 @@ Partial Public Class DsAuftrag
         ''' <param name="auftragsKennzeichenId"></param>
         ''' <returns></returns>
         ''' <remarks>Generelle Methode zum Hinzufügen von Schließungen</remarks>
-        Public Function AddNewSchliessungenRow(ByVal anlagenKopfId As Guid, _
+        Public Overloads Function AddNewSchliessungenRow(ByVal anlagenKopfId As Guid, _
                                                ByVal spos As Nullable(Of Integer), _
                                                ByVal sposKennz As String, _
                                                ByVal schlNr As String, _

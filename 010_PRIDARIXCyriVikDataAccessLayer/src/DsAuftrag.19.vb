@@ -193,7 +193,7 @@ Partial Public Class DsAuftrag
             Get
                 ' Sums AnzahlS over positions without an electronic key row whose kind is not
                 ' Schliessung. Zero when there are none.
-                Return GetPositionenRows().Where(Function(r) r.ESchliessungenRow Is Nothing AndAlso Not r.PositionenArt = PositionenArt.Schliessung).Aggregate(0, Function(current, r) current + r.AnzahlS)
+                Return GetPositionenRows().Where(Function(r) r.ESchliessungenRow Is Nothing AndAlso Not r.PositionenArt = PositionenArt.Unknown).Aggregate(0, Function(current, r) current + r.AnzahlS)
             End Get
         End Property
 

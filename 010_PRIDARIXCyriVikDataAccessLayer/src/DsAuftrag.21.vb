@@ -186,11 +186,11 @@ Partial Public Class DsAuftrag
         ''' <summary>
         ''' Combines the two flags: neither set gives None, and both set give Inside Or Outside.
         ''' </summary>
-        Public Function GetEFunction() As Common.Enums.EFunction
-            Dim eFunction As Common.Enums.EFunction = Common.Enums.EFunction.None
+        Public Function GetEFunction() As EFunction
+            Dim eFunction As EFunction = EFunction.None
 
-            If SchliesstInnen Then eFunction = eFunction Or Common.Enums.EFunction.Inside
-            If SchliesstAussen Then eFunction = eFunction Or Common.Enums.EFunction.Outside
+            If SchliesstInnen Then eFunction = eFunction Or EFunction.Inside
+            If SchliesstAussen Then eFunction = eFunction Or EFunction.Outside
 
             Return eFunction
         End Function
@@ -312,12 +312,12 @@ Partial Public Class DsAuftrag
                 ' Reached only when major locks a side that minor leaves open. Example: major
                 ' locks outside and inside, minor only inside; on type E, EE or ME this returns
                 ' False, while on a type in neither list it returns True.
-                Dim zylinderTyp As Common.Enums.ECylinderType = CType(minorFunction.ESchliessungenRowByFK_ESchliessungen_YESchliessungenID.ZylinderTyp, Common.Enums.ECylinderType)
+                Dim zylinderTyp As ECylinderType = CType(minorFunction.ESchliessungenRowByFK_ESchliessungen_YESchliessungenID.ZylinderTyp, ECylinderType)
                 If majorFunction.SchliesstAussen And Not minorFunction.SchliesstAussen AndAlso _
-                    New Common.Enums.ECylinderType() {Common.Enums.ECylinderType.E, Common.Enums.ECylinderType.EE, Common.Enums.ECylinderType.ME}.Contains(zylinderTyp) Then
+                    New ECylinderType() {ECylinderType.E, ECylinderType.EE, ECylinderType.ME}.Contains(zylinderTyp) Then
                     Return False
                 ElseIf majorFunction.SchliesstInnen And Not minorFunction.SchliesstInnen AndAlso _
-                    New Common.Enums.ECylinderType() {Common.Enums.ECylinderType.E, Common.Enums.ECylinderType.EE, Common.Enums.ECylinderType.EM}.Contains(zylinderTyp) Then
+                    New ECylinderType() {ECylinderType.E, ECylinderType.EE, ECylinderType.EM}.Contains(zylinderTyp) Then
                     Return False
                 Else
                     Return True
@@ -337,7 +337,7 @@ Partial Public Class DsAuftrag
                 Dim istAbweichend As Boolean = True
 
                 Select Case ESchliessungenRowByFK_ESchliessungen_YESchliessungenID.ZylinderTyp
-                    Case Common.Enums.ECylinderType.I, Common.Enums.ECylinderType.IE
+                    Case ECylinderType.I, ECylinderType.IE
                         'Beim Halbzylindermass ist es unerheblich, ob man diesen Zylinder "auf rechts" oder "auf links" dreht.
                         'Einzig allein die Frage, ob man "auf Innen" oder "auf Aussen" schliessen will, ist entscheidend.
                         'Aus diesem Grund wird hier geprueft, ob man "auf Innen" schliesst und das auch unter der Annahme,
@@ -345,10 +345,10 @@ Partial Public Class DsAuftrag
                         istAbweichend = Me.SchliesstInnen <> eFunktionAufGruppenebene.SchliesstInnen
                     ' For U only the outside flag is compared. For example, this function locking
                     ' outside only, against a group function locking both sides, is not deviating.
-                    Case Common.Enums.ECylinderType.U
+                    Case ECylinderType.U
                         istAbweichend = Me.SchliesstAussen <> eFunktionAufGruppenebene.SchliesstAussen
                     ' For D both flags must match.
-                    Case Common.Enums.ECylinderType.D
+                    Case ECylinderType.D
                         istAbweichend = Me.SchliesstInnen <> eFunktionAufGruppenebene.SchliesstInnen OrElse Me.SchliesstAussen <> eFunktionAufGruppenebene.SchliesstAussen
                 End Select
 

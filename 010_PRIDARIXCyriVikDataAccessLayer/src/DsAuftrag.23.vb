@@ -116,8 +116,8 @@ Partial Public Class DsAuftrag
             newRow.ID = Guid.NewGuid()
             newRow.SchliessungenID = closure.ID
             newRow.SLA = 0
-            ' The row's ESchliessungsArt is cast to the DAL.Common enum that GetNextESPos expects.
-            newRow.SetESPos(newRow.MyDataSet.ESchliessungen.GetNextESPos(CType(ESchliessungsArt, DAL.Common.ESchliessungsArt)))
+            ' The row's ESchliessungsArt is cast to the enum that GetNextESPos expects.
+            newRow.SetESPos(newRow.MyDataSet.ESchliessungen.GetNextESPos(CType(ESchliessungsArt, DataAccessLayer.ESchliessungsArt)))
 
             newRow.MyDataSet.ESchliessungen.AddESchliessungenRow(newRow)
 

@@ -2,7 +2,7 @@ Imports PRIDARIX.CyriVik.Common
 Imports PRIDARIX.CyriVik.DataAccessLayer.DsAuftrag
 Imports System.Text.RegularExpressions
 Imports PRIDARIX.CyriVik.Common.BasicHelper
-Imports PRIDARIX.CyriVik.Common.TableValues.AnlagenKopf
+Imports PRIDARIX.CyriVik.DataAccessLayer.TableValues.AnlagenKopf
 
 Partial Public Class DsAuftrag
     Inherits Global.System.Data.DataSet

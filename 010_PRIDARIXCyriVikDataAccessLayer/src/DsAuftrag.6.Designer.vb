@@ -5,7 +5,7 @@ Imports System
 Imports System.Data
 Imports System.Collections
 Imports PRIDARIX.CyriVik.Common
-Imports PRIDARIX.CyriVik.Common.TableValues
+Imports PRIDARIX.CyriVik.DataAccessLayer.TableValues
 Imports System.Text.RegularExpressions
 Imports PRIDARIX.CyriVik.Localisation
 Imports PRIDARIX.CyriVik.Common.EnumExtensions
@@ -241,15 +241,15 @@ Partial Public Class DsAuftrag
                     Return String.Empty
                 End If
                 Select Case PlusCliqInfo
-                    Case TableValues.PlusCliqInfo.MayBe
+                    Case TableValues.PlusCliqInfo.Vielleicht
                         Return Properties.Resources.Enum_PlusCliqInfo_MayBe
-                    Case TableValues.PlusCliqInfo.Okay
+                    Case TableValues.PlusCliqInfo.Geht
                         Return Properties.Resources.Enum_PlusCliqInfo_Okay
-                    Case TableValues.PlusCliqInfo.NotOkay
+                    Case TableValues.PlusCliqInfo.GehtNicht
                         Return Properties.Resources.Enum_PlusCliqInfo_NotOkay
-                    Case TableValues.PlusCliqInfo.AlreadyCliqed
+                    Case TableValues.PlusCliqInfo.IstSchon
                         Return Properties.Resources.Enum_PlusCliqInfo_AlreadyCliqed
-                    Case TableValues.PlusCliqInfo.Restricted
+                    Case TableValues.PlusCliqInfo.Eingeschraenkt
                         Return Properties.Resources.Enum_PlusCliqInfo_Restricted
                     Case Else
                         Return String.Empty

@@ -411,10 +411,10 @@ Partial Public Class DsAuftrag
                 Dim wert As String = get_AuftragsDaten("ReturnReason")
                 ' An empty string maps to Keine, and the setter writes Keine as an empty string,
                 ' so the round trip holds. Other values are stored as numeric strings.
-                If wert = String.Empty Then Return Common.Enums.ReturnReason.Keine Else Return EnumHelper.ParseEnum(Of Common.Enums.ReturnReason)(wert)
+                If wert = String.Empty Then Return Common.Enums.ReturnReason.Unknown Else Return EnumHelper.ParseEnum(Of Common.Enums.ReturnReason)(wert)
             End Get
             Set(ByVal value As ReturnReason)
-                Me.set_AuftragsDaten("ReturnReason", If(value = Common.Enums.ReturnReason.Keine, String.Empty, value.ToString("d")))
+                Me.set_AuftragsDaten("ReturnReason", If(value = Common.Enums.ReturnReason.Unknown, String.Empty, value.ToString("d")))
             End Set
         End Property
 

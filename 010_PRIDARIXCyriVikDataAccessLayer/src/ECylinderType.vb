@@ -16,4 +16,9 @@ Public Enum ECylinderType
     EE
     M
     E
+    ' Half and double cylinder kinds that the function checks tell apart.
+    I
+    IE
+    U
+    D
 End Enum

@@ -6,4 +6,8 @@ Public Enum ESchliessungsArt
     Master
     Key
     Cylinder
+    ' The lock of an electronic closure is its cylinder.
+    Lock = Cylinder
+    Keyswitch
+    Sonderposition
 End Enum

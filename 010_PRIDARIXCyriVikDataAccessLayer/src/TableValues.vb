@@ -199,11 +199,11 @@ Public Shared ReadOnly KundenAuftragsStatusDic As Dictionary(Of KundenAuftragsSt
         ''' </summary>
         Public Shared Function GetSchliessart(verwendung As SchliessungsArtVerwendung) As IEnumerable(Of String)
             Dim result = New List(Of String)
-            If (verwendung And SchliessungsArtVerwendung.Superiors) = SchliessungsArtVerwendung.Superiors Then
+            If (verwendung And SchliessungsArtVerwendung.Gruppenschluessel) = SchliessungsArtVerwendung.Gruppenschluessel Then
                 result.AddRange(Superiors)
             End If
             ' The Cylinder flag selects the KeyAndLock codes.
-            If (verwendung And SchliessungsArtVerwendung.Cylinder) = SchliessungsArtVerwendung.Cylinder Then
+            If (verwendung And SchliessungsArtVerwendung.KeyAndLock) = SchliessungsArtVerwendung.KeyAndLock Then
                 result.AddRange(KeyAndLock)
             End If
             If (verwendung And SchliessungsArtVerwendung.KeyOnly) = SchliessungsArtVerwendung.KeyOnly Then

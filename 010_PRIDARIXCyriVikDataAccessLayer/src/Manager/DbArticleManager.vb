@@ -13,7 +13,7 @@ Namespace Manager
 
 #Region "Constructor"
 
-        Friend Sub New(ByVal database As Database, ByVal languageId As Integer)
+        Friend Sub New(ByVal database As DataAbstractionLayer.Database, ByVal languageId As Integer)
             MyBase.New(database, languageId)
         End Sub
 

@@ -1,0 +1,26 @@
+' The row event handler types (and event argument classes that the pieces lack) of the
+' typed DsAuftrag tables, as the DataSet designer declares them.
+Partial Public Class DsAuftrag
+    Public Delegate Sub AnlagenKopfRowChangeEventHandler(ByVal sender As Object, ByVal e As AnlagenKopfRowChangeEvent)
+    Public Delegate Sub AuftragsAdressenRowChangeEventHandler(ByVal sender As Object, ByVal e As AuftragsAdressenRowChangeEvent)
+    Public Delegate Sub AuftragsArtRowChangeEventHandler(ByVal sender As Object, ByVal e As AuftragsArtRowChangeEvent)
+    Public Delegate Sub AuftragsDatenRowChangeEventHandler(ByVal sender As Object, ByVal e As AuftragsDatenRowChangeEvent)
+    Public Delegate Sub AuftragsKopfRowChangeEventHandler(ByVal sender As Object, ByVal e As AuftragsKopfRowChangeEvent)
+    Public Delegate Sub AuftragsKopf_AnlagenKopfRowChangeEventHandler(ByVal sender As Object, ByVal e As AuftragsKopf_AnlagenKopfRowChangeEvent)
+    Public Delegate Sub AuftragsStatusRowChangeEventHandler(ByVal sender As Object, ByVal e As AuftragsStatusRowChangeEvent)
+    Public Delegate Sub AuftragskennzeichenRowChangeEventHandler(ByVal sender As Object, ByVal e As AuftragskennzeichenRowChangeEvent)
+    Public Delegate Sub EFunktionenRowChangeEventHandler(ByVal sender As Object, ByVal e As EFunktionenRowChangeEvent)
+    Public Delegate Sub EGruppenRowChangeEventHandler(ByVal sender As Object, ByVal e As EGruppenRowChangeEvent)
+    Public Delegate Sub ESchliessungenRowChangeEventHandler(ByVal sender As Object, ByVal e As ESchliessungenRowChangeEvent)
+    Public Delegate Sub FunktionenRowChangeEventHandler(ByVal sender As Object, ByVal e As FunktionenRowChangeEvent)
+    Public Delegate Sub ImportFehlerRowChangeEventHandler(ByVal sender As Object, ByVal e As ImportFehlerRowChangeEvent)
+    Public Delegate Sub KundenAuftragsStatusRowChangeEventHandler(ByVal sender As Object, ByVal e As KundenAuftragsStatusRowChangeEvent)
+    Public Delegate Sub LaenderRowChangeEventHandler(ByVal sender As Object, ByVal e As LaenderRowChangeEvent)
+    Public Delegate Sub MerkmaleRowChangeEventHandler(ByVal sender As Object, ByVal e As MerkmaleRowChangeEvent)
+    Public Delegate Sub PositionenRowChangeEventHandler(ByVal sender As Object, ByVal e As PositionenRowChangeEvent)
+    Public Delegate Sub SchliessungenRowChangeEventHandler(ByVal sender As Object, ByVal e As SchliessungenRowChangeEvent)
+    Public Delegate Sub SchliessungsArtRowChangeEventHandler(ByVal sender As Object, ByVal e As SchliessungsArtRowChangeEvent)
+    Public Delegate Sub SikaStringsRowChangeEventHandler(ByVal sender As Object, ByVal e As SikaStringsRowChangeEvent)
+    Public Delegate Sub TechnischenWerteRowChangeEventHandler(ByVal sender As Object, ByVal e As TechnischenWerteRowChangeEvent)
+    Public Delegate Sub VersandArtRowChangeEventHandler(ByVal sender As Object, ByVal e As VersandArtRowChangeEvent)
+End Class
