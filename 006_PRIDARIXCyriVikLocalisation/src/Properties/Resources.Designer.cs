@@ -176,6 +176,11 @@ namespace PRIDARIX.CyriVik.Localisation.Properties
             get { return ResourceManager.GetString("AttributeCheckError_RestrictionOperator_SqlNotLike", resourceCulture); }
         }
 
+        public static string AuftragsDatum
+        {
+            get { return ResourceManager.GetString("AuftragsDatum", resourceCulture); }
+        }
+
         public static string BackgroundWorkerActive
         {
             get { return ResourceManager.GetString("BackgroundWorkerActive", resourceCulture); }
@@ -216,6 +221,11 @@ namespace PRIDARIX.CyriVik.Localisation.Properties
             get { return ResourceManager.GetString("Buttons_SelectAll", resourceCulture); }
         }
 
+        public static string Buttons_Send
+        {
+            get { return ResourceManager.GetString("Buttons_Send", resourceCulture); }
+        }
+
         public static string Buttons_Start
         {
             get { return ResourceManager.GetString("Buttons_Start", resourceCulture); }
@@ -244,6 +254,11 @@ namespace PRIDARIX.CyriVik.Localisation.Properties
         public static string CannotDeleteLastAdmin
         {
             get { return ResourceManager.GetString("CannotDeleteLastAdmin", resourceCulture); }
+        }
+
+        public static string CannotFindSchliessung
+        {
+            get { return ResourceManager.GetString("CannotFindSchliessung", resourceCulture); }
         }
 
         public static string Caption_NextSteps
@@ -276,6 +291,11 @@ namespace PRIDARIX.CyriVik.Localisation.Properties
             get { return ResourceManager.GetString("CheckOrder_ALA_InputTooLong", resourceCulture); }
         }
 
+        public static string CheckOrder_ALA_NameNotSet
+        {
+            get { return ResourceManager.GetString("CheckOrder_ALA_NameNotSet", resourceCulture); }
+        }
+
         public static string CheckOrder_ALA_NotCorrect
         {
             get { return ResourceManager.GetString("CheckOrder_ALA_NotCorrect", resourceCulture); }
@@ -291,6 +311,11 @@ namespace PRIDARIX.CyriVik.Localisation.Properties
             get { return ResourceManager.GetString("CheckOrder_ALA_ZipNotSet", resourceCulture); }
         }
 
+        public static string CheckOrder_AltMarkingNotDistinct_Cyl
+        {
+            get { return ResourceManager.GetString("CheckOrder_AltMarkingNotDistinct_Cyl", resourceCulture); }
+        }
+
         public static string CheckOrder_AltMarkingNotDistinct_Key
         {
             get { return ResourceManager.GetString("CheckOrder_AltMarkingNotDistinct_Key", resourceCulture); }
@@ -301,14 +326,134 @@ namespace PRIDARIX.CyriVik.Localisation.Properties
             get { return ResourceManager.GetString("CheckOrder_ArticleNotSet", resourceCulture); }
         }
 
+        public static string CheckOrder_ArticleNotSet_Key
+        {
+            get { return ResourceManager.GetString("CheckOrder_ArticleNotSet_Key", resourceCulture); }
+        }
+
+        public static string CheckOrder_ArticleNotValidForAaPaSys
+        {
+            get { return ResourceManager.GetString("CheckOrder_ArticleNotValidForAaPaSys", resourceCulture); }
+        }
+
+        public static string CheckOrder_ArticleSyntax
+        {
+            get { return ResourceManager.GetString("CheckOrder_ArticleSyntax", resourceCulture); }
+        }
+
+        public static string CheckOrder_ArticleWrong_eSchl
+        {
+            get { return ResourceManager.GetString("CheckOrder_ArticleWrong_eSchl", resourceCulture); }
+        }
+
+        public static string CheckOrder_ArticleWrong_mSchl
+        {
+            get { return ResourceManager.GetString("CheckOrder_ArticleWrong_mSchl", resourceCulture); }
+        }
+
         public static string CheckOrder_Article_NonLockingWithCoding
         {
             get { return ResourceManager.GetString("CheckOrder_Article_NonLockingWithCoding", resourceCulture); }
         }
 
+        public static string CheckOrder_CalculationOnlyItemCount
+        {
+            get { return ResourceManager.GetString("CheckOrder_CalculationOnlyItemCount", resourceCulture); }
+        }
+
+        public static string CheckOrder_CheckArticleKonfiguration
+        {
+            get { return ResourceManager.GetString("CheckOrder_CheckArticleKonfiguration", resourceCulture); }
+        }
+
+        public static string CheckOrder_CheckFunctions
+        {
+            get { return ResourceManager.GetString("CheckOrder_CheckFunctions", resourceCulture); }
+        }
+
+        public static string CheckOrder_CheckInstallationHead
+        {
+            get { return ResourceManager.GetString("CheckOrder_CheckInstallationHead", resourceCulture); }
+        }
+
+        public static string CheckOrder_CheckPositions
+        {
+            get { return ResourceManager.GetString("CheckOrder_CheckPositions", resourceCulture); }
+        }
+
+        public static string CheckOrder_CheckingEGroups
+        {
+            get { return ResourceManager.GetString("CheckOrder_CheckingEGroups", resourceCulture); }
+        }
+
+        public static string CheckOrder_CityNotSet
+        {
+            get { return ResourceManager.GetString("CheckOrder_CityNotSet", resourceCulture); }
+        }
+
+        public static string CheckOrder_CliqGoSikaQuantity
+        {
+            get { return ResourceManager.GetString("CheckOrder_CliqGoSikaQuantity", resourceCulture); }
+        }
+
+        public static string CheckOrder_DocuOnly_InconsistentOrderDate
+        {
+            get { return ResourceManager.GetString("CheckOrder_DocuOnly_InconsistentOrderDate", resourceCulture); }
+        }
+
+        public static string CheckOrder_DocuOnly_InconsistentOrderNo
+        {
+            get { return ResourceManager.GetString("CheckOrder_DocuOnly_InconsistentOrderNo", resourceCulture); }
+        }
+
+        public static string CheckOrder_DocuOnly_OnlyMechanicalItemAllowed
+        {
+            get { return ResourceManager.GetString("CheckOrder_DocuOnly_OnlyMechanicalItemAllowed", resourceCulture); }
+        }
+
+        public static string CheckOrder_DocuOnly_OrderDataForNewCoding
+        {
+            get { return ResourceManager.GetString("CheckOrder_DocuOnly_OrderDataForNewCoding", resourceCulture); }
+        }
+
         public static string CheckOrder_EGroupSpecialKey
         {
             get { return ResourceManager.GetString("CheckOrder_EGroupSpecialKey", resourceCulture); }
+        }
+
+        public static string CheckOrder_EGroupSpecialKeyWithoutIdentifyer
+        {
+            get { return ResourceManager.GetString("CheckOrder_EGroupSpecialKeyWithoutIdentifyer", resourceCulture); }
+        }
+
+        public static string CheckOrder_EmailNotSet
+        {
+            get { return ResourceManager.GetString("CheckOrder_EmailNotSet", resourceCulture); }
+        }
+
+        public static string CheckOrder_EndCheckOrder
+        {
+            get { return ResourceManager.GetString("CheckOrder_EndCheckOrder", resourceCulture); }
+        }
+
+        public static string CheckOrder_ErrorFound
+        {
+            get { return ResourceManager.GetString("CheckOrder_ErrorFound", resourceCulture); }
+        }
+
+        public static string CheckOrder_FirmNotSet
+        {
+            get { return ResourceManager.GetString("CheckOrder_FirmNotSet", resourceCulture); }
+        }
+
+        public static string CheckOrder_GHSClosesNotAllClosures
+        {
+            get { return ResourceManager.GetString("CheckOrder_GHSClosesNotAllClosures", resourceCulture); }
+        }
+
+        public static string CheckOrder_GHSNotAllowed
+        {
+            get { return ResourceManager.GetString("CheckOrder_GHSNotAllowed", resourceCulture); }
         }
 
         public static string CheckOrder_GSWithoutFunctions
@@ -321,9 +466,39 @@ namespace PRIDARIX.CyriVik.Localisation.Properties
             get { return ResourceManager.GetString("CheckOrder_HintWarning", resourceCulture); }
         }
 
+        public static string CheckOrder_HintsFound
+        {
+            get { return ResourceManager.GetString("CheckOrder_HintsFound", resourceCulture); }
+        }
+
+        public static string CheckOrder_InstallationNoIsNotSet
+        {
+            get { return ResourceManager.GetString("CheckOrder_InstallationNoIsNotSet", resourceCulture); }
+        }
+
         public static string CheckOrder_MarkingAllreadyExists
         {
             get { return ResourceManager.GetString("CheckOrder_MarkingAllreadyExists", resourceCulture); }
+        }
+
+        public static string CheckOrder_MarkingNotDistinct_Cyl
+        {
+            get { return ResourceManager.GetString("CheckOrder_MarkingNotDistinct_Cyl", resourceCulture); }
+        }
+
+        public static string CheckOrder_MarkingNotSet_mCyleCliq
+        {
+            get { return ResourceManager.GetString("CheckOrder_MarkingNotSet_mCyleCliq", resourceCulture); }
+        }
+
+        public static string CheckOrder_MarkingToLong_Cyl
+        {
+            get { return ResourceManager.GetString("CheckOrder_MarkingToLong_Cyl", resourceCulture); }
+        }
+
+        public static string CheckOrder_MarkingWithoutFunction
+        {
+            get { return ResourceManager.GetString("CheckOrder_MarkingWithoutFunction", resourceCulture); }
         }
 
         public static string CheckOrder_MissingFeature
@@ -331,9 +506,54 @@ namespace PRIDARIX.CyriVik.Localisation.Properties
             get { return ResourceManager.GetString("CheckOrder_MissingFeature", resourceCulture); }
         }
 
+        public static string CheckOrder_MksTypeDoesNotFitStructure
+        {
+            get { return ResourceManager.GetString("CheckOrder_MksTypeDoesNotFitStructure", resourceCulture); }
+        }
+
+        public static string CheckOrder_MksTypeNeedsGHS
+        {
+            get { return ResourceManager.GetString("CheckOrder_MksTypeNeedsGHS", resourceCulture); }
+        }
+
+        public static string CheckOrder_MksTypeNeedsHs
+        {
+            get { return ResourceManager.GetString("CheckOrder_MksTypeNeedsHs", resourceCulture); }
+        }
+
+        public static string CheckOrder_MksTypeNeedsZ
+        {
+            get { return ResourceManager.GetString("CheckOrder_MksTypeNeedsZ", resourceCulture); }
+        }
+
+        public static string CheckOrder_MultipleMasterCKeys
+        {
+            get { return ResourceManager.GetString("CheckOrder_MultipleMasterCKeys", resourceCulture); }
+        }
+
+        public static string CheckOrder_NameNotSet
+        {
+            get { return ResourceManager.GetString("CheckOrder_NameNotSet", resourceCulture); }
+        }
+
+        public static string CheckOrder_NoDesignation
+        {
+            get { return ResourceManager.GetString("CheckOrder_NoDesignation", resourceCulture); }
+        }
+
+        public static string CheckOrder_NoElectronicThisOrderType
+        {
+            get { return ResourceManager.GetString("CheckOrder_NoElectronicThisOrderType", resourceCulture); }
+        }
+
         public static string CheckOrder_NoError
         {
             get { return ResourceManager.GetString("CheckOrder_NoError", resourceCulture); }
+        }
+
+        public static string CheckOrder_NoGSAllowed
+        {
+            get { return ResourceManager.GetString("CheckOrder_NoGSAllowed", resourceCulture); }
         }
 
         public static string CheckOrder_NoMechanicalCoding
@@ -341,9 +561,24 @@ namespace PRIDARIX.CyriVik.Localisation.Properties
             get { return ResourceManager.GetString("CheckOrder_NoMechanicalCoding", resourceCulture); }
         }
 
+        public static string CheckOrder_NoSobez
+        {
+            get { return ResourceManager.GetString("CheckOrder_NoSobez", resourceCulture); }
+        }
+
+        public static string CheckOrder_NumberOfMasterkeysToBig
+        {
+            get { return ResourceManager.GetString("CheckOrder_NumberOfMasterkeysToBig", resourceCulture); }
+        }
+
         public static string CheckOrder_OnlySVACanBeDocuOnly
         {
             get { return ResourceManager.GetString("CheckOrder_OnlySVACanBeDocuOnly", resourceCulture); }
+        }
+
+        public static string CheckOrder_OrgNrNotSet_Cyl
+        {
+            get { return ResourceManager.GetString("CheckOrder_OrgNrNotSet_Cyl", resourceCulture); }
         }
 
         public static string CheckOrder_PAIsNotSet
@@ -351,9 +586,74 @@ namespace PRIDARIX.CyriVik.Localisation.Properties
             get { return ResourceManager.GetString("CheckOrder_PAIsNotSet", resourceCulture); }
         }
 
+        public static string CheckOrder_PlusCliqPosition_FunctionsMissing
+        {
+            get { return ResourceManager.GetString("CheckOrder_PlusCliqPosition_FunctionsMissing", resourceCulture); }
+        }
+
+        public static string CheckOrder_PlusCliqPosition_NotKeyAlike
+        {
+            get { return ResourceManager.GetString("CheckOrder_PlusCliqPosition_NotKeyAlike", resourceCulture); }
+        }
+
+        public static string CheckOrder_PositionMayAsOldClosure
+        {
+            get { return ResourceManager.GetString("CheckOrder_PositionMayAsOldClosure", resourceCulture); }
+        }
+
+        public static string CheckOrder_ProgrammingDeviceWithEFunctions
+        {
+            get { return ResourceManager.GetString("CheckOrder_ProgrammingDeviceWithEFunctions", resourceCulture); }
+        }
+
+        public static string CheckOrder_QuantityNotSet
+        {
+            get { return ResourceManager.GetString("CheckOrder_QuantityNotSet", resourceCulture); }
+        }
+
+        public static string CheckOrder_SPosNotConstant
+        {
+            get { return ResourceManager.GetString("CheckOrder_SPosNotConstant", resourceCulture); }
+        }
+
+        public static string CheckOrder_SPosWithoutFunction
+        {
+            get { return ResourceManager.GetString("CheckOrder_SPosWithoutFunction", resourceCulture); }
+        }
+
+        public static string CheckOrder_ServiceItemWitoutQuantity
+        {
+            get { return ResourceManager.GetString("CheckOrder_ServiceItemWitoutQuantity", resourceCulture); }
+        }
+
+        public static string CheckOrder_SiKaNotRead
+        {
+            get { return ResourceManager.GetString("CheckOrder_SiKaNotRead", resourceCulture); }
+        }
+
+        public static string CheckOrder_SprayCansOnlySeparate
+        {
+            get { return ResourceManager.GetString("CheckOrder_SprayCansOnlySeparate", resourceCulture); }
+        }
+
+        public static string CheckOrder_StartCheckOrder
+        {
+            get { return ResourceManager.GetString("CheckOrder_StartCheckOrder", resourceCulture); }
+        }
+
+        public static string CheckOrder_SuspiciousKeyCount
+        {
+            get { return ResourceManager.GetString("CheckOrder_SuspiciousKeyCount", resourceCulture); }
+        }
+
         public static string CheckOrder_SysIsNotSet
         {
             get { return ResourceManager.GetString("CheckOrder_SysIsNotSet", resourceCulture); }
+        }
+
+        public static string CheckOrder_TelNotSet
+        {
+            get { return ResourceManager.GetString("CheckOrder_TelNotSet", resourceCulture); }
         }
 
         public static string CheckOrder_Turbo_Articles
@@ -381,14 +681,59 @@ namespace PRIDARIX.CyriVik.Localisation.Properties
             get { return ResourceManager.GetString("CheckOrder_Turbo_Hinweis", resourceCulture); }
         }
 
+        public static string CheckOrder_WarningsFound
+        {
+            get { return ResourceManager.GetString("CheckOrder_WarningsFound", resourceCulture); }
+        }
+
+        public static string CheckOrder_WrongAA_PA_SYS_Combination
+        {
+            get { return ResourceManager.GetString("CheckOrder_WrongAA_PA_SYS_Combination", resourceCulture); }
+        }
+
+        public static string CheckOrder_WrongAnlagenMerkmal
+        {
+            get { return ResourceManager.GetString("CheckOrder_WrongAnlagenMerkmal", resourceCulture); }
+        }
+
+        public static string CheckOrder_WrongElectronicKeyArticle
+        {
+            get { return ResourceManager.GetString("CheckOrder_WrongElectronicKeyArticle", resourceCulture); }
+        }
+
         public static string CheckOrder_ZMWithoutFunctions
         {
             get { return ResourceManager.GetString("CheckOrder_ZMWithoutFunctions", resourceCulture); }
         }
 
+        public static string CheckOrder_ZipNotSet
+        {
+            get { return ResourceManager.GetString("CheckOrder_ZipNotSet", resourceCulture); }
+        }
+
+        public static string CheckOrder_eMarkingNotSet_Cyl
+        {
+            get { return ResourceManager.GetString("CheckOrder_eMarkingNotSet_Cyl", resourceCulture); }
+        }
+
         public static string CheckOrder_eMarkingNotSet_Schl
         {
             get { return ResourceManager.GetString("CheckOrder_eMarkingNotSet_Schl", resourceCulture); }
+        }
+
+        public static string CheckOrder_ePosQuantityCylinder
+        {
+            get { return ResourceManager.GetString("CheckOrder_ePosQuantityCylinder", resourceCulture); }
+        }
+
+        public static string CheckOrder_ePosQuantityKey
+        {
+            get { return ResourceManager.GetString("CheckOrder_ePosQuantityKey", resourceCulture); }
+        }
+
+        public static string CheckOrder_eTypeNotMatching
+        {
+            get { return ResourceManager.GetString("CheckOrder_eTypeNotMatching", resourceCulture); }
         }
 
         public static string CheckOrder_mMarkingNotSet_Schl
@@ -456,6 +801,46 @@ namespace PRIDARIX.CyriVik.Localisation.Properties
             get { return ResourceManager.GetString("ComplaintReason", resourceCulture); }
         }
 
+        public static string ComplaintReason_Alteration
+        {
+            get { return ResourceManager.GetString("ComplaintReason_Alteration", resourceCulture); }
+        }
+
+        public static string ComplaintReason_CylinderJamed
+        {
+            get { return ResourceManager.GetString("ComplaintReason_CylinderJamed", resourceCulture); }
+        }
+
+        public static string ComplaintReason_CylinderNotClicking
+        {
+            get { return ResourceManager.GetString("ComplaintReason_CylinderNotClicking", resourceCulture); }
+        }
+
+        public static string ComplaintReason_KeyDisplayDefect
+        {
+            get { return ResourceManager.GetString("ComplaintReason_KeyDisplayDefect", resourceCulture); }
+        }
+
+        public static string ComplaintReason_KeyNotOperating
+        {
+            get { return ResourceManager.GetString("ComplaintReason_KeyNotOperating", resourceCulture); }
+        }
+
+        public static string ComplaintReason_KeyOpticalSignalOKNotOperation
+        {
+            get { return ResourceManager.GetString("ComplaintReason_KeyOpticalSignalOKNotOperation", resourceCulture); }
+        }
+
+        public static string ComplaintReason_NotProgrammable
+        {
+            get { return ResourceManager.GetString("ComplaintReason_NotProgrammable", resourceCulture); }
+        }
+
+        public static string ComplaintReason_ShippingDemage
+        {
+            get { return ResourceManager.GetString("ComplaintReason_ShippingDemage", resourceCulture); }
+        }
+
         public static string ConfirmDeleteEGroup
         {
             get { return ResourceManager.GetString("ConfirmDeleteEGroup", resourceCulture); }
@@ -496,6 +881,11 @@ namespace PRIDARIX.CyriVik.Localisation.Properties
             get { return ResourceManager.GetString("Continue_anyway", resourceCulture); }
         }
 
+        public static string ConvertSystem_NotAllowed
+        {
+            get { return ResourceManager.GetString("ConvertSystem_NotAllowed", resourceCulture); }
+        }
+
         public static string CylinderGroup_CylinderGroup
         {
             get { return ResourceManager.GetString("CylinderGroup_CylinderGroup", resourceCulture); }
@@ -529,6 +919,11 @@ namespace PRIDARIX.CyriVik.Localisation.Properties
         public static string CylinderGroup_Errors_NotIdenticalFunctions
         {
             get { return ResourceManager.GetString("CylinderGroup_Errors_NotIdenticalFunctions", resourceCulture); }
+        }
+
+        public static string CylinderGroup_Errors_NotInCylinderGroup
+        {
+            get { return ResourceManager.GetString("CylinderGroup_Errors_NotInCylinderGroup", resourceCulture); }
         }
 
         public static string CylinderGroup_Errors_PositionNoCylinderGroup
@@ -739,6 +1134,11 @@ namespace PRIDARIX.CyriVik.Localisation.Properties
         public static string Dialog_DetailLevel_more
         {
             get { return ResourceManager.GetString("Dialog_DetailLevel_more", resourceCulture); }
+        }
+
+        public static string Dialog_Text_EnterNumberOfKopies
+        {
+            get { return ResourceManager.GetString("Dialog_Text_EnterNumberOfKopies", resourceCulture); }
         }
 
         public static string Dialog_Text_EnterNumberOfSplitPositions
@@ -1246,6 +1646,31 @@ namespace PRIDARIX.CyriVik.Localisation.Properties
             get { return ResourceManager.GetString("Enum_Lizenztyp_Unbekannt", resourceCulture); }
         }
 
+        public static string Enum_PlusCliqInfo_AlreadyCliqed
+        {
+            get { return ResourceManager.GetString("Enum_PlusCliqInfo_AlreadyCliqed", resourceCulture); }
+        }
+
+        public static string Enum_PlusCliqInfo_MayBe
+        {
+            get { return ResourceManager.GetString("Enum_PlusCliqInfo_MayBe", resourceCulture); }
+        }
+
+        public static string Enum_PlusCliqInfo_NotOkay
+        {
+            get { return ResourceManager.GetString("Enum_PlusCliqInfo_NotOkay", resourceCulture); }
+        }
+
+        public static string Enum_PlusCliqInfo_Okay
+        {
+            get { return ResourceManager.GetString("Enum_PlusCliqInfo_Okay", resourceCulture); }
+        }
+
+        public static string Enum_PlusCliqInfo_Restricted
+        {
+            get { return ResourceManager.GetString("Enum_PlusCliqInfo_Restricted", resourceCulture); }
+        }
+
         public static string Enum_ReturnReason_CloneOrReplacement
         {
             get { return ResourceManager.GetString("Enum_ReturnReason_CloneOrReplacement", resourceCulture); }
@@ -1321,6 +1746,11 @@ namespace PRIDARIX.CyriVik.Localisation.Properties
             get { return ResourceManager.GetString("ErrorMessage_TipsHaventBeenLoaded", resourceCulture); }
         }
 
+        public static string Error_DataNotComplete
+        {
+            get { return ResourceManager.GetString("Error_DataNotComplete", resourceCulture); }
+        }
+
         public static string Error_NoPDFViewerForManual
         {
             get { return ResourceManager.GetString("Error_NoPDFViewerForManual", resourceCulture); }
@@ -1339,6 +1769,16 @@ namespace PRIDARIX.CyriVik.Localisation.Properties
         public static string ExcelExport
         {
             get { return ResourceManager.GetString("ExcelExport", resourceCulture); }
+        }
+
+        public static string ExcelExport_Description
+        {
+            get { return ResourceManager.GetString("ExcelExport_Description", resourceCulture); }
+        }
+
+        public static string ExcelExport_ExportInProcess
+        {
+            get { return ResourceManager.GetString("ExcelExport_ExportInProcess", resourceCulture); }
         }
 
         public static string ExcelExport_ExportReady
@@ -1399,6 +1839,21 @@ namespace PRIDARIX.CyriVik.Localisation.Properties
         public static string ExcelImport_missingZZ
         {
             get { return ResourceManager.GetString("ExcelImport_missingZZ", resourceCulture); }
+        }
+
+        public static string Exception_Message_OrderMustHaveOneHeader
+        {
+            get { return ResourceManager.GetString("Exception_Message_OrderMustHaveOneHeader", resourceCulture); }
+        }
+
+        public static string Exception_Message_OrderMustHaveOneLockchartHeader
+        {
+            get { return ResourceManager.GetString("Exception_Message_OrderMustHaveOneLockchartHeader", resourceCulture); }
+        }
+
+        public static string Exception_MsExcelNotFound
+        {
+            get { return ResourceManager.GetString("Exception_MsExcelNotFound", resourceCulture); }
         }
 
         public static string Exception_NoElectronicTechnology
@@ -1486,6 +1941,21 @@ namespace PRIDARIX.CyriVik.Localisation.Properties
             get { return ResourceManager.GetString("Form_SendDataRequest_Caption", resourceCulture); }
         }
 
+        public static string Form_SikabelegSenden_Caption
+        {
+            get { return ResourceManager.GetString("Form_SikabelegSenden_Caption", resourceCulture); }
+        }
+
+        public static string FunktionWasSkipped
+        {
+            get { return ResourceManager.GetString("FunktionWasSkipped", resourceCulture); }
+        }
+
+        public static string GSPositionAdded
+        {
+            get { return ResourceManager.GetString("GSPositionAdded", resourceCulture); }
+        }
+
         public static string GroupKey_AddNew
         {
             get { return ResourceManager.GetString("GroupKey_AddNew", resourceCulture); }
@@ -1516,9 +1986,24 @@ namespace PRIDARIX.CyriVik.Localisation.Properties
             get { return ResourceManager.GetString("Help_Keyword_AuthenticationRestricted", resourceCulture); }
         }
 
+        public static string Help_Keyword_CheckOrder
+        {
+            get { return ResourceManager.GetString("Help_Keyword_CheckOrder", resourceCulture); }
+        }
+
+        public static string Help_Keyword_ExportExcel
+        {
+            get { return ResourceManager.GetString("Help_Keyword_ExportExcel", resourceCulture); }
+        }
+
         public static string Help_Keyword_FunctionSummary
         {
             get { return ResourceManager.GetString("Help_Keyword_FunctionSummary", resourceCulture); }
+        }
+
+        public static string Help_Keyword_Functions
+        {
+            get { return ResourceManager.GetString("Help_Keyword_Functions", resourceCulture); }
         }
 
         public static string Help_Keyword_Help
@@ -1534,6 +2019,11 @@ namespace PRIDARIX.CyriVik.Localisation.Properties
         public static string Help_Keyword_Lockings
         {
             get { return ResourceManager.GetString("Help_Keyword_Lockings", resourceCulture); }
+        }
+
+        public static string Help_Keyword_NewOrder
+        {
+            get { return ResourceManager.GetString("Help_Keyword_NewOrder", resourceCulture); }
         }
 
         public static string Help_Keyword_Options
@@ -1951,9 +2441,34 @@ namespace PRIDARIX.CyriVik.Localisation.Properties
             get { return ResourceManager.GetString("InstallationConfiguration_ValidationFailed", resourceCulture); }
         }
 
+        public static string InstallationHead_DateDate
+        {
+            get { return ResourceManager.GetString("InstallationHead_DateDate", resourceCulture); }
+        }
+
+        public static string InstallationHead_Electronic
+        {
+            get { return ResourceManager.GetString("InstallationHead_Electronic", resourceCulture); }
+        }
+
+        public static string InstallationHead_HeadLine
+        {
+            get { return ResourceManager.GetString("InstallationHead_HeadLine", resourceCulture); }
+        }
+
         public static string InstallationHead_InstallationDate
         {
             get { return ResourceManager.GetString("InstallationHead_InstallationDate", resourceCulture); }
+        }
+
+        public static string InstallationHead_PlusCliqInfo
+        {
+            get { return ResourceManager.GetString("InstallationHead_PlusCliqInfo", resourceCulture); }
+        }
+
+        public static string InstallationValidation_AlreadyExists
+        {
+            get { return ResourceManager.GetString("InstallationValidation_AlreadyExists", resourceCulture); }
         }
 
         public static string InstallationValidation_AssociateInstallation
@@ -1966,9 +2481,39 @@ namespace PRIDARIX.CyriVik.Localisation.Properties
             get { return ResourceManager.GetString("InstallationValidation_AssociateInstallationTitle", resourceCulture); }
         }
 
+        public static string InstallationValidation_ElectronicReorder
+        {
+            get { return ResourceManager.GetString("InstallationValidation_ElectronicReorder", resourceCulture); }
+        }
+
+        public static string InstallationValidation_InstallationNumber
+        {
+            get { return ResourceManager.GetString("InstallationValidation_InstallationNumber", resourceCulture); }
+        }
+
         public static string InstallationValidation_InstallationNumberMismatch
         {
             get { return ResourceManager.GetString("InstallationValidation_InstallationNumberMismatch", resourceCulture); }
+        }
+
+        public static string InstallationValidation_InvalidCombination
+        {
+            get { return ResourceManager.GetString("InstallationValidation_InvalidCombination", resourceCulture); }
+        }
+
+        public static string InstallationValidation_MessageIntro
+        {
+            get { return ResourceManager.GetString("InstallationValidation_MessageIntro", resourceCulture); }
+        }
+
+        public static string InstallationValidation_NotBuConform
+        {
+            get { return ResourceManager.GetString("InstallationValidation_NotBuConform", resourceCulture); }
+        }
+
+        public static string InstallationValidation_PA_SVA
+        {
+            get { return ResourceManager.GetString("InstallationValidation_PA_SVA", resourceCulture); }
         }
 
         public static string InstallationValidation_ValidationFailed
@@ -1979,6 +2524,11 @@ namespace PRIDARIX.CyriVik.Localisation.Properties
         public static string InstallationValidation_WrongInstallationNumber
         {
             get { return ResourceManager.GetString("InstallationValidation_WrongInstallationNumber", resourceCulture); }
+        }
+
+        public static string InvalidAttributeString
+        {
+            get { return ResourceManager.GetString("InvalidAttributeString", resourceCulture); }
         }
 
         public static string InvalidDataRows
@@ -2031,6 +2581,11 @@ namespace PRIDARIX.CyriVik.Localisation.Properties
             get { return ResourceManager.GetString("LZK_DefaultElementName", resourceCulture); }
         }
 
+        public static string LZK_Question_ReallyDeleteConnectionString
+        {
+            get { return ResourceManager.GetString("LZK_Question_ReallyDeleteConnectionString", resourceCulture); }
+        }
+
         public static string LanguagesLoadError
         {
             get { return ResourceManager.GetString("LanguagesLoadError", resourceCulture); }
@@ -2054,6 +2609,41 @@ namespace PRIDARIX.CyriVik.Localisation.Properties
         public static string LoadedAssemblies
         {
             get { return ResourceManager.GetString("LoadedAssemblies", resourceCulture); }
+        }
+
+        public static string LockchartHeaderInfo_ContainsCustDocu
+        {
+            get { return ResourceManager.GetString("LockchartHeaderInfo_ContainsCustDocu", resourceCulture); }
+        }
+
+        public static string LockchartHeaderInfo_ContainsSAM
+        {
+            get { return ResourceManager.GetString("LockchartHeaderInfo_ContainsSAM", resourceCulture); }
+        }
+
+        public static string LockchartHeaderInfo_ContainsTW
+        {
+            get { return ResourceManager.GetString("LockchartHeaderInfo_ContainsTW", resourceCulture); }
+        }
+
+        public static string LockchartHeaderInfo_NACE_Code
+        {
+            get { return ResourceManager.GetString("LockchartHeaderInfo_NACE_Code", resourceCulture); }
+        }
+
+        public static string LockchartHeaderInfo_TechStatus_Complete
+        {
+            get { return ResourceManager.GetString("LockchartHeaderInfo_TechStatus_Complete", resourceCulture); }
+        }
+
+        public static string LockchartHeaderInfo_TechStatus_Incomplete
+        {
+            get { return ResourceManager.GetString("LockchartHeaderInfo_TechStatus_Incomplete", resourceCulture); }
+        }
+
+        public static string LockchartHeaderInfo_TechStatus_TechnicalComplete
+        {
+            get { return ResourceManager.GetString("LockchartHeaderInfo_TechStatus_TechnicalComplete", resourceCulture); }
         }
 
         public static string LoginNameAlreadyExists
@@ -2256,6 +2846,21 @@ namespace PRIDARIX.CyriVik.Localisation.Properties
             get { return ResourceManager.GetString("MassDetermination_SumSobez_Explanation", resourceCulture); }
         }
 
+        public static string Matrix_ClosureClosesGroupKey
+        {
+            get { return ResourceManager.GetString("Matrix_ClosureClosesGroupKey", resourceCulture); }
+        }
+
+        public static string Matrix_ClosureClosesIClosure
+        {
+            get { return ResourceManager.GetString("Matrix_ClosureClosesIClosure", resourceCulture); }
+        }
+
+        public static string Matrix_EnterNumberOfKeys
+        {
+            get { return ResourceManager.GetString("Matrix_EnterNumberOfKeys", resourceCulture); }
+        }
+
         public static string Matrix_EnterNumberOfNewGroups
         {
             get { return ResourceManager.GetString("Matrix_EnterNumberOfNewGroups", resourceCulture); }
@@ -2269,6 +2874,11 @@ namespace PRIDARIX.CyriVik.Localisation.Properties
         public static string Matrix_EnterNumberOfNewPositions
         {
             get { return ResourceManager.GetString("Matrix_EnterNumberOfNewPositions", resourceCulture); }
+        }
+
+        public static string Matrix_EnterNumberOfNewPositionsAndDesignation
+        {
+            get { return ResourceManager.GetString("Matrix_EnterNumberOfNewPositionsAndDesignation", resourceCulture); }
         }
 
         public static string Matrix_FunctionNotPossible
@@ -2311,6 +2921,11 @@ namespace PRIDARIX.CyriVik.Localisation.Properties
             get { return ResourceManager.GetString("Matrix_NoMechanicalFunctionSet", resourceCulture); }
         }
 
+        public static string Matrix_NoNewClosure
+        {
+            get { return ResourceManager.GetString("Matrix_NoNewClosure", resourceCulture); }
+        }
+
         public static string Matrix_NoSPosSet
         {
             get { return ResourceManager.GetString("Matrix_NoSPosSet", resourceCulture); }
@@ -2321,6 +2936,11 @@ namespace PRIDARIX.CyriVik.Localisation.Properties
             get { return ResourceManager.GetString("Matrix_SPosNotAvailable", resourceCulture); }
         }
 
+        public static string Matrix_UnknownLockingType
+        {
+            get { return ResourceManager.GetString("Matrix_UnknownLockingType", resourceCulture); }
+        }
+
         public static string Matrix_schliesst
         {
             get { return ResourceManager.GetString("Matrix_schliesst", resourceCulture); }
@@ -2329,6 +2949,11 @@ namespace PRIDARIX.CyriVik.Localisation.Properties
         public static string Matrix_schliesstNicht
         {
             get { return ResourceManager.GetString("Matrix_schliesstNicht", resourceCulture); }
+        }
+
+        public static string MerkmalWasSkipped
+        {
+            get { return ResourceManager.GetString("MerkmalWasSkipped", resourceCulture); }
         }
 
         public static string Message_ESplWithoutERights
@@ -2546,6 +3171,31 @@ namespace PRIDARIX.CyriVik.Localisation.Properties
             get { return ResourceManager.GetString("NeuExpress_Step1_Title", resourceCulture); }
         }
 
+        public static string NeuExpress_Step2_NoOfCylinders
+        {
+            get { return ResourceManager.GetString("NeuExpress_Step2_NoOfCylinders", resourceCulture); }
+        }
+
+        public static string NeuExpress_Step2_NoOfCylindersPerGroup
+        {
+            get { return ResourceManager.GetString("NeuExpress_Step2_NoOfCylindersPerGroup", resourceCulture); }
+        }
+
+        public static string NeuExpress_Step2_NoOfGroups
+        {
+            get { return ResourceManager.GetString("NeuExpress_Step2_NoOfGroups", resourceCulture); }
+        }
+
+        public static string NeuExpress_Step2_NoOfMains
+        {
+            get { return ResourceManager.GetString("NeuExpress_Step2_NoOfMains", resourceCulture); }
+        }
+
+        public static string NeuExpress_Step2_Title
+        {
+            get { return ResourceManager.GetString("NeuExpress_Step2_Title", resourceCulture); }
+        }
+
         public static string NeuExpress_Step3_Title
         {
             get { return ResourceManager.GetString("NeuExpress_Step3_Title", resourceCulture); }
@@ -2564,6 +3214,41 @@ namespace PRIDARIX.CyriVik.Localisation.Properties
         public static string NeuExpress_Window_Title
         {
             get { return ResourceManager.GetString("NeuExpress_Window_Title", resourceCulture); }
+        }
+
+        public static string NewDateWasSet
+        {
+            get { return ResourceManager.GetString("NewDateWasSet", resourceCulture); }
+        }
+
+        public static string NewOrderHint_HintTitle
+        {
+            get { return ResourceManager.GetString("NewOrderHint_HintTitle", resourceCulture); }
+        }
+
+        public static string NewOrderHint_LockingExtension
+        {
+            get { return ResourceManager.GetString("NewOrderHint_LockingExtension", resourceCulture); }
+        }
+
+        public static string NewOrderHint_NewLocking
+        {
+            get { return ResourceManager.GetString("NewOrderHint_NewLocking", resourceCulture); }
+        }
+
+        public static string NewOrderHint_Reorder
+        {
+            get { return ResourceManager.GetString("NewOrderHint_Reorder", resourceCulture); }
+        }
+
+        public static string NewOrderHint_RequestPlan
+        {
+            get { return ResourceManager.GetString("NewOrderHint_RequestPlan", resourceCulture); }
+        }
+
+        public static string NewOrderHint_Series
+        {
+            get { return ResourceManager.GetString("NewOrderHint_Series", resourceCulture); }
         }
 
         public static string NewStartSPos
@@ -2631,6 +3316,11 @@ namespace PRIDARIX.CyriVik.Localisation.Properties
             get { return ResourceManager.GetString("NotificationText_UploadingOrderFinished", resourceCulture); }
         }
 
+        public static string NumberClosings
+        {
+            get { return ResourceManager.GetString("NumberClosings", resourceCulture); }
+        }
+
         public static string NumberOrders
         {
             get { return ResourceManager.GetString("NumberOrders", resourceCulture); }
@@ -2639,6 +3329,11 @@ namespace PRIDARIX.CyriVik.Localisation.Properties
         public static string NumberPositions
         {
             get { return ResourceManager.GetString("NumberPositions", resourceCulture); }
+        }
+
+        public static string NumberPositionsAndClosings
+        {
+            get { return ResourceManager.GetString("NumberPositionsAndClosings", resourceCulture); }
         }
 
         public static string OperationSuccess
@@ -2761,6 +3456,41 @@ namespace PRIDARIX.CyriVik.Localisation.Properties
             get { return ResourceManager.GetString("PasswordsAreNotIdentical", resourceCulture); }
         }
 
+        public static string PasteCheckError_ArticleAndFeatures
+        {
+            get { return ResourceManager.GetString("PasteCheckError_ArticleAndFeatures", resourceCulture); }
+        }
+
+        public static string PasteCheckError_CutOrOverflow
+        {
+            get { return ResourceManager.GetString("PasteCheckError_CutOrOverflow", resourceCulture); }
+        }
+
+        public static string PasteCheckError_CutOrSkipOrCancelWithApplyToAll
+        {
+            get { return ResourceManager.GetString("PasteCheckError_CutOrSkipOrCancelWithApplyToAll", resourceCulture); }
+        }
+
+        public static string PasteCheckError_NoValidMarking
+        {
+            get { return ResourceManager.GetString("PasteCheckError_NoValidMarking", resourceCulture); }
+        }
+
+        public static string PasteCheckError_PositiveInterger
+        {
+            get { return ResourceManager.GetString("PasteCheckError_PositiveInterger", resourceCulture); }
+        }
+
+        public static string PasteCheckError_SkipSkipAllCancel
+        {
+            get { return ResourceManager.GetString("PasteCheckError_SkipSkipAllCancel", resourceCulture); }
+        }
+
+        public static string PasteCheckError_TextTooLong
+        {
+            get { return ResourceManager.GetString("PasteCheckError_TextTooLong", resourceCulture); }
+        }
+
         public static string PasteError_NoLineAdded
         {
             get { return ResourceManager.GetString("PasteError_NoLineAdded", resourceCulture); }
@@ -2771,6 +3501,11 @@ namespace PRIDARIX.CyriVik.Localisation.Properties
             get { return ResourceManager.GetString("PasteIntoOrderPositions", resourceCulture); }
         }
 
+        public static string Paste_Caption
+        {
+            get { return ResourceManager.GetString("Paste_Caption", resourceCulture); }
+        }
+
         public static string PathNotFound
         {
             get { return ResourceManager.GetString("PathNotFound", resourceCulture); }
@@ -2779,6 +3514,36 @@ namespace PRIDARIX.CyriVik.Localisation.Properties
         public static string Path_ExportOrderTemplateName
         {
             get { return ResourceManager.GetString("Path_ExportOrderTemplateName", resourceCulture); }
+        }
+
+        public static string PositionFilter_Closure
+        {
+            get { return ResourceManager.GetString("PositionFilter_Closure", resourceCulture); }
+        }
+
+        public static string PositionFilter_Description
+        {
+            get { return ResourceManager.GetString("PositionFilter_Description", resourceCulture); }
+        }
+
+        public static string PositionFilter_MARKING
+        {
+            get { return ResourceManager.GetString("PositionFilter_MARKING", resourceCulture); }
+        }
+
+        public static string PositionFilter_Org
+        {
+            get { return ResourceManager.GetString("PositionFilter_Org", resourceCulture); }
+        }
+
+        public static string PositionFilter_PositionNr
+        {
+            get { return ResourceManager.GetString("PositionFilter_PositionNr", resourceCulture); }
+        }
+
+        public static string PositionFilter_SPOS
+        {
+            get { return ResourceManager.GetString("PositionFilter_SPOS", resourceCulture); }
         }
 
         public static string PositionNotFoundInLockchart
@@ -2904,6 +3669,16 @@ namespace PRIDARIX.CyriVik.Localisation.Properties
         public static string Rights_NoRightForAA
         {
             get { return ResourceManager.GetString("Rights_NoRightForAA", resourceCulture); }
+        }
+
+        public static string Rights_NoRightForPA
+        {
+            get { return ResourceManager.GetString("Rights_NoRightForPA", resourceCulture); }
+        }
+
+        public static string Rights_NoRightForSys
+        {
+            get { return ResourceManager.GetString("Rights_NoRightForSys", resourceCulture); }
         }
 
         public static string RuePerFaxTo
@@ -3071,6 +3846,21 @@ namespace PRIDARIX.CyriVik.Localisation.Properties
             get { return ResourceManager.GetString("SearchContexts_SchliessungsNr", resourceCulture); }
         }
 
+        public static string SearchReplace_ReplaceResult
+        {
+            get { return ResourceManager.GetString("SearchReplace_ReplaceResult", resourceCulture); }
+        }
+
+        public static string SearchReplace_SearchResultNoSuccess
+        {
+            get { return ResourceManager.GetString("SearchReplace_SearchResultNoSuccess", resourceCulture); }
+        }
+
+        public static string SearchReplace_SearchResultSuccess
+        {
+            get { return ResourceManager.GetString("SearchReplace_SearchResultSuccess", resourceCulture); }
+        }
+
         public static string SelectedRowsCount
         {
             get { return ResourceManager.GetString("SelectedRowsCount", resourceCulture); }
@@ -3154,6 +3944,11 @@ namespace PRIDARIX.CyriVik.Localisation.Properties
         public static string SiKa_Error_MKSmismatch
         {
             get { return ResourceManager.GetString("SiKa_Error_MKSmismatch", resourceCulture); }
+        }
+
+        public static string SiKa_Error_ReadTwice
+        {
+            get { return ResourceManager.GetString("SiKa_Error_ReadTwice", resourceCulture); }
         }
 
         public static string SiKa_Error_ReadingCard
@@ -3294,6 +4089,26 @@ namespace PRIDARIX.CyriVik.Localisation.Properties
         public static string TechFilter_Verso
         {
             get { return ResourceManager.GetString("TechFilter_Verso", resourceCulture); }
+        }
+
+        public static string TooMuchClosures
+        {
+            get { return ResourceManager.GetString("TooMuchClosures", resourceCulture); }
+        }
+
+        public static string TooMuchPositions
+        {
+            get { return ResourceManager.GetString("TooMuchPositions", resourceCulture); }
+        }
+
+        public static string ToolTip_Edit
+        {
+            get { return ResourceManager.GetString("ToolTip_Edit", resourceCulture); }
+        }
+
+        public static string ToolTip_Transfer
+        {
+            get { return ResourceManager.GetString("ToolTip_Transfer", resourceCulture); }
         }
 
         public static string UnknownException
@@ -3536,9 +4351,19 @@ namespace PRIDARIX.CyriVik.Localisation.Properties
             get { return ResourceManager.GetString("Validation_WrongSobezFormat", resourceCulture); }
         }
 
+        public static string ValueIsNotValid
+        {
+            get { return ResourceManager.GetString("ValueIsNotValid", resourceCulture); }
+        }
+
         public static string ValueTooLongForColumn
         {
             get { return ResourceManager.GetString("ValueTooLongForColumn", resourceCulture); }
+        }
+
+        public static string ValueWasShorten
+        {
+            get { return ResourceManager.GetString("ValueWasShorten", resourceCulture); }
         }
 
         public static string View_Refreshed
