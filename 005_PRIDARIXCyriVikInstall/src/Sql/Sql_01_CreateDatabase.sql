@@ -1,0 +1,2 @@
+-- Creates the order program's database. {0} is the catalogue.
+CREATE DATABASE [{0}]
