@@ -100,5 +100,7 @@ Public Enum AnlagenTyp
   Wasserschloss = &H8000000
   WebHosting = &H10000000
   Zylinder = &H20000000
+  EXTZ = &H40000000
+  EXTZElektronisch = &H80000000
 
 End Enum

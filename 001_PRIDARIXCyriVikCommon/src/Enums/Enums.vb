@@ -40,6 +40,7 @@ Namespace Enums
         Umsteuerung
         Wartung_Pur
         Zeitschloss
+        VKB
     End Enum
 
     Public Enum Technologie
