@@ -82,6 +82,7 @@ public sealed class Session : IDisposable
         Database = name;
         if (atLogin) _loginDatabase = name;
         _conn = _e.OpenFile(name, this);
+        _columnTypes.Clear();
         if (!InMaster) Engine.Exec(_conn, "ATTACH DATABASE @f AS master", ("@f", _e.FileOf("master")));
         Engine.Exec(_conn, @"CREATE TABLE IF NOT EXISTS main.__procs(name NVARCHAR(128) COLLATE CI PRIMARY KEY, definition TEXT);
 CREATE TEMP VIEW IF NOT EXISTS sysobjects AS SELECT name, rowid AS id, CASE type WHEN 'view' THEN 'V' ELSE 'U' END AS xtype, CASE type WHEN 'view' THEN 'V' ELSE 'U' END AS type
@@ -123,6 +124,25 @@ CREATE TEMP VIEW IF NOT EXISTS tables AS SELECT name, id AS object_id, name AS T
         if (id != null) return id;
         id = Engine.Scalar(_conn, "SELECT rowid FROM main.__procs WHERE name = @n", ("@n", n));
         return id == null ? null : (long)id + 1000000;
+    }
+
+    readonly Dictionary<string, Dictionary<string, SqlType>> _columnTypes = new(StringComparer.OrdinalIgnoreCase);
+
+    /// <summary>The declared column types of a table as the translator names it ([T], temp.[T], master.[T]).</summary>
+    public Dictionary<string, SqlType> ColumnTypes(string table)
+    {
+        if (_columnTypes.TryGetValue(table, out var r)) return r;
+        r = new Dictionary<string, SqlType>(StringComparer.OrdinalIgnoreCase);
+        int dot = table.IndexOf("].", StringComparison.Ordinal) < 0 ? table.IndexOf('.') : -1;
+        string schema = dot > 0 ? table.Substring(0, dot) : "main", name = dot > 0 ? table.Substring(dot + 1) : table;
+        using (var cmd = _conn.CreateCommand())
+        {
+            cmd.CommandText = $"PRAGMA {schema}.table_info({name})";
+            using var rd = cmd.ExecuteReader();
+            while (rd.Read()) r[rd.GetString(1)] = SqlType.FromDeclaration(rd.IsDBNull(2) ? null : rd.GetString(2));
+        }
+        if (r.Count > 0) _columnTypes[table] = r;
+        return r;
     }
 
     // ---------- variables ----------
@@ -389,6 +409,7 @@ CREATE TEMP VIEW IF NOT EXISTS tables AS SELECT name, id AS object_id, name AS T
 
     Flow Exec(TSqlStatement st, Frame f, Sink sink)
     {
+        if (st is CreateTableStatement or AlterTableStatement or DropTableStatement or DeclareTableVariableStatement or UseStatement) _columnTypes.Clear();
         switch (st)
         {
             case SelectStatement sel: Select(sel, f, sink); return Flow.Next;

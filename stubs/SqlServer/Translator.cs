@@ -362,13 +362,20 @@ public sealed class Translator
                         rows[0] = keep.Select(i => rows[0][i]).ToList();
                         if (cols.Count == 0) return $"INSERT INTO {target} DEFAULT VALUES";
                     }
-                    return $"INSERT INTO {target}{ColumnList(cols)} VALUES " + string.Join(", ", rows.Select(r => "(" + string.Join(", ", r.Select(Expr)) + ")"));
+                    var types = _s.ColumnTypes(target);
+                    var names = cols.Count > 0 ? cols : types.Keys.ToList();
+                    return $"INSERT INTO {target}{ColumnList(cols)} VALUES " + string.Join(", ", rows.Select(r => "(" + string.Join(", ", r.Select((x, i) =>
+                        Stored(Expr(x), i < names.Count && types.TryGetValue(names[i], out var ct) ? ct : null))) + ")"));
                 }
             case SelectInsertSource s:
                 return $"INSERT INTO {target}{ColumnList(cols)} " + Query(s.Select);
             default: throw Unsupported(spec.InsertSource);
         }
     }
+
+    // A value written into a column of type t, in the stand-in's storage form.
+    static string Stored(string x, SqlType t) =>
+        t != null && t.Kind is SqlKind.Guid or SqlKind.DateTime or SqlKind.Bit ? Cast(x, t) : x;
 
     static string ColumnList(List<string> cols) => cols.Count == 0 ? "" : " (" + string.Join(", ", cols.Select(Id)) + ")";
 
@@ -417,7 +424,7 @@ public sealed class Translator
         {
             if (sc is not AssignmentSetClause a || a.Column == null || a.Variable != null) throw Unsupported(sc);
             string col = Id(a.Column.MultiPartIdentifier.Identifiers.Last());
-            string value = Expr(a.NewValue);
+            string value = Stored(Expr(a.NewValue), _s.ColumnTypes(table).TryGetValue(a.Column.MultiPartIdentifier.Identifiers.Last().Value, out var ct) ? ct : null);
             if (a.AssignmentKind == AssignmentKind.AddEquals) value = $"tsql_add({col}, {value})";
             else if (a.AssignmentKind == AssignmentKind.SubtractEquals) value = $"({col} - {value})";
             else if (a.AssignmentKind != AssignmentKind.Equals) throw Unsupported(sc);
