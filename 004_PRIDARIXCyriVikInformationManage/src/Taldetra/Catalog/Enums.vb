@@ -6,26 +6,32 @@ Namespace Taldetra.Catalog
 
   Public Enum CodingSystemType As Integer
     ''' <summary>
-    ''' Values start at 1, so a default of 0 matches no member.
+    ''' No coding given: the item string is built in the detailed form.
     ''' </summary>
+    [Default] = 0
     MaskedItemString = 1
     DetailedItemString = 2
+    ''' <summary>
+    ''' The article string (name and attribute pairs) that the configurator translates.
+    ''' </summary>
+    Article = 3
   End Enum
 
-  <Flags()>
-  Public Enum ItemType As Integer
-    Cylinder = 1
-    Key = 2
-    Other = 4
-    Component = 8
-    ProgDevs = 16
-    CylinderAndOther = 5
-    ''' <summary>
-    ''' AllButKeys is All (31) minus Key (2), giving 29. CylinderAndOther is 1 + 4.
-    ''' </summary>
-    AllButKeys = 29
-    All = 31
-  End Enum
+  ' ItemType stands once, in ItemType.vb (Key = 1, Cylinder = 2, as ItemTypeFromTaldetraData maps them).
+  '<Flags()>
+  'Public Enum ItemType As Integer
+  '  Cylinder = 1
+  '  Key = 2
+  '  Other = 4
+  '  Component = 8
+  '  ProgDevs = 16
+  '  CylinderAndOther = 5
+  '  ''' <summary>
+  '  ''' AllButKeys is All (31) minus Key (2), giving 29. CylinderAndOther is 1 + 4.
+  '  ''' </summary>
+  '  AllButKeys = 29
+  '  All = 31
+  'End Enum
 
   Public Enum PlatformStatus As Integer
     Active = 0

@@ -2,11 +2,12 @@ Imports PRIDARIX.CyriVik.DataAccessLayer
 
 Namespace Taldetra.Catalog
 
-    Public Enum CodingSystemType
-        Unknown
-        DetailedItemString
-        Key
-    End Enum
+    ' CodingSystemType stands once, in Enums.vb.
+    'Public Enum CodingSystemType
+    '    Unknown
+    '    DetailedItemString
+    '    Key
+    'End Enum
 
     ''' <summary>
     ''' Holds one manufacturer's platforms; the MKS type, system and subsystem lists are derived
