@@ -109,7 +109,7 @@ Namespace Configuration.AppConfig
 
         <Obsolete(
             "Keine weitere Verwendung. Nur noch zum Verschieben der RuntimeConfig in App- und UserConfig.")>
-        Private ReadOnly Property State() As Common.Configuration.ConfigurationElementState
+        Private ReadOnly Property State() As ConfigurationElementState
             Get
                 Dim subElement As XAttribute = Element.Attribute(Attribute_State)
                 If subElement Is Nothing OrElse subElement.Value = String.Empty Then Return ConfigurationElementState.None
