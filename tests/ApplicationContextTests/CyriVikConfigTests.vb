@@ -1,0 +1,68 @@
+''' <summary>
+''' CyriVikConfig as start-up uses it: the old per-user configuration file is moved to the new
+''' place and read from there, and Options edits a clone that leaves the live configuration alone
+''' until it is saved. The user folder is pointed at a temporary folder (XDG_CONFIG_HOME, which
+''' Mono reads for ApplicationData).
+''' </summary>
+Public Class CyriVikConfigTests
+    Implements IDisposable
+
+    Private ReadOnly _home As String = Path.Combine(Path.GetTempPath(), "CyriVikConfigTests_" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly _appConfigExisted As Boolean
+
+    Public Sub New()
+        Directory.CreateDirectory(_home)
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", _home)
+        _appConfigExisted = File.Exists(CyriVikPath.AppConfigFile)
+        CyriVikConfig.Current.Discard()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        CyriVikConfig.Current.Discard()
+        If Not _appConfigExisted AndAlso File.Exists(CyriVikPath.AppConfigFile) Then File.Delete(CyriVikPath.AppConfigFile)
+        Directory.Delete(_home, True)
+    End Sub
+
+    <Fact>
+    Public Sub MoveConfigsMovesTheOldUserFileToTheNewPlaceAndLoadsIt()
+        Directory.CreateDirectory(Path.GetDirectoryName(CyriVikPath.UserConfigurationFile))
+        Dim oldFile As New XDocument(New XElement("UserConfiguration",
+                                                  New XElement("AutoErrorReports", New XAttribute("value", "False")),
+                                                  New XElement("NoSuchSetting", New XAttribute("value", "x"))))
+        oldFile.Save(CyriVikPath.UserConfigurationFile)
+        Assert.True(New UserConfig(CyriVikPath.UserConfigurationFile2).AutoErrorReports)
+
+        CyriVikConfig.MoveConfigs()
+
+        Assert.False(File.Exists(CyriVikPath.UserConfigurationFile))
+        Assert.True(File.Exists(Path.Combine(CyriVikPath.MatrixUserPath, "_archive", "UserConfiguration.config")))
+        Assert.True(File.Exists(CyriVikPath.UserConfigurationFile2))
+        Assert.False(CyriVikConfig.Current.UserConfiguration.AutoErrorReports)
+
+        ' A new start reads the moved setting from the new file.
+        CyriVikConfig.Current.Discard()
+        Assert.False(CyriVikConfig.Current.UserConfiguration.AutoErrorReports)
+        Assert.DoesNotContain("NoSuchSetting", File.ReadAllText(CyriVikPath.UserConfigurationFile2))
+    End Sub
+
+    <Fact>
+    Public Sub AClonedConfigurationChangesNothingInTheLiveOneUntilSaved()
+        Dim live As CyriVikConfig = CyriVikConfig.Current
+        Assert.False(live.UserConfiguration.CompressOnSend)
+
+        Dim edited As CyriVikConfig = live.Clone()
+        edited.UserConfiguration.CompressOnSend = True
+        edited.ApplicationConfiguration.AuthenticationOrderSend = True
+
+        Assert.False(live.UserConfiguration.CompressOnSend)
+        Assert.False(live.ApplicationConfiguration.AuthenticationOrderSend)
+        Assert.False(File.Exists(CyriVikPath.UserConfigurationFile2))
+
+        edited.Save()
+
+        Assert.False(live.UserConfiguration.CompressOnSend)
+        live.Discard()
+        Assert.True(live.UserConfiguration.CompressOnSend)
+        Assert.True(live.ApplicationConfiguration.AuthenticationOrderSend)
+    End Sub
+End Class
