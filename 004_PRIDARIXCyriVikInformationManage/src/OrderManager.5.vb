@@ -339,10 +339,10 @@ Partial Public Class OrderManager
 
     Public Sub AddTechValsToOrder(auftrag As DsAuftrag)
 
-        ' Values are only added when the check reports NoLockChart; every other result leaves the
-        ' order unchanged.
+        ' Values are only added when the check reports that the latest locking plan holds them
+        ' (Ok); every other result leaves the order unchanged.
         Select Case Me.CheckForTechVals(auftrag)
-            Case CheckForTechValsResult.NoLockChart
+            Case CheckForTechValsResult.Ok
 
                 Dim schliessungsIds As New List(Of Guid)
                 Dim lockChartPks As Data.DataColumn() = {auftrag.Schliessungen.SposKennzeichenColumn, _
