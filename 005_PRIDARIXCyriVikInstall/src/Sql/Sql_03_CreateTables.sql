@@ -627,8 +627,8 @@ CREATE TABLE [dbo].[StoredSikas] (
   CONSTRAINT [PK_StoredSikas] PRIMARY KEY ([ID])
 );
 
-CREATE TABLE [dbo].[Management] (
+CREATE TABLE [dbo].[DatabaseInfo] (
   [Schluessel] nvarchar(50) NOT NULL,
   [Wert] nvarchar(50) NULL,
-  CONSTRAINT [PK_Management] PRIMARY KEY ([Schluessel])
+  CONSTRAINT [PK_DatabaseInfo] PRIMARY KEY ([Schluessel])
 );

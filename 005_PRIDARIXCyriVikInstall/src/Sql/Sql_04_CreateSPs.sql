@@ -292,9 +292,9 @@ SELECT t.[ID], t.[Bezeichnung], t.[Kurzbezeichnung], t.[CreateUser], t.[ChangeUs
 EXEC('CREATE PROCEDURE dbo.Benutzer_Vertreter_Haendler_SelectByUserID @ID uniqueidentifier AS
 SELECT t.[VertreterID], t.[HandlerID], t.[CreateUser], t.[ChangeUser] FROM dbo.Vertreter_Haendler t WHERE t.VertreterID IN (SELECT f.FirmierungID FROM dbo.Filialen f INNER JOIN dbo.Benutzer b ON b.FilialenID = f.ID WHERE b.ID = @ID) OR t.HandlerID IN (SELECT f.FirmierungID FROM dbo.Filialen f INNER JOIN dbo.Benutzer b ON b.FilialenID = f.ID WHERE b.ID = @ID)')
 EXEC('CREATE PROCEDURE dbo.Management_GetDBVersion AS
-SELECT Wert FROM dbo.Management WHERE Schluessel = ''DBVersion''')
+SELECT Wert FROM dbo.DatabaseInfo WHERE Schluessel = ''DBVersion''')
 EXEC('CREATE PROCEDURE dbo.Management_GetDataVersion AS
-SELECT Wert FROM dbo.Management WHERE Schluessel = ''DataVersion''')
+SELECT Wert FROM dbo.DatabaseInfo WHERE Schluessel = ''DataVersion''')
 EXEC('CREATE PROCEDURE dbo.Management_OptimizeDatabase AS
 -- Removes what deleted orders left behind.
 DELETE FROM dbo.AuftragsSperren WHERE AuftragsKopfID NOT IN (SELECT ID FROM dbo.AuftragsKopf)

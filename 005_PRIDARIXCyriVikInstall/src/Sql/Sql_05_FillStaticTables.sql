@@ -1,8 +1,8 @@
 -- Static data of the order program: languages, designations, states, kinds, rights and the
 -- database version. DataBaseInstaller sends it batch by batch (split on GO).
 -- Database version (CyriVikVersion.DatabaseVersion of the program, version.config) and data version.
-INSERT INTO dbo.[Management] ([Schluessel], [Wert]) VALUES (N'DBVersion', N'2.0.0.0')
-INSERT INTO dbo.[Management] ([Schluessel], [Wert]) VALUES (N'DataVersion', N'1')
+INSERT INTO dbo.[DatabaseInfo] ([Schluessel], [Wert]) VALUES (N'DBVersion', N'2.0.0.0')
+INSERT INTO dbo.[DatabaseInfo] ([Schluessel], [Wert]) VALUES (N'DataVersion', N'1')
 GO
 -- Languages; ID 0 is the program's default language.
 INSERT INTO dbo.[Sprachen] ([ID], [Bezeichnung], [ISOBezeichnung]) VALUES (0, N'English', N'en')
