@@ -40,6 +40,8 @@ public static class Functions
         c.CreateFunction("year", (object d) => N(d) ? null : (object)(long)Values.ToDateTime(d).Year);
         c.CreateFunction("month", (object d) => N(d) ? null : (object)(long)Values.ToDateTime(d).Month);
         c.CreateFunction("day", (object d) => N(d) ? null : (object)(long)Values.ToDateTime(d).Day);
+        c.CreateFunction("like", (object p, object v) => N(p) || N(v) ? null : (object)(Like(Values.ToText(p), null).IsMatch(Values.ToText(v)) ? 1L : 0L), true);
+        c.CreateFunction("like", (object p, object v, object e) => N(p) || N(v) ? null : (object)(Like(Values.ToText(p), N(e) ? null : Values.ToText(e)).IsMatch(Values.ToText(v)) ? 1L : 0L), true);
         if (s == null) return;
         c.CreateFunction("has_dbaccess", (object db) => N(db) ? null : (object)(s.HasAccess(Values.ToText(db)) ? 1L : 0L));
         c.CreateFunction("object_id", (object name) => N(name) ? null : s.ObjectId(Values.ToText(name)));
@@ -49,6 +51,32 @@ public static class Functions
         c.CreateFunction("suser_sname", () => s.Login);
         c.CreateFunction("user_name", () => s.UserName);
     }
+
+    static readonly System.Collections.Concurrent.ConcurrentDictionary<string, System.Text.RegularExpressions.Regex> LikeCache = new();
+
+    // T-SQL LIKE: % and _, [abc] and [^abc] classes, an optional escape character, case-insensitive.
+    static System.Text.RegularExpressions.Regex Like(string pattern, string escape) =>
+        LikeCache.GetOrAdd(pattern + "\0" + escape, _ =>
+        {
+            var sb = new System.Text.StringBuilder("^");
+            for (int i = 0; i < pattern.Length; i++)
+            {
+                char ch = pattern[i];
+                if (escape != null && escape.Length > 0 && ch == escape[0] && i + 1 < pattern.Length) { sb.Append(System.Text.RegularExpressions.Regex.Escape(pattern[++i].ToString())); continue; }
+                if (ch == '%') sb.Append(".*");
+                else if (ch == '_') sb.Append('.');
+                else if (ch == '[' && pattern.IndexOf(']', i + 1) > i + 1)
+                {
+                    int end = pattern.IndexOf(']', i + 1);
+                    string set = pattern.Substring(i + 1, end - i - 1);
+                    sb.Append('[').Append(set.StartsWith("^") ? "^" + set.Substring(1).Replace("\\", "\\\\") : set.Replace("\\", "\\\\")).Append(']');
+                    i = end;
+                }
+                else sb.Append(System.Text.RegularExpressions.Regex.Escape(ch.ToString()));
+            }
+            return new System.Text.RegularExpressions.Regex(sb.Append("\\z").ToString(),
+                System.Text.RegularExpressions.RegexOptions.IgnoreCase | System.Text.RegularExpressions.RegexOptions.Singleline | System.Text.RegularExpressions.RegexOptions.CultureInvariant);
+        });
 
     static object Add(object a, object b)
     {
