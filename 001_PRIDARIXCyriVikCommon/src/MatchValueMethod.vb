@@ -16,4 +16,11 @@ Public Enum MatchValueMethod
   ''' Preferred name for <see cref="Contains" />.
   ''' </summary>
   Unsharp = Contains
+  ''' <summary>
+  ''' Names the callers use for the same rules; matching ignores case in any case.
+  ''' </summary>
+  None = Exact
+  EqualsIgnoringCase = Exact
+  EqualIgnoreCase = Exact
+  ContainsIgnoringCase = Contains
 End Enum

@@ -102,9 +102,8 @@ Public Class ConnectionStringCollection
     ''' Checks it the given CyriVik ConnectionString would be Contained in the collection.
     ''' </summary>
     Public Function ContainsConnectionString(connectionString As CyriVikConnectionString) As Boolean
-        ' Targets are compared with Is, so only the very same CyriVikConnectionString instance
-        ' counts as contained.
-        Return ConnectionStrings.Any(Function(c) c.CyriVikConnectionString Is connectionString)
+        ' Targets are compared by content (server, instance, catalog and login).
+        Return ConnectionStrings.Any(Function(c) c.CyriVikConnectionString = connectionString)
     End Function
 
     Friend Function CreateDefaultConnectionString() As ConnectionString
@@ -151,9 +150,9 @@ Public Class ConnectionStringCollection
             Throw New UserErrorException(String.Format(Resources.LZK_ConnectionStringName_Exists, con.Id))
         End If
 
-        ' Entries whose Name equals con.Name are skipped. Any other entry that holds the same
-        ' target instance (compared with Is) is a duplicate.
-        Dim db As ConnectionString = ConnectionStrings.FirstOrDefault(Function(c) c.Name <> con.Name AndAlso c.CyriVikConnectionString Is con.CyriVikConnectionString)
+        ' Entries whose Name equals con.Name are skipped. Any other entry that holds an equal
+        ' target is a duplicate.
+        Dim db As ConnectionString = ConnectionStrings.FirstOrDefault(Function(c) c.Name <> con.Name AndAlso c.CyriVikConnectionString = con.CyriVikConnectionString)
 
 
         If db IsNot Nothing Then
@@ -172,7 +171,7 @@ Public Class ConnectionStringCollection
     Public Sub SetCyriVikConnectionString(con As ConnectionString, conString As CyriVikConnectionString)
         ' Skipping con by Name lets an entry be given the target it already holds without raising
         ' the duplicate error.
-        Dim db As ConnectionString = ConnectionStrings.FirstOrDefault(Function(c) c.Name <> con.Name AndAlso c.CyriVikConnectionString Is conString)
+        Dim db As ConnectionString = ConnectionStrings.FirstOrDefault(Function(c) c.Name <> con.Name AndAlso c.CyriVikConnectionString = conString)
 
         If db IsNot Nothing Then
             Throw New UserErrorException(String.Format(Resources.LZK_ConnectionStringEntry_Exists, db.Id))

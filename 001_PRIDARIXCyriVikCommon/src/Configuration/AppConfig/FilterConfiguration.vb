@@ -18,6 +18,15 @@ Namespace Configuration.AppConfig
     Commit = 2
     Commited = 3
     Rollback = 4
+    ''' <summary>
+    ''' The names the handlers use: Check while infos are collected, Question once the user has
+    ''' answered, BeforeCommit during Commit, Finished when committed, AbortandRestart on rollback.
+    ''' </summary>
+    Check = Preparing
+    Question = Execute
+    BeforeCommit = Commit
+    Finished = Commited
+    AbortandRestart = Rollback
   End Enum
 
 #End Region

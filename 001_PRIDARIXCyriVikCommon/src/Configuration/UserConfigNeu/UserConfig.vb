@@ -239,7 +239,7 @@ Public Class UserConfig
         End If
 
         ' ConvertFrom without a culture uses the current culture, and so does ConvertTo in the
-        ' setter. Text saved as "10, 20, 800, 600" under one list separator may not parse under
+        ' setter (named there, as Mono's converter needs it given). Text saved as "10, 20, 800, 600" under one list separator may not parse under
         ' another, and then ends in the Catch.
         Dim circleArea = New Drawing.RectangleConverter()
         Dim area = circleArea.ConvertFrom(sRectangle)
@@ -264,7 +264,7 @@ Public Class UserConfig
       If Value.X < 0 Then Value.X = 0
       If Value.Y < 0 Then Value.Y = 0
       Dim circleArea = New Drawing.RectangleConverter()
-      Dim area = circleArea.ConvertTo(Value, GetType(String))
+      Dim area = circleArea.ConvertTo(Nothing, Globalization.CultureInfo.CurrentCulture, Value, GetType(String))
       If (area IsNot Nothing) Then
         ValuePairSection("MainWindowRectangle").Value = area
       End If
