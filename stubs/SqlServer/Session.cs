@@ -158,7 +158,7 @@ CREATE TEMP VIEW IF NOT EXISTS tables AS SELECT name, id AS object_id, name AS T
     {
         "@@ROWCOUNT" => _rowCount,
         "@@IDENTITY" => _identity,
-        "@@ERROR" => 0L,
+        "@@ERROR" => _lastError,
         "@@TRANCOUNT" => (long)_tranCount,
         "@@SPID" => (long)Spid,
         "@@SERVERNAME" => Server.Name,
@@ -364,17 +364,30 @@ CREATE TEMP VIEW IF NOT EXISTS tables AS SELECT name, id AS object_id, name AS T
 
     // ---------- statements ----------
 
+    // Errors that end only their statement in SQL Server; the batch goes on (outside TRY).
+    static readonly HashSet<int> StatementErrors = new() { 2627, 2601, 515, 547, 8152, 3902, 3903 };
+    int _tryDepth;
+    long _lastError;
+
     Flow Run(IList<TSqlStatement> statements, Frame f, Sink sink)
     {
         foreach (var st in statements)
         {
             Flow flow;
-            try { flow = Exec(st, f, sink); }
-            catch (SqliteException ex) { throw Map(ex, st); }
+            try
+            {
+                try { flow = Exec(st, f, sink); }
+                catch (SqliteException ex) { throw Map(ex, st); }
+                if (st is not IfStatement and not BeginEndBlockStatement and not WhileStatement) _lastError = 0;
+            }
             catch (TsqlException ex)
             {
                 if (ex.Line == 1) ex.Line = st.StartLine;
-                throw;
+                if (string.IsNullOrEmpty(ex.Procedure) && f.ProcName != null) ex.Procedure = f.ProcName;
+                _lastError = ex.Number;
+                if (_tryDepth > 0 || !StatementErrors.Contains(ex.Number) && !ex.StatementOnly) throw;
+                sink.Error(ex);
+                flow = Flow.Next;
             }
             if (flow != Flow.Next) return flow;
         }
@@ -506,12 +519,15 @@ CREATE TEMP VIEW IF NOT EXISTS tables AS SELECT name, id AS object_id, name AS T
                 f.ReturnValue = ret.Expression != null ? (int)Values.ToLong(Eval(ret.Expression, f)) : 0;
                 return Flow.Return;
             case TryCatchStatement tc:
-                try { return Run(tc.TryStatements.Statements, f, sink); }
+                try { _tryDepth++; return Run(tc.TryStatements.Statements, f, sink); }
                 catch (TsqlException ex)
                 {
+                    _tryDepth--;
                     f.CaughtError = ex;
-                    return Run(tc.CatchStatements.Statements, f, sink);
+                    try { return Run(tc.CatchStatements.Statements, f, sink); }
+                    finally { _tryDepth++; }
                 }
+                finally { _tryDepth--; }
             case PrintStatement pr: sink.Info(Values.ToText(Eval(pr.Expression, f))); return Flow.Next;
             case RaiseErrorStatement re:
                 {
@@ -523,7 +539,7 @@ CREATE TEMP VIEW IF NOT EXISTS tables AS SELECT name, id AS object_id, name AS T
                     int k = 0;
                     msg = System.Text.RegularExpressions.Regex.Replace(msg, "%[-+ 0#]*[0-9]*[sdiuxX]", _ => k < args.Count ? Values.ToText(args[k++]) : "(null)");
                     if (sev < 11) { sink.Info(msg); return Flow.Next; }
-                    throw new TsqlException(first is long n ? (int)n : 50000, msg, sev) { State = state };
+                    throw new TsqlException(first is long n ? (int)n : 50000, msg, sev) { State = state, StatementOnly = sev < 20 };
                 }
             case ThrowStatement th:
                 if (th.ErrorNumber == null) throw f.CaughtError ?? new TsqlException(10704, "To rethrow an error, a THROW statement must be used inside a CATCH block.");

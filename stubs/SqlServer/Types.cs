@@ -102,6 +102,7 @@ public sealed class TsqlException : Exception
 {
     public int Number, State = 1, Severity = 16, Line = 1;
     public string Procedure = "";
+    public bool StatementOnly;   // RAISERROR: the batch goes on
     public TsqlException(int number, string message, int severity = 16) : base(message) { Number = number; Severity = severity; }
 }
 
