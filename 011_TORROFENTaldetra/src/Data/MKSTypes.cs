@@ -31,7 +31,13 @@ namespace TORROFEN.Taldetra.Data
     Delivery = 2,
     Invoice = 3,
     Project = 4,
-    Dealer = 5
+    Dealer = 5,
+
+    // Names the DTS import reads addresses by.
+    UseresAddress = Sender,
+    RecepientAddress = Reciever,
+    InvoiceAddress = Invoice,
+    CompanyAddress = Dealer
   }
 
   /// <summary>
@@ -42,7 +48,15 @@ namespace TORROFEN.Taldetra.Data
     None = 0,
     PRIDARIX_TechnicalValue = 1,
     PRIDARIX_ItemProperty = 2,
-    PRIDARIX_Administration = 3
+    PRIDARIX_Administration = 3,
+
+    // Names the DTS export and import use: technical values, features (item properties) and
+    // administrative line data of codings.
+    TechnicalValue = PRIDARIX_TechnicalValue,
+    CodingCylinderHeader = PRIDARIX_ItemProperty,
+    CodingKeyHeader = PRIDARIX_ItemProperty,
+    CodingCylinderLine = PRIDARIX_Administration,
+    CodingKeyLine = PRIDARIX_Administration
   }
 
   /// <summary>
@@ -58,7 +72,16 @@ namespace TORROFEN.Taldetra.Data
     eKey = 2,
     eCyl = 3,
     txt = 4,
-    others = 5
+    others = 5,
+
+    // Line kinds of the DTS export, which writes the name (ToString) as OrderlineType; own
+    // values, so that the name written is always the one set.
+    Key = 6,
+    Space = 7,
+    ElectronicKey = 8,
+    ElectronicSpace = 9,
+    Other = 10,
+    CylinderGroup = 11
   }
 
   #region 27xx - Coding key and cylinder enumerations
@@ -77,7 +100,12 @@ namespace TORROFEN.Taldetra.Data
     Z = 3,
     M = 4,
     O = 5,
-    C = 6
+    C = 6,
+
+    // The multi-locking cylinder codes, as the extension list names them.
+    Item3 = Z,
+    Item4 = M,
+    Item5 = O
   }
 
   /// <summary>
@@ -95,7 +123,18 @@ namespace TORROFEN.Taldetra.Data
     Z = 7,
     I = 8,
     M = 9,
-    O = 10
+    O = 10,
+
+    // The names the extension lists use; the group keys are the superior codes (GHS, GFS, GS, HS).
+    NotDefined = None,
+    SystemschluesselG = GHS,
+    SondergruppenSchluessel = GFS,
+    Gruppenschluessel = GS,
+    Zylindergruppe = GS,
+    ObjektSchluesselG = HS,
+    PasseSchluessel = P,
+    Zylindertasterung = Z,
+    SystempassschluesselM_Gruppenspezifisch = M
   }
 
   /// <summary>

@@ -1,0 +1,9 @@
+namespace TORROFEN.Taldetra.Interfaces
+{
+  /// <summary>
+  /// Marks globally defined data (Data namespace) that a collection may create.
+  /// </summary>
+  public interface ITaldetraData
+  {
+  }
+}
