@@ -83,7 +83,8 @@ Public Class Database
                             ByVal scale As Byte, ByVal sourceColumn As String, ByVal sourceVersion As DataRowVersion,
                             ByVal value As Object)
         Dim param As DbParameter = command.CreateParameter()
-        param.ParameterName = name
+        ' SQL Server names parameters with a leading @; a column name passed as the name gets it.
+        param.ParameterName = If(name.StartsWith("@"), name, "@" & name)
         param.DbType = dbType
         param.Size = size
         param.Direction = direction
