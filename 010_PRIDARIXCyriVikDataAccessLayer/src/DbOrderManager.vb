@@ -299,7 +299,7 @@ Public Class DbOrderManager
                                 " WHERE akak.AuftragsKopfId = '{0}')"
 
     Private Const delete_TechWerteByAuftrID2 As String =
-                  "DELETE FROM TechnischeWerte WHERE SchliessungenID IN (SELECT ID FROM Schliessungen WHERE " &
+                  "DELETE FROM TechnischenWerte WHERE SchliessungenID IN (SELECT ID FROM Schliessungen WHERE " &
                   "AnlagenKopfID IN ( SELECT anlagenkopfID FROM AuftragsKopf_AnlagenKopf WHERE AuftragsKopfId='{0}' ))"
 
     Private Const delete_SchließungenByAuftrID As String =
@@ -364,7 +364,7 @@ Public Class DbOrderManager
     Public Auftragstabellen As New List(Of String) From {"AuftragsAdressen", "AuftragsKopf", "AnlagenKopf", "AuftragsKopf_AnlagenKopf", "SikaStrings",
                                              "AuftragsDaten", "Schliessungen", "EGruppen", "ESchliessungen",
                                              "Funktionen", "EFunktionen", "Positionen", "Merkmale",
-                                             "TechnischeWerte", "AnlagenKopfTechnischeWertePlanung", "AnlagenKopfTechnischeWerte",
+                                             "TechnischenWerte", "AnlagenKopfTechnischeWertePlanung", "AnlagenKopfTechnischeWerte",
                                              "Variationen", "VariationenTechnischeWerte", "SchliessungenPlanung",
                                              "SchliessungenVariationen", "VariationenAnlage", "LieferPositionen", "LieferPositionenMerkmale"}
 

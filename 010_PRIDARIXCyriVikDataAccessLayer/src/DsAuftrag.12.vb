@@ -463,7 +463,7 @@ Partial Public Class DsAuftrag
 
             ' AuftragsKopf(0) requires at least one order header row; only VKB orders are
             ' renumbered.
-            If Me.MyDataSet.AuftragsKopf(0).AuftragsArt <> AuftragsArt.VKB Then Throw New PRIDARIX.CyriVik.Common.Exceptions.CyriVikException
+            If Me.MyDataSet.AuftragsKopf(0).AuftragsArt <> Common.Enums.AuftragsArt.VKB Then Throw New PRIDARIX.CyriVik.Common.Exceptions.CyriVikException
 
 
             Dim count As Integer = 0

@@ -201,7 +201,7 @@ Partial Class DsAuftrag
             ' Max throws on an empty list, so an order without valid positions returns 0 here.
             If AuftragsPositionNrliste.Count = 0 Then Return 0
 
-            result = Max(AuftragsPositionNrliste)
+            result = AuftragsPositionNrliste.Max()
 
 
             Return result

@@ -356,7 +356,7 @@ Partial Public Class DsAuftrag
         Return Not Me.Merkmale.GetValidRows().Any(
                         Function(mr)
                             If mr.IsMerkmalNull OrElse Not mr.Merkmal = "_VersoSchluesselMarking" Then Return False
-                            If mr.IsMerkmalWertNull OrElse Not mr.MerkmalWert = marking Then Return False
+                            If mr.IsAuspraegungNull OrElse Not mr.Auspraegung = marking Then Return False
                             Dim anlage As AnlagenKopfRow = mr.AnlagenKopfRow
                             Return Not anlage Is Nothing AndAlso anlage.IsValid AndAlso Not anlage Is anlagenKopfRow
                         End Function)
@@ -387,8 +387,8 @@ Partial Public Class DsAuftrag
                 ' repeated calls do not create duplicates.
                 If versoMarkingDefaults.All(
                                     Function(versoSchluesselMarking)
-                                        Return versoSchluesselMarking.IsMerkmalWertNull OrElse
-                                            Not versoSchluesselMarking.MerkmalWert = marking
+                                        Return versoSchluesselMarking.IsAuspraegungNull OrElse
+                                            Not versoSchluesselMarking.Auspraegung = marking
                                     End Function) Then
                     Me.Merkmale.AddMerkmal(anlagenKopfRow, "_VersoSchluesselMarking", newMarking)
                 End If

@@ -388,8 +388,8 @@ Partial Public Class DsAuftrag
                             AndAlso (Not (efktRow.IsXEGruppenIDNull) OrElse  _
                         ((efktRow.XESchlissungenID <> efktRow.YESchliessungenID) AndAlso  _
                         (((hasCylinderGroups = True) OrElse  _
-                        (Not ((efktRow.ESchliesungenRowByESchliessungenEFunktionenX.ESchliessungsArt <> ECylinderType.E) OrElse  _
-                        (efktRow.ESchliesungenRowByESchliessungenEFunktionenY.ESchliessungsArt = ECylinderType.M)))))))).ToArray
+                        (Not ((efktRow.ESchliessungenRowByFK_ESchliessungen_XESchliessungenID.ESchliessungsArt <> ECylinderType.E) OrElse  _
+                        (efktRow.ESchliessungenRowByFK_ESchliessungen_YESchliessungenID.ESchliessungsArt = ECylinderType.M)))))))).ToArray
             Dim nrOfDeletedRows = eFktRows.Length
             DeleteRows(eFktRows)
             Return nrOfDeletedRows

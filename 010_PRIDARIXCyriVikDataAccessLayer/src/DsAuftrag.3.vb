@@ -161,7 +161,7 @@ Partial Public Class DsAuftrag
 
     Function CheckTurboPossible(ByRef fehlermeldung As String) As Boolean
         ' Starts true only for the PRIDARIX manufacturer. Later checks can only lower it.
-        Dim result As Boolean = Me.Kopf(True) = Hersteller.PRIDARIX
+        Dim result As Boolean = Me.Kopf.Hersteller(True) = Hersteller.PRIDARIX
         If Me.AuftragsKopf(0).AuftragsArt <> Common.Enums.AuftragsArt.Neu Then
             result = False
         End If

@@ -154,7 +154,7 @@ Partial Public Class DsAuftrag
             Next
 
             'Delete Removed
-            For Each mRow In GetMerkmaleValidRows.Where(Function(m) Not masterRow.GetMerkmaleValidRows.Any(Function(mRow) m.Merkmal = mRow.Merkmal)).ToList
+            For Each mRow In GetMerkmaleValidRows.Where(Function(m) Not masterRow.GetMerkmaleValidRows.Any(Function(r) m.Merkmal = r.Merkmal)).ToList
                 mRow.Delete()
                 hasChangesDirectColumns = True
             Next

@@ -98,7 +98,7 @@ Partial Public Class DsAuftrag
             eSchliessung.ID = Guid.NewGuid
             eSchliessung.EGruppenID = Me.ID
             eSchliessung.SchliessungenRow = Me.SchliessungenRow
-            eSchliessung.ZylinderTyp = ZylinderTyp.ZylinderGruppe
+            eSchliessung.ZylinderTyp = ECylinderType.ZylinderGruppe
             eSchliessung.ESchliessungsArt = ESchliessungsArt.Sonderposition
             MyDataSet.ESchliessungen.AddESchliessungenRow(eSchliessung)
 

@@ -157,7 +157,7 @@ Partial Public Class DsAuftrag
 
     Public Function GetCustomerStatus(bezeichnung As String) As KundenAuftragsStatusRow
         ' First throws if no status has this name.
-        Return KundenAuftragsStatus.First(Function(status) status.KundenAuftragsStatus = bezeichnung)
+        Return KundenAuftragsStatus.First(Function(status) status.Bezeichnung = bezeichnung)
     End Function
 
 

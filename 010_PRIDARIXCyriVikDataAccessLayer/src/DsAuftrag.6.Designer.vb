@@ -451,7 +451,7 @@ Partial Public Class DsAuftrag
                 End If
             
                 Dim posId As Guid = pos.ID
-                If pos.IsDynamicKey AndAlso ds.Merkmale.Any(Function(m) m.IsValid AndAlso m.PositionenId = posId) Then
+                If pos.IsDynamicKey AndAlso ds.Merkmale.Any(Function(m) m.IsValid AndAlso m.AuftragsPositionenID = posId) Then
                     pos.ESchliessungenRow.SetInternalE3Merkmal(True)
                 End If
             Next

@@ -14,7 +14,7 @@ Partial Public Class DsAuftrag
 
         ' Functions without a Schliessung are removed first, and ToList takes a copy so the table
         ' is not changed while it is being enumerated.
-        For Each lFunktion In Funktionen.Where(Function(f) f.SchliessungenID = Guid.Empty).ToList()
+        For Each lFunktion In Funktionen.Where(Function(f) f.XSchlID = Guid.Empty).ToList()
             lFunktion.Delete()
         Next
 
@@ -22,7 +22,7 @@ Partial Public Class DsAuftrag
             ' A Schliessung stays if a closing position or any valid Funktion still refers to it.
             If lSchliessungenIDs.Contains(lSchliessung.ID) = False Then
                 'prüfen ob auch keine funtion die schliessung (platz) benötigt.
-                If Me.Funktionen.Where(Function(f) f.IsValid).All(Function(f) f.SchliessungenID <> lSchliessung.ID) Then
+                If Me.Funktionen.Where(Function(f) f.IsValid).All(Function(f) f.XSchlID <> lSchliessung.ID AndAlso f.YSchlID <> lSchliessung.ID) Then
                     lSchliessung.Delete()
                     lDeletedSchliessungen += 1
                 End If

@@ -322,19 +322,19 @@ Partial Public Class DsAuftrag
 
         Public Property CalculationOnly As Boolean
             Get
-                Return get_AuftragsDatenBool("CalculationOnly")
+                Return AuftragsDatenBool("CalculationOnly")
             End Get
             Set(ByVal value As Boolean)
-                Me.set_AuftragsDatenBool("CalculationOnly", value)
+                Me.AuftragsDatenBool("CalculationOnly") = value
             End Set
         End Property
 
         Public Property CliqGo As Boolean
             Get
-                Return get_AuftragsDatenBool("CliqGo")
+                Return AuftragsDatenBool("CliqGo")
             End Get
             Set(ByVal value As Boolean)
-                Me.set_AuftragsDatenBool("CliqGo", value)
+                Me.AuftragsDatenBool("CliqGo") = value
             End Set
         End Property
 
@@ -350,26 +350,26 @@ Partial Public Class DsAuftrag
 
         Public Property ScrappingConfirmedUser As String
             Get
-                Return get_AuftragsDaten("ScrappingConfirmedUser")
+                Return AuftragsDaten("ScrappingConfirmedUser")
             End Get
             Private Set(ByVal value As String)
-                Me.set_AuftragsDaten("ScrappingConfirmedUser", value)
+                Me.AuftragsDaten("ScrappingConfirmedUser") = value
             End Set
         End Property
 
         Public Property ScrappingConfirmedDateTime As DateTime
             Get
-                If String.IsNullOrEmpty(get_AuftragsDaten("ScrappingConfirmedDateTime")) Then Return Nothing
+                If String.IsNullOrEmpty(AuftragsDaten("ScrappingConfirmedDateTime")) Then Return Nothing
                 ' Stored as UTC in the sortable "s" pattern, which has no zone suffix. CDate
                 ' therefore yields an Unspecified kind, and ToLocalTime treats that as UTC. For
                 ' example, a stored 12:00 reads back as 13:00 on a machine at UTC+01:00.
-                Return CDate(get_AuftragsDaten("ScrappingConfirmedDateTime")).ToLocalTime
+                Return CDate(AuftragsDaten("ScrappingConfirmedDateTime")).ToLocalTime
             End Get
             Private Set(ByVal value As DateTime)
                 ' DateTime.MinValue is stored as an empty string, so the getter returns Nothing
                 ' again and ScrappingConfirmed stays False. Any other value is converted to UTC
                 ' before it is stored.
-                Me.set_AuftragsDaten("ScrappingConfirmedDateTime", If(value.Equals(Nothing), String.Empty, value.ToUniversalTime.ToString("s")))
+                Me.AuftragsDaten("ScrappingConfirmedDateTime") = If(value.Equals(Nothing), String.Empty, value.ToUniversalTime.ToString("s"))
             End Set
         End Property
 
@@ -378,43 +378,43 @@ Partial Public Class DsAuftrag
                 ' When no value is stored, only Spl orders may export. Once a value has been
                 ' written, the stored value wins. The setter writes "True" or "False", which CBool
                 ' reads back.
-                If String.IsNullOrEmpty(Me.get_AuftragsDaten("ExportSAM")) Then
+                If String.IsNullOrEmpty(Me.AuftragsDaten("ExportSAM")) Then
                     Return AuftragsArt = AuftragsArt.Spl
                 End If
-                Return CBool(Me.get_AuftragsDaten("ExportSAM"))
+                Return CBool(Me.AuftragsDaten("ExportSAM"))
             End Get
             Set(ByVal value As Boolean)
-                Me.set_AuftragsDaten("ExportSAM", CStr(value))
+                Me.AuftragsDaten("ExportSAM") = CStr(value)
             End Set
         End Property
 
         Public Property MayExportKwd As Boolean
             Get
-                Return Me.get_AuftragsDatenBool("ExportKWD")
+                Return Me.AuftragsDatenBool("ExportKWD")
             End Get
             Set(ByVal value As Boolean)
-                Me.set_AuftragsDatenBool("ExportKWD", value)
+                Me.AuftragsDatenBool("ExportKWD") = value
             End Set
         End Property
 
         Public Property AngebotsNummer As String
             Get
-                Return Me.get_AuftragsDaten("AngebotsNummer")
+                Return Me.AuftragsDaten("AngebotsNummer")
             End Get
             Set(ByVal value As String)
-                Me.set_AuftragsDaten("AngebotsNummer", value)
+                Me.AuftragsDaten("AngebotsNummer") = value
             End Set
         End Property
 
         Public Property ReturnReason As ReturnReason
             Get
-                Dim wert As String = get_AuftragsDaten("ReturnReason")
+                Dim wert As String = AuftragsDaten("ReturnReason")
                 ' An empty string maps to Keine, and the setter writes Keine as an empty string,
                 ' so the round trip holds. Other values are stored as numeric strings.
                 If wert = String.Empty Then Return Common.Enums.ReturnReason.Unknown Else Return EnumHelper.ParseEnum(Of Common.Enums.ReturnReason)(wert)
             End Get
             Set(ByVal value As ReturnReason)
-                Me.set_AuftragsDaten("ReturnReason", If(value = Common.Enums.ReturnReason.Unknown, String.Empty, value.ToString("d")))
+                Me.AuftragsDaten("ReturnReason") = If(value = Common.Enums.ReturnReason.Unknown, String.Empty, value.ToString("d"))
             End Set
         End Property
 

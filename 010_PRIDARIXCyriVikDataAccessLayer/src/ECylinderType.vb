@@ -21,4 +21,6 @@ Public Enum ECylinderType
     IE
     U
     D
+    ' The pseudo closure that stands for a cylinder group.
+    ZylinderGruppe
 End Enum

@@ -4,24 +4,28 @@ Friend Module MerkmaleRowExtensions
   ''' <summary>
   ''' Closures, E-closures and system heads receive every attribute, including internal ones.
   ''' </summary>
+  <System.Runtime.CompilerServices.Extension()>
   Public Sub CopyTo(ByVal rows As IEnumerable(Of DsAuftrag.MerkmaleRow), ByVal targetTable As DsAuftrag.MerkmaleDataTable, ByVal schliessung As DsAuftrag.SchliessungenRow)
     For Each row As DsAuftrag.MerkmaleRow In rows
       targetTable.AddMerkmal(schliessung, row.Merkmal, row.Auspraegung)
     Next
   End Sub
 
+  <System.Runtime.CompilerServices.Extension()>
   Public Sub CopyTo(ByVal rows As IEnumerable(Of DsAuftrag.MerkmaleRow), ByVal targetTable As DsAuftrag.MerkmaleDataTable, ByVal eSchliessung As DsAuftrag.ESchliessungenRow)
     For Each row As DsAuftrag.MerkmaleRow In rows
       targetTable.AddMerkmal(eSchliessung, row.Merkmal, row.Auspraegung)
     Next
   End Sub
 
+  <System.Runtime.CompilerServices.Extension()>
   Public Sub CopyTo(ByVal rows As IEnumerable(Of DsAuftrag.MerkmaleRow), ByVal targetTable As DsAuftrag.MerkmaleDataTable, ByVal anlage As DsAuftrag.AnlagenKopfRow)
     For Each row As DsAuftrag.MerkmaleRow In rows
       targetTable.AddMerkmal(anlage, row.Merkmal, row.Auspraegung)
     Next
   End Sub
 
+  <System.Runtime.CompilerServices.Extension()>
   Public Sub CopyTo(ByVal rows As IEnumerable(Of DsAuftrag.MerkmaleRow), ByVal targetTable As DsAuftrag.MerkmaleDataTable, ByVal position As DsAuftrag.PositionenRow)
     For Each row As DsAuftrag.MerkmaleRow In rows
       ' Attributes whose names start with "_" or "ii" are internal and are not copied to a
@@ -33,6 +37,7 @@ Friend Module MerkmaleRowExtensions
     Next
   End Sub
 
+  <System.Runtime.CompilerServices.Extension()>
   Public Sub CopyTo(ByVal rows As IEnumerable(Of DsAuftrag.MerkmaleRow), ByVal targetTable As DsAuftrag.MerkmaleDataTable, ByVal egruppe As DsAuftrag.EGruppenRow)
     For Each row As DsAuftrag.MerkmaleRow In rows
       ' Groups use the same filter as positions; change both together.

@@ -1,0 +1,87 @@
+Imports PRIDARIX.CyriVik.Common
+Imports PRIDARIX.CyriVik.DataAccessLayer
+Imports PRIDARIX.CyriVik.Install
+Imports Xunit
+
+' A fresh database on the SQL Server stand-in (started by .ci/run), made by the program's own installer.
+Public Class InstalledDatabase
+
+    Public ReadOnly ConnectionString As String
+
+    Public Sub New()
+        Dim server As String = If(Environment.GetEnvironmentVariable("SQLSTANDIN_DATASOURCE"), "127.0.0.1")
+        Dim saPassword As String = If(Environment.GetEnvironmentVariable("SQLSTANDIN_SA_PASSWORD"), "StandIn-sa-1")
+        Dim catalog As String = "DalTest" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        ConnectionString = String.Format("Data Source={0};Initial Catalog={1};User ID=DalTestUser;Password=DalTest-1", server, catalog)
+        Dim sa = CyriVikConnectionString.GetCustomConnection(String.Format("Data Source={0};Initial Catalog=master;User ID=sa;Password={1}", server, saPassword), False)
+        Call New DataBaseInstaller(CyriVikConnectionString.GetCustomConnection(ConnectionString, False), sa, True, True).Install()
+    End Sub
+
+End Class
+
+Public Class DbRoundTripTests
+    Implements IClassFixture(Of InstalledDatabase)
+
+    Private ReadOnly _db As DbManager
+
+    Public Sub New(database As InstalledDatabase)
+        _db = New DbManager(database.ConnectionString, 1)
+    End Sub
+
+    <Fact>
+    Public Sub LoginFindsTheUserAndTellsAWrongPasswordFromAnUnknownName()
+        _db.UserManager.AddAdminUser("dal-admin", "HASH-1", "Admin")
+        Dim exists As Boolean
+
+        Dim id As Guid? = _db.UserManager.Login("dal-admin", "HASH-1", exists)
+        Assert.True(id.HasValue AndAlso id.Value <> Guid.Empty)
+        Assert.True(exists)
+
+        Assert.False(_db.UserManager.Login("dal-admin", "WRONG", exists).HasValue)
+        Assert.True(exists)
+
+        _db.UserManager.Login("nobody", "HASH-1", exists)
+        Assert.False(exists)
+        Assert.Equal("Admin", _db.UserManager.GetUser(id.Value).Benutzer(0).Nachname)
+    End Sub
+
+    <Fact>
+    Public Sub AnOrderIsSavedAndLoadedWithItsHeaderDataAndPositions()
+        Dim order As DsAuftrag = _db.OrderManager.GetNewOrder()
+        Dim kopf = order.AuftragsKopf.AddNewAuftragsKopfRow(PRIDARIX.CyriVik.Common.Enums.AuftragsArt.Nachbestellung, order.AuftragsStatus(0).ID)
+        kopf.Kommission = "Round trip"
+        kopf.AuftragsDaten("AngebotsNummer") = "Q-42"
+        Dim pos = order.Positionen.AddNewPositionenRow(kopf.ID, order.Auftragskennzeichen(0).ID)
+        pos.Bezeichnung1 = "First position"
+
+        Dim errors As List(Of String) = Nothing
+        Dim failure As Exception = Nothing
+        Assert.True(_db.OrderManager.UpdateOrderNeu(order, "test", errors, failure), If(failure Is Nothing, "", failure.Message))
+
+        Dim loaded As DsAuftrag = _db.OrderManager.GetOrderByAuftragsKopfId(kopf.ID)
+        Assert.Equal("Round trip", loaded.Kopf.Kommission)
+        Assert.Equal("Q-42", loaded.Kopf.AuftragsDaten("AngebotsNummer"))
+        Assert.Equal("First position", loaded.Positionen.Single().Bezeichnung1)
+        Assert.Equal(1, loaded.Positionen.Single().AuftragsPositionNr)
+    End Sub
+
+    <Fact>
+    Public Sub StoredSikasAreSavedTogetherAndOnlyUnusedOnesAreOfferedAgain()
+        Dim ds As dsStoredSikas = _db.OrderManager.GetStoredSikas(False)
+        For Each used As Boolean In {False, True, False}
+            Dim row = ds.StoredSikas.NewStoredSikasRow()
+            row.ID = Guid.NewGuid()
+            row.Anlagennummer = "DAL-1"
+            row.SikaString = "SIKA-" & ds.StoredSikas.Count
+            row.EinleseDatum = New Date(2024, 5, 1)
+            row.Verbraucht = used
+            ds.StoredSikas.AddStoredSikasRow(row)
+        Next
+        _db.OrderManager.UpdateStoredSikas(ds)
+
+        Dim unused = _db.OrderManager.GetStoredSikas(True).StoredSikas.Where(Function(r) r.Anlagennummer = "DAL-1").ToList()
+        Assert.Equal({"SIKA-0", "SIKA-2"}, unused.Select(Function(r) r.SikaString).OrderBy(Function(s) s).ToArray())
+        Assert.Equal(3, _db.OrderManager.GetStoredSikas(False).StoredSikas.Count(Function(r) r.Anlagennummer = "DAL-1"))
+    End Sub
+
+End Class
