@@ -8,9 +8,10 @@ Partial Public Class ArticleManager
 
 
 #Region " Ctors "
-    Public Sub New(ByVal dbManager As DbManager, ByVal parent As InfoManager)
-        MyBase.New(dbManager, parent)
-    End Sub
+    ' The constructor stands once, in ArticleManager.vb.
+    'Public Sub New(ByVal dbManager As DbManager, ByVal parent As InfoManager)
+    '    MyBase.New(dbManager, parent)
+    'End Sub
 #End Region
 
 #Region " Methods "

@@ -7,7 +7,7 @@ Imports PRIDARIX.CyriVik.Localisation.Properties
 ''' Catalogue lookups, auto-correction of entered values, filtered selection lists and conversion
 ''' of length features for order data.
 ''' </summary>
-Public Class ArticleManager : Inherits ManagerBase
+Partial Public Class ArticleManager : Inherits ManagerBase
 
   Private _dataSetWithPreFilledTables As DataAccessLayer.DsArtikel = Nothing
 

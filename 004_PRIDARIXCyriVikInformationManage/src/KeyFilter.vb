@@ -1,7 +1,5 @@
 Imports PRIDARIX.CyriVik.Common
 Imports PRIDARIX.CyriVik.Common.Interfaces
-Imports PRIDARIX.CyriVik.Common.Interfaces.IFilter
-Imports PRIDARIX.CyriVik.Common.Interfaces.IFilterMember
 
 ''' <summary>
 ''' At most one member is active at a time. Setting any criterion resets the previously active
@@ -137,16 +135,16 @@ Public Class KeyFilter
     ''' The member builds the string itself, so its shape follows the current closure member
     ''' kind, which depends on AnlagenTyp.
     ''' </summary>
-    Public Sub SetClosureNoValues(ByVal values As List(Of String))
+    Public Sub SetClosureNoValues(ByVal values As List(Of String)) Implements IKeyFilter.SetClosureNoValues
         SetFilterMemberValue(_closureNo, _closureNo.CreateString(values))
     End Sub
-    Public Sub SetOrgValues(ByVal values As List(Of String))
+    Public Sub SetOrgValues(ByVal values As List(Of String)) Implements IKeyFilter.SetOrgValues
         SetFilterMemberValue(_org, _org.CreateString(values))
     End Sub
-    Public Sub SetMarkingValues(ByVal values As List(Of String))
+    Public Sub SetMarkingValues(ByVal values As List(Of String)) Implements IKeyFilter.SetMarkingValues
         SetFilterMemberValue(_marking, _marking.CreateString(values))
     End Sub
-    Public Sub SetMarkValues(values As List(Of String))
+    Public Sub SetMarkValues(values As List(Of String)) Implements IKeyFilter.SetMarkValues
         SetFilterMemberValue(_mark, _mark.CreateString(values))
     End Sub
 
@@ -170,12 +168,12 @@ Public Class KeyFilter
     ''' <summary>
     ''' Occurs, when a filter-value changed.
     ''' </summary>
-    Public Event FilterChanged As FilterChangedEventHandler Implements IFilter.FilterChanged
+    Public Event FilterChanged As IFilter.FilterChangedEventHandler Implements IFilter.FilterChanged
 
     ''' <summary>
     ''' Raises the FilterChanged event.
     ''' </summary>
-    Public Overridable Sub OnFilterChanged()
+    Public Overridable Sub OnFilterChanged() Implements IFilter.OnFilterChanged
         RaiseEvent FilterChanged(Me)
     End Sub
 
@@ -184,7 +182,7 @@ Public Class KeyFilter
     ''' FilterChanged is raised only if a member was active, so resetting an already inactive
     ''' filter stays silent.
     ''' </summary>
-    Public Sub Reset()
+    Public Sub Reset() Implements IFilter.Reset
         Dim wasActive As Boolean = IsActive
         ResetActiveMember()
         If wasActive Then
@@ -196,7 +194,7 @@ Public Class KeyFilter
     ''' Returns the column of the first active member in this fixed order, or Nothing when no
     ''' member is active.
     ''' </summary>
-    Public Function GetDataPropertyNames() As String()
+    Public Function GetDataPropertyNames() As String() Implements ITreeViewFilter.GetDataPropertyNames
         If _closureNo.IsActive Then
             Return {"ClosureNumber"}
         ElseIf _marking.IsActive Then
@@ -217,7 +215,7 @@ Public Class KeyFilter
 
 
     Private _activeMember As IFilterMember = Nothing
-    Public Function MatchValue(ByVal value As String) As Boolean
+    Public Function MatchValue(ByVal value As String) As Boolean Implements ITreeViewFilter.MatchValue
         ' With no active member, every value matches.
         If _activeMember Is Nothing Then Return True
         Return _activeMember.MatchValue(value)

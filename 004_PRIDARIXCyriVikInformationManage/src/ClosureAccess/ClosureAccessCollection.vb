@@ -488,7 +488,7 @@ Namespace ClosureAccess
 
 #Region "events"
 
-        Public Property TreeViewDisplayControl() As PRIDARIX.CyriVik.Common.Interfaces.ITreeViewDisplayControl Implements PRIDARIX.CyriVik.Common.Interfaces.IHasTreeView.TreeViewDisplayControl
+        Public Property TreeViewDisplayControl() As PRIDARIX.CyriVik.Common.Interfaces.ITreeViewDisplayControl Implements PRIDARIX.CyriVik.Common.Interfaces.ITreeViewHandlerCollection.TreeViewDisplayControl
             Get
                 Return _treeViewDisplayControl
             End Get
@@ -671,7 +671,7 @@ Namespace ClosureAccess
             Return Nothing
         End Function
 
-        Public Sub CopyTo(ByVal array As System.Array, ByVal index As Int32) Implements System.Collections.ICollection.CopyTo, PRIDARIX.CyriVik.Common.Interfaces.ITreeViewHandlerCollection.CopyTo
+        Public Sub CopyTo(ByVal array As System.Array, ByVal index As Int32) Implements System.Collections.ICollection.CopyTo
             ' The target must be a ClosureAccessItemBase array; any other array type fails in the
             ' cast.
             _list.CopyTo(CType(array, ClosureAccessItemBase()), index)

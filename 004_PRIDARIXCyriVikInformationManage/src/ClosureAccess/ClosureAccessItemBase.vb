@@ -31,15 +31,19 @@ Namespace ClosureAccess
 #End Region
 
 #Region "Abstract properties and methods"
-        MustOverride ReadOnly Property IsDisabled As Boolean
+        MustOverride ReadOnly Property IsDisabled As Boolean Implements ITreeViewHandlerItem.IsDisabled
         MustOverride ReadOnly Property Id As Guid
-        MustOverride Function IsTreeNode(dataPropertyName As String) As Boolean
-        MustOverride Function IsChildNode(dataPropertyName As String) As Boolean
-        MustOverride Function CanEdit(dataPropertyName As String) As Boolean
-        MustOverride Function GetMaxLength(dataPropertyName As String) As Integer
-        MustOverride Sub Remove()
-        MustOverride Function GetChildren(dataPropertyName As String) As List(Of ITreeViewHandlerItem)
-        MustOverride Function GetLastChildIndex() As Integer
+        MustOverride Function IsTreeNode(dataPropertyName As String) As Boolean Implements ITreeViewHandlerItem.IsTreeNode
+        MustOverride Function IsChildNode(dataPropertyName As String) As Boolean Implements ITreeViewHandlerItem.IsChildNode
+        MustOverride Function CanEdit(dataPropertyName As String) As Boolean Implements ITreeViewHandlerItem.CanEdit
+        MustOverride Function GetMaxLength(dataPropertyName As String) As Integer Implements ITreeViewHandlerItem.GetMaxLength
+        MustOverride Sub Remove() Implements ITreeViewHandlerItem.Remove
+        MustOverride Function GetChildren(dataPropertyName As String) As List(Of ITreeViewHandlerItem) Implements ITreeViewHandlerItem.GetChildren
+        MustOverride Function GetLastChildIndex() As Integer Implements ITreeViewHandlerItem.GetLastChildIndex
+        ''' <summary>
+        ''' The mechanical closure this item belongs to (for a closure item, the item itself).
+        ''' </summary>
+        MustOverride Function GetMClosure() As MClosureItem
 #End Region
 
 #Region "Common ClosureAccess Readonly Fields"
@@ -467,7 +471,7 @@ Namespace ClosureAccess
         ''' <summary>
         ''' A plain Init is treated as not being an insert.
         ''' </summary>
-        Public Sub Init(ByVal parentCollection As ClosureAccessCollection)
+        Public Overloads Sub Init(ByVal parentCollection As ClosureAccessCollection)
             Init(parentCollection, False)
         End Sub
 
@@ -515,11 +519,11 @@ Namespace ClosureAccess
         ''' <summary>
         ''' The base accepts every value.
         ''' </summary>
-        Public Overridable Function IsValueValid(dataPropertyName As String, newValue As String) As Boolean
+        Public Overridable Function IsValueValid(dataPropertyName As String, newValue As String) As Boolean Implements ITreeViewHandlerItem.IsValueValid
             Return True
         End Function
 
-        Public Overridable Function GetTypeName() As String
+        Public Overridable Function GetTypeName() As String Implements ITreeViewHandlerItem.GetTypeName
             Return Me.GetType().FullName
         End Function
 
@@ -618,7 +622,7 @@ Namespace ClosureAccess
         End Sub
 
         Public Sub Expand(dataPropertyName As String) Implements ITreeViewHandlerItem.Expand
-            SetTreeState(dataPropertyName, TreeState.Collapsed)
+            SetTreeState(dataPropertyName, TreeState.Expanded)
         End Sub
 
         Public Sub Collapse(dataPropertyName As String) Implements ITreeViewHandlerItem.Collapse
@@ -641,7 +645,7 @@ Namespace ClosureAccess
 
         End Sub
 
-        Public Overridable Sub RefreshAll() Implements ITreeViewHandlerItem.RefreshAll
+        Public Overridable Sub RefreshAll()
             Dim currentDisplayRow = DisplayRow
             If currentDisplayRow IsNot Nothing Then
                 currentDisplayRow.ReadValues()
@@ -655,7 +659,7 @@ Namespace ClosureAccess
         ''' <summary>
         ''' A new empty list is returned on every call.
         ''' </summary>
-        Public Overridable Function GetAllChildren() As IEnumerable(Of ClosureAccessItemBase) Implements IDataGridDynDataSourceHandlerItem.GetAllChildren
+        Public Overridable Function GetAllChildren() As IEnumerable(Of ClosureAccessItemBase)
             Return New List(Of ClosureAccessItemBase)
         End Function
 
@@ -722,7 +726,7 @@ Namespace ClosureAccess
         ''' <summary>
         ''' In the base, any item that is not disabled can be removed.
         ''' </summary>
-        Public Overridable Function CanRemove() As Boolean
+        Public Overridable Function CanRemove() As Boolean Implements ITreeViewHandlerItem.CanRemove
             Return Not IsDisabled
         End Function
 
