@@ -146,6 +146,18 @@ Namespace Interfaces
         IsTree = 2
         TreeState = 6
         Parent = 2
+        ' The names the tree handlers and the tree grid use: a parent (2) shows its children
+        ' (Expanded, VisibleChilds) or, with bit 4, hides them (Collapsed, InvisibleChilds); the
+        ' mask of both bits tells the two apart and marks a parent.
+        Undefined = 0
+        Expanded = 2
+        ExpandedAll = 2
+        TopDown = 2
+        VisibleChilds = 2
+        Collapsed = 6
+        InvisibleChilds = 6
+        ChildVisibilMask = 6
+        AllChildren = 6
     End Enum
 
 #End Region
