@@ -31,10 +31,20 @@ public static class Server
             }
         }
         Engine = new Engine(data, saPassword);
-        var listener = new TcpListener(IPAddress.Loopback, port);
-        listener.Start();
-        Console.WriteLine($"SQL Server stand-in on 127.0.0.1:{port}, instance {instance}, data in {data}");
-        if (browser) new Thread(() => Browser(instance, port)) { IsBackground = true }.Start();
+        // 127.0.0.1, and any other loopback address the machine's name resolves to (127.0.1.1 on Debian).
+        var addresses = new List<IPAddress> { IPAddress.Loopback };
+        try { addresses.AddRange(Dns.GetHostAddresses(Environment.MachineName).Where(a => a.AddressFamily == AddressFamily.InterNetwork && IPAddress.IsLoopback(a) && !a.Equals(IPAddress.Loopback))); }
+        catch (SocketException) { }
+        var listeners = addresses.Select(a => { var l = new TcpListener(a, port); l.Start(); return l; }).ToList();
+        Console.WriteLine($"SQL Server stand-in on {string.Join(", ", addresses)} port {port}, instance {instance}, data in {data}");
+        foreach (var l in listeners.Skip(1)) new Thread(() => Accept(l)) { IsBackground = true }.Start();
+        if (browser) foreach (var a in addresses) new Thread(() => Browser(a, instance, port)) { IsBackground = true }.Start();
+        Accept(listeners[0]);
+        return 0;
+    }
+
+    static void Accept(TcpListener listener)
+    {
         while (true)
         {
             var socket = listener.AcceptSocket();
@@ -45,10 +55,10 @@ public static class Server
     }
 
     // SQL Browser (SSRP): CLNT_UCAST_INST (0x04 + instance name) and CLNT_UCAST_EX / BCAST_EX (0x03 / 0x02).
-    static void Browser(string instance, int port)
+    static void Browser(IPAddress address, string instance, int port)
     {
         UdpClient udp;
-        try { udp = new UdpClient(new IPEndPoint(IPAddress.Loopback, 1434)); }
+        try { udp = new UdpClient(new IPEndPoint(address, 1434)); }
         catch (SocketException ex) { Console.Error.WriteLine("SQL Browser look-up not answered: " + ex.Message); return; }
         string Entry() => $"ServerName;{Name};InstanceName;{instance};IsClustered;No;Version;12.0.2000.8;tcp;{port};;";
         while (true)

@@ -776,8 +776,9 @@ CREATE TEMP VIEW IF NOT EXISTS tables AS SELECT name, id AS object_id, name AS T
         if (--_tranCount == 0) { Engine.Exec(_conn, "COMMIT"); sink.Transaction(9); }
     }
 
-    public void RollbackTransaction(Sink sink)
+    public void RollbackTransaction(Sink sink, bool fromClient = false)
     {
+        if (_tranCount == 0 && fromClient) return;
         if (_tranCount == 0) throw new TsqlException(3903, "The ROLLBACK TRANSACTION request has no corresponding BEGIN TRANSACTION.");
         _tranCount = 0;
         Engine.Exec(_conn, "ROLLBACK");

@@ -597,7 +597,7 @@ public sealed class TdsConnection
             {
                 case 5: _session.BeginTransaction(sink); break;
                 case 7: _session.CommitTransaction(sink); break;
-                case 8: _session.RollbackTransaction(sink); break;
+                case 8: _session.RollbackTransaction(sink, true); break;
                 case 6: break;
                 default: throw new TsqlException(8016, "Transaction request not supported.");
             }
