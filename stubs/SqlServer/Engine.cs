@@ -35,7 +35,17 @@ CREATE VIEW IF NOT EXISTS sql_logins AS SELECT * FROM server_principals;");
     public string FileOf(string db) => Path.Combine(Dir, db.ToLowerInvariant() + ".sqlite");
 
     public static int CompareCi(string a, string b) =>
-        string.Compare(a?.TrimEnd(' '), b?.TrimEnd(' '), CultureInfo.InvariantCulture, CompareOptions.IgnoreCase);
+        string.Compare(DateShape(a?.TrimEnd(' ')), DateShape(b?.TrimEnd(' ')), CultureInfo.InvariantCulture, CompareOptions.IgnoreCase);
+
+    // "2024-05-06", "2024-05-06T07:08" and "2024-05-06 07:08:09.1" compare as the stored "2024-05-06 07:08:09.100".
+    static string DateShape(string s)
+    {
+        if (s == null || s.Length < 10 || s.Length > 23 || s[4] != '-' || s[7] != '-' || !char.IsDigit(s[0]) || !char.IsDigit(s[9])) return s;
+        if (s.Length == 10) return s + " 00:00:00.000";
+        if ((s[10] != 'T' && s[10] != ' ') || s.Length < 16 || s[13] != ':') return s;
+        const string full = "0000-00-00 00:00:00.000";
+        return s.Substring(0, 10) + " " + s.Substring(11) + full.Substring(s.Length);
+    }
 
     /// <summary>Opens a database file with the collation and functions; session may be null.</summary>
     public SqliteConnection OpenFile(string db, Session session)
