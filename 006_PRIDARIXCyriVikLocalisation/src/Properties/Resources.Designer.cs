@@ -4555,5 +4555,50 @@ namespace PRIDARIX.CyriVik.Localisation.Properties
         {
             get { return ResourceManager.GetString("ZylExpress_Window_Title", resourceCulture); }
         }
+
+        public static string DataGridColumn_EMarking
+        {
+            get { return ResourceManager.GetString("DataGridColumn_EMarking", resourceCulture); }
+        }
+
+        public static string Drucken_EGruppenListe
+        {
+            get { return ResourceManager.GetString("Drucken_EGruppenListe", resourceCulture); }
+        }
+
+        public static string Drucken_EinzelPreis
+        {
+            get { return ResourceManager.GetString("Drucken_EinzelPreis", resourceCulture); }
+        }
+
+        public static string Drucken_ElectronicKeys
+        {
+            get { return ResourceManager.GetString("Drucken_ElectronicKeys", resourceCulture); }
+        }
+
+        public static string Drucken_GesamtPreis
+        {
+            get { return ResourceManager.GetString("Drucken_GesamtPreis", resourceCulture); }
+        }
+
+        public static string Drucken_KomprimierungsHinweis
+        {
+            get { return ResourceManager.GetString("Drucken_KomprimierungsHinweis", resourceCulture); }
+        }
+
+        public static string Drucken_OrgNr
+        {
+            get { return ResourceManager.GetString("Drucken_OrgNr", resourceCulture); }
+        }
+
+        public static string Drucken_SchluesselBuch
+        {
+            get { return ResourceManager.GetString("Drucken_SchluesselBuch", resourceCulture); }
+        }
+
+        public static string Drucken_Unterschrift
+        {
+            get { return ResourceManager.GetString("Drucken_Unterschrift", resourceCulture); }
+        }
     }
 }
