@@ -102,5 +102,13 @@ Public Enum AnlagenTyp
   Zylinder = &H20000000
   EXTZ = &H40000000
   EXTZElektronisch = &H80000000
+  ' Plant kinds the print code tells apart by name. Every bit is taken, so each is a value of its
+  ' own that no system above combines to.
+  CylinderGroupMatrix = &H80000003
+  MultiSchliessanlage = &H80000005
+  PridarixValue = &H80000006
+  SchliessungsNr = &H80000007
+  SPosAnlage = &H80000009
+  SPosAnlageMechatronik = &H8000000A
 
 End Enum

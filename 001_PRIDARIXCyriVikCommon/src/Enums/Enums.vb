@@ -41,6 +41,20 @@ Namespace Enums
         Wartung_Pur
         Zeitschloss
         VKB
+        ' Kinds the print code tells apart by name.
+        Angebot
+        Auftrag
+        BasicinfoManuell
+        Ersatzschliessungen
+        EsAustausch
+        FunktionsArtikel
+        MatrixErweiterung
+        MatrixKopie
+        MatrixNachbestellung
+        Montageauftrag
+        MultiSchliessung
+        Rahmen
+        Unbekannt
     End Enum
 
     Public Enum Technologie
@@ -59,6 +73,9 @@ Namespace Enums
         Verso
         Elektronik
         Dynamic
+        ' Kinds the print code tells apart by name.
+        Drawn
+        SDeltaP
     End Enum
 
     Public Enum ReturnReason
