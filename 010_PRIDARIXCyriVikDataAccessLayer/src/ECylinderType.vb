@@ -23,4 +23,11 @@ Public Enum ECylinderType
     D
     ' The pseudo closure that stands for a cylinder group.
     ZylinderGruppe
+    ' Cylinder kinds the print code tells apart by name.
+    SingleDouble
+    Internal
+    External
+    DoubleDouble
+    Other
+    Fixed
 End Enum

@@ -11,4 +11,7 @@ Public Enum SchliessungsArtVerwendung
     KeyOnly = 2
     KeyAndLock = 4
     XFunction = 8
+    ' Uses the print code tells apart by name.
+    Zylinder = 16
+    StueckSchliessungen = 32
 End Enum
