@@ -55,11 +55,11 @@ public sealed class Session : IDisposable
         _conn = null;
     }
 
-    public void Reset()
+    public void Reset(bool keepTransaction)
     {
-        if (_tranCount > 0) { try { Engine.Exec(_conn, "ROLLBACK"); } catch { } _tranCount = 0; }
+        if (_tranCount > 0 && !keepTransaction) { try { Engine.Exec(_conn, "ROLLBACK"); } catch { } _tranCount = 0; }
         _noCount = false;
-        if (!Database.Equals(_loginDatabase, StringComparison.OrdinalIgnoreCase)) Use(_loginDatabase, false);
+        if (!Database.Equals(_loginDatabase, StringComparison.OrdinalIgnoreCase) && _tranCount == 0) Use(_loginDatabase, false);
     }
 
     // ---------- databases and catalogue ----------

@@ -354,7 +354,7 @@ public sealed class TdsConnection
             {
                 var (type, status, msg) = ReadMessage();
                 if (msg == null) break;
-                if ((status & 0x18) != 0 && _session != null) _session.Reset();
+                if ((status & 0x18) != 0 && _session != null) _session.Reset((status & 0x10) != 0);
                 switch (type)
                 {
                     case 0x12: PreLogin(); break;
