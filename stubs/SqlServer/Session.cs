@@ -844,8 +844,8 @@ CREATE TEMP VIEW IF NOT EXISTS tables AS SELECT name, id AS object_id, name AS T
             if (!_noCount) sink.Count(n, 0xC1);
             return;
         }
-        var hints = spec != null && spec.SelectElements.All(e => e is SelectScalarExpression)
-            ? spec.SelectElements.Cast<SelectScalarExpression>().Select(e => Hint(e.Expression, f)).ToList() : null;
+        var from = spec != null && spec.SelectElements.All(e => e is SelectScalarExpression) ? FromTables(spec, t) : null;
+        var hints = from != null ? spec.SelectElements.Cast<SelectScalarExpression>().Select(e => Hint(e.Expression, f, from)).ToList() : null;
         var (names, types, rows) = Query(sql, t.Params, hints);
         _rowCount = rows.Count;
         sink.Rows(names, types, rows, !_noCount);
@@ -902,18 +902,46 @@ CREATE TEMP VIEW IF NOT EXISTS tables AS SELECT name, id AS object_id, name AS T
         return (names, types, rows);
     }
 
+    // The named tables of a query's FROM clause, with the alias each is known by.
+    List<(string, string)> FromTables(QuerySpecification spec, Translator t)
+    {
+        var r = new List<(string, string)>();
+        void Walk(TableReference x)
+        {
+            switch (x)
+            {
+                case NamedTableReference n when !n.SchemaObject.BaseIdentifier.Value.StartsWith("#"):
+                    try { r.Add((n.Alias?.Value ?? n.SchemaObject.BaseIdentifier.Value, t.Table(n.SchemaObject))); } catch (TsqlException) { }
+                    break;
+                case JoinTableReference j: Walk(j.FirstTableReference); Walk(j.SecondTableReference); break;
+                case JoinParenthesisTableReference p: Walk(p.Join); break;
+            }
+        }
+        foreach (var x in spec.FromClause?.TableReferences ?? (IList<TableReference>)Array.Empty<TableReference>()) Walk(x);
+        return r;
+    }
+
     // The type a select expression has in SQL Server, where the SQLite result does not tell it.
-    SqlType Hint(ScalarExpression e, Frame f)
+    SqlType Hint(ScalarExpression e, Frame f, List<(string alias, string table)> from)
     {
         switch (e)
         {
             case VariableReference v: return f.Vars.TryGetValue(v.Name, out var var) ? var.Type : null;
+            case ColumnReferenceExpression c when c.MultiPartIdentifier != null && from != null:
+                {
+                    var ids = c.MultiPartIdentifier.Identifiers;
+                    string col = ids[^1].Value, alias = ids.Count > 1 ? ids[^2].Value : null;
+                    foreach (var (a, table) in from)
+                        if ((alias == null || alias.Equals(a, StringComparison.OrdinalIgnoreCase)) && ColumnTypes(table).TryGetValue(col, out var ct) && ct != null)
+                            return ct;
+                    return null;
+                }
             case CastCall c: return SqlType.From(c.DataType);
             case ConvertCall c: return SqlType.From(c.DataType);
             case IntegerLiteral: return SqlType.IntT;
             case StringLiteral: return SqlType.NVarCharT;
-            case ParenthesisExpression p: return Hint(p.Expression, f);
-            case SearchedCaseExpression sc: return sc.WhenClauses.Select(w => Hint(w.ThenExpression, f)).FirstOrDefault(x => x != null);
+            case ParenthesisExpression p: return Hint(p.Expression, f, from);
+            case SearchedCaseExpression sc: return sc.WhenClauses.Select(w => Hint(w.ThenExpression, f, from)).FirstOrDefault(x => x != null);
             case GlobalVariableExpression: return SqlType.IntT;
             case FunctionCall fc:
                 switch (fc.FunctionName.Value.ToLowerInvariant())
@@ -921,8 +949,8 @@ CREATE TEMP VIEW IF NOT EXISTS tables AS SELECT name, id AS object_id, name AS T
                     case "count": case "len": case "charindex": case "datediff": case "datepart": case "year": case "month": case "day": return SqlType.IntT;
                     case "newid": return SqlType.GuidT;
                     case "getdate": case "getutcdate": case "dateadd": return SqlType.DateTimeT;
-                    case "isnull": return fc.Parameters.Count > 0 ? Hint(fc.Parameters[0], f) ?? Hint(fc.Parameters[1], f) : null;
-                    case "max": case "min": return fc.Parameters.Count > 0 ? Hint(fc.Parameters[0], f) : null;
+                    case "isnull": return fc.Parameters.Count > 0 ? Hint(fc.Parameters[0], f, from) ?? Hint(fc.Parameters[1], f, from) : null;
+                    case "max": case "min": return fc.Parameters.Count > 0 ? Hint(fc.Parameters[0], f, from) : null;
                 }
                 return null;
             default: return null;

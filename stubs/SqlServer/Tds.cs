@@ -634,6 +634,7 @@ public sealed class Sink
     public void Error(TsqlException ex)
     {
         _error = true;
+        Console.Error.WriteLine($"error {ex.Number}{(string.IsNullOrEmpty(ex.Procedure) ? "" : " in " + ex.Procedure)} line {ex.Line}: {ex.Message}");
         _w.Message(true, ex.Number, ex.State, ex.Severity, ex.Message, ex.Procedure, ex.Line);
     }
 

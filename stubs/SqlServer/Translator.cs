@@ -275,6 +275,7 @@ public sealed class Translator
             case "sum": case "avg": case "min": case "max":
                 return name + "(" + (f.UniqueRowFilter == UniqueRowFilter.Distinct ? "DISTINCT " : "") + Args() + ")";
             case "isnull": return $"ifnull({Arg(0)}, {Arg(1)})";
+            case "concat": return "(" + string.Join(" || ", a.Select(x => $"ifnull({Expr(x)}, '')")) + ")";
             case "substring": return $"substr({Arg(0)}, {Arg(1)}, {Arg(2)})";
             case "upper": case "lower": case "ltrim": case "rtrim": case "abs": case "replace": case "round": case "coalesce":
             case "len": case "datalength": case "charindex": case "replicate": case "space": case "reverse": case "floor": case "ceiling":
