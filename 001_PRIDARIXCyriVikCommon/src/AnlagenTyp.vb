@@ -110,5 +110,9 @@ Public Enum AnlagenTyp
   SchliessungsNr = &H80000007
   SPosAnlage = &H80000009
   SPosAnlageMechatronik = &H8000000A
+  ELS_Standard = &H8000000B
+  ELS_AK1 = &H8000000C
+  XLS_LorlaTix_Standard = &H8000000D
+  XLS_LorlaTix_AK1 = &H8000000E
 
 End Enum

@@ -42,6 +42,8 @@ Namespace Enums
         Zeitschloss
         VKB
         ' Kinds the print code tells apart by name.
+        AdditionalEKey
+        ContrEKey
         Angebot
         Auftrag
         BasicinfoManuell
