@@ -65,7 +65,7 @@ Partial Public Class PrintManager
             Dim symbolType As String = String.Empty
 
 
-            fkts = YSchlFunktionen(ci.SchliessungenID).SingleOrDefault(Function(x) x.YSchliessungenID = csch.ID)
+            fkts = YSchlFunktionen(ci.SchliessungenID).SingleOrDefault(Function(x) x.YSchlID = csch.ID)
             If IsNothing(fkts) = False Then
                 symbolDefined = True
                 symbolType = fkts.SchliessungsArtID
@@ -79,7 +79,7 @@ Partial Public Class PrintManager
 
 
             If IsNothing(fkts) Then
-                fkts = YSchlFunktionen(csch.ID).SingleOrDefault(Function(x) x.YSchliessungenID = ci.SchliessungenID)
+                fkts = YSchlFunktionen(csch.ID).SingleOrDefault(Function(x) x.YSchlID = ci.SchliessungenID)
                 If IsNothing(fkts) = False Then
                     symbolDefined = True
                     symbolType = fkts.SchliessungsArtID
@@ -222,17 +222,17 @@ Partial Public Class PrintManager
             Dim recAussen As RectangleF = New RectangleF(New PointF(point.X + 6.0F, point.Y + 1.0F), New SizeF(4.0F, 16.0F))
             Dim recOther As RectangleF = New RectangleF(New PointF(point.X, point.Y + 1.0F), New SizeF(10.0F, 16.0F))
 
-            If (fkt = EFunction.Innen) Then
+            If (fkt = EFunction.Inside) Then
                 DrawRectangle(doc, recInnen, penColor)
                 Exit Sub
             End If
 
-            If (fkt = EFunction.Aussen) Then
+            If (fkt = EFunction.Outside) Then
                 DrawRectangle(doc, recAussen, penColor)
                 Exit Sub
             End If
 
-            If (fkt = EFunction.Zwei) Then
+            If (fkt = EFunction.Both) Then
                 DrawRectangle(doc, recInnen, penColor)
                 DrawRectangle(doc, recAussen, penColor)
                 Exit Sub

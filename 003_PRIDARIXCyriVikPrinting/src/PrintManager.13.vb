@@ -10,10 +10,6 @@ Partial Public Class PrintManager
 
 #Region "Properties & Member"
 
-    ''' <summary>
-    ''' Row spacing in points. Every text row moves Y by this amount.
-    ''' </summary>
-    Private Const LineHeight As Single = 13
 
 #End Region
 

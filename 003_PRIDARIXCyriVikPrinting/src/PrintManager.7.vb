@@ -19,7 +19,6 @@ Imports System.Data.SqlClient
 
 Partial Public Class PrintManager
 
-    Private Const MaxPosAufPositionsListe As Int32 = 30
 
 #Region "Print E-Key List and E-Key Order List"
 
@@ -77,7 +76,7 @@ Partial Public Class PrintManager
 
         ' Both LorlaTix plant types head the first column as SPos, because their rows print
         ' FullSPos there instead of the running number.
-        If _plantType = AnlagenTyp.XLS_LorlaTix_AK1 Or _plantType = AnlagenTyp.XLS_LorlaTix_Standard Then
+        If _plantType = Common.AnlagenTyp.XLS_LorlaTix_AK1 Or _plantType = Common.AnlagenTyp.XLS_LorlaTix_Standard Then
             DrawString(doc, p, Drucken_SPos, _fontColumnHeads)
         Else
             DrawString(doc, p, Drucken_Pos, _fontColumnHeads)
@@ -94,7 +93,7 @@ Partial Public Class PrintManager
         DrawString(doc, p, Drucken_Sobez, _fontColumnHeads)
 
         p.X = x5
-        If _plantType = AnlagenTyp.XLS_LorlaTix_AK1 Or _plantType = AnlagenTyp.XLS_LorlaTix_Standard Then
+        If _plantType = Common.AnlagenTyp.XLS_LorlaTix_AK1 Or _plantType = Common.AnlagenTyp.XLS_LorlaTix_Standard Then
             DrawString(doc, p, Drucken_OrgNr, _fontColumnHeads)
         Else
             DrawString(doc, p, Drucken_Marking, _fontColumnHeads)
@@ -122,8 +121,8 @@ Partial Public Class PrintManager
 
         Dim lookInEGrp = printtsk = PrintTasks.egrouplist
 
-        Dim lookInESchl = {AuftragsArt.ContrEKey, AuftragsArt.AdditionalEKey}.Contains(_auftragsKopfZeile.AuftragsArt)
-        Dim lookInESchlGencode2 = printtsk = PrintTasks.ekeys AndAlso {AuftragsArt.ContrEKey, AuftragsArt.AdditionalEKey}.Contains(_auftragsKopfZeile.AuftragsArt)
+        Dim lookInESchl = {Enums.AuftragsArt.ContrEKey, Enums.AuftragsArt.AdditionalEKey}.Contains(_auftragsKopfZeile.AuftragsArt)
+        Dim lookInESchlGencode2 = printtsk = PrintTasks.ekeys AndAlso {Enums.AuftragsArt.ContrEKey, Enums.AuftragsArt.AdditionalEKey}.Contains(_auftragsKopfZeile.AuftragsArt)
 
         ' Rebuilt on every page, because each page is a separate call.
         _eSchliessungsArray = GetEschlArray(Order, lookInEGrp, lookInESchl, lookInESchlGencode2)
@@ -170,7 +169,7 @@ Partial Public Class PrintManager
                 If Not eSchliessungsRow.IsSchliessungsNrNull Then Marking = eSchliessungsRow.SchliessungsNr
 
                 Select Case _plantType
-                    Case AnlagenTyp.XLS_LorlaTix_AK1, AnlagenTyp.XLS_LorlaTix_Standard
+                    Case Common.AnlagenTyp.XLS_LorlaTix_AK1, Common.AnlagenTyp.XLS_LorlaTix_Standard
                         orderpos = eSchliessungsRow.FullSPos
                 End Select
 
@@ -194,7 +193,7 @@ Partial Public Class PrintManager
                 Bez = eEGruppeRow.Bezeichnung
 
                 Select Case _plantType
-                    Case AnlagenTyp.XLS_LorlaTix_AK1, AnlagenTyp.XLS_LorlaTix_Standard
+                    Case Common.AnlagenTyp.XLS_LorlaTix_AK1, Common.AnlagenTyp.XLS_LorlaTix_Standard
                         altMarking = eEGruppeRow.PositionNr.ToString
                         orderpos = eSchliessungsRow.FullSPos
                         If Not eSchliessungsRow.IsSchliessungsNrNull Then Marking = eSchliessungsRow.SchliessungsNr
@@ -219,7 +218,7 @@ Partial Public Class PrintManager
                 ' position, the cell stays blank.
                 If Not IsNothing(ePosRow) Then nOEfKeys = (ePosRow.AnzahlS + ePosRow.AnzahlZ).ToString
                 If nOEfKeys = "0" Then nOEfKeys = String.Empty
-                If Not IsNothing(ePosRow) Then articleString = ePosRow.ArtikelString("RD")
+                If Not IsNothing(ePosRow) Then articleString = ePosRow.ArtikelString({"RD"})
                 If Not IsNothing(ePosRow) Then
                     kenn = ePosRow.GetMerkmalsWertByMerkmal("RD")
                     ' Falls back to the cylinder's value when the position has no RD feature
@@ -228,7 +227,7 @@ Partial Public Class PrintManager
                 End If
 
                 Select Case _plantType
-                    Case AnlagenTyp.XLS_LorlaTix_AK1, AnlagenTyp.XLS_LorlaTix_Standard
+                    Case Common.AnlagenTyp.XLS_LorlaTix_AK1, Common.AnlagenTyp.XLS_LorlaTix_Standard
                         orderpos = eSchliessungsRow.FullSPos
                         If Not eSchliessungsRow.IsSchliessungsNrNull Then Marking = eSchliessungsRow.SchliessungsNr
                         If Not IsNothing(ePosRow) Then sobez = ePosRow.SobezS
@@ -236,7 +235,7 @@ Partial Public Class PrintManager
                         ' gives "3.2".
                         altMarking = $"{eEGruppeRow.PositionNr}.{eESchliessungsRow.ESPos.ToString}"
                         If Not eESchliessungsRow.IsSobezNull Then sobezS = eESchliessungsRow.Sobez
-                    Case AnlagenTyp.ELS_Standard, AnlagenTyp.ELS_AK1
+                    Case Common.AnlagenTyp.ELS_Standard, Common.AnlagenTyp.ELS_AK1
                         If Not eESchliessungsRow.IsSobezNull Then altMarking = eESchliessungsRow.Sobez
                         If Not IsNothing(ePosRow) Then sobezS = ePosRow.SobezS
                 End Select
@@ -402,7 +401,7 @@ Partial Public Class PrintManager
                 ' q(5) is printed only for the LorlaTix plant types. For the others, the upper
                 ' line of this column stays empty.
                 Select Case _plantType
-                    Case AnlagenTyp.XLS_LorlaTix_AK1, AnlagenTyp.XLS_LorlaTix_Standard
+                    Case Common.AnlagenTyp.XLS_LorlaTix_AK1, Common.AnlagenTyp.XLS_LorlaTix_Standard
                         DrawString(doc, p3, q(5), _fontNormal)
                 End Select
                 ' The lower line holds q(2), q(6) and q(7), under designation, key number and

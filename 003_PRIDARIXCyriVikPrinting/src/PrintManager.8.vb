@@ -10,13 +10,6 @@ Imports PRIDARIX.CyriVik.Localisation.Properties
 Partial Public Class PrintManager
 
 
-    ''' <summary>
-    ''' Usable landscape width. It matches the 783 used for the horizontal rules.
-    ''' </summary>
-    Private Const _sbQuer As Int32 = 783
-    Private Const ContentWidth As Int32 = 550
-    Private Const RowHeight As Int32 = 10
-    Private Const XSika As Int32 = 471
 
 
 #Region "Lieferschein"
@@ -47,7 +40,7 @@ Partial Public Class PrintManager
                 End If
 
                 _currentPoint.Y += 10.0F
-                If Not _auftragsKopfZeile.ReturnReason = Enums.ReturnReason.NotSet Then
+                If Not _auftragsKopfZeile.ReturnReason = Enums.ReturnReason.Unknown Then
 
                     DrawString(doc, _currentPoint.X, _currentPoint.Y, String.Format("{0}: {1}", Resources.Drucken_ReturnReason, Enums.ReturnReasonModule.GetLocalizedText(_auftragsKopfZeile.ReturnReason)), _fontColumnHeads)
 

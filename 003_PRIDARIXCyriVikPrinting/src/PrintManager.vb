@@ -267,6 +267,9 @@ Partial Public Class PrintManager
 
     Private _aktYPage As Integer = 0
     Private _currentPoint As PointF = New PointF(0.0F, 0.0F)
+    ''' <summary>
+    ''' Usable landscape width. It matches the 783 used for the horizontal rules.
+    ''' </summary>
     Private Const _sbQuer As Integer = 783
     ''' <summary>
     ''' CenterX is half of ContentWidth: 550 / 2 = 275.
@@ -327,6 +330,9 @@ Partial Public Class PrintManager
     Private ReadOnly _stdRegFont As PdfFont = New PdfTrueTypeFont(New Font("Verdana", 10.0F, FontStyle.Regular, GraphicsUnit.Point))
     Private ReadOnly _stdBolFont As PdfFont = New PdfTrueTypeFont(New Font("Verdana", 10.0F, FontStyle.Bold, GraphicsUnit.Point))
     Private ReadOnly _faxFont As PdfFont = New PdfTrueTypeFont(New Font("Verdana", 38.0F, FontStyle.Regular, GraphicsUnit.Point))
+    ''' <summary>
+    ''' Row spacing in points. Every text row moves Y by this amount.
+    ''' </summary>
     Private Const LineHeight As Single = 13.0F
 
 #End Region
