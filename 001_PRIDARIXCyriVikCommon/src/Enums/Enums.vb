@@ -57,6 +57,8 @@ Namespace Enums
         MultiSchliessung
         Rahmen
         Unbekannt
+        ' Kinds the DTS exports tell apart by name.
+        SVA
     End Enum
 
     Public Enum Technologie
