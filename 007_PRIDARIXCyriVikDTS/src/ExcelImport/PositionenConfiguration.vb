@@ -191,6 +191,7 @@ Public Class PositionenConfiguration
                 minIdx = Math.Min(minIdx, column.ColumnIdx)
             End If
         Next
+        Return minIdx
     End Function
 
     ''' <summary>

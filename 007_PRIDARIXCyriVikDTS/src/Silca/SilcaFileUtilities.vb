@@ -79,7 +79,7 @@ Public Module SilcaFileUtilities
             ' Add all key data
             filecontent.AddRange((From p As DsAuftrag.PositionenRow In auftrag.Positionen _
                      Where Not p.IsSchliessungenIDNull AndAlso auftrag.TechnischenWerte.GetProfil(p.SchliessungenID).Equals(profil, StringComparison.OrdinalIgnoreCase) AndAlso (p.AnzahlS > 0 OrElse p.IsSchluessel) _
-                     Select New KeyData(auftrag, p).ToString))
+                     Select Line = New KeyData(auftrag, p).ToString))
 
             File.WriteAllLines(profileFilename(profil).FullName, filecontent)
 
@@ -102,7 +102,7 @@ Public Module SilcaFileUtilities
         ' Add all key data
         filecontent.AddRange((From p As DsAuftrag.PositionenRow In auftrag.Positionen _
                  Where Not p.IsSchliessungenIDNull AndAlso (p.AnzahlS > 0 OrElse p.IsSchluessel) AndAlso Not p.SchliessungenRow.IsSchliessungsNrNull _
-                 Select New KeyData(auftrag, p).ToString))
+                 Select Line = New KeyData(auftrag, p).ToString))
 
         File.WriteAllLines(filename.FullName, filecontent)
 
