@@ -33,7 +33,7 @@ Public Class FelicsManager
     ' The header is a 13-character index, a 12-character identifier and a 14-character timestamp.
     Dim Importindex = "0            " + "DONALDDAGOBE"
 
-    Dim ISatz = Importindex + Date.Now.ToString("yyyyMMddhhmmss")
+    Dim ISatz = Importindex + Date.Now.ToString("yyyyMMddHHmmss")
     file.Add(ISatz)
 
     ' The K record is "KFel" padded to 34 characters, then the 8-character plant number, then 133
