@@ -203,6 +203,10 @@ Partial Public Class PrintManager
         Print = 0
         Preview = 1
         Save = 2
+        ' Names the views and the controller use: print, preview, and none (the file is only written).
+        Drucken = Print
+        Druckansicht = Preview
+        None = 3
     End Enum
 
     ''' <summary>
@@ -233,6 +237,21 @@ Partial Public Class PrintManager
         checklist = 131072
         deckblatt = 262144
         aktionsprotokoll = 524288
+        ' Names the views use for the documents above.
+        Order = orderhead
+        Ansicht_Positionen = positionlist
+        Ansicht_GruppenSchluessel = masterkeylist
+        Ansicht_ElektronischeSchluessel = ekeys
+        Closures = keybook
+        FunctionsMatrix = mchart
+        MatrixReport = functionchart
+        PrintOrderShort = functionsummary
+        PrintSummePositions = productsummary
+        PrintSummeSystemPlusMZKeys = productsummarytyp2
+        Lieferschein = shippinglist
+        Technische_Werte = techvalues
+        Auftragsbestätigung = productionpapers
+        DocumentationPaper = productionpapers
     End Enum
 
     Public Enum Versandart As Integer
