@@ -8,13 +8,6 @@ Imports PRIDARIX.CyriVik.Localisation.Properties
 Partial Public Class ExcelManager
     Inherits ExcelProxy
 
-    Private Property MatrixStartColumnIndex As Int32
-    Private Property MatrixStartRowIndex As Int32
-    Private Property SposRowIndex As Int32
-    Private Property DescriptionRowIndex As Int32
-    Private Property SobezRowIndex As Int32
-    Private Property KeycountRowIndex As Int32
-
     ''' <summary>
     ''' Save all for this anlage in first step
     ''' </summary>

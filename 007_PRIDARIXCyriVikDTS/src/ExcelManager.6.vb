@@ -20,24 +20,6 @@ Partial Public Class ExcelManager
 
 #End Region
 
-#Region "Properties"
-    Private Property InfoManager As InfoManager
-    Private Property MatrixStartRowIndex As Integer
-    Private Property SposRowIndex As Integer
-    Private Property IndexSpalteBez1 As Integer
-    Private Property IndexSpalteBez2 As Integer
-    Private Property IndexSpalteSobez As Integer
-    Private Property IndexSpalteSPos As Integer
-    Private Property IndexSpalteAnzZ As Integer
-    Private Property IndexSpalteAnzS As Integer
-    ''' <summary>
-    ''' A value of -1 means the sheet has no Sobez column.
-    ''' </summary>
-    Private Property IndexSpalteLA As Integer
-    Private Property IndexSpalteLB As Integer
-    Private Property IndexSpalteOF As Integer
-    Private Property IndexSpalteArtikel As Integer
-#End Region
 
 #Region "Import"
 

@@ -88,7 +88,7 @@ Partial Public Class ExcelManager
 
 #End Region 'Properties
 
-    Public Event StatusChanged(ByVal sender As Object, ByVal e As StatusChangedEventArgs)
+    Public Event StatusChanged As StatusChangedEventHandler
 
     ''' <summary>
     '''     Setzt die über <see cref="StatusChangedEventArgs" /> übergebenen Informationen ab.
