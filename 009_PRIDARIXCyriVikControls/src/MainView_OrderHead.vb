@@ -179,7 +179,7 @@ Partial Public Class MainView_OrderHead
         End If
         Select Case senderName
             Case tsbDeleteOrder.Name
-                Dim args As New Events.ParentFormMethodInvokerEventArgs(Events.ParentFormMethodInvokerEventArgs.Method.DeleteOrder)
+                Dim args As New Events.ParentFormMethodInvokerEventArgs(Events.ParentFormMethodInvokerEventArgs.Method.DeleteCurrentOrder)
                 OnMethodInvoked(Me, args)
             Case tsbCheckOrder.Name
                 Dim args As New Events.ParentFormMethodInvokerEventArgs(Events.ParentFormMethodInvokerEventArgs.Method.CheckOrder)

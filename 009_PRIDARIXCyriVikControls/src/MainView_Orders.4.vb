@@ -238,7 +238,7 @@ Partial Public Class MainView_Orders
 
             Case tmiSAMLockchartdata.Name
 
-                Dim args2 As New PRIDARIX.CyriVik.Controls.Events.ParentFormMethodInvokerEventArgs(PRIDARIX.CyriVik.Controls.Events.ParentFormMethodInvokerEventArgs.Method.SamLockChartData)
+                Dim args2 As New PRIDARIX.CyriVik.Controls.Events.ParentFormMethodInvokerEventArgs(PRIDARIX.CyriVik.Controls.Events.ParentFormMethodInvokerEventArgs.Method.ExportSamData)
                 OnMethodInvoked(Me, args2)
 
             Case tmiNewPlusCliqExtension.Name
@@ -294,37 +294,37 @@ Partial Public Class MainView_Orders
 
             Case tmiSendOrder.Name
 
-                Dim args2 As New PRIDARIX.CyriVik.Controls.Events.ParentFormMethodInvokerEventArgs(PRIDARIX.CyriVik.Controls.Events.ParentFormMethodInvokerEventArgs.Method.SendOrder)
+                Dim args2 As New PRIDARIX.CyriVik.Controls.Events.ParentFormMethodInvokerEventArgs(PRIDARIX.CyriVik.Controls.Events.ParentFormMethodInvokerEventArgs.Method.SendOrders)
                 args2.OrderIds = getArrayOfSelectedIds()
                 OnMethodInvoked(Me, args2)
 
             Case tsbFileImport.Name
 
-                Dim args2 As New PRIDARIX.CyriVik.Controls.Events.ParentFormMethodInvokerEventArgs(PRIDARIX.CyriVik.Controls.Events.ParentFormMethodInvokerEventArgs.Method.FileImport)
+                Dim args2 As New PRIDARIX.CyriVik.Controls.Events.ParentFormMethodInvokerEventArgs(PRIDARIX.CyriVik.Controls.Events.ParentFormMethodInvokerEventArgs.Method.ImportFile)
                 OnMethodInvoked(Me, args2)
 
             Case tsbReadSika.Name
 
-                Dim args As New PRIDARIX.CyriVik.Controls.Events.ParentFormMethodInvokerEventArgs(PRIDARIX.CyriVik.Controls.Events.ParentFormMethodInvokerEventArgs.Method.ReadSika)
+                Dim args As New PRIDARIX.CyriVik.Controls.Events.ParentFormMethodInvokerEventArgs(PRIDARIX.CyriVik.Controls.Events.ParentFormMethodInvokerEventArgs.Method.FetchSecurityCard)
                 OnMethodInvoked(Me, args)
 
             Case tsbSchlExpress.Name
 
-                Dim args2 As New PRIDARIX.CyriVik.Controls.Events.ParentFormMethodInvokerEventArgs(PRIDARIX.CyriVik.Controls.Events.ParentFormMethodInvokerEventArgs.Method.SchlExpress)
+                Dim args2 As New PRIDARIX.CyriVik.Controls.Events.ParentFormMethodInvokerEventArgs(PRIDARIX.CyriVik.Controls.Events.ParentFormMethodInvokerEventArgs.Method.ShowSchlExpress)
                 OnMethodInvoked(Me, args2)
 
             Case tsbZylExpress.Name
 
-                Dim args2 As New PRIDARIX.CyriVik.Controls.Events.ParentFormMethodInvokerEventArgs(PRIDARIX.CyriVik.Controls.Events.ParentFormMethodInvokerEventArgs.Method.ZylExpress)
+                Dim args2 As New PRIDARIX.CyriVik.Controls.Events.ParentFormMethodInvokerEventArgs(PRIDARIX.CyriVik.Controls.Events.ParentFormMethodInvokerEventArgs.Method.ShowZylExpress)
                 OnMethodInvoked(Me, args2)
 
             Case tsbNeuExpress.Name
 
-                Dim args2 As New PRIDARIX.CyriVik.Controls.Events.ParentFormMethodInvokerEventArgs(PRIDARIX.CyriVik.Controls.Events.ParentFormMethodInvokerEventArgs.Method.NeuExpress)
+                Dim args2 As New PRIDARIX.CyriVik.Controls.Events.ParentFormMethodInvokerEventArgs(PRIDARIX.CyriVik.Controls.Events.ParentFormMethodInvokerEventArgs.Method.ShowNeuExpress)
                 OnMethodInvoked(Me, args2)
 
             Case tmiCreateSilcaDATfile.Name
-                Dim args As New PRIDARIX.CyriVik.Controls.Events.ParentFormMethodInvokerEventArgs(PRIDARIX.CyriVik.Controls.Events.ParentFormMethodInvokerEventArgs.Method.CreateSilcaFile)
+                Dim args As New PRIDARIX.CyriVik.Controls.Events.ParentFormMethodInvokerEventArgs(PRIDARIX.CyriVik.Controls.Events.ParentFormMethodInvokerEventArgs.Method.CreateSilcaDat)
                 args.OrderIds = getArrayOfSelectedIds()
                 OnMethodInvoked(Me, args)
 

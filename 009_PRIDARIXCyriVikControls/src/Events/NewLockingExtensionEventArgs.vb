@@ -8,6 +8,10 @@ Public Class NewLockingExtensionEventArgs
         NewMKSAsCopy
         CreateNewDocuOnlyOrder
         PlanpositionenAbrufen
+        ' Other names of the same methods: callers use the names above.
+        NewMKS = NewMKSAsCopy
+        CreateDocuOnly = CreateNewDocuOnlyOrder
+        ReadLockingMarking = PlanpositionenAbrufen
     End Enum
 
     Property Sicherungskarte As InformationManager.Sika

@@ -3,21 +3,35 @@ Public Class ParentFormMethodInvokerEventArgs
     Inherits EventArgs
 
     Public Enum Method
-        FileImport
+        ImportFile
         CheckOrder
-        DeleteOrder
+        DeleteCurrentOrder
         ExcelExport
-        SchlExpress
-        ZylExpress
-        NeuExpress
-        ReadSika
-        SamLockChartData
-        PositionenAnzeigen
-        CreateDataRequest
-        CreateSilcaFile
-        SendOrder
+        ShowSchlExpress
+        ShowZylExpress
+        ShowNeuExpress
+        FetchSecurityCard
+        ExportSamData
+        SelectOrderItemsView
+        SendRequestForLockingPlan
+        CreateSilcaDat
+        SendOrders
         CliqCloneWizard
         CliqReturnAnnouncementWizard
+        ' Other names of the same methods: callers use the names above.
+        FileImport = ImportFile
+        DeleteOrder = DeleteCurrentOrder
+        SchlExpress = ShowSchlExpress
+        ZylExpress = ShowZylExpress
+        NeuExpress = ShowNeuExpress
+        ReadSika = FetchSecurityCard
+        SamLockChartData = ExportSamData
+        PositionenAnzeigen = SelectOrderItemsView
+        CreateDataRequest = SendRequestForLockingPlan
+        CreateSilcaFile = CreateSilcaDat
+        SendOrder = SendOrders
+        ShowCLIQWizard1 = CliqCloneWizard
+        ShowCLIQWizard2 = CliqReturnAnnouncementWizard
     End Enum
 
     Public Sub New(
