@@ -25,5 +25,8 @@ Namespace Interfaces
 
     Public Interface IDataGridDynDataSourceCell
         Property DataSource() As Object
+        Function BeginEdit(ByVal ctrl As Windows.Forms.ListControl) As Boolean
+        Sub EndEdit()
+        Sub SetValue(ByVal val As Object)
     End Interface
 End Namespace

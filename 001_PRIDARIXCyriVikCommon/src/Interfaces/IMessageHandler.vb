@@ -30,5 +30,10 @@ Namespace Interfaces
         Overloads Function InformUser(ByVal message As String, ByVal caption As String, ByVal buttons As MessageBoxButtons) As DialogResult
 #End Region
 
+        ''' <summary>
+        ''' Shows the user what went wrong; True when the exception was one of the known cases.
+        ''' </summary>
+        Function HandleException(ByVal ex As Exception, ByRef exitApplikation As Boolean) As Boolean
+
     End Interface
 End Namespace

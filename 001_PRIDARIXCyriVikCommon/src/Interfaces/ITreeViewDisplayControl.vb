@@ -26,6 +26,8 @@ Namespace Interfaces
         ''' </summary>
         Sub SetSelection(ByVal ParamArray entries() As ITreeViewDisplayRow)
         Sub EditFirstCell(ByVal entry As ITreeViewDisplayRow)
+        Function GetTreeColumnPropertyNames() As String()
+        Function GetDataHandler(ByVal rowIndex As Integer) As ITreeViewHandlerItem
     End Interface
 
     Public Interface ITreeViewDisplayRow
@@ -35,6 +37,7 @@ Namespace Interfaces
         Sub Refresh()
 
         Sub ReadValues()
+        Sub Init()
     End Interface
 
     Public Interface ITreeViewDisplayStyle
