@@ -467,6 +467,12 @@ Public Class DataGridTreeViewStyle
 #End Region
 
 #Region "construction"
+  Public ReadOnly Property StyleID() As String
+    Get
+      Return _id
+    End Get
+  End Property
+
   Public Sub New(ByVal id As String, ByVal notificationDelegate As DisplayStyleChanedDelegate)
     _id = id
     _changedNotificationAbonent = notificationDelegate

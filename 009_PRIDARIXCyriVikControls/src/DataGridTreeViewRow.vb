@@ -76,14 +76,14 @@ Public Class DataGridTreeViewRow
     End Sub
 
     ''' <summary>Aktualisiert Zellen Werte.</summary>
-    Public Shadows Sub Refresh()
+    Public Shadows Sub Refresh() Implements ITreeViewDisplayRow.Refresh
         ' Shadows the base Refresh: it re-reads values instead of repainting.
         If Not _initializing Then
             ReadValues()
         End If
     End Sub
 
-    Public Sub ReadValues()
+    Public Sub ReadValues() Implements ITreeViewDisplayRow.ReadValues
         If Not _initializing Then
 
             Dim treeHandlerItem As ITreeViewHandlerItem = Me.DataHandler

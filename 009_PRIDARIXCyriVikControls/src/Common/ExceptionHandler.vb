@@ -258,7 +258,8 @@ Namespace Common
             Return AskUser(question, DefaultQuestionCaption, DefaultQuestionButtons)
         End Function
 
-        Public Function AskUser(question As String, captionIcon As Icon) As DialogResult
+        Public Function AskUser(question As String, captionIcon As Icon) As DialogResult _
+            Implements IMessageHandler.AskUser
             Return AskUser(question, DefaultQuestionCaption, captionIcon, DefaultQuestionButtons)
         End Function
 
@@ -283,7 +284,8 @@ Namespace Common
         Public Function AskUser(question As String,
                                 caption As String,
                                 captionIcon As Icon,
-                                buttons As MessageBoxButtons) As DialogResult
+                                buttons As MessageBoxButtons) As DialogResult _
+            Implements IMessageHandler.AskUser
 
             Return ShowQuestion(question, caption, buttons, captionIcon)
         End Function
