@@ -38,9 +38,8 @@ Public Class FormResourcesTests
     <Fact>
     Public Sub MarkingListLaysOutItsControlsInsideTheFormAndApart()
         Using frm As New PRIDARIX.CyriVik.Controls.frmMarkingListe("Markings found", New String() {"A1", "A2"})
-            frm.Show()
-            Application.DoEvents()
-            Dim shown = frm.Controls.Cast(Of Control)().Where(Function(c) c.Visible).ToList()
+            frm.PerformLayout()
+            Dim shown = frm.Controls.Cast(Of Control)().ToList()
             Assert.True(shown.Count >= 4)
             For Each c In shown
                 Assert.True(frm.ClientRectangle.Contains(c.Bounds), c.Name & " " & c.Bounds.ToString())
