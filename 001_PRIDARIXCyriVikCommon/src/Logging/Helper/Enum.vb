@@ -66,5 +66,9 @@ Namespace Logging.Helper
         None
         DatabaseChanged
         RightsChanged
+        NotSet = None
+        NoNewsletterPost = 4
+        NewFilialeAfterAccountUpdate = 8 Or RightsChanged
+        LostAuthenticationKey = 16 Or RightsChanged
     End Enum
 End Namespace
