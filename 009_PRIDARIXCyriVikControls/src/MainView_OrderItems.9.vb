@@ -55,15 +55,6 @@ Partial Public Class MainView_OrderItems
     ''' <remarks></remarks>
     Private _bgWorkerActive As Boolean = False
 
-    'stossrichtung klammer
-    Public Property ShowLieferKlammer As Boolean = False
-
-    ''' <summary>
-    ''' Sorting Order DeliveryDate/OrderNr
-    ''' </summary>
-    ''' <remarks></remarks>
-    Public Property ShowDeliveryDateOrderColumn As Boolean = CyriVikContext.CurrentAuftragsKopfRow IsNot Nothing AndAlso (CyriVikContext.CurrentAuftragsKopfRow.ContainsDeliveryDate OrElse CyriVikContext.CurrentAuftragsKopfRow.ContainsOrderNo)
-
 	Private _validateAllItemsRunning As Boolean = False
 
     Private _isSettingConfigurator As Boolean = False

@@ -4,8 +4,6 @@ Imports PRIDARIX.CyriVik.Common
 Partial Public Class frmExcelPlan
     Inherits System.Windows.Forms.Form
 
-    Public Property BestSchlNrSPos As Dictionary(Of String, String)
-
     ''' <summary>
     ''' Renumbers positions consecutively after the highest existing one. An old number met again
     ''' gets the same new number. With LastExistSpos 10, the values 7, 3, 7 become 11, 12, 11. Empty
