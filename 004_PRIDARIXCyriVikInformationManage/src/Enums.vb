@@ -127,6 +127,19 @@ Public Enum PasteTarget As Integer
   NewOrder_Reklamation = 4
   NewOrderDocuOnly = 5
   NewCloneOrder = 6
+  SamePRIDARIXOrderNewArticle = 7
+  SpecGroup = 8
+  ' Other names of the same targets: the views' and the controller's. Callers use the names above.
+  ReOrder = NewOrder_Reorder
+  ReorderCyl = NewOrder_Reorder
+  LockExt = NewOrder_LockingExtension
+  Extension = NewOrder_LockingExtension
+  ComplaintOrder = NewOrder_Reklamation
+  ReturnCyl = NewOrder_Reklamation
+  DocuWithNewSc = NewOrderDocuOnly
+  NewDocuOnly = NewOrderDocuOnly
+  AddenOrder = NewCloneOrder
+  CloneOrder = NewCloneOrder
 End Enum
 
 Public Enum PasteType As Integer
@@ -134,6 +147,15 @@ Public Enum PasteType As Integer
   WithClosureInformationSameSposKeyReorder = 1
   WithClosureInformationNextFreeSpos = 2
   PositionsOnly = 3
+  Copy = 4
+  Value = 5
+  ' Other names of the same kinds: the views' and the controller's. Callers use the names above.
+  [Default] = WithClosureInformationSameSpos
+  KeyReorder = WithClosureInformationSameSposKeyReorder
+  ExtensionQuick = WithClosureInformationSameSpos
+  ExtensionCloned = WithClosureInformationNextFreeSpos
+  NewSctoSc = WithClosureInformationNextFreeSpos
+  NewMkstoSc = WithClosureInformationSameSpos
 End Enum
 
 Public Enum SchliessungsInfoType As Integer
