@@ -214,14 +214,14 @@ Partial Public Class MainView_Orders
                 ' The first three characters of the item name are dropped. The remainder is what
                 ' TranslateDruckAnsichten receives, so print and preview items must keep a
                 ' three-letter prefix.
-                Dim argsp As New PRIDARIX.CyriVik.Controls.Events.PrintOrderEventArgs(Printing.PrintManager.TranslateDruckAnsichten(DirectCast(sender, ToolStripItem).Name.Substring(3)), Printing.PrintManager.PrintActions.Drucken, GetArrayOfSelectedIds())
+                Dim argsp As New PRIDARIX.CyriVik.Controls.Events.PrintOrderEventArgs(Printing.PrintManager.TranslateDruckAnsichten(DirectCast(sender, ToolStripItem).Name.Substring(3)), Printing.PrintManager.PrintActions.Print, GetArrayOfSelectedIds())
                 OnMethodInvokedPrintOrder(Me, argsp)
                 ' Drucken
 
             Case tmiPreviewAll.Name, tmipreviewegrouplist.Name, tmiPreviewegroupchart.Name, tmiPreviewElectronicKeyList.Name, tmiPreviewElectronicInstallationChart.Name, tmiPreviewFunctionSummary.Name, tmiPreviewFunctionchart.Name, tmiPreviewInstallationChart.Name, tmiPreviewKeyBook.Name, tmiPreviewMasterKeyList.Name, tmiPreviewOrderHead.Name, tmiPreviewPositionList.Name, tmiPreviewProductSummary.Name, tmiPreviewProductionPapers.Name, tmiPreviewShippingList.Name, tmiPreviewTechValues.Name
                 ' Druckansicht öffnen
 
-                Dim argspr As New PRIDARIX.CyriVik.Controls.Events.PrintOrderEventArgs(Printing.PrintManager.TranslateDruckAnsichten(DirectCast(sender, ToolStripItem).Name.Substring(3)), Printing.PrintManager.PrintActions.Druckansicht, GetArrayOfSelectedIds())
+                Dim argspr As New PRIDARIX.CyriVik.Controls.Events.PrintOrderEventArgs(Printing.PrintManager.TranslateDruckAnsichten(DirectCast(sender, ToolStripItem).Name.Substring(3)), Printing.PrintManager.PrintActions.Preview, GetArrayOfSelectedIds())
                 OnMethodInvokedPrintOrder(Me, argspr)
 
             Case tmiOpenOrder.Name

@@ -1767,20 +1767,20 @@ Namespace Common
                         Case "newreorderwithclosurekeyreorder"
                             ' Every callback-based action does nothing when no callback was given.
                             If _callback Is Nothing Then Return
-                            _callback(DsOrder, GetSelectedDeliveryItems(_dgvItems), PasteTarget.ReorderCyl, PasteType.KeyReorder)
+                            _callback(DsOrder, GetSelectedDeliveryItems(_dgvItems), PasteTarget.NewOrder_Reorder, PasteType.WithClosureInformationSameSposKeyReorder)
 
 
                         Case "newextension"
                             If _callback Is Nothing Then Return
-                            _callback(DsOrder, GetSelectedDeliveryItems(_dgvItems), PasteTarget.Extension, PasteType.ExtensionQuick)
+                            _callback(DsOrder, GetSelectedDeliveryItems(_dgvItems), PasteTarget.NewOrder_LockingExtension, PasteType.WithClosureInformationSameSpos)
 
                         Case "newextensionnextsposcopyfunctions"
                             If _callback Is Nothing Then Return
-                            _callback(DsOrder, GetSelectedDeliveryItems(_dgvItems), PasteTarget.Extension, PasteType.ExtensionCloned)
+                            _callback(DsOrder, GetSelectedDeliveryItems(_dgvItems), PasteTarget.NewOrder_LockingExtension, PasteType.WithClosureInformationNextFreeSpos)
 
                         Case "createnewdocuonlyorder"
                             If _callback Is Nothing Then Return
-                            _callback(DsOrder, GetSelectedDeliveryItems(_dgvItems), PasteTarget.NewDocuOnly, PasteType.Default)
+                            _callback(DsOrder, GetSelectedDeliveryItems(_dgvItems), PasteTarget.NewOrderDocuOnly, PasteType.WithClosureInformationSameSpos)
 
                         Case "deleteitem"
                             DeleteItem(_dgvItems)
@@ -1979,7 +1979,7 @@ Namespace Common
 
         Public Sub NewReorderWithClosure(ByVal dgv As DataGridView)
             If Not _callback Is Nothing Then
-                _callback(DsOrder, GetSelectedDeliveryItems(dgv), PasteTarget.ReorderCyl, PasteType.Default)
+                _callback(DsOrder, GetSelectedDeliveryItems(dgv), PasteTarget.NewOrder_Reorder, PasteType.WithClosureInformationSameSpos)
             End If
         End Sub
         ''' <summary>
@@ -1993,10 +1993,10 @@ Namespace Common
                 ' reach the tree-view overload of GetSelectedDeliveryItems.
                 If dgv.GetType Is GetType(DataGridTreeView) Then
                     Dim eKeyView = CType(dgv, DataGridTreeView)
-                    _callback(DsOrder, GetSelectedDeliveryItems(eKeyView), PasteTarget.ReturnCyl, PasteType.Default)
+                    _callback(DsOrder, GetSelectedDeliveryItems(eKeyView), PasteTarget.NewOrder_Reklamation, PasteType.WithClosureInformationSameSpos)
                     Return
                 End If
-                _callback(DsOrder, GetSelectedDeliveryItems(dgv), PasteTarget.ReturnCyl, PasteType.Default)
+                _callback(DsOrder, GetSelectedDeliveryItems(dgv), PasteTarget.NewOrder_Reklamation, PasteType.WithClosureInformationSameSpos)
             End If
         End Sub
         ''' <summary>
@@ -2007,10 +2007,10 @@ Namespace Common
             If Not _callback Is Nothing Then
                 If dgv.GetType Is GetType(DataGridTreeView) Then
                     Dim eKeyView = CType(dgv, DataGridTreeView)
-                    _callback(DsOrder, GetSelectedDeliveryItems(eKeyView), PasteTarget.CloneOrder, PasteType.Default)
+                    _callback(DsOrder, GetSelectedDeliveryItems(eKeyView), PasteTarget.NewCloneOrder, PasteType.WithClosureInformationSameSpos)
                     Return
                 End If
-                _callback(DsOrder, GetSelectedDeliveryItems(dgv), PasteTarget.CloneOrder, PasteType.Default)
+                _callback(DsOrder, GetSelectedDeliveryItems(dgv), PasteTarget.NewCloneOrder, PasteType.WithClosureInformationSameSpos)
             End If
         End Sub
         ''' <summary>
@@ -2018,13 +2018,13 @@ Namespace Common
         ''' </summary>
         Public Sub NewReorderWithClosure(ByVal schliessungen As SortedList(Of Guid, SchliessungenRow))
             If Not _callback Is Nothing Then
-                _callback(DsOrder, GetNewPositionRowsForGS(schliessungen), PasteTarget.ReorderCyl, PasteType.Default)
+                _callback(DsOrder, GetNewPositionRowsForGS(schliessungen), PasteTarget.NewOrder_Reorder, PasteType.WithClosureInformationSameSpos)
             End If
         End Sub
 
         Public Sub NewReorderWithClosureKeyReorder(ByVal dgv As DataGridView)
             If Not _callback Is Nothing Then
-                _callback(DsOrder, GetSelectedDeliveryItems(dgv), PasteTarget.ReorderCyl, PasteType.KeyReorder)
+                _callback(DsOrder, GetSelectedDeliveryItems(dgv), PasteTarget.NewOrder_Reorder, PasteType.WithClosureInformationSameSposKeyReorder)
             End If
         End Sub
 
