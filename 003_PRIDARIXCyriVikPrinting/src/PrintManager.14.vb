@@ -203,9 +203,7 @@ Partial Public Class PrintManager
         Print = 0
         Preview = 1
         Save = 2
-        ' Names the views and the controller use: print, preview, and none (the file is only written).
-        Drucken = Print
-        Druckansicht = Preview
+        ' The controller's name for printing where the file is only written.
         None = 3
     End Enum
 
