@@ -114,5 +114,53 @@ Public Enum AnlagenTyp
   ELS_AK1 = &H8000000C
   XLS_LorlaTix_Standard = &H8000000D
   XLS_LorlaTix_AK1 = &H8000000E
+  ' Kinds and properties that the order logic (004) tests by name: values of their own as above,
+  ' aliases of the kinds that exist, and the Or of their parts for combined kinds.
+  Undefined = Unbekannt
+  Nichts = Unbekannt
+  Electronic = Elektronik
+  Elektronisch = Elektronik
+  Zylinderanlage = Zylinder
+  PRIDARIX = MatrixClassic
+  HatEinzelAnlagenStruktur = &H80000020
+  SchliessPlan = &H80000021
+  Kabel = &H80000022
+  Liftanlage = &H80000023
+  Moebel = &H80000024
+  Annex31 = &H80000025
+  Annex9 = &H80000026
+  Annex11_2014 = &H80000027
+  Color = &H80000028
+  Elektromech = &H80000029
+  Fabergeneutralbeutel = &H8000002A
+  Fabrikationstechnische_Anlage = &H8000002B
+  IF20_Zusatzschloss = &H8000002C
+  ILS = &H8000002D
+  Individualschluessel = &H8000002E
+  MSBasic = &H8000002F
+  MSBlind = &H80000030
+  Plombe = &H80000031
+  ProfilELO = &H80000032
+  SVAMAX = &H80000033
+  SVGalileo = &H80000034
+  SVSystem3060 = &H80000035
+  SZWB = &H80000036
+  Seperator = &H80000037
+  Systemanlage = &H80000038
+  Vereinzelt = &H80000039
+  WendeComplement = &H8000003A
+  Wohnungsgrundriss = &H8000003B
+  Zkat_S = &H8000003C
+  Zutritt = &H8000003D
+  IndividualGS = Individualschluessel Or SpalteSchl
+  PlombeZp = Plombe Or SpalteZyl
+  ZutrittPL = Zutritt Or Plombe
+  IF20_xCliq = IF20_Zusatzschloss Or Cliq
+  DualPlusCliq = PlusCliq Or PlusCliqElektronik
+  A5Zylinder = A5 Or Zylinder
+  DefaultElo = ProfilELO Or Elektronik
+  EK_MOBIL = ECliq Or Key
+  ' Any kind at all.
+  Irgendwas = -1
 
 End Enum

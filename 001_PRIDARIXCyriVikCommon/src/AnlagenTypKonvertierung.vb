@@ -87,4 +87,12 @@ Public Enum AnlagenTypKonvertierung
   A5ZuPlusCliq = (QuelleA5 Or ZielPlusCliq)
 
 
+    ' Names the order logic (004) uses.
+    SystemUnbekannt = 128
+    SVAMAX = 256
+    SVAMAX_Out = 512
+    SVGalileo = 1024
+    SVGalileo_Out = 2048
+    SVSystem3060 = 4096
+    SVSystem3060_Out = 8192
 End Enum

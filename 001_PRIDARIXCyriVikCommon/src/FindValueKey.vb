@@ -30,4 +30,11 @@ Public Enum FindValueKey
   '''   Markingskennzeichen key on the E-Cliq object
   ''' </summary>
   MarkingECliq
+    ' Names the order logic (004) uses.
+    Closure = ClosureNo
+    ClosureNr = ClosureNo
+    MarkingPridarix = Marking
+    Mark
+    EclosureNr
+    Espos
 End Enum

@@ -7,4 +7,6 @@ Public Enum SendeStatus As Integer
 
   AuftragBereitsVorhanden = 1
 
+    ' Names the order logic (004) uses.
+    OK = AuftragGesendet
 End Enum

@@ -59,6 +59,34 @@ Namespace Enums
         Unbekannt
         ' Kinds the DTS exports tell apart by name.
         SVA
+        ' Names the order logic (004) uses.
+        OnlineReklamation
+        Anlagenbestellung
+        Anlagenklausur
+        AuftragsSchreiben
+        AusMassermittlung
+        Ausland
+        Bestellung
+        Direktbestellung
+        Exchange
+        GraphicNavision_Auftrag
+        Inventur
+        KABA
+        Lieferanfrage
+        MainOrderDepot
+        MainOrderOffice
+        Nachforderung
+        NichtDefiniert
+        OHV
+        OffenerAuftrag
+        ReBestellung
+        ReinigungCliq
+        Standardauftrag
+        SubsequentDeliveryDepot
+        SubsequentDeliveryOffice
+        Vorgabe
+        WebHosting
+        Zugangskontrolle
     End Enum
 
     Public Enum Technologie
@@ -80,6 +108,9 @@ Namespace Enums
         ' Kinds the print code tells apart by name.
         Drawn
         SDeltaP
+        ' Names the order logic (004) uses.
+        BUS
+        WORKENVIRONMENT
     End Enum
 
     Public Enum ReturnReason

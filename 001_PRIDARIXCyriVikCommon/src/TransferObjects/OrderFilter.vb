@@ -454,6 +454,10 @@ Namespace TransferObjects
       HerstellerNr = 8
       ObjectName = 9
 
+        ' Names the order logic (004) uses.
+        InstallationNumber = AnlagenNr
+        SearchForKeyNummer = SchliessungsNr
+        SearchForLSNr = 10
     End Enum
 
     Public Enum TechnologySearchItem

@@ -44,6 +44,9 @@ Namespace Logging.Helper
         InstallationMissmatch
         AlreadyExists
         AnlagenNrNotFoundWithinActualOrder
+        ' Names the order logic (004) uses.
+        Ok = Found
+        NotCompatible
     End Enum
 
     ''' <summary>
