@@ -13,4 +13,17 @@ Public Enum ArtikelBu
     EffeffFrance '8
     Vachette    '9
     AaAustria   '10
+    ' Names the order logic (004) uses.
+    PRIDARIX = Objekt
+    SimonsVoss = 11
+    SV = SimonsVoss
+    N
+    MLE
+    Zylinder
+    Kunde
+    STK
+    Fertigung
+    EDM
+    VA
+    Door
 End Enum

@@ -30,4 +30,18 @@ Public Enum ECylinderType
     DoubleDouble
     Other
     Fixed
+    ' Names the order logic (004) uses.
+    Undefined = None
+    NonElectronic = M
+    Electronic_E1
+    Electronic_E2
+    PlusCliq
+    AZ2
+    Einder
+    HhsGKD
+    ODZ
+    ProfilNrZHED
+    SLKZylinder
+    Sperrzylinder
+    Stanzzylinder
 End Enum

@@ -10,4 +10,9 @@ Public Enum ESchliessungsArt
     Lock = Cylinder
     Keyswitch
     Sonderposition
+    ' Names the order logic (004) uses.
+    Einzelschlüssel
+    Sperrfunktion
+    ZylinderAenderung
+    Engineering
 End Enum

@@ -11,4 +11,12 @@ Public Enum Hersteller
     ''' Unknown sits far above the maker codes, and 1 to 3 are unused.
     ''' </summary>
     Unknown = 999
+    ' Names the order logic (004) uses.
+    Unbekannt = Unknown
+    BKS = 11
+    CES = 12
+    EVVA = 13
+    KGS = 14
+    UHS = 15
+    Zuellig = 16
 End Enum

@@ -5,4 +5,15 @@ Public Enum PositionenArt
     Unknown = 0
     Gruppenschluessel = 1
     ESchlüssel = 2
+    ' Names the order logic (004) uses.
+    GroupKey = Gruppenschluessel
+    Schluessel = 3
+    Key = Schluessel
+    Lock = 4
+    SingleCylinder = 5
+    Einzelteil = 6
+    MechanicalGroup = 7
+    Schliessmittel = 8
+    ' Names the order logic (004) uses.
+    ZylinderGruppe = 9
 End Enum

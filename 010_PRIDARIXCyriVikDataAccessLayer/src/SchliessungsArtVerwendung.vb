@@ -14,4 +14,9 @@ Public Enum SchliessungsArtVerwendung
     ' Uses the print code tells apart by name.
     Zylinder = 16
     StueckSchliessungen = 32
+    ' Names the order logic (004) uses.
+    MasterKey = Gruppenschluessel
+    Masterschlüssel = Gruppenschluessel
+    ZM_Schliessung = 64
+    LokalApp_Schlüsseldaten = 128
 End Enum

@@ -57,6 +57,13 @@ Public Class TableValues
 WaitingForTechVals
 ReadyForProduction
 Produced
+        ' Names the order logic (004) uses.
+        CustomerStatus_OrderCreated_SupplierCheck = Neu
+        BestellungWirdAnHerstellerGesendet = Versendet
+        eingereicht = Versendet
+        BestellungVomHerstellerAngenommen = WaitingForTechVals
+        auftragEingegangen = WaitingForTechVals
+        BestellungIstFertig = ReadyForProduction
     End Enum
 
 'Entities fü AuftragskundenStatus

@@ -1,0 +1,113 @@
+''' <summary>
+''' Row and table members that the order logic (004) reads and no piece holds: the typed table
+''' and data set of a row, the names under which it reads closure data of positions and
+''' functions, and the list of duplicate alternative markings.
+''' </summary>
+Partial Public Class DsAuftrag
+
+    Partial Public Class ESchliessungenRow
+        Public Shadows ReadOnly Property Table As ESchliessungenDataTable
+            Get
+                Return CType(MyBase.Table, ESchliessungenDataTable)
+            End Get
+        End Property
+
+        Public ReadOnly Property DataSet As DsAuftrag
+            Get
+                Return CType(MyBase.Table.DataSet, DsAuftrag)
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' A step function: the electronic closure carries a locking level (SLA).
+        ''' </summary>
+        Public ReadOnly Property SLF As Boolean
+            Get
+                Return SLA <> 0
+            End Get
+        End Property
+    End Class
+
+    Partial Public Class EGruppenRow
+        Public Shadows ReadOnly Property Table As EGruppenDataTable
+            Get
+                Return CType(MyBase.Table, EGruppenDataTable)
+            End Get
+        End Property
+
+        Public ReadOnly Property DataSet As DsAuftrag
+            Get
+                Return CType(MyBase.Table.DataSet, DsAuftrag)
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' The group this one stands for in the order it was copied from; copies keep the ID.
+        ''' </summary>
+        Public ReadOnly Property IDMaster As Guid
+            Get
+                Return ID
+            End Get
+        End Property
+    End Class
+
+    Partial Public Class SchliessungenRow
+        Public Shadows ReadOnly Property Table As SchliessungenDataTable
+            Get
+                Return CType(MyBase.Table, SchliessungenDataTable)
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' True when none of this closure's electronic closures carries the marking.
+        ''' </summary>
+        Public Function CheckECliqMarkingIsUnique(marking As String) As Boolean
+            Return Not GetESchliessungenRows().Any(Function(e) e.IsValid AndAlso Not e.IsSobezNull AndAlso e.Sobez = marking)
+        End Function
+    End Class
+
+    Partial Public Class PositionenRow
+        Public Shadows ReadOnly Property Table As PositionenDataTable
+            Get
+                Return CType(MyBase.Table, PositionenDataTable)
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' The closure number of the position's closure (Nothing without one).
+        ''' </summary>
+        Public ReadOnly Property SchliessungenKey As String
+            Get
+                If SchliessungenRow Is Nothing OrElse SchliessungenRow.IsSchliessungsNrNull Then Return Nothing
+                Return SchliessungenRow.SchliessungsNr
+            End Get
+        End Property
+    End Class
+
+    Partial Public Class FunktionenRow
+        ''' <summary>
+        ''' The closure on the X side of the function (the key).
+        ''' </summary>
+        Public ReadOnly Property SchliessungenIDXSchlId As Guid
+            Get
+                Return XSchlID
+            End Get
+        End Property
+    End Class
+
+    Partial Public Class PositionenDataTable
+        ''' <summary>
+        ''' Alternative markings that more than one valid position of the given electronic closure
+        ''' kind carries.
+        ''' </summary>
+        Public Function GetDuplicateAltMarkings(eSchlArt As ESchliessungsArt, anlTyp As Common.AnlagenTyp) As IEnumerable(Of String)
+            Return (From p In Me
+                    Where p.IsValid AndAlso Not p.IsESchliessungenIDNull AndAlso p.ESchliessungenRow IsNot Nothing AndAlso
+                          p.ESchliessungenRow.ESchliessungsArt = eSchlArt AndAlso Not String.IsNullOrEmpty(p.AltMarking(anlTyp))
+                    Group By m = p.AltMarking(anlTyp) Into g = Group
+                    Where g.Count > 1
+                    Select m).ToList()
+        End Function
+    End Class
+
+End Class
