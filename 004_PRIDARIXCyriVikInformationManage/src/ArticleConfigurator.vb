@@ -471,7 +471,7 @@ Public Class ArticleConfigurator
 		If value Is Nothing Then Throw New ArgumentNullException("value")
 
 		' An attribute must be known and report Valid before its value is checked.
-		If Not (Me.PossibleAttributes.ContainsKey(attribute) AndAlso Me.PossibleAttributes(attribute).Valid()) Then
+		If Not (Me.PossibleAttributes.ContainsKey(attribute) AndAlso Me.PossibleAttributes(attribute).Valid) Then
 			Return AttributeValidationResult.InvalidAttribute
 		End If
 
@@ -634,7 +634,7 @@ Public Class ArticleConfigurator
     Dim mandatoryAttributes As List(Of String) = Me.GetMandatoryAttributesForCurrentArticle()
     For Each attribute As String In Me._attributes.Keys
       ' An attribute is wrong when it is unknown, not Valid, or flagged by CheckIllegalFeatures.
-      If Not Me.PossibleAttributes.ContainsKey(attribute) OrElse Not PossibleAttributes(attribute).Valid() OrElse BasicHelper.CheckIllegalFeatures(attribute, Me._attributes.Item(attribute)) Then
+      If Not Me.PossibleAttributes.ContainsKey(attribute) OrElse Not PossibleAttributes(attribute).Valid OrElse BasicHelper.CheckIllegalFeatures(attribute, Me._attributes.Item(attribute)) Then
         wrongAttributes.Add(attribute)
       ElseIf Not Me.PossibleAttributes(attribute).HasValidValue(Me._attributes(attribute)) Then
         ' A rejected value is retried in the form returned by GetMerkmalsStringForVerso before it
@@ -675,7 +675,7 @@ Public Class ArticleConfigurator
   Private Shared Function BuildAttributeValidationInfo(attributeCheckErrors As IEnumerable(Of AttributeCheckError)) As StringBuilder
     Dim result As New StringBuilder()
     For Each check As AttributeCheckError In attributeCheckErrors
-      If check.Type = AttributeCheckError.ErrorType.InvalidValueForAttribute Then
+      If check.Type = CheckErrorType.InvalidValueForAttribute Then
         If check.HasSingleValue Then
           result.AppendLine(Resources.ArticleConfiguration_Validation_AttributeValueNotAllowed)
         Else

@@ -58,6 +58,8 @@ End Enum
 Public Enum CopyMode As Integer
   AllPositions = 0
   SelectedPositions = 1
+    ' Names the order logic (004) uses.
+    Normal = AllPositions
 End Enum
 
 <Flags()>
@@ -65,6 +67,10 @@ Public Enum DetailLevel As Integer
   None = 0
   Installation = 1
   Article = 2
+    ' Names the order logic (004) uses.
+    Position = 4
+    SubGroupLevel = 8
+    Type = 16
 End Enum
 
 Public Enum HandleEditOfSchliessungsInfoResult As Integer
@@ -76,6 +82,8 @@ End Enum
 Public Enum ItemAddPosition As Integer
   BeforeCurrent = 0
   EndOfList = 1
+    ' Names the order logic (004) uses.
+    AfterSelection = 2
 End Enum
 
 Public Enum ItemAddType As Integer
@@ -162,4 +170,6 @@ Public Enum SchliessungsInfoType As Integer
   SPos = 0
   SPosWithSPosKennzeichen = 1
   Schliessungsnummer = 2
+    ' Names the order logic (004) uses.
+    SposWithSpos2 = SPosWithSPosKennzeichen
 End Enum

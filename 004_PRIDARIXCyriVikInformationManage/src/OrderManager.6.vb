@@ -429,7 +429,7 @@ Partial Public Class OrderManager
 
             'When the Type of a CES position should be changed, the ZylinderTyp of 
             '  standard CES has to be set to AZ2 (CES) 
-            If schlAT = AnlagenTyp.Moebel AndAlso position.PositionenArt <> PositionsArt.ZylinderGruppe Then
+            If schlAT = AnlagenTyp.Moebel AndAlso position.PositionenArt <> PositionenArt.ZylinderGruppe Then
                 position.ECylinderType = newType
             End If
 
@@ -469,7 +469,7 @@ Partial Public Class OrderManager
 
                     ' In this branch, cylinder-group positions keep their S count. New E-closures
                     ' at 415 clear it for every position type.
-                    If position.AnzahlS <> 0 And position.PositionenArt <> PositionsArt.ZylinderGruppe Then
+                    If position.AnzahlS <> 0 And position.PositionenArt <> PositionenArt.ZylinderGruppe Then
                         position.AnzahlS = 0
                         flag = False
                     End If
@@ -542,7 +542,7 @@ Partial Public Class OrderManager
             For iPos As Integer = 0 To poss.Length - 1
                 ' Only cylinder-group positions are removed. Other positions linked to the closure
                 ' stay.
-                If poss(iPos).PositionenArt = PositionsArt.ZylinderGruppe Then
+                If poss(iPos).PositionenArt = PositionenArt.ZylinderGruppe Then
                     ePositionsToDelete.Add(poss(iPos))
                 End If
             Next

@@ -310,7 +310,7 @@ Partial Public Class OrderManager
                 rowPos.SetMerkmalUnique(attr, val)
                 ' The check runs after each attribute is set, so an attribute that makes the
                 ' row a dynamic key is picked up in the same pass.
-                If rowPos.PositionenArt = CInt(PositionTypes.Schliessung) AndAlso rowPos.IsDynamicKey Then
+                If rowPos.PositionenArt = CInt(PositionenArt.ESchlüssel) AndAlso rowPos.IsDynamicKey Then
                     isDynamicKey = True
                 End If
             Next
@@ -320,7 +320,7 @@ Partial Public Class OrderManager
 
         ' This also runs when parsing fails or the value was cleared. In those cases
         ' isDynamicKey is still False, so the internal E3 marker is set to False.
-        If rowPos.PositionenArt = CInt(PositionTypes.Schliessung) Then
+        If rowPos.PositionenArt = CInt(PositionenArt.ESchlüssel) Then
             rowPos.ESchliessungenRow.SetInternalE3Merkmal(isDynamicKey)
         End If
 

@@ -123,6 +123,18 @@ Partial Public Class OrderManager
         Return principal.Identity.Name
     End Function
 
+    Public Function GetAnlagenKopfByAnlagenNr(anlagenNr As String) As DsAuftrag.AnlagenKopfDataTable
+        Return DbManager.OrderManager.GetAnlagenKopfByAnlagenNr(anlagenNr)
+    End Function
+
+    ''' <summary>
+    ''' The next free position (SPos and its indicator) among the order's closures, counted among
+    ''' the group keys or among the other closures.
+    ''' </summary>
+    Private Shared Function GetNextFreePos(order As DsAuftrag, isGroupKey As Boolean) As FullSPos
+        Return order.Schliessungen.GetNextFreeSpos(isGroupKey)
+    End Function
+
 #End Region
 
 #Region "Address book"
@@ -174,7 +186,7 @@ Partial Public Class OrderManager
     ''' user's rights and the program and database versions.
     ''' </summary>
     Public Shared Function GetAuthorizationInfoForUser(user As DsBenutzer.BenutzerRow) As AuthInfo
-        Helper.ValidationHelper.CheckObjectIsNotNull(user, "user")
+        CheckObjectIsNotNull(user, "user")
 
         Dim info As New AuthInfo With {
             .KundenNr = user.KundenNr,
@@ -199,7 +211,7 @@ Partial Public Class OrderManager
     ''' the licence type or the rights changed, so the application must start again.
     ''' </summary>
     Public Function InterpretAuthInfo(user As DsBenutzer, authInfo As AuthInfo) As Boolean
-        Helper.ValidationHelper.CheckObjectIsNotNull(user, "user")
+        CheckObjectIsNotNull(user, "user")
         Dim userRow As DsBenutzer.BenutzerRow = user.Benutzer(0)
         Dim mustRestart As Boolean = False
 
@@ -340,6 +352,19 @@ Partial Public Class OrderManager
             Dim source As String = If(exception.Source, String.Empty)
             Dim stackTrace As String = If(exception.StackTrace, String.Empty)
             Return NewServiceProxy(url).LogClientException(authInfo, osName, message, source, stackTrace)
+        Catch ex As Exception
+            Throw ServiceError(ex)
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' The next running number of the user's range (user, branch or company) that the server
+    ''' hands out, for the automatic order reference.
+    ''' </summary>
+    Private Function GetNextRunningNumberFromWebserver(user As DsBenutzer.BenutzerRow, url As String, range As NutzerEbene) As Integer
+        Try
+            Dim authInfo As AuthInfo = GetAuthorizationInfoForUser(user)
+            Return NewServiceProxy(url).GetNextLfdNummer(authInfo, user.AnmeldeName, range)
         Catch ex As Exception
             Throw ServiceError(ex)
         End Try

@@ -816,6 +816,35 @@ Partial Public Class OrderValidator
 		' ENDE Prüfung des Zylindertyps
 	End Sub
 
+	''' <summary>
+	''' Checks the order head: the processor's address (errors) and the delivery address (warnings).
+	''' </summary>
+	Private Sub CheckAuftragsKopf(order As dsAuftrag, callback As EventHandler(Of NotificationEventArgs), ByRef retval As CheckResult.ResultCollection)
+		If callback IsNot Nothing Then
+			callback.Invoke(Me, New NotificationEventArgs(Properties.Resources.CheckOrder_StartCheckOrder, 0))
+		End If
+
+		CheckAbsenderAdresse(order, retval)
+		CheckAlaAdresse(order, retval)
+	End Sub
+
+	''' <summary>
+	''' Checks the key positions (electronic and mechanical keys), which CheckLieferpositionen leaves
+	''' to this check.
+	''' </summary>
+	Private Sub CheckESchlLieferpositionen(order As dsAuftrag, callback As EventHandler(Of NotificationEventArgs), ByRef retval As CheckResult.ResultCollection, fromPercent As Integer, toPercent As Integer)
+		Dim keyPositions = order.Positionen.Where(Function(p) p.IsValid AndAlso (p.PositionenArt = PositionenArt.Einzelteil OrElse p.PositionenArt = PositionenArt.Schluessel)).ToList()
+		If keyPositions.Count = 0 Then Return
+
+		Dim increment As Double = CDbl(toPercent - fromPercent) / CDbl(keyPositions.Count)
+		For i = 0 To keyPositions.Count - 1
+			If callback IsNot Nothing Then
+				callback.Invoke(Me, New NotificationEventArgs(Properties.Resources.CheckOrder_CheckPositions, Math.Min(toPercent, CInt(fromPercent + increment * (i + 1)))))
+			End If
+			CheckKeyArticle(keyPositions(i), retval)
+		Next
+	End Sub
+
 	Private Shared Sub CheckKeyArticle(pos As dsAuftrag.PositionenRow, ByRef retval As CheckResult.ResultCollection)
 		Dim orderType = pos.MyDataSet.AnlagenTyp
 

@@ -46,13 +46,13 @@ Namespace ClosureAccess
                 ' Marking and Mark both read the Sobez column. Marking is filled only for seal
                 ' types (Plombe, PlombeZp), and CanEdit makes Mark editable only for the other
                 ' types, so each type has exactly one editable column on Sobez.
-                If Coll.ClosureType = AnlagenTyp.Plombe OrElse Coll.ClosureType = AnlagenTyp.PlombeZp Then
+                If Coll.ClosureType = Common.AnlagenTyp.Plombe OrElse Coll.ClosureType = Common.AnlagenTyp.PlombeZp Then
                     Return If(Not EClosureRow.IsSobezNull, EClosureRow.Sobez, Nothing)
                 End If
                 Return Nothing
             End Get
             Set(value As String)
-                If Coll.ClosureType = AnlagenTyp.Plombe OrElse Coll.ClosureType = AnlagenTyp.PlombeZp Then
+                If Coll.ClosureType = Common.AnlagenTyp.Plombe OrElse Coll.ClosureType = Common.AnlagenTyp.PlombeZp Then
                     RestrictValue(value, EClosureRow.Table.SobezColumn)
                     ' The uniqueness check belongs in IsValueValid. This setter writes through
                     ' SetUniqueMarking and does not test the value itself.
@@ -62,13 +62,13 @@ Namespace ClosureAccess
         End Property
         Public Overrides Property AltMarking As String
             Get
-                If Coll.ClosureType = AnlagenTyp.Plombe OrElse Coll.ClosureType = AnlagenTyp.PlombeZp Then
+                If Coll.ClosureType = Common.AnlagenTyp.Plombe OrElse Coll.ClosureType = Common.AnlagenTyp.PlombeZp Then
                     Return If(Not PositionRow.IsSobezSNull, PositionRow.SobezS, Nothing)
                 End If
                 Return Nothing
             End Get
             Set(value As String)
-                If Coll.ClosureType = AnlagenTyp.Plombe OrElse Coll.ClosureType = AnlagenTyp.PlombeZp Then
+                If Coll.ClosureType = Common.AnlagenTyp.Plombe OrElse Coll.ClosureType = Common.AnlagenTyp.PlombeZp Then
                     ' An empty input is stored as a database null, never as an empty string.
                     If String.IsNullOrEmpty(value) Then
                         PositionRow.SetSobezSNull()
@@ -256,7 +256,7 @@ Namespace ClosureAccess
             ' Reading AuftragsKopfRow here depends on the IsDisabled check above, which returns
             ' early when there is no position row. In a complaint order, only the complaint reason
             ' can be edited.
-            If PositionRow.AuftragsKopfRow.AuftragsArt = AuftragsArt.Reklamation Then
+            If PositionRow.AuftragsKopfRow.AuftragsArt = Enums.AuftragsArt.Reklamation Then
                 Select Case dataPropertyName
                     Case "ComplaintReason"
                         Return True
@@ -266,11 +266,11 @@ Namespace ClosureAccess
                     Case "Description", "Features", "ColorMark"
                         Return True
                     Case "Marking", "AltMarking"
-                        If Coll.ClosureType = AnlagenTyp.Plombe OrElse Coll.ClosureType = AnlagenTyp.PlombeZp Then
+                        If Coll.ClosureType = Common.AnlagenTyp.Plombe OrElse Coll.ClosureType = Common.AnlagenTyp.PlombeZp Then
                             Return True
                         End If
                     Case "Mark"
-                        If Not (Coll.ClosureType = AnlagenTyp.Plombe OrElse Coll.ClosureType = AnlagenTyp.PlombeZp) Then
+                        If Not (Coll.ClosureType = Common.AnlagenTyp.Plombe OrElse Coll.ClosureType = Common.AnlagenTyp.PlombeZp) Then
                             Return True
                         End If
                 End Select

@@ -285,7 +285,7 @@ Namespace ClosureAccess
                         End If
                     End If
                     If Not lastE.IsSobezNull Then
-                        If Coll.ClosureType = AnlagenTyp.Plombe OrElse Coll.ClosureType = AnlagenTyp.PlombeZp Then
+                        If Coll.ClosureType = Common.AnlagenTyp.Plombe OrElse Coll.ClosureType = Common.AnlagenTyp.PlombeZp Then
                             ' For seal types, the marking counts forward from the previous key's
                             ' marking. It is set only if it changed and no other key already uses
                             ' it.

@@ -9,6 +9,8 @@ Imports PRIDARIX.CyriVik.DataAccessLayer.DsAuftrag
 Namespace ClosureAccess
   Public Class MClosurePositionItem : Inherits ClosureAccessItemBase
 
+    Private ReadOnly _parentMClosureItem As MClosureItem
+
     ''' <summary>
     ''' Konstruktor.
     ''' </summary>
@@ -36,13 +38,13 @@ Namespace ClosureAccess
     End Property
     Public Overrides Property Marking() As String
       Get
-        Return If(Coll.ClosureType = AnlagenTyp.Verso, If(PositionRow.IsSobezZNull, Nothing, PositionRow.SobezZ), CStr(Nothing))
+        Return If(Coll.ClosureType = Common.AnlagenTyp.Verso, If(PositionRow.IsSobezZNull, Nothing, PositionRow.SobezZ), CStr(Nothing))
       End Get
       Set(ByVal Value As String)
         ' RestrictValue runs against SobezZ before the closure type is checked, so it is reached
         ' for every type.
         RestrictValue(Value, DirectCast(PositionRow.Table, PositionenDataTable).SobezZColumn)
-        If Coll.ClosureType = AnlagenTyp.Verso Then
+        If Coll.ClosureType = Common.AnlagenTyp.Verso Then
           PositionRow.SetVersoSchluesselMarking(Value)
         End If
       End Set
@@ -50,14 +52,14 @@ Namespace ClosureAccess
 
     Public Overrides Property AltMarking() As String
       Get
-        Return If(Coll.ClosureType = AnlagenTyp.Verso, If(PositionRow.IsSobezSNull, Nothing, PositionRow.SobezS), CStr(Nothing))
+        Return If(Coll.ClosureType = Common.AnlagenTyp.Verso, If(PositionRow.IsSobezSNull, Nothing, PositionRow.SobezS), CStr(Nothing))
       End Get
 
       Set(ByVal Value As String)
         ' AltMarking (Verso) and SpecialMark (all other types) share the SobezS column. The
         ' closure type decides which of the two reads and writes it, so they never both hold a
         ' value.
-        If Coll.ClosureType = AnlagenTyp.Verso Then
+        If Coll.ClosureType = Common.AnlagenTyp.Verso Then
           If String.IsNullOrEmpty(Value) Then
             PositionRow.SetSobezSNull()
           Else
@@ -70,7 +72,7 @@ Namespace ClosureAccess
 
     Public Overrides Property Description() As String
       Get
-        If Coll.ClosureType = AnlagenTyp.Verso Then
+        If Coll.ClosureType = Common.AnlagenTyp.Verso Then
           Return If(PositionRow.IsBezeichnung1Null, Nothing, PositionRow.Bezeichnung1)
         Else
           ' Outside Verso, the text comes from the closure row and is read-only here. The setter
@@ -80,7 +82,7 @@ Namespace ClosureAccess
       End Get
 
       Set(ByVal Value As String)
-        If Coll.ClosureType = AnlagenTyp.Verso Then
+        If Coll.ClosureType = Common.AnlagenTyp.Verso Then
           If String.IsNullOrEmpty(Value) Then
             PositionRow.SetBezeichnung1Null()
           Else
@@ -103,7 +105,7 @@ Namespace ClosureAccess
     Public Overrides Property ColorMark() As String
       Get
         ' ClosureType is used as a bit set. Any non-zero result of the And counts as True.
-        If CInt(Coll.ClosureType) And AnlagenTyp.Color Then
+        If CInt(Coll.ClosureType) And Common.AnlagenTyp.Color Then
           Return SchliessungenRow.Reidenfarbe
         Else
           Return String.Empty
@@ -115,10 +117,10 @@ Namespace ClosureAccess
 
     Public Overrides Property SpecialMark() As String
       Get
-        Return If(Coll.ClosureType <> AnlagenTyp.Verso, If(PositionRow.IsSobezSNull, Nothing, PositionRow.SobezS), CStr(Nothing))
+        Return If(Coll.ClosureType <> Common.AnlagenTyp.Verso, If(PositionRow.IsSobezSNull, Nothing, PositionRow.SobezS), CStr(Nothing))
       End Get
       Set(ByVal Value As String)
-        If Coll.ClosureType <> AnlagenTyp.Verso Then
+        If Coll.ClosureType <> Common.AnlagenTyp.Verso Then
           If String.IsNullOrEmpty(Value) Then
             PositionRow.SetSobezSNull()
           Else
@@ -137,7 +139,7 @@ Namespace ClosureAccess
         ' Mengen nur von irganz 0 nach irgendwas ganz 1 korrigieren
         ' Von überall nach überall müsste man alle Mengen von Schließungen mit einer bestehenden
         ' Bestellung verschieben!!!!
-        If CInt(Coll.ClosureType) And AnlagenTyp.Irgendwas Then
+        If CInt(Coll.ClosureType) And Common.AnlagenTyp.Irgendwas Then
           ' For closure types with the Irgendwas flag, the quantity is always forced to 1,
           ' whatever was entered. CanEdit keeps the Quantity cell read-only for the same flag.
           Value = "1"
@@ -181,7 +183,7 @@ Namespace ClosureAccess
     Public Overrides Function IsValueValid(ByVal dataPropertyName As String, ByVal newValue As String) As Boolean
       Select Case dataPropertyName
         Case "Marking"
-          If Coll.ClosureType = AnlagenTyp.Verso Then
+          If Coll.ClosureType = Common.AnlagenTyp.Verso Then
             ' Only Verso markings must be unique. Every other property and type is accepted
             ' unchanged.
             Return PositionRow.CheckVersoSchluesselMarkingIsUnique(newValue)
@@ -209,12 +211,12 @@ Namespace ClosureAccess
     Public Overrides Function CanEdit(ByVal dataPropertyName As String) As Boolean
       ' Spezialfall verso/Beutel
 
-      If Coll.ClosureType = AnlagenTyp.Fabergeneutralbeutel Then
+      If Coll.ClosureType = Common.AnlagenTyp.Fabergeneutralbeutel Then
         Return False
       End If
       ' On online complaints, only the complaint reason can be edited. All the rules below do not
       ' apply.
-      If PositionRow.AuftragsKopfRow.AuftragsArt = AuftragsArt.OnlineReklamation Then
+      If PositionRow.AuftragsKopfRow.AuftragsArt = Enums.AuftragsArt.OnlineReklamation Then
         Select Case dataPropertyName
           Case "ComplaintReason"
             Return True
@@ -228,7 +230,7 @@ Namespace ClosureAccess
       End If
 
       If dataPropertyName = "Quantity" Then
-        If CInt(Coll.ClosureType) And AnlagenTyp.Irgendwas Then
+        If CInt(Coll.ClosureType) And Common.AnlagenTyp.Irgendwas Then
           Return False
         Else
           Return True
@@ -237,7 +239,7 @@ Namespace ClosureAccess
 
       ' Verso positions allow only these three text fields. SpecialMark is reachable only for the
       ' other closure types.
-      If Coll.ClosureType = AnlagenTyp.Verso Then
+      If Coll.ClosureType = Common.AnlagenTyp.Verso Then
         Return (dataPropertyName = "Marking" OrElse
                 dataPropertyName = "AltMarking" OrElse
                 dataPropertyName = "Description")

@@ -2,6 +2,8 @@ Namespace Taldetra.Catalog
 
   Public Enum CheckErrorType As Integer
     Deny = 0
+    ' A denying rule reports an attribute value (or combination) that is not allowed.
+    InvalidValueForAttribute = Deny
   End Enum
 
   Public Enum CodingSystemType As Integer

@@ -39,6 +39,7 @@ Namespace Taldetra.Catalog
             Return result
         End Function
 
+        <System.Runtime.CompilerServices.Extension()>
         Public Function HasFlags(source As ItemType, flag As ItemType) As Boolean
             ' True when any bit is shared. For example, HasFlags(Key, All) is True.
             Return (source And flag) <> 0

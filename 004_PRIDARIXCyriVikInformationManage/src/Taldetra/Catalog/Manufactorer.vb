@@ -143,8 +143,8 @@ Namespace Taldetra.Catalog
             _systems.Clear()
             _subSystems.Clear()
 
-            For Each platform In _platforms
-                platform.SetSystemData(systems, subSystems)
+            For Each pltfrm In _platforms
+                pltfrm.SetSystemData(systems, subSystems)
             Next
 
         End Sub
