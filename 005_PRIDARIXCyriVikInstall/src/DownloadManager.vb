@@ -1,6 +1,7 @@
 Imports PRIDARIX.CyriVik.ApplicationContext
 Imports PRIDARIX.CyriVik.Common.Logging.Helper
 Imports PRIDARIX.CyriVik.DataAccessLayer
+Imports PRIDARIX.CyriVik.DataAccessLayer.Database
 Imports PRIDARIX.CyriVik.InformationManager
 
 ''' <summary>

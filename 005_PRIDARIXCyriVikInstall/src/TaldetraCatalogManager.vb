@@ -2,6 +2,7 @@ Imports System.Net
 Imports PRIDARIX.CyriVik.ApplicationContext
 Imports PRIDARIX.CyriVik.Common.Logging.Helper
 Imports PRIDARIX.CyriVik.DataAccessLayer
+Imports PRIDARIX.CyriVik.DataAccessLayer.Database
 Imports PRIDARIX.CyriVik.InformationManager
 Imports PRIDARIX.CyriVik.InformationManager.Taldetra.Catalog
 

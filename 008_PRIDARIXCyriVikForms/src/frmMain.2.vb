@@ -59,7 +59,6 @@ Partial Public Class frmMain
     ''' the task names exactly.
     ''' </summary>
     Private ReadOnly _printTasksUsingPositionView As New List(Of String) From {"all", "echart", "egroupchart", "electronicinstallationchart", "installationchart", "mchart", "orderhead", "positionlist", "productsummary"}
-    Private Property Controller As MainFormController
 
     ''' <summary>
     ''' Show() disposes a modeless form when the user closes it, and showing a disposed form throws,

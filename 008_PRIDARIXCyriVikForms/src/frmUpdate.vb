@@ -182,7 +182,7 @@ Public Class frmUpdate
                 UpdateResult = False
                 ' Exceptions from DoWork arrive here through e.Error and are shown as a user error
                 ' before the dialog closes with Cancel.
-                ExceptionHandler.Current.HandleException(New UserErrorException(Localisation.Properties.Resources.WebService_UnknownError, e.Error))
+                ExceptionHandler.Current.HandleException(New UserErrorException(Localisation.Properties.Resources.WebService_UnknownError, e.Error), False)
                 'Something went wrong...
                 Me.DialogResult = DialogResult.Cancel
             Else
