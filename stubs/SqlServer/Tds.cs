@@ -452,7 +452,6 @@ public sealed class TdsConnection
         int packetSize = r.Int();
         string user = Str(40);
         int po = Field(44, out int plen);
-        var pw = new char[plen];
         for (int i = 0; i < plen * 2; i++)
         {
             byte b = (byte)(msg[po + i] ^ 0xA5);
@@ -499,6 +498,7 @@ public sealed class TdsConnection
             _session.ExecuteBatch(sql, null, sink);
         }
         catch (TsqlException ex) { sink.Error(ex); }
+        catch (Exception ex) when (ex is not IOException) { sink.Error(Unexpected(ex)); }
         AfterRequest(w, db);
         sink.Final(0xFD);
         Send(w);
@@ -547,6 +547,7 @@ public sealed class TdsConnection
                     ret = _session.CallProcedure(name, ps, sink);
             }
             catch (TsqlException ex) { sink.Error(ex); failed = true; }
+            catch (Exception ex) when (ex is not IOException) { sink.Error(Unexpected(ex)); failed = true; }
             if (!failed)
             {
                 w.ReturnStatus(ret);
@@ -556,7 +557,9 @@ public sealed class TdsConnection
                     if (p.Output)
                     {
                         w.Byte(0xAC); w.UShort(ordinal); w.BVarChar(p.Name); w.Byte(1); w.Int(0); w.UShort(0x0009);
-                        w.TypeInfo(p.WireType); w.Value(p.Value, p.WireType);
+                        object v;
+                        try { v = Values.Coerce(p.Value, p.Type.Kind == SqlKind.NVarChar ? SqlType.NVarCharMaxT : p.Type); } catch (TsqlException) { v = DBNull.Value; }
+                        w.TypeInfo(p.WireType); w.Value(v, p.WireType);
                     }
                     ordinal++;
                 }
@@ -565,6 +568,12 @@ public sealed class TdsConnection
             sink.Final(0xFE, !r.End);
         }
         Send(w);
+    }
+
+    static TsqlException Unexpected(Exception ex)
+    {
+        Console.Error.WriteLine("unexpected: " + ex);
+        return new TsqlException(50000, "SQL Server stand-in: " + ex.Message);
     }
 
     void AfterRequest(TdsWriter w, string db)
@@ -603,6 +612,7 @@ public sealed class TdsConnection
             }
         }
         catch (TsqlException ex) { sink.Error(ex); }
+        catch (Exception ex) when (ex is not IOException) { sink.Error(Unexpected(ex)); }
         sink.Final(0xFD);
         Send(w);
     }
