@@ -546,8 +546,8 @@ CREATE TEMP VIEW IF NOT EXISTS tables AS SELECT name, id AS object_id, name AS T
                 throw new TsqlException((int)Values.ToLong(Eval(th.ErrorNumber, f)), Values.ToText(Eval(th.Message, f))) { State = (int)Values.ToLong(Eval(th.State, f)) };
             case BeginTransactionStatement: BeginTransaction(sink); return Flow.Next;
             case CommitTransactionStatement: CommitTransaction(sink); return Flow.Next;
-            case RollbackTransactionStatement rb:
-                if (rb.Name != null && _tranCount > 0 && !f.Vars.ContainsKey(rb.Name.Value ?? "")) { /* savepoint rollback: whole transaction stays */ }
+            case RollbackTransactionStatement:
+                // A savepoint name is not told apart: the whole transaction is rolled back.
                 RollbackTransaction(sink);
                 return Flow.Next;
             case SaveTransactionStatement: return Flow.Next;

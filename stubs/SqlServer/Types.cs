@@ -185,7 +185,7 @@ public static class Values
             case SqlKind.Guid: return FromGuid(ToGuid(v));
             case SqlKind.DateTime: return FromDateTime(ToDateTime(v));
             case SqlKind.Float: case SqlKind.Decimal: return ToDouble(v);
-            case SqlKind.VarBinary: return v is byte[] ? v : v;
+            case SqlKind.VarBinary: return v;
             default:
                 string s = ToText(v);
                 return t.Length > 0 && s.Length > t.Length ? s.Substring(0, t.Length) : s;
