@@ -2501,6 +2501,62 @@ Partial Friend NotInheritable Class MainFormController
         ShowNextActionForm(frmSikas.Sicherungskarte)
     End Sub
 
+    ''' <summary>
+    ''' The next-steps dialog for a security card: without a card it is read from the card reader
+    ''' first. The card's installation and its latest locking plan in the database decide what the
+    ''' dialog offers; the chosen step then runs here.
+    ''' </summary>
+    Friend Sub ShowNextActionForm(ByVal sicherungskarte As Sika)
+        If sicherungskarte Is Nothing Then
+            sicherungskarte = New Sika(KartenLeser.GetSikaString())
+            If Not sicherungskarte.SikaOk Then
+                CurrentView.SetNotificationText(Localisation.Properties.Resources.SiKa_Error_ReadingCard)
+                Exit Sub
+            End If
+        End If
+
+        Dim anlNr As String = sicherungskarte.AnlagenNummer
+        Dim spl As DsAuftrag = InfoManager.OrderManager.GetLatestLockchart(anlNr)
+        Dim action As frmNextAction.NextAction
+        Using dlg As New frmNextAction(anlNr, spl, False, sicherungskarte)
+            dlg.ShowDialog()
+            action = dlg.Result
+            spl = dlg.Spl
+        End Using
+        Dim lockingPlan As DsAuftrag.AuftragsKopfRow = If(spl IsNot Nothing AndAlso spl.AuftragsKopf.Any, spl.AuftragsKopf(0), Nothing)
+
+        Select Case action
+            Case frmNextAction.NextAction.Spl
+                If lockingPlan Is Nothing Then
+                    SendRequestForLockingPlan(anlNr, sicherungskarte)
+                Else
+                    ShowOrderByID(lockingPlan.ID)
+                End If
+            Case frmNextAction.NextAction.ReorderKeys
+                ShowZylExpressWizard(Context.Articles, anlNr, Nothing, sicherungskarte, True)
+            Case frmNextAction.NextAction.ReorderCyl
+                ShowZylExpressWizard(Context.Articles, anlNr, Nothing, sicherungskarte)
+            Case frmNextAction.NextAction.CreateExtension
+                EventSelector(Me, New NewLockingExtensionEventArgs(NewLockingExtensionEventArgs.Method.NewLockingExtension, lockingPlan) With {.Sicherungskarte = sicherungskarte})
+            Case frmNextAction.NextAction.CreateDocuOnlyOrder
+                EventSelector(Me, New NewLockingExtensionEventArgs(NewLockingExtensionEventArgs.Method.CreateDocuOnly, lockingPlan) With {.Sicherungskarte = sicherungskarte})
+            Case frmNextAction.NextAction.ShowLastOrders
+                SwitchToView(MainViewBase.View.Orders)
+                CType(GetView(MainViewBase.View.Orders), MainView_Orders).SetOrderFilter(New OrderFilter(anlNr, OrderFilter.SearchContextItem.AnlagenNr, Nothing, True))
+            Case frmNextAction.NextAction.SaveSika
+                Dim count As Integer = InfoManager.OrderManager.SaveNewSikaString(sicherungskarte)
+                ExceptionHandler.ShowInformation(String.Format(Localisation.Properties.Resources.SikaImport_XentriesSaved, count.ToString) & vbNewLine & sicherungskarte.SikaString, "")
+            Case frmNextAction.NextAction.SendSika
+                SendSecurityCard(sicherungskarte)
+            Case frmNextAction.NextAction.OrderParts
+                If spl IsNot Nothing Then NewOrderECliq2CliqGo(spl)
+            Case frmNextAction.NextAction.CliqCloneWizard
+                ShowCliqWizard(New Wizards.Cliq.CliqWizardContext With {.SuggestedAnlNr = anlNr, .Sika = sicherungskarte, .OrderType = AuftragsArt.Zusatzbestellung})
+            Case frmNextAction.NextAction.CliqReturnAnnouncementWizard
+                ShowCliqWizard(New Wizards.Cliq.CliqWizardContext With {.SuggestedAnlNr = anlNr, .Sika = sicherungskarte, .OrderType = AuftragsArt.Nacharbeit})
+        End Select
+    End Sub
+
     Private Shared Sub OnAfterSaveCurrentOrder(sender As Object, e As EventArgs)
         Try
             If Not Config.UserConfiguration.AutoBackup Then Exit Sub
