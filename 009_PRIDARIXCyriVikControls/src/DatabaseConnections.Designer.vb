@@ -1,3 +1,4 @@
+Namespace UserData
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class DatabaseConnections
     Inherits CyriVikControlBase
@@ -133,3 +134,4 @@ Partial Class DatabaseConnections
     Friend WithEvents LastActivatedColumn As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents ActiveColumn As System.Windows.Forms.DataGridViewImageColumn
 End Class
+End Namespace

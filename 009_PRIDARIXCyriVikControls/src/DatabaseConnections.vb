@@ -7,6 +7,7 @@ Imports PRIDARIX.CyriVik.Common.Configuration.AppConfig
 Imports PRIDARIX.CyriVik.Controls.Common
 Imports PRIDARIX.CyriVik.Controls.ProgressBarDlg
 Imports PRIDARIX.CyriVik.Localisation
+Namespace UserData
 ''' <summary>
 ''' Lists the configured connection strings, marks the active one, and drives add, edit, delete,
 ''' activate and test. Init must be called first, because every member reads _currentConfig.
@@ -157,3 +158,4 @@ Public Class DatabaseConnections
         Next
     End Sub
 End Class
+End Namespace

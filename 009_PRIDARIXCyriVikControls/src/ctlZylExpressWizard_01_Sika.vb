@@ -8,7 +8,6 @@ Imports PRIDARIX.CyriVik.InformationManager
 Imports PRIDARIX.CyriVik.ApplicationContext
 Imports PRIDARIX.CyriVik.Common.Logging.Helper
 Imports PRIDARIX.CyriVik.Common.Enums
-Imports PRIDARIX.CyriVik.Controls.ctlZylExpressWizard_01_Sika.ZylExpressContext
 
 Public Class ctlZylExpressWizard_01_Sika
     Inherits WizardControl

@@ -43,7 +43,7 @@ Partial Public Class frmExcelPlan
 
 #Region "Methods"
 
-    Public Sub New(dsExcel As Common.dsExcelImport, auftrag As DataAccessLayer.DsAuftrag, KundenNr As String)
+    Public Sub New(dsExcel As PRIDARIX.CyriVik.Common.dsExcelImport, auftrag As DataAccessLayer.DsAuftrag, KundenNr As String)
 
         ' Dieser Aufruf ist für den Designer erforderlich.
         InitializeComponent()

@@ -141,7 +141,7 @@ Public Class frmProgressBar
         IncreaseBar()
     End Sub
 
-    Private Sub Worker_Notification(sender As Object, e As Common.NotificationEventArgs)
+    Private Sub Worker_Notification(sender As Object, e As PRIDARIX.CyriVik.Common.NotificationEventArgs)
         Try
             If Me.bgwRun.IsBusy Then
                 ' Reports that arrive while bgwRun is idle or finishing are skipped or swallowed.
@@ -154,7 +154,7 @@ Public Class frmProgressBar
 
     Private Sub bgwRun_ProgressChanged(sender As Object, e As System.ComponentModel.ProgressChangedEventArgs) Handles bgwRun.ProgressChanged
         _currentWorker.BackgroundWorker_ProgressChanged(sender, e)
-        SetInfoText(DirectCast(e.UserState, Common.NotificationEventArgs).Notification)
+        SetInfoText(DirectCast(e.UserState, PRIDARIX.CyriVik.Common.NotificationEventArgs).Notification)
         ' While the timer drives the bar, the reported percentage only updates the text.
         If tmAutoProgress.Enabled Then Return
         ' For example, 37 percent with a Maximum of 200 gives a value of 74.

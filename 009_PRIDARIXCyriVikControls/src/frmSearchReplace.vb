@@ -61,7 +61,7 @@ Public Class frmSearchReplace
 
     Private ReadOnly _orderisreadonly As Boolean
 
-    Private ReadOnly _anlTyp As Common.AnlagenTyp
+    Private ReadOnly _anlTyp As PRIDARIX.CyriVik.Common.AnlagenTyp
 
     Private ReadOnly _eColumns As Boolean
 
@@ -107,7 +107,7 @@ Public Class frmSearchReplace
         ' whatever the local name suggests.
         Dim posCanBeEdited As Boolean = CyriVikContext.CurrentOrder.AuftragsKopf(0).IsReadOnlySpl
 
-        Dim SIP As Boolean = CyriVikContext.CurrentOrder.AnlagenTyp = Common.AnlagenTyp.SIP
+        Dim SIP As Boolean = CyriVikContext.CurrentOrder.AnlagenTyp = PRIDARIX.CyriVik.Common.AnlagenTyp.SIP
 
         rbDesignation1.Enabled = Not SIP
         rbDesignation2.Enabled = Not SIP

@@ -1,7 +1,7 @@
 Namespace Common
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmNextAction
-    Inherits CyriVik.CyriVikFormBase
+    Inherits CyriVikFormBase
 
     'Das Formular überschreibt den Löschvorgang, um die Komponentenliste zu bereinigen.
     <System.Diagnostics.DebuggerNonUserCode()> _

@@ -11,7 +11,7 @@ Namespace UserData
     ''' result, which may be at most 18 characters long.
     ''' </summary>
     Public Class NumberGenerator
-        Private _userconfig As Common.Configuration.UserConfigNeu.UserConfig
+        Private _userconfig As PRIDARIX.CyriVik.Common.Configuration.UserConfigNeu.UserConfig
         Private _user As Database.DsBenutzer.BenutzerRow
         Private _wsUrl As String
         Private _om As OrderManager
