@@ -19,4 +19,9 @@ Public Enum SchliessungsArtVerwendung
     Masterschlüssel = Gruppenschluessel
     ZM_Schliessung = 64
     LokalApp_Schlüsseldaten = 128
+    ' Names the functions matrix (004) tells its columns apart by: group keys and keys are key
+    ' columns; Z and M closures (key and lock, 4 in the closure kinds) have a function on themselves.
+    Gruppenschliesselfunktion = Gruppenschluessel
+    Schliesselfunktion = KeyOnly
+    Selbstfunktion = KeyAndLock
 End Enum
