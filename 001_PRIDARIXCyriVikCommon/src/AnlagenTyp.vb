@@ -162,5 +162,15 @@ Public Enum AnlagenTyp
   EK_MOBIL = ECliq Or Key
   ' Any kind at all.
   Irgendwas = -1
+  ' Kinds the functions matrix (004) and the imports and exports (007) tell apart by name.
+  SZWBTZ = &H8000003E
+  GA_MMS = &H8000003F
+  E_Matrix = &H80000040
+  Verriegelungsanlage = &H80000041
+  PreVeriegelung = &H80000042
+  EMT3000 = &H80000043
+  SQ66 = &H80000044
+  MMP75 = &H80000045
+  FMP1500 = &H80000046
 
 End Enum
