@@ -226,7 +226,7 @@ Namespace FunctionsMatrix
             posX = rect.X + MatrixView.SposHeaderHeight
             'Bedingung zwischen SpezWB (105, 425) und anderen anlagetypen
             'bei SpezWB die Positionskopfzeilen zusammennehmen
-            If Me.AnlagenTyp = AnlagenTyp.SZWB OrElse Me.AnlagenTyp = AnlagentypExtensions.SZWBTZ Then
+            If Me.AnlagenTyp = AnlagenTyp.SZWB OrElse Me.AnlagenTyp = AnlagenTyp.SZWBTZ Then
 
                 posX += MatrixView.ESposHeaderHeight
                 g.DrawLine(pen, posX, top, posX, bottom)
@@ -388,7 +388,7 @@ Namespace FunctionsMatrix
 
             _isSpecialElectronicGroup = eGruppe.HasSpecialEKeys
 
-            If Me.AnlagenTyp = AnlagenTyp.SZWB OrElse Me.AnlagenTyp = AnlagentypExtensions.SZWBTZ Then
+            If Me.AnlagenTyp = AnlagenTyp.SZWB OrElse Me.AnlagenTyp = AnlagenTyp.SZWBTZ Then
                 _col1 = String.Empty
             Else
                 ' Requires ParentColumn to be a MechanicalColumn; otherwise DirectCast throws.

@@ -579,7 +579,7 @@ Public MustInherit Class MatrixColumn
 
     Public MustOverride Sub ResetFunction(ByVal index As Integer)
 
-    Public MustOverride Sub SetMatrixFunction(ByVal func As MatrixFunction, ByVal rowIndexStart As Integer, ByVal rowIndexEnd As Integer, ByRef visibleColumnRemoved As Boolean)
+    Public MustOverride Overloads Sub SetMatrixFunction(ByVal func As MatrixFunction, ByVal rowIndexStart As Integer, ByVal rowIndexEnd As Integer, ByRef visibleColumnRemoved As Boolean)
 
     Public MustOverride Function GetCurrentMatrxFunction(ByVal cellIndex As Integer) As MatrixFunction
 

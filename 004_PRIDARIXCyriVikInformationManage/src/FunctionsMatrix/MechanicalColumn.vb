@@ -385,7 +385,7 @@ Namespace FunctionsMatrix
           Header.OnNotification(Me, New NotificationEventArgs(Localisation.Properties.Resources.Matrix_NoSPosSet))
         End If
         Return False
-      ElseIf zeile.ID = currentRow.ID AndAlso zeile.SchliessungsArtVerwendung = [Common].Enums.SchliessungsArtVerwendung.Selbstfunktion Then 'Self-Column 
+      ElseIf zeile.ID = currentRow.ID AndAlso zeile.SchliessungsArtVerwendung = DataAccessLayer.SchliessungsArtVerwendung.Selbstfunktion Then 'Self-Column 
         If quiet = False Then
           Header.OnNotification(Me, New NotificationEventArgs(Localisation.Properties.Resources.Matrix_MechanicSelfFunction))
         End If
@@ -442,7 +442,7 @@ Namespace FunctionsMatrix
 
       ' For these plant types _col1 spans the SPos and SchlArt bands together, and SchliessungsArt
       ' is not drawn.
-      If AnlagenTyp = Common.AnlagenTyp.Wohnungsgrundriss OrElse AnlagenTyp = Common.Enums.AnlagenTyp.Fabrikationstechnische_Anlage Then
+      If AnlagenTyp = Common.AnlagenTyp.Wohnungsgrundriss OrElse AnlagenTyp = Common.AnlagenTyp.Fabrikationstechnische_Anlage Then
         _batternKeyColumn += MatrixView.SchlArtHeaderHeight
         g.DrawLine(pen, _batternKeyColumn, _top, _batternKeyColumn, _bottom)
         tmpHeaderRect.X = rect.X + 1
@@ -527,7 +527,7 @@ Namespace FunctionsMatrix
       'for Matrix
       If AnlagenTyp = Common.AnlagenTyp.Wohnungsgrundriss Then
         Me._col1 = String.Empty
-      ElseIf AnlagenTyp = Common.Enums.AnlagenTyp.Fabrikationstechnische_Anlage Then
+      ElseIf AnlagenTyp = Common.AnlagenTyp.Fabrikationstechnische_Anlage Then
         If SchliessungenRow.IsSchliessungsNrNull Then
           Me._col1 = String.Empty
         Else
@@ -671,7 +671,7 @@ Namespace FunctionsMatrix
 
         ' Without function rows, every cell stays empty unless the column is a Selbstfunktion,
         ' which still marks its own row below.
-        If funktionenRows.Length = 0 AndAlso mingKey.SchliessungsArtRow.Verwendung <> [Common].Enums.SchliessungsArtVerwendung.Selbstfunktion Then Exit Sub
+        If funktionenRows.Length = 0 AndAlso mingKey.SchliessungsArtRow.Verwendung <> DataAccessLayer.SchliessungsArtVerwendung.Selbstfunktion Then Exit Sub
 
         Dim dc As New Dictionary(Of Guid, String)(funktionenRows.Length)
 
