@@ -152,6 +152,8 @@ Public Enum AnlagenTyp
   Wohnungsgrundriss = &H8000003B
   Zkat_S = &H8000003C
   Zutritt = &H8000003D
+  ' The kind the application context (013) names.
+  MSP = &H8000003E
   IndividualGS = Individualschluessel Or SpalteSchl
   PlombeZp = Plombe Or SpalteZyl
   ZutrittPL = Zutritt Or Plombe

@@ -19,4 +19,6 @@ Public Enum Hersteller
     KGS = 14
     UHS = 15
     Zuellig = 16
+    ' Name the application context (013) uses.
+    Undefined = Unknown
 End Enum

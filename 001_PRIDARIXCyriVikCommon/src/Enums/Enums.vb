@@ -87,6 +87,8 @@ Namespace Enums
         Vorgabe
         WebHosting
         Zugangskontrolle
+        ' Name the application context (013) uses.
+        Ewa
     End Enum
 
     Public Enum Technologie
