@@ -107,6 +107,15 @@ Public Class CheckResult
         Warnung
         Fehler
         Bearbeitungssperre
+        ' The English names the views colour their cells by.
+        Notice = Hinweis
+        Information = Hinweis
+        Message = Hinweis
+        Warning = Warnung
+        [Error] = Fehler
+        ErrorMessage = Fehler
+        Lock = Bearbeitungssperre
+        OrdersLockror = Bearbeitungssperre
     End Enum
 
     Public Enum ErrorLocation
