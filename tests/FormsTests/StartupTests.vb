@@ -10,14 +10,14 @@ Public Class StartupTests
     Public Sub ConnectionCheckFailsWhileTheProgramsDatabaseIsNotInstalled()
         Using server As New SqlStandIn()
             ' The server answers: sa reaches master.
-            DbManager.CheckConnection(String.Format("Data Source={0};Initial Catalog=master;User ID=sa;Password={1}", server.DataSource, server.SaPassword), 5)
+            Assert.Null(InfoManager.CheckConnection(String.Format("Data Source={0};Initial Catalog=master;User ID=sa;Password={1}", server.DataSource, server.SaPassword), 5))
 
             ' The program's default connection (its SQL login, defaults filled in) to a database not installed yet.
             Dim connection As CyriVikConnectionString = CyriVikConnectionString.DefaultConnection
             connection.DataSource = server.DataSource
             connection.InitialCatalog = "CyriVik2_" & Guid.NewGuid().ToString("N")
             Assert.Equal(CyriVikPath.DEFAULT_DATABASE_USER, connection.UserId)
-            Assert.Throws(Of SqlException)(Sub() DbManager.CheckConnection(connection.ConnectionString, 5))
+            Assert.IsType(Of SqlException)(InfoManager.CheckConnection(connection.ConnectionString, 5))
         End Using
     End Sub
 
