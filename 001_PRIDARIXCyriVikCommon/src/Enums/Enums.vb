@@ -89,6 +89,50 @@ Namespace Enums
         Zugangskontrolle
         ' Name the application context (013) uses.
         Ewa
+        ' Kinds the screens (009) tell apart by name.
+        ABV
+        Abrechnung
+        AddtoInstallationOrue
+        ArtA
+        ArtHybrid
+        AuftragsErfassung
+        Bezahlt
+        ChangeOrder
+        Clockwork
+        CreateNewOrderForSVA
+        CreateNewOrderForScrapping
+        DiseaseInstallation
+        DokuAuftrag
+        Dokumentation
+        ElektronischeBestellung
+        Free_Products
+        GroupKey
+        HereditaryBlockingsTurbo
+        KlauselNeu
+        Lieferung
+        MigrationIncompleteOrder
+        Miscellaneous
+        Neubestellung
+        NewPlantLocking
+        None
+        Order
+        Reparatur
+        Reserviert3
+        Ruecknahme
+        SAMData
+        StammAuftrag
+        StandAlone
+        Undefiniert
+        Verschrottung
+        Vuhr
+        Wartung
+        Zylinder
+        Reorder = Nachbestellung
+        Extension = Erweiterung
+        PlantExtension = Erweiterung
+        NewInstallation = Neuanlage
+        Complaint = Reklamation
+        SerialSystem = Serie
     End Enum
 
     Public Enum Technologie
