@@ -37,4 +37,9 @@ Public Enum FindValueKey
     Mark
     EclosureNr
     Espos
+    ' The marking the position search of the screens (009) looks in, by plant kind: an electronic
+    ' closure's marking, the Verso marking, the letters of a mechanical closure.
+    MarkingType = MarkingPridarix
+    MarkingA5 = MarkingVerso
+    MarkingLetters = Marking
 End Enum

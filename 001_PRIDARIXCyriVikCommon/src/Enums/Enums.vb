@@ -133,6 +133,7 @@ Namespace Enums
         NewInstallation = Neuanlage
         Complaint = Reklamation
         SerialSystem = Serie
+        [ReadOnly] = Schliessplan
     End Enum
 
     Public Enum Technologie

@@ -458,6 +458,10 @@ Namespace TransferObjects
         InstallationNumber = AnlagenNr
         SearchForKeyNummer = SchliessungsNr
         SearchForLSNr = 10
+        ' Names the position search of the screens (009) uses.
+        Closure = SchliessungsNr
+        MarkingPridarix = Marking
+        Eclosure = 11
     End Enum
 
     Public Enum TechnologySearchItem
