@@ -204,6 +204,21 @@ Namespace Common
 
         Public MustOverride Sub RefreshFilterAppearance()
 
+        ''' <summary>
+        ''' Closure numbers are shown for orders on the closures of an existing plant: the locking
+        ''' plan itself, reorders, complaints and group keys (as the group-key grid shows them).
+        ''' </summary>
+        Protected Friend Shared Function CanShowClosureNumberFromOrderType(ByVal orderType As PRIDARIX.CyriVik.Common.Enums.AuftragsArt) As Boolean
+            Select Case orderType
+                Case PRIDARIX.CyriVik.Common.Enums.AuftragsArt.Schliessplan,
+                     PRIDARIX.CyriVik.Common.Enums.AuftragsArt.Nachbestellung,
+                     PRIDARIX.CyriVik.Common.Enums.AuftragsArt.Reklamation,
+                     PRIDARIX.CyriVik.Common.Enums.AuftragsArt.GroupKey
+                    Return True
+            End Select
+            Return False
+        End Function
+
         Public Sub SetSystemAndOrderValues(ByVal orderHeadRow As PRIDARIX.CyriVik.DataAccessLayer.DsAuftrag.AuftragsKopfRow,
                                            ByVal showElectronic As Boolean)
             ' A Nothing row resets to the defaults, so leaving a loaded order sets the changed
