@@ -3606,6 +3606,11 @@ namespace PRIDARIX.CyriVik.Localisation.Properties
             get { return ResourceManager.GetString("RedFieldsHaveToBeFilled", resourceCulture); }
         }
 
+        public static string RequestPermissionByAdmin
+        {
+            get { return ResourceManager.GetString("RequestPermissionByAdmin", resourceCulture); }
+        }
+
         public static string ResultAction_CreateExtension
         {
             get { return ResourceManager.GetString("ResultAction_CreateExtension", resourceCulture); }
