@@ -1,0 +1,118 @@
+Imports System.IO
+Imports PRIDARIX.CyriVik.Common
+Imports PRIDARIX.CyriVik.DataAccessLayer
+Imports PRIDARIX.CyriVik.InformationManager
+Imports PRIDARIX.CyriVik.Install
+Imports PRIDARIX.CyriVik.Printing
+Imports Xunit
+
+' The program's data layer on a fresh database on the SQL Server stand-in (started by .ci/run), made
+' by the program's own installer; printing reads the order tables and filters through it.
+Public Class ConfiguredInfoManager
+
+    Public Sub New()
+        Dim server As String = If(Environment.GetEnvironmentVariable("SQLSTANDIN_DATASOURCE"), "127.0.0.1")
+        Dim saPassword As String = If(Environment.GetEnvironmentVariable("SQLSTANDIN_SA_PASSWORD"), "StandIn-sa-1")
+        Dim catalog As String = "PrintTest" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim connectionString = String.Format("Data Source={0};Initial Catalog={1};User ID=PrintTestUser;Password=PrintTest-1", server, catalog)
+        Dim sa = CyriVikConnectionString.GetCustomConnection(String.Format("Data Source={0};Initial Catalog=master;User ID=sa;Password={1}", server, saPassword), False)
+        Call New DataBaseInstaller(CyriVikConnectionString.GetCustomConnection(connectionString, False), sa, True, True).Install()
+        InfoManager.Configure(connectionString, 1)
+    End Sub
+
+End Class
+
+' Printing (job 29): PrintManager lays an order out as PDF pages and writes the file to the print folder.
+Public Class PrintManagerTests
+    Implements IClassFixture(Of ConfiguredInfoManager)
+
+    Public Sub New(infoManager As ConfiguredInfoManager)
+    End Sub
+
+    Private Shared Function NewFolder() As String
+        Dim folder = Path.Combine(Path.GetTempPath(), "PrintingTests", Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        Return folder
+    End Function
+
+    Private Shared Function SmallOrder(Optional commission As String = "Town hall east wing") As DsAuftrag
+        Dim ds As DsAuftrag = InfoManager.Current.OrderManager.GetNewOrder()
+        Dim kopf = ds.AuftragsKopf.AddNewAuftragsKopfRow(Enums.AuftragsArt.Nachbestellung, ds.AuftragsStatus(0).ID)
+        kopf.PRIDARIXAuftragsNr = 4711
+        kopf.Kommission = commission
+        kopf.AuftragsDatum = New Date(2026, 3, 1)
+        For nr As Integer = 1 To 3
+            Dim pos = ds.Positionen.AddNewPositionenRow(kopf.ID, ds.Auftragskennzeichen(0).ID)
+            pos.ArtikelNr = "S10" & nr
+            pos.Bezeichnung1 = "Door " & nr
+            pos.AnzahlZ = nr
+        Next
+        Return ds
+    End Function
+
+    Private Shared Function PdfText(fileName As String) As String
+        Using pdf = UglyToad.PdfPig.PdfDocument.Open(fileName)
+            Return String.Join(" ", pdf.GetPages().SelectMany(Function(p) p.GetWords()).Select(Function(w) w.Text))
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub OrderHeadAndPositionListGoIntoOnePdfWithNumberCommissionAndPositions()
+        Dim folder = NewFolder()
+        Dim printer As New PrintManager() With {.PdfSavePath = folder}
+
+        Dim printed = printer.PrintOrder(SmallOrder(), PrintManager.PrintTasks.orderhead Or PrintManager.PrintTasks.positionlist,
+                                         PrintManager.PrintActions.Save)
+
+        Assert.True(printed, printer.Fehlertext)
+        Assert.True(printer.PdfFileInfo.Exists)
+        Assert.Equal(folder, printer.PdfFileInfo.DirectoryName)
+        Dim text = PdfText(printer.PdfFileInfo.FullName)
+        Assert.Contains("4711", text)
+        Assert.Contains("Town hall east wing", text)
+        For nr As Integer = 1 To 3
+            Assert.Contains("Door " & nr, text)
+            Assert.Contains("S10" & nr, text)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub AttachmentsAreMergedBehindThePrintedPages()
+        Dim folder = NewFolder()
+        Dim attachment As New PrintManager() With {.PdfSavePath = folder, .PdfFileName = "attachment.pdf"}
+        Assert.True(attachment.PrintOrder(SmallOrder("Attached commission"), PrintManager.PrintTasks.positionlist, PrintManager.PrintActions.Save), attachment.Fehlertext)
+
+        Dim printer As New PrintManager() With {.PdfSavePath = folder}
+        printer.Attachements.Add(attachment.PdfFileInfo.FullName)
+        Assert.True(printer.PrintOrder(SmallOrder(), PrintManager.PrintTasks.orderhead, PrintManager.PrintActions.Save), printer.Fehlertext)
+
+        Using pdf = UglyToad.PdfPig.PdfDocument.Open(printer.PdfFileInfo.FullName)
+            Dim pages = pdf.GetPages().ToList()
+            Assert.Equal(2, pages.Count)
+            Assert.Contains("Town hall east wing", pages(0).Text)
+            Assert.Contains("Attached commission", pages(1).Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub NothingToPrintWritesNoFileAndSaysSo()
+        Dim folder = NewFolder()
+        Dim printer As New PrintManager() With {.PdfSavePath = folder}
+
+        Assert.False(printer.PrintOrder(SmallOrder(), PrintManager.PrintTasks.keine, PrintManager.PrintActions.Save))
+        Assert.Equal(PRIDARIX.CyriVik.Localisation.Properties.Resources.Drucken_Error_DocumentNotCreated, printer.Fehlertext)
+        Assert.Empty(Directory.GetFiles(folder))
+    End Sub
+
+    <Fact>
+    Public Sub MenuItemNamesTranslateToTheirDocuments()
+        Assert.Equal(PrintManager.PrintTasks.orderhead, PrintManager.TranslateDruckAnsichten("PrintOrderHead"))
+        Assert.Equal(PrintManager.PrintTasks.positionlist, PrintManager.TranslateDruckAnsichten("PreviewPositionList"))
+        Assert.Equal(PrintManager.PrintTasks.mchart, PrintManager.TranslateDruckAnsichten("InstallationChart"))
+        Assert.Equal(PrintManager.PrintTasks.ekeys, PrintManager.TranslateDruckAnsichten("ElectronicKeyList"))
+        Assert.Equal(PrintManager.PrintTasks.all, PrintManager.TranslateDruckAnsichten("All"))
+        Assert.Equal(PrintManager.PrintTasks.keine, PrintManager.TranslateDruckAnsichten("Unheard"))
+        Assert.Equal(PrintManager.PrintTasks.keine, PrintManager.TranslateDruckAnsichten(Nothing))
+    End Sub
+
+End Class
