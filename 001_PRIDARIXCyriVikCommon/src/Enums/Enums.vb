@@ -57,8 +57,16 @@ Namespace Enums
         MultiSchliessung
         Rahmen
         Unbekannt
-        ' Kinds the DTS exports tell apart by name.
+        ' Kinds the DTS imports and exports tell apart by name.
         SVA
+        Auftragskopf
+        Spezifikation
+        Kontrollstation
+        Schliessungsaenderung
+        SicherungsKarte
+        Erstbestellung
+        Wiederbestellung
+        Ergaenzung
         ' Names the order logic (004) uses.
         OnlineReklamation
         Anlagenbestellung

@@ -59,7 +59,7 @@ Namespace Exceptions
             _Range = range
         End Sub
 
-        Public Sub New(ByVal message As String, ByVal x As Integer, ByVal y As Integer, ByVal width As Integer, ByVal height As Integer, Optional ByVal farbe As Color = Nothing)
+        Public Sub New(ByVal message As String, ByVal x As Integer, ByVal y As Integer, Optional ByVal width As Integer = 1, Optional ByVal height As Integer = 1, Optional ByVal farbe As Color = Nothing)
             MyBase.New(message)
             _Range = New Rectangle(x, y, width, height)
 

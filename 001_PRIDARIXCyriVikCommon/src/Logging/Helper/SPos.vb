@@ -116,6 +116,18 @@ Public Class SPos : Implements IComparable
 #Region "Shared methods"
 
   ''' <summary>
+  ''' Two SPos are equal when their full SPos (prefix and main part) is; Nothing equals only Nothing.
+  ''' </summary>
+  Public Shared Operator =(ByVal left As SPos, ByVal right As SPos) As Boolean
+    If left Is Nothing OrElse right Is Nothing Then Return left Is right
+    Return left.FullSPos = right.FullSPos
+  End Operator
+
+  Public Shared Operator <>(ByVal left As SPos, ByVal right As SPos) As Boolean
+    Return Not left = right
+  End Operator
+
+  ''' <summary>
   ''' Parses the specified SPos.
   ''' </summary>
   ''' <param name="spos">The spos.</param>
