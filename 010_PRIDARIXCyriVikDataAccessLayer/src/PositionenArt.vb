@@ -16,4 +16,8 @@ Public Enum PositionenArt
     Schliessmittel = 8
     ' Names the order logic (004) uses.
     ZylinderGruppe = 9
+    ' Names the imports and exports (007) use: the plain delivery position (0, as the print code
+    ' reads it) and the cylinder position, the lock.
+    Lieferposition = Unknown
+    Zylinder = Lock
 End Enum
