@@ -21,31 +21,31 @@ Partial Public Class ExcelManager
         Dim zeile As Integer = CInt(_excelVorlagenInfo.SpalteErsteZeileWert()) - 1
 
         If Not SposColumnNames.Contains(GetValue(worksheet, $"{_excelVorlagenInfo.VorlagenWert("SPos")}{zeile}")) Then
-            Throw New ImportException(Resources.ExcelImport_Error_WrongExcelFormat, Nothing)
+            Throw New ImportException(Resources.ExcelImport_Error_WrongExcelFormat)
         End If
 
         If Not ZyaColumnNames.Contains(GetValue(worksheet, $"{_excelVorlagenInfo.VorlagenWert("AnzZ")}{zeile}")) Then
-            Throw New ImportException(Resources.ExcelImport_Error_WrongExcelFormat, Nothing)
+            Throw New ImportException(Resources.ExcelImport_Error_WrongExcelFormat)
         End If
 
         If Not SlaColumnNames.Contains(GetValue(worksheet, $"{_excelVorlagenInfo.VorlagenWert("AnzS")}{zeile}")) Then
-            Throw New ImportException(Resources.ExcelImport_Error_WrongExcelFormat, Nothing)
+            Throw New ImportException(Resources.ExcelImport_Error_WrongExcelFormat)
         End If
 
         If Not ArtikelNoColumnNames.Contains(GetValue(worksheet, $"{_excelVorlagenInfo.VorlagenWert("Artikel")}{zeile}")) Then
-            Throw New ImportException(Resources.ExcelImport_Error_WrongExcelFormat, Nothing)
+            Throw New ImportException(Resources.ExcelImport_Error_WrongExcelFormat)
         End If
 
         If Not ObFColumnNames.Contains(GetValue(worksheet, $"{_excelVorlagenInfo.VorlagenWert("OF")}{zeile}")) Then
-            Throw New ImportException(Resources.ExcelImport_Error_WrongExcelFormat, Nothing)
+            Throw New ImportException(Resources.ExcelImport_Error_WrongExcelFormat)
         End If
 
         If Not LaColumnNames.Contains(GetValue(worksheet, $"{_excelVorlagenInfo.VorlagenWert("LA")}{zeile}")) Then
-            Throw New ImportException(Resources.ExcelImport_Error_WrongExcelFormat, Nothing)
+            Throw New ImportException(Resources.ExcelImport_Error_WrongExcelFormat)
         End If
 
         If Not LbColumnNames.Contains(GetValue(worksheet, $"{_excelVorlagenInfo.VorlagenWert("LB")}{zeile}")) Then
-            Throw New ImportException(Resources.ExcelImport_Error_WrongExcelFormat, Nothing)
+            Throw New ImportException(Resources.ExcelImport_Error_WrongExcelFormat)
         End If
     End Sub
 
@@ -121,11 +121,11 @@ Partial Public Class ExcelManager
                 checkingErrors.Add(New ImportException(Resources.CheckOrder_ALA_NotCorrect, cellPoint.X, cellPoint.Y, 1, 1, PositionLineColors.Hinweisbackgroundcolor))
             End Try
 
-            systemId = InfoManager.ArticleManager.FindId(GetValue(_schliessplanSheet, _excelVorlagenInfo.VorlagenWert("System")), ArticleTables.System)
-            Dim profausf = InfoManager.ArticleManager.FindId(GetValue(_schliessplanSheet, _excelVorlagenInfo.VorlagenWert("Profausf")), ArticleTables.Profauf)
+            systemId = InfoManager.ArticleManager.FindId(GetValue(_schliessplanSheet, _excelVorlagenInfo.VorlagenWert("System")), ArticleTables.AnlagenSystem)
+            Dim profausf = InfoManager.ArticleManager.FindId(GetValue(_schliessplanSheet, _excelVorlagenInfo.VorlagenWert("Profausf")), ArticleTables.ProfilAusfuehrungen)
 
             Dim anlagenartMwert As String = GetValue(_schliessplanSheet, _excelVorlagenInfo.VorlagenWert("Anlagenart"))
-            Dim anlagenart = InfoManager.ArticleManager.FindId(anlagenartMwert, ArticleTables.Anlagenart)
+            Dim anlagenart = InfoManager.ArticleManager.FindId(anlagenartMwert, ArticleTables.AnlagenArt)
 
             ' An empty or null id from the lookup is reported as a hint, not as an error.
             If String.IsNullOrEmpty(systemId) Then

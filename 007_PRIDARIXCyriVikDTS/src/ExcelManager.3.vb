@@ -233,7 +233,7 @@ Partial Public Class ExcelManager
 
         ' Group installations get no general-key list.
         If _anlTyp <> AnlagenTyp.GA_MMS Then
-            Dim gsView As DataView = _exportOrder.Schliessungen.GetSchliessungenForSchliessungsArtVerwendung(SchliessungsArtVerwendung.GeneralSchluessel,
+            Dim gsView As DataView = _exportOrder.Schliessungen.GetSchliessungenForSchliessungsArtVerwendung(SchliessungsArtVerwendung.Gruppenschluessel,
                                                                                                             _exportOrder.AnlagenKopf(0).ID, False)
             For i As Integer = 0 To gsView.Count - 1
                 Dim schliessungsRow As DsAuftrag.SchliessungenRow = CType(gsView(i).Row, DsAuftrag.SchliessungenRow)

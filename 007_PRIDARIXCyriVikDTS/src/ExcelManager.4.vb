@@ -406,7 +406,7 @@ Partial Public Class ExcelManager
       anlnr <> row.AnlagenNr AndAlso
       row.AnlagenNr <> "0" Then
 
-            Throw New ImportException(Resources.InstallationValidation_InstallationNumberMismatch, Nothing)
+            Throw New ImportException(Resources.InstallationValidation_InstallationNumberMismatch)
 
         Else
 
@@ -423,16 +423,16 @@ Partial Public Class ExcelManager
                     Catch ex As Exception
                         ' Any failure while storing the number is reported as a wrong
                         ' installation number.
-                        Throw New ImportException(Resources.InstallationValidation_WrongInstallationNumber, Nothing)
+                        Throw New ImportException(Resources.InstallationValidation_WrongInstallationNumber)
                     End Try
 
                 End If
             End If
         End If
 
-        Dim sysID As String = InfoManager.ArticleManager.FindId(GetValue(_schliessplanSheet, _excelVorlagenInfo.VorlagenWert("System")), InformationManager.ArticleTables.System)
-        Dim profausfueID As String = InfoManager.ArticleManager.FindId(GetValue(_schliessplanSheet, _excelVorlagenInfo.VorlagenWert("Profausf")), InformationManager.ArticleTables.Profile)
-        Dim anlartID As String = InfoManager.ArticleManager.FindId(GetValue(_schliessplanSheet, _excelVorlagenInfo.VorlagenWert("Anlagenart")), InformationManager.ArticleTables.Grundmodell)
+        Dim sysID As String = InfoManager.ArticleManager.FindId(GetValue(_schliessplanSheet, _excelVorlagenInfo.VorlagenWert("System")), InformationManager.ArticleTables.AnlagenSystem)
+        Dim profausfueID As String = InfoManager.ArticleManager.FindId(GetValue(_schliessplanSheet, _excelVorlagenInfo.VorlagenWert("Profausf")), InformationManager.ArticleTables.ProfilAusfuehrungen)
+        Dim anlartID As String = InfoManager.ArticleManager.FindId(GetValue(_schliessplanSheet, _excelVorlagenInfo.VorlagenWert("Anlagenart")), InformationManager.ArticleTables.AnlagenArt)
 
         ' A header value from the sheet that conflicts with a value already set aborts the
         ' import, and the message points at the template cell. An empty ID leaves the field as

@@ -427,8 +427,8 @@ Partial Public Class ExcelManager
                         Case "X"c
                             If hasSchlNr Then
                                 If ds.Funktionen.Any(
-                                    Function(fct) fct.FunktionsNr = currentRow.SchlID _
-                                                  AndAlso fct.AnlagenSchluesselID = columns(f)) Then
+                                    Function(fct) fct.YSchlID = currentRow.SchlID _
+                                                  AndAlso fct.XSchlID = columns(f)) Then
                                     Continue For
                                 End If
                             End If
@@ -439,8 +439,8 @@ Partial Public Class ExcelManager
                         Case "I"c
                             If hasSchlNr Then
                                 If ds.Funktionen.Any(
-                                    Function(fct) fct.FunktionsNr = columns(f) _
-                                                  AndAlso fct.AnlagenSchluesselID = currentRow.SchlID) Then
+                                    Function(fct) fct.YSchlID = columns(f) _
+                                                  AndAlso fct.XSchlID = currentRow.SchlID) Then
                                     Continue For
                                 End If
                             End If

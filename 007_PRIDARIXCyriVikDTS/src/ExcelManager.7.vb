@@ -141,7 +141,7 @@ Partial Public Class ExcelManager
 
         ValidationHelper.CheckFileReadyToOpen(fileName)
 
-        If Not (orderType = AuftragsArt.Auftragskopf Or orderType = AuftragsArt.Spezifikation) Then
+        If Not (orderType = Common.Enums.AuftragsArt.Auftragskopf Or orderType = Common.Enums.AuftragsArt.Spezifikation) Then
             Throw New InvalidOperationException("The order type " + orderType.ToString() + " is not supported.")
         End If
 

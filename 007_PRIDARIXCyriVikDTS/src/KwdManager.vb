@@ -397,7 +397,7 @@ Public Class KwdManager
 
             iField = 5
             If Not String.IsNullOrEmpty(l.Fields(iField)) Then
-                artikelID = InfoManager.ArticleManager.FindId(l.Fields(iField), ArticleTables.PROFILAUSFUEHRUNG)
+                artikelID = InfoManager.ArticleManager.FindId(l.Fields(iField), ArticleTables.ProfilAusfuehrungen)
                 If String.IsNullOrEmpty(artikelID) Then
                     ThrowUnknownFieldException(l, iField)
                 Else
@@ -664,7 +664,7 @@ Public Class KwdManager
                 ' ParseArticleString left it.
                 If Not String.IsNullOrEmpty(artikelString) Then
                     If Not ArticleConfigurator.ParseArticleString(Me.Articles, artikelString, art, False) Then
-                        If art.ParseError <> ArticleParseError.TooLong Then
+                        If art.ParseError <> ArticleParseError.Length Then
                             Throw New UserErrorException(Resources.Validation_ArticleStringWrongSyntax & " '" & artikelString & "'")
                         End If
                     End If
@@ -983,7 +983,7 @@ Public Class KwdManager
                 ' On this path any article that fails to parse aborts the import, and TooLong
                 ' gets its own message.
                 If Not ArticleConfigurator.ParseArticleString(Me.Articles, article, elArt, False) Then
-                    If elArt.ParseError = ArticleParseError.TooLong Then
+                    If elArt.ParseError = ArticleParseError.Length Then
                         Throw New UserErrorException(String.Format(Resources.Validation_ArticleStringTooLong, elArt.Article))
                     End If
                     Throw New UserErrorException(Resources.Validation_ArticleStringWrongSyntax & " '" & article & "'")
@@ -1321,7 +1321,7 @@ Public Class KwdManager
             strAnlageArt = "Service Anlage - " & auftrag.AnlagenKopf(0).EBP
         End If
         l += ";" & strAnlageArt
-        l += ";" & InfoManager.ArticleManager.FindName(auftrag.AnlagenKopf(0).ProfilAusfuehrung, ArticleTables.PROFILAUSFUEHRUNG)
+        l += ";" & InfoManager.ArticleManager.FindName(auftrag.AnlagenKopf(0).ProfilAusfuehrung, ArticleTables.ProfilAusfuehrungen)
 
         Dim strAnlageSika As String = MitSika
         If Not auftrag.AnlagenKopf(0).AnlageMitKarte Then
