@@ -4,6 +4,8 @@ Namespace Enums
     ''' </summary>
     Public Enum AuftragsArt
         Schliessplan = 0
+        ' The locking plan under its short name, read-only once sent (IsReadOnlySpl).
+        Spl = Schliessplan
         Neuanlage
         Erweiterung
         Nachbestellung
@@ -34,7 +36,6 @@ Namespace Enums
         Prod
         ProdErsatz
         Sonstige
-        Spl
         SplitInstallation
         Umlauf
         Umsteuerung
