@@ -1,6 +1,8 @@
 Imports System.IO
 Imports PRIDARIX.CyriVik.DataAccessLayer
+Imports PRIDARIX.CyriVik.Common
 Imports PRIDARIX.CyriVik.DTS
+Imports PRIDARIX.CyriVik.InformationManager
 Imports Xunit
 
 ' The order files the program writes: .im2 (the order's own data set, zipped) and the Felics .win
@@ -71,6 +73,41 @@ Public Class ExportImportTests
             Assert.Equal({"GS1", "Z1", "Z2"}, l3.Select(Function(l) l.Substring(19, 8).Trim()).ToArray())
             Assert.StartsWith("L4711    A000010300Z2       70003     20240303", l3(2))
             Assert.Contains("000001000001  Z200,L=30/35 ", l3(2))
+        Finally
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AKwdExportWritesTheRecordsOfTheKwdFormat()
+        InfoManager.Configure(_database.ConnectionString, 1)
+        Dim order = _database.SmallLockingPlan()
+        order.Kopf.AuftragsArt = Enums.AuftragsArt.Spl
+        For Each pos In order.Positionen.Where(Function(p) p.AnzahlZ > 0)
+            pos.PositionenArt = PositionenArt.ZYLINDER
+        Next
+        Dim file = TempFile(".kwd")
+        Try
+            KwdManager.ExportKWD(order, file, False)
+            Dim lines = IO.File.ReadAllLines(file, Text.Encoding.GetEncoding(1252))
+
+            Assert.StartsWith("O;KWD;1;2;" & Date.Now.ToString("yyyyMMdd") & ";pridarix-Matrix;", lines(0))
+            ' L: system, installation, kind and profile, security card, date and special marks.
+            Assert.Equal("L;PRIDARIX;MC;4711;ZA;10;ohne Zertifikat;01.03.2024;SobezKz Zylinder: (00) SobezKz Schluessel: (00);0;0;1;1;1;+CLIQ-nein", lines(1))
+            ' A: the master key, C: the cylinders, in SPos order.
+            Assert.Equal({"A;A1;Master key;GS1;;GS;;;4711;"}, lines.Where(Function(l) l.StartsWith("A;")).ToArray())
+            Assert.Equal({"C;1;Front door;Z1;;Z;;;1;4711;", "C;2;Cellar;Z2;;Z;;;1;4711;"}, lines.Where(Function(l) l.StartsWith("C;")).ToArray())
+            ' D: the cylinder positions with page/line, article, order number/date, count and SPos.
+            Assert.Equal({"D;Front door;;;;A1/2;Z200;;;;;0000070002/02.03.2024;1;0;;0;4711;1;;;2;;",
+                          "D;Cellar;;;;A1/3;Z200,L=30/35;;;;;0000070003/03.03.2024;1;0;;0;4711;2;;;3;;"},
+                         lines.Where(Function(l) l.StartsWith("D;")).ToArray())
+            ' K: every position with keys; the master key's article, which has no cylinder.
+            Assert.Equal({"K;;;;A1/1;00;;;Master key;;;0000070001/01.03.2024;3;0;0;0;4711;A1;S100;;1;;",
+                          "K;;;;A1/2;00;;;Front door;;;0000070002/02.03.2024;1;0;0;1;4711;1;;;2;;",
+                          "K;;;;A1/3;00;;;Cellar;;;0000070003/03.03.2024;1;0;0;1;4711;2;;;3;;"},
+                         lines.Where(Function(l) l.StartsWith("K;")).ToArray())
+            ' F: the master key's two functions.
+            Assert.Equal({"F;A1;1;", "F;A1;2;"}, lines.Where(Function(l) l.StartsWith("F;")).ToArray())
         Finally
             IO.File.Delete(file)
         End Try

@@ -7,15 +7,16 @@ Imports PRIDARIX.CyriVik.Install
 Public Class OrderDatabase
 
     Public ReadOnly Db As DbManager
+    Public ReadOnly ConnectionString As String
 
     Public Sub New()
         Dim server As String = If(Environment.GetEnvironmentVariable("SQLSTANDIN_DATASOURCE"), "127.0.0.1")
         Dim saPassword As String = If(Environment.GetEnvironmentVariable("SQLSTANDIN_SA_PASSWORD"), "StandIn-sa-1")
         Dim catalog As String = "DtsTest" & Guid.NewGuid().ToString("N").Substring(0, 8)
-        Dim connectionString As String = String.Format("Data Source={0};Initial Catalog={1};User ID=DtsTestUser;Password=DtsTest-1", server, catalog)
+        ConnectionString = String.Format("Data Source={0};Initial Catalog={1};User ID=DtsTestUser;Password=DtsTest-1", server, catalog)
         Dim sa = CyriVikConnectionString.GetCustomConnection(String.Format("Data Source={0};Initial Catalog=master;User ID=sa;Password={1}", server, saPassword), False)
-        Call New DataBaseInstaller(CyriVikConnectionString.GetCustomConnection(connectionString, False), sa, True, True).Install()
-        Db = New DbManager(connectionString, 1)
+        Call New DataBaseInstaller(CyriVikConnectionString.GetCustomConnection(ConnectionString, False), sa, True, True).Install()
+        Db = New DbManager(ConnectionString, 1)
     End Sub
 
     ''' <summary>
