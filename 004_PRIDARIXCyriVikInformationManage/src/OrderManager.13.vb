@@ -19,6 +19,16 @@ Partial Public Class OrderManager
         AlreadyExist
         LockchartObsolete
         Ok
+        ' Other names of the same results, as the order imports of the screens (008, 009) write them.
+        NotSet = Unknown
+        NOTHINGTODO = Unknown
+        Escaped = Abort
+        AlreadyExists = AlreadyExist
+        ROREXISTS = AlreadyExist
+        NewerSplExists = LockchartObsolete
+        LATERSPL = LockchartObsolete
+        Success = Ok
+        UPDATED = Ok
     End Enum
 
     ''' <summary>
