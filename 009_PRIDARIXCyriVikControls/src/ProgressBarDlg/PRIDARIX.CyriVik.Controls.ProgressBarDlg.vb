@@ -16,6 +16,9 @@ Namespace ProgressBarDlg
         None
         Success
         Failure
+        ' Other names of the same results, as the main window and the dialog's result check write them.
+        Connected = Success
+        ConnectionFailed = Failure
     End Enum
 
     Public Enum CompareDbVersionResult
@@ -38,6 +41,10 @@ Namespace ProgressBarDlg
         DbExists = 4
         UserMissing = 8
         UserExists = 16
+        ' Other names of the same states, as the user installation worker writes them.
+        DatabaseNew = DbMissing
+        DatabaseExists = DbExists
+        UserNew = UserMissing
         UserOtherDb = 32
         UserDbFailure = UserExists Or UserOtherDb
         UserDbCheckMask = UserMissing Or _
