@@ -168,7 +168,7 @@ Partial Public Class PrintManager
   End Property
 
 
-  Private _TechnicalStatus As Dictionary(Of String, String)
+  Private _TechnicalStatus As Dictionary(Of String, String) = New Dictionary(Of String, String)
   Public Property TechnicalStatus() As Dictionary(Of String, String)
     Set(ByVal Value As Dictionary(Of String, String))
       _TechnicalStatus = Value
@@ -188,7 +188,7 @@ Partial Public Class PrintManager
     End Get
   End Property
 
-  Private _LaenderKennzeichen As Dictionary(Of String, String)
+  Private _LaenderKennzeichen As Dictionary(Of String, String) = New Dictionary(Of String, String)
   Public Property LaenderKennzeichen() As Dictionary(Of String, String)
     Set(ByVal Value As Dictionary(Of String, String))
       _LaenderKennzeichen = Value

@@ -41,6 +41,7 @@ Public Class PrintManagerTests
         kopf.PRIDARIXAuftragsNr = 4711
         kopf.Kommission = commission
         kopf.AuftragsDatum = New Date(2026, 3, 1)
+        ds.AnlagenKopf.AddNewAnlagenKopfRow("A100")
         For nr As Integer = 1 To 3
             Dim pos = ds.Positionen.AddNewPositionenRow(kopf.ID, ds.Auftragskennzeichen(0).ID)
             pos.ArtikelNr = "S10" & nr
@@ -70,6 +71,7 @@ Public Class PrintManagerTests
         Dim text = PdfText(printer.PdfFileInfo.FullName)
         Assert.Contains("4711", text)
         Assert.Contains("Town hall east wing", text)
+        Assert.Contains("A100", text)
         For nr As Integer = 1 To 3
             Assert.Contains("Door " & nr, text)
             Assert.Contains("S10" & nr, text)
