@@ -1,0 +1,65 @@
+''' <summary>
+''' The functions matrix's macro (the matrix view's macro box) sets and removes key/lock functions
+''' through OrderManager.SetFunktionenByMacro.
+''' </summary>
+Public Class FunctionsMatrixTests
+
+    Private Shared ReadOnly Manager As OrderManager = CreateManager()
+
+    Private Shared Function CreateManager() As OrderManager
+        ' The order manager works on the order in memory here; no database is opened.
+        InfoManager.Configure("Data Source=127.0.0.1;Initial Catalog=CyriVik2;User ID=none;Password=none", 1)
+        Return InfoManager.Current.OrderManager
+    End Function
+
+    Private Shared Function OrderWithClosures(count As Integer) As DsAuftrag
+        Dim ds As New DsAuftrag() With {.EnforceConstraints = False}
+        ds.AuftragsKopf.AddNewAuftragsKopfRow(AuftragsArt.Nachbestellung, "n")
+        Dim anlage = ds.AnlagenKopf.AddNewAnlagenKopfRow("4711")
+        ' The closure kind of a main key, as the installer's static data holds it.
+        Dim art = ds.SchliessungsArt.NewSchliessungsArtRow()
+        art.ID = "HS"
+        art.Bezeichnung = "Main key"
+        art.Verwendung = CInt(SchliessungsArtVerwendung.KeyAndLock)
+        ds.SchliessungsArt.AddSchliessungsArtRow(art)
+        For spos = 1 To count
+            ds.Schliessungen.AddNewSchliessungenRow(anlage.ID, spos, Nothing, Nothing, "HS", "N")
+        Next
+        Return ds
+    End Function
+
+    Private Shared Function Closes(ds As DsAuftrag, key As Integer, lock As Integer) As Boolean
+        Dim k = ds.Schliessungen.GetSchliessungBySPos(key.ToString)
+        Dim l = ds.Schliessungen.GetSchliessungBySPos(lock.ToString)
+        Return ds.Funktionen.Any(Function(f) f.IsValid AndAlso f.XSchlID = k.ID AndAlso f.YSchlID = l.ID)
+    End Function
+
+    <Fact>
+    Public Sub MacroSetsARangeOfFunctionsAndRemovesOne()
+        Dim ds = OrderWithClosures(4)
+        Dim message As String = Nothing
+
+        Assert.True(Manager.SetFunktionenByMacro(ds, "1S2-4", message))
+        Assert.True(Closes(ds, 1, 2) AndAlso Closes(ds, 1, 3) AndAlso Closes(ds, 1, 4))
+        Assert.False(Closes(ds, 2, 1))
+
+        Assert.True(Manager.SetFunktionenByMacro(ds, "1N3", message))
+        Assert.False(Closes(ds, 1, 3))
+        Assert.True(Closes(ds, 1, 2) AndAlso Closes(ds, 1, 4))
+        Assert.True(String.IsNullOrWhiteSpace(message))
+    End Sub
+
+    <Fact>
+    Public Sub MacroNamesMissingPositionsAndRejectsAStringWithoutOperator()
+        Dim ds = OrderWithClosures(2)
+        Dim message As String = Nothing
+
+        Assert.True(Manager.SetFunktionenByMacro(ds, "1S2,9", message))
+        Assert.True(Closes(ds, 1, 2))
+        Assert.Contains(String.Format(Res.Matrix_SPosNotAvailable, "9"), message)
+
+        Assert.False(Manager.SetFunktionenByMacro(ds, "12", message))
+        Assert.False(Manager.SetFunktionenByMacro(ds, "", message))
+    End Sub
+
+End Class
