@@ -29,7 +29,7 @@ Public Class UserDataControl
     ''' whose row is only created in PersistChanges.
     ''' </summary>
     Public Sub Init(dsUser As DsBenutzer, user As DsBenutzer.BenutzerRow, mustEnterLoginName As Boolean)
-        Common.Logging.Helper.ValidationHelper.CheckObjectIsNotNull(dsUser, "dsUser")
+        PRIDARIX.CyriVik.Common.Logging.Helper.ValidationHelper.CheckObjectIsNotNull(dsUser, "dsUser")
         _ds = dsUser
         _user = user
         txtLoginname.ReadOnly = Not mustEnterLoginName
@@ -98,7 +98,7 @@ Public Class UserDataControl
         End If
         ' SetError replaces an earlier message, so when both mail checks fail, only the format
         ' message is shown.
-        If Not Common.BasicHelper.CheckMailAdress(txtMail.Text.Trim) Then
+        If Not PRIDARIX.CyriVik.Common.BasicHelper.CheckMailAdress(txtMail.Text.Trim) Then
             SetErrorProvider(txtMail, Resources.NoValidEMail)
             hasError = True
         End If
@@ -188,7 +188,7 @@ Public Class UserDataControl
         For i As Integer = 0 To _ds.Benutzer.Count - 1
             Dim row As DsBenutzer.BenutzerRow = _ds.Benutzer(i)
             ' Rows without a login name never match.
-            If Common.Logging.Helper.ValidationHelper.IsRowInValidState(row) AndAlso Not row.IsAnmeldeNameNull() AndAlso Common.Logging.Helper.ValidationHelper.StringsAreEqual(row.AnmeldeName, username) AndAlso (_user Is Nothing OrElse row.ID <> _user.ID) Then
+            If PRIDARIX.CyriVik.Common.Logging.Helper.ValidationHelper.IsRowInValidState(row) AndAlso Not row.IsAnmeldeNameNull() AndAlso PRIDARIX.CyriVik.Common.Logging.Helper.ValidationHelper.StringsAreEqual(row.AnmeldeName, username) AndAlso (_user Is Nothing OrElse row.ID <> _user.ID) Then
                 Return row
             End If
         Next
