@@ -58,16 +58,18 @@ Public Class PrintManagerTests
     End Function
 
     <Fact>
-    Public Sub OrderHeadAndPositionListGoIntoOnePdfWithNumberCommissionAndPositions()
-        Dim folder = NewFolder()
-        Dim printer As New PrintManager() With {.PdfSavePath = folder}
+    Public Sub OrderHeadAndPositionListGoIntoOnePdfInThePrintFolderWithNumberCommissionAndPositions()
+        ' Set up as the views set it up: documents and action as properties, no folder or name.
+        Dim printer As New PrintManager() With {
+            .DruckAnsichten = PrintManager.PrintTasks.orderhead Or PrintManager.PrintTasks.positionlist,
+            .PrintAction = PrintManager.PrintActions.Save}
 
-        Dim printed = printer.PrintOrder(SmallOrder(), PrintManager.PrintTasks.orderhead Or PrintManager.PrintTasks.positionlist,
-                                         PrintManager.PrintActions.Save)
+        Assert.True(printer.PrintOrder(SmallOrder()), printer.Fehlertext)
 
-        Assert.True(printed, printer.Fehlertext)
         Assert.True(printer.PdfFileInfo.Exists)
-        Assert.Equal(folder, printer.PdfFileInfo.DirectoryName)
+        Assert.Equal(Path.GetFullPath(Configuration.CyriVikPath.CyriVikTempPrintPath).TrimEnd(Path.DirectorySeparatorChar),
+                     printer.PdfFileInfo.DirectoryName)
+        Assert.StartsWith("_A100_Town hall east wing_", printer.PdfFileInfo.Name)
         Dim text = PdfText(printer.PdfFileInfo.FullName)
         Assert.Contains("4711", text)
         Assert.Contains("Town hall east wing", text)
@@ -76,6 +78,7 @@ Public Class PrintManagerTests
             Assert.Contains("Door " & nr, text)
             Assert.Contains("S10" & nr, text)
         Next
+        printer.PdfFileInfo.Delete()
     End Sub
 
     <Fact>
