@@ -1,6 +1,7 @@
 ' Stand-in for the vendor's order portal behind ClientWS.asmx: the operations 002's ClientWSProxy
 ' calls, each computed from the orders, reports and files this stand-in holds in its data folder
-' (portal.xml, orders/<id>.xml, updates/, dataupdates/<database version>/<data version>.*).
+' (portal.xml, orders/<id>.xml, updates/, dataupdates/<database version>/<data version>.*);
+' the update files are also the catalogue files of the catalogue download path.
 ' The registration is the vendor's licence check: no caller is ever confirmed (AuthInfo comes back
 ' Angelegt, or InBearbeitung once an authentication order was received) and no licence type is
 ' granted (Lizenztyp Unbekannt, no Freischaltcode).
@@ -420,6 +421,12 @@ Public Class OrderPortal
         End SyncLock
         Dim update As FileInfo = NewestDataUpdate(databaseVersion, dataVersion)
         Return If(update Is Nothing, Nothing, File.ReadAllBytes(update.FullName))
+    End Function
+
+    ''' <summary>The update file of that name (as HoleUpdateInfos2 lists it), or Nothing.</summary>
+    Public Function CatalogFile(name As String) As Byte()
+        Dim file As FileInfo = UpdateFiles().FirstOrDefault(Function(f) String.Equals(f.Name, name, StringComparison.OrdinalIgnoreCase))
+        Return If(file Is Nothing, Nothing, IO.File.ReadAllBytes(file.FullName))
     End Function
 
     Private ReadOnly Property UpdateFolder As String

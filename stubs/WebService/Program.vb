@@ -1,6 +1,7 @@
 ' Stand-in for the vendor's order-portal SOAP service (ClientWS.asmx, binding AuftragsabwicklungSoap),
-' which can't be had here. It listens on 127.0.0.1 only and points the user's web-service URL
-' setting (UserConfig.ClientWebServiceUrl, the one Options/Extras edits) at itself.
+' which can't be had here, and for the catalogue download path on the same host. It listens on
+' 127.0.0.1 only and points the user's web-service URL setting (UserConfig.ClientWebServiceUrl, the
+' one Options/Extras edits) and catalogue download path (TaldetraCatalogDownloadBasePath) at itself.
 '
 '   mono WebServiceStandIn.exe [--port 8731] [--data <folder>] [--keep-user-url]
 '
@@ -30,6 +31,7 @@ Public Module Program
         If setUserUrl Then
             Using userConfig As New UserConfig(CyriVikPath.UserConfigurationFile2)
                 userConfig.ClientWebServiceUrl = url
+                userConfig.TaldetraCatalogDownloadBasePath = New Uri(New Uri(url), SoapEndpoint.CatalogPath).ToString()
                 userConfig.Save()
             End Using
         End If

@@ -11,6 +11,7 @@
 Public Class SoapEndpoint
 
     Private Const SoapNamespace As String = "http://schemas.xmlsoap.org/soap/envelope/"
+    Public Const CatalogPath As String = "/cataloges/"
 
     Private ReadOnly _portal As OrderPortal
     Private ReadOnly _listener As New HttpListener()
@@ -52,6 +53,11 @@ Public Class SoapEndpoint
     End Sub
 
     Private Sub Handle(context As HttpListenerContext)
+        If context.Request.HttpMethod = "GET" Then
+            ServeCatalogFile(context)
+            Return
+        End If
+
         Dim received As New MemoryStream()
         context.Request.InputStream.CopyTo(received)
         Dim body As Byte() = received.ToArray()
@@ -87,6 +93,25 @@ Public Class SoapEndpoint
         context.Response.ContentType = "text/xml; charset=utf-8"
         context.Response.ContentLength64 = answer.Length
         context.Response.OutputStream.Write(answer, 0, answer.Length)
+        context.Response.OutputStream.Close()
+    End Sub
+
+    ''' <summary>
+    ''' The catalogue download path (UserConfig.TaldetraCatalogDownloadBasePath) on the same host:
+    ''' GET /cataloges/&lt;file name&gt; gives that file of the update files HoleUpdateInfos2 lists.
+    ''' </summary>
+    Private Sub ServeCatalogFile(context As HttpListenerContext)
+        Dim requested As String = context.Request.Url.AbsolutePath
+        Dim content As Byte() = Nothing
+        If requested.StartsWith(CatalogPath, StringComparison.OrdinalIgnoreCase) Then
+            content = _portal.CatalogFile(Uri.UnescapeDataString(requested.Substring(CatalogPath.Length)))
+        End If
+        context.Response.StatusCode = If(content Is Nothing, 404, 200)
+        If content IsNot Nothing Then
+            context.Response.ContentType = "application/octet-stream"
+            context.Response.ContentLength64 = content.Length
+            context.Response.OutputStream.Write(content, 0, content.Length)
+        End If
         context.Response.OutputStream.Close()
     End Sub
 
