@@ -24,4 +24,10 @@ Public Enum NutzerEbene
   ''' </summary>
   KundenNr = 4
 
+  ' The same levels under the names the options' number generator gives them: the user's own
+  ' numbers, the database's, the customer's.
+  Privat = Benutzer
+  Lokal = Datenbank
+  [Global] = KundenNr
+
 End Enum
