@@ -361,10 +361,22 @@ Partial Public Class OrderManager
     ''' The next running number of the user's range (user, branch or company) that the server
     ''' hands out, for the automatic order reference.
     ''' </summary>
-    Private Function GetNextRunningNumberFromWebserver(user As DsBenutzer.BenutzerRow, url As String, range As NutzerEbene) As Integer
+    Public Function GetNextRunningNumberFromWebserver(user As DsBenutzer.BenutzerRow, url As String, range As NutzerEbene) As Integer
         Try
             Dim authInfo As AuthInfo = GetAuthorizationInfoForUser(user)
             Return NewServiceProxy(url).GetNextLfdNummer(authInfo, user.AnmeldeName, range)
+        Catch ex As Exception
+            Throw ServiceError(ex)
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Sets the running number of the user's range on the server (the options' number generator).
+    ''' </summary>
+    Public Function SetNextRunningNumberOnWebserver(user As DsBenutzer.BenutzerRow, url As String, range As NutzerEbene, nextNumber As Integer) As Boolean
+        Try
+            Dim authInfo As AuthInfo = GetAuthorizationInfoForUser(user)
+            Return NewServiceProxy(url).SetNextLfdNummer(authInfo, user.AnmeldeName, range.ToString(), nextNumber)
         Catch ex As Exception
             Throw ServiceError(ex)
         End Try
