@@ -30,11 +30,11 @@ Namespace UserData
             ' Setting Checked here fires the matching CheckedChanged handler, which calls the web
             ' server, so _om, _user and _wsUrl must already be assigned above.
             Select Case _userconfig.HBNCreationRange
-                Case Common.NutzerEbene.Privat
+                Case PRIDARIX.CyriVik.Common.NutzerEbene.Privat
                     Me.rbPrivate.Checked = True
-                Case Common.NutzerEbene.Lokal
+                Case PRIDARIX.CyriVik.Common.NutzerEbene.Lokal
                     Me.rbLocal.Checked = True
-                Case Common.NutzerEbene.Global
+                Case PRIDARIX.CyriVik.Common.NutzerEbene.Global
                     Me.rbGlobal.Checked = True
             End Select
             ' The number is fetched only when automatic numbers are enabled; otherwise the panel
@@ -42,7 +42,7 @@ Namespace UserData
             Me.Enabled = _userconfig.UseAutomaticHBN
             If Me.Enabled = True Then
                 Me.txtNumber.Text = _om.GetNextRunningNumberFromWebserver(_user, _wsUrl, _userconfig.HBNCreationRange)
-                _om.SetNextRunningNumberOnWebserver(_user, _wsUrl, Common.NutzerEbene.Privat, CInt(Me.txtNumber.Text) - 1)
+                _om.SetNextRunningNumberOnWebserver(_user, _wsUrl, PRIDARIX.CyriVik.Common.NutzerEbene.Privat, CInt(Me.txtNumber.Text) - 1)
             End If
 
         End Sub
@@ -55,11 +55,11 @@ Namespace UserData
             If (Me.txtPrefix.Text & Me.txtNumber.Text & Me.txtSuffix.Text).Length > 18 Then Return False
             ' Auslesen der RadioButtons
             If Me.rbGlobal.Checked = True Then
-                _userconfig.HBNCreationRange = Common.NutzerEbene.Global
+                _userconfig.HBNCreationRange = PRIDARIX.CyriVik.Common.NutzerEbene.Global
             ElseIf Me.rbLocal.Checked = True Then
-                _userconfig.HBNCreationRange = Common.NutzerEbene.Lokal
+                _userconfig.HBNCreationRange = PRIDARIX.CyriVik.Common.NutzerEbene.Lokal
             ElseIf Me.rbPrivate.Checked = True Then
-                _userconfig.HBNCreationRange = Common.NutzerEbene.Privat
+                _userconfig.HBNCreationRange = PRIDARIX.CyriVik.Common.NutzerEbene.Privat
             Else
                 ' With no scope selected, nothing is written to the server or the configuration.
                 Return False
@@ -78,22 +78,22 @@ Namespace UserData
         ''' </summary>
         Private Sub rbPrivate_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbPrivate.CheckedChanged
             If Me.rbPrivate.Checked = True Then
-                Me.txtNumber.Text = Me._om.GetNextRunningNumberFromWebserver(Me._user, Me._wsUrl, Common.NutzerEbene.Privat)
-                Me._om.SetNextRunningNumberOnWebserver(Me._user, Me._wsUrl, Common.NutzerEbene.Privat, CInt(Me.txtNumber.Text))
+                Me.txtNumber.Text = Me._om.GetNextRunningNumberFromWebserver(Me._user, Me._wsUrl, PRIDARIX.CyriVik.Common.NutzerEbene.Privat)
+                Me._om.SetNextRunningNumberOnWebserver(Me._user, Me._wsUrl, PRIDARIX.CyriVik.Common.NutzerEbene.Privat, CInt(Me.txtNumber.Text))
             End If
             Vorschau()
         End Sub
         Private Sub rbLocal_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbLocal.CheckedChanged
             If Me.rbLocal.Checked = True Then
-                Me.txtNumber.Text = Me._om.GetNextRunningNumberFromWebserver(Me._user, Me._wsUrl, Common.NutzerEbene.Lokal)
-                Me._om.SetNextRunningNumberOnWebserver(Me._user, Me._wsUrl, Common.NutzerEbene.Lokal, CInt(Me.txtNumber.Text))
+                Me.txtNumber.Text = Me._om.GetNextRunningNumberFromWebserver(Me._user, Me._wsUrl, PRIDARIX.CyriVik.Common.NutzerEbene.Lokal)
+                Me._om.SetNextRunningNumberOnWebserver(Me._user, Me._wsUrl, PRIDARIX.CyriVik.Common.NutzerEbene.Lokal, CInt(Me.txtNumber.Text))
             End If
             Vorschau()
         End Sub
         Private Sub rbGlobal_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbGlobal.CheckedChanged
             If Me.rbGlobal.Checked = True Then
-                Me.txtNumber.Text = Me._om.GetNextRunningNumberFromWebserver(Me._user, Me._wsUrl, Common.NutzerEbene.Global)
-                Me._om.SetNextRunningNumberOnWebserver(Me._user, Me._wsUrl, Common.NutzerEbene.Global, CInt(Me.txtNumber.Text))
+                Me.txtNumber.Text = Me._om.GetNextRunningNumberFromWebserver(Me._user, Me._wsUrl, PRIDARIX.CyriVik.Common.NutzerEbene.Global)
+                Me._om.SetNextRunningNumberOnWebserver(Me._user, Me._wsUrl, PRIDARIX.CyriVik.Common.NutzerEbene.Global, CInt(Me.txtNumber.Text))
             End If
             Vorschau()
         End Sub
@@ -111,7 +111,7 @@ Namespace UserData
             Me.lblPreviewtext.Text = Me.txtPrefix.Text & Me.txtNumber.Text & Me.txtSuffix.Text
             If Me.lblPreviewtext.Text.Length > 18 Then
                 Me.lblPreviewtext.Text = Properties.Resources.StringTooLong
-                Me.lblPreviewtext.BackColor = Common.PositionLineColors.Errorbackgroundcolor
+                Me.lblPreviewtext.BackColor = PRIDARIX.CyriVik.Common.PositionLineColors.Errorbackgroundcolor
             End If
         End Sub
     End Class
