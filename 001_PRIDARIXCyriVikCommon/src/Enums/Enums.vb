@@ -7,8 +7,15 @@ Namespace Enums
         ' The locking plan under its short name, read-only once sent (IsReadOnlySpl).
         Spl = Schliessplan
         Neuanlage
+        ' The new installation, the first order of it and its order from the configurator.
+        Neu = Neuanlage
+        Erstbestellung = Neuanlage
         Erweiterung
+        Ergaenzung = Erweiterung
         Nachbestellung
+        ' The reorder, also as a follow-up order from the configurator.
+        Wiederbestellung = Nachbestellung
+        Update = Nachbestellung
         Serie
         Datenanforderung
         Freischaltantrag
@@ -27,7 +34,6 @@ Namespace Enums
         Installation
         Keine
         Minusliste
-        Neu
         NeueAnlage
         NeueSerie
         PB
@@ -65,9 +71,6 @@ Namespace Enums
         Kontrollstation
         Schliessungsaenderung
         SicherungsKarte
-        Erstbestellung
-        Wiederbestellung
-        Ergaenzung
         ' Names the order logic (004) uses.
         OnlineReklamation
         Anlagenbestellung
