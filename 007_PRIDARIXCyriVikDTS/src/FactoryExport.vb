@@ -616,7 +616,7 @@ Public Class FactoryExport
 
         ' Only valid cylinder positions are written, in position-number order, and only those that
         ' ExportInCylinderSection accepts for the current technology.
-        For Each drPos In _dsOrder.Positionen.Where(Function(p) p.IsValid AndAlso p.PositionenArt = Common.Enums.AuftragsPositionsArt.Zylinder).OrderBy(Function(pt) pt.AuftragsPositionNr)
+        For Each drPos In _dsOrder.Positionen.Where(Function(p) p.IsValid AndAlso p.PositionenArt = DataAccessLayer.PositionenArt.Zylinder).OrderBy(Function(pt) pt.AuftragsPositionNr)
             If drPos.ExportInCylinderSection(_technologie) Then
 
                 '' PositionNo
@@ -1341,7 +1341,7 @@ Public Class FactoryExport
         ' The two fixed CKEYS records are written for first orders and for systems that are not
         ' PlusCliq. In every other case CKeyQty stays 0 and the section holds only its name and
         ' count lines.
-        If dsOrder.Kopf.AuftragsArt = Common.Enums.AuftragsArt.Erstbestellung OrElse Not (dsOrder.Anlage.PlusCliqInfo = Common.plusCliqValues.PlusCliq) Then
+        If dsOrder.Kopf.AuftragsArt = Common.Enums.AuftragsArt.Erstbestellung OrElse Not (dsOrder.Anlage.PlusCliqInfo = DataAccessLayer.TableValues.PlusCliqInfo.IstSchon) Then
 
 
             '' nur im Falle von Block

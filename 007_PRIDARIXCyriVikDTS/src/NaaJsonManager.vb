@@ -59,7 +59,7 @@ Public Class NaaJsonManager
 
         ' Every order starts as Neu. Only type "followup" turns it into Update, which skips
         ' unit-based closures and the function matrix further down.
-        Dim aufKopf As AuftragsKopfRow = order.AuftragsKopf.AddNewAuftragsKopfRow(AuftragsArt.Neu, "n")
+        Dim aufKopf As AuftragsKopfRow = order.AuftragsKopf.AddNewAuftragsKopfRow(Common.Enums.AuftragsArt.Neu, "n")
 
         aufKopf.ID = New Guid(scriptJson("guid").ToString())
         aufKopf.MatrixAuftragsNr = scriptJson("id")
@@ -69,7 +69,7 @@ Public Class NaaJsonManager
 
             If scriptJson("type").ToString() = "followup" Then
 
-                aufKopf.AuftragsArt = AuftragsArt.Update
+                aufKopf.AuftragsArt = Common.Enums.AuftragsArt.Update
             End If
 
         End If
@@ -257,7 +257,7 @@ Public Class NaaJsonManager
             End Select
 
             ' Add new row in Schliessungen for Ubergabeobject
-            If order.AuftragsKopf(0).AuftragsArt = AuftragsArt.Neu Then
+            If order.AuftragsKopf(0).AuftragsArt = Common.Enums.AuftragsArt.Neu Then
 
 
                 ' For new orders strLock becomes the SPos, and every position with the same
@@ -451,7 +451,7 @@ Public Class NaaJsonManager
         End If
 
 
-        If order.AuftragsKopf(0).AuftragsArt = AuftragsArt.Neu Then
+        If order.AuftragsKopf(0).AuftragsArt = Common.Enums.AuftragsArt.Neu Then
 
             For Each schrow As SchliessungenRow In order.Schliessungen.Rows
 
