@@ -1438,6 +1438,11 @@ endfunction:
 	''' <param name="sourcePlatform"></param>
 	''' <param name="destPlatform"></param>
 	''' <returns></returns>
+  Public Shared Function TranslateArticle(artikelstring As String, sourcePlatform As Platform) As String
+    ' A stored shortcut is kept for the fallback platform, from which its readers translate it (source Nothing).
+    Return TranslateArticle(artikelstring, sourcePlatform, Nothing, False)
+  End Function
+
   Public Shared Function TranslateArticle(artikelstring As String,
                                           sourcePlatform As Platform,
                                           destPlatform As Platform,

@@ -13,6 +13,9 @@ Public Enum ArticleParseError As Integer
   None = 0
   Syntax = 1
   Length = 2
+  ' Names the dialogs (009) use.
+  WrongSyntax = Syntax
+  StringTooLong = Length
 End Enum
 
 Public Enum ArticleTables As Integer
@@ -112,6 +115,9 @@ Public Enum LengthPart As Integer
   ''' Both is LengthA Or LengthB (1 + 2).
   ''' </summary>
   Both = 3
+  ' Names the search and replace (009) uses.
+  Part1 = LengthA
+  Part2 = LengthB
 End Enum
 
 Public Enum OrderMetaKeys As Integer

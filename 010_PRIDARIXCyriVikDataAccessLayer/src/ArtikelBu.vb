@@ -26,4 +26,10 @@ Public Enum ArtikelBu
     EDM
     VA
     Door
+    ' Names the dialogs (009) use: Object and NichtDefiniert are Objekt and Unbekannt; a card of
+    ' SV reads as mechatronic.
+    [Object] = Objekt
+    NichtDefiniert = Unbekannt
+    Mechatrik = SV
+    Wartung
 End Enum

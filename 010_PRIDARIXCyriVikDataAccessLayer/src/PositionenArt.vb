@@ -20,4 +20,6 @@ Public Enum PositionenArt
     ' reads it) and the cylinder position, the lock.
     Lieferposition = Unknown
     Zylinder = Lock
+    ' The lock (closure) position, as the Excel plan (009) and Taldetra (007) name it.
+    Schliessung = Lock
 End Enum

@@ -170,6 +170,10 @@ Namespace Enums
         ' Names the order logic (004) uses.
         BUS
         WORKENVIRONMENT
+        ' Electronic kinds the new-key-groups dialog (009) tells apart.
+        Eprom
+        ICS
+        KDS
     End Enum
 
     Public Enum ReturnReason

@@ -15,6 +15,12 @@ Namespace Taldetra.Catalog
         ProgDevs = 16
 
         All = Key Or Cylinder Or Other Or Component Or ProgDevs
+        ' Names the article configurator (009) uses: no kind, the stock items (Other), the programming
+        ' devices, and the articles of an order (every kind but programming devices).
+        None = 0
+        Stock = Other
+        ProgDev = ProgDevs
+        Article = Key Or Cylinder Or Other Or Component
     End Enum
 
     Public Module ItemTypeFunctions
