@@ -71,4 +71,15 @@ Partial Public Class frmExcelPlan
 
     Private _dictSposen As Dictionary(Of String, Integer)
 
+    ' The filter text of each tab (positions, key groups, head); index -1 is the selected tab's.
+    Private ReadOnly _filterTexts As String() = {"", "", ""}
+    Default Friend Property Item(tabIndex As Integer) As String
+        Get
+            Return _filterTexts(If(tabIndex = -1, tabAlles.SelectedIndex, tabIndex))
+        End Get
+        Set(value As String)
+            _filterTexts(If(tabIndex = -1, tabAlles.SelectedIndex, tabIndex)) = value
+        End Set
+    End Property
+
 End Class

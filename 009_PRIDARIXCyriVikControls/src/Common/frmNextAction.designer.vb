@@ -33,7 +33,7 @@ Partial Class frmNextAction
         Me.btnShowLastOrders = New System.Windows.Forms.Button()
         Me.btnSaveSika = New System.Windows.Forms.Button()
         Me.btnSendSika = New System.Windows.Forms.Button()
-        Me.adrObjectadresse = New PRIDARIX.CyriVik.Controls.Address()
+        Me.adrObjectadresse = New PRIDARIX.CyriVik.Controls.Common.Address()
         Me.btnAdressSuche = New System.Windows.Forms.Button()
         Me.BtnDeleteAssignment = New System.Windows.Forms.Button()
         Me.prbWaitingForLockchart = New System.Windows.Forms.ProgressBar()
