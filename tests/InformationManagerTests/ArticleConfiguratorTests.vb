@@ -1,0 +1,42 @@
+''' <summary>
+''' The article configurator checks an attribute value against what the article database allows
+''' for the article (business unit MLE, whose articles have no catalogue platform).
+''' </summary>
+Public Class ArticleConfiguratorTests
+
+    Private Shared Sub AddValue(articles As DsArtikel, attribute As String, value As String, isDefault As Boolean)
+        Dim row = articles.ArtikelMerkmale.NewArtikelMerkmaleRow()
+        row.ArtikelID = "ABC"
+        row.ArtikelBU = CInt(ArtikelBu.MLE)
+        row.Merkmal = attribute
+        row.Wert = value
+        row.Bezeichnung = value
+        row.IstInklusiv = False
+        row.IstPflicht = (attribute = "L")
+        row.IstStandard = isDefault
+        row.Aufpreis = 0
+        articles.ArtikelMerkmale.AddArtikelMerkmaleRow(row)
+    End Sub
+
+    <Fact>
+    Public Sub AttributeValuesAreCheckedAgainstTheArticleDatabase()
+        Dim articles As New DsArtikel() With {.EnforceConstraints = False}
+        AddValue(articles, "L", "30/30", True)
+        AddValue(articles, "L", "35/35", False)
+        AddValue(articles, "OF", "NI", True)
+
+        Dim ds As New DsAuftrag() With {.EnforceConstraints = False}
+        ds.AuftragsKopf.AddNewAuftragsKopfRow(AuftragsArt.Nachbestellung, "n")
+        Dim pos = ds.Positionen.AddNewPositionenRow(ds.Kopf.ID, "N")
+        pos.ArtikelNr = "ABC"
+
+        Dim configurator As New ArticleConfigurator(pos, ArtikelBu.MLE, articles)
+
+        Assert.Equal(ArticleConfigurator.AttributeValidationResult.Valid, configurator.IsValidAttributeValue("L", "35/35"))
+        Assert.Equal(ArticleConfigurator.AttributeValidationResult.Valid, configurator.IsValidAttributeValue("OF", ""))
+        Assert.Equal(ArticleConfigurator.AttributeValidationResult.InvalidAttributeValue, configurator.IsValidAttributeValue("L", "99/99"))
+        Assert.Equal(ArticleConfigurator.AttributeValidationResult.InvalidAttribute, configurator.IsValidAttributeValue("KNF", "1"))
+        Assert.Throws(Of ArgumentNullException)(Function() configurator.IsValidAttributeValue("L", Nothing))
+    End Sub
+
+End Class
