@@ -32,4 +32,6 @@ Public Enum ArtikelBu
     NichtDefiniert = Unbekannt
     Mechatrik = SV
     Wartung
+    ' The business unit the new-installation express wizard (009) starts with.
+    ArchitecturalFinishing
 End Enum
