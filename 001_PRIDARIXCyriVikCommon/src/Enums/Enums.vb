@@ -198,6 +198,9 @@ Namespace Enums
         Geloescht
         Training
         [Blacklisted]
+        ' No confirmed licence type yet, under the names the screens of 008 test for.
+        None = Unbekannt
+        NOT_DEFINED = Unbekannt
     End Enum
 
     Public Enum Frequency
