@@ -245,6 +245,41 @@ Public Class FrmOptions
 #End Region
 
 #Region "Application"
+    ''' <summary>
+    ''' Fills the Application tab from the configuration copy: language, log level, the
+    ''' web-service address (editable once confirmed) and the program's switches. The change
+    ''' handlers write into the copy, so the catalogue frequency is filled with its handler held off.
+    ''' </summary>
+    Private Sub InitApplicationData()
+        cmbLanguage.Items.Clear()
+        For Each lang As Common.Language In CyriVikContext.KnownLanguages.List
+            cmbLanguage.Items.Add(lang)
+            If lang.Id = _config.UserConfiguration.LanguageId Then cmbLanguage.SelectedItem = lang
+        Next
+        cmbLogLevel.Items.Clear()
+        cmbLogLevel.Items.AddRange([Enum].GetNames(GetType(LogLevel)))
+        cmbLogLevel.Text = _config.ApplicationConfiguration.LogLevel.ToString()
+        cmbLogLevel.Enabled = Not IsAppConfigReadOnly
+
+        chkConfirmWebServices.Checked = False
+        txtClientWebService.Text = _config.UserConfiguration.ClientWebServiceUrl
+        txtClientWebService.Enabled = False
+        lnkResoreDefaultWS.Enabled = False
+
+        cbxALA.Checked = _config.UserConfiguration.ApplyOwnAdressAsDeliveryAdress
+        cbxShowTips.Checked = _config.UserConfiguration.ShowTips
+        cbxAutoErrorReports.Checked = _config.UserConfiguration.AutoErrorReports
+        txtRuePerMail.Text = _config.UserConfiguration.SendRuePerMailTo
+        cbxRuePerMail.Checked = _config.UserConfiguration.SendRuePerMail
+        cbxTranslateEngSikastring.Checked = _config.UserConfiguration.TranslateEngSikastring
+        cbxCompressSPL.Checked = _config.UserConfiguration.KompressFunktionMatrix
+
+        _cbCatalogUpdateFrequencySuppressEvents = True
+        cbCatalogUpdateFrequency.DataSource = [Enum].GetNames(GetType(Enums.Frequency)).Where(Function(n) n <> Enums.Frequency.Unknown.ToString()).ToList()
+        cbCatalogUpdateFrequency.SelectedItem = _config.UserConfiguration.CatalogUpdateFrequency.ToString("g")
+        _cbCatalogUpdateFrequencySuppressEvents = False
+    End Sub
+
     Private Function CanExitApplication() As Boolean
         ' SelectedItem must be a Common.Language; the cast fails when nothing is selected.
         Dim newLanguageId As Integer = CType(Me.cmbLanguage.SelectedItem, Common.Language).Id
