@@ -97,6 +97,14 @@ Partial Class DsAuftrag
             Return Me.Where(Function(p As PositionenRow) IsValid(p) AndAlso p.PositionenArt = 0 AndAlso IsValid(p.AnlagenKopfRow) AndAlso p.AnlagenKopfRow.ID = anlage.ID)
         End Function
 
+        ''' <summary>
+        ''' The pseudo positions that stand for the cylinder groups, in position order; validOnly leaves out
+        ''' deleted and invalid ones.
+        ''' </summary>
+        Public Function GetCylinderGroupRows(validOnly As Boolean) As List(Of PositionenRow)
+            Return Me.Where(Function(p As PositionenRow) (Not validOnly OrElse IsValid(p)) AndAlso p.IsCylinderGroupPseudoposition).OrderBy(Function(p As PositionenRow) p.AuftragsPositionNr).ToList()
+        End Function
+
         Public Function GetEGroupPositions(eGroupId As Guid) As IEnumerable(Of DsAuftrag.PositionenRow)
             ' Unlike the other queries, rows are not passed through IsValid here. The result is
             ' evaluated anew on each enumeration.
