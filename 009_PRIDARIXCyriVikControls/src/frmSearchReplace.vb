@@ -67,6 +67,40 @@ Public Class frmSearchReplace
 
 #End Region
 
+#Region "Constructors"
+
+    ''' <summary>
+    ''' Each choice searches the order-line grid's column of that name (in the order shown); split
+    ''' and colour read the bound position row. Replacing is offered where the replace run handles
+    ''' the choice.
+    ''' </summary>
+    Public Sub New(ByVal dgv As DataGridView, ByVal orderIsReadOnly As Boolean)
+        InitializeComponent()
+        _dgv = dgv
+        _orderisreadonly = orderIsReadOnly
+        _anlTyp = CyriVikContext.CurrentOrder.AnlagenTyp
+        _eColumns = dgv.Columns.Contains("colDI_CliqMarking") AndAlso dgv.Columns("colDI_CliqMarking").Visible
+        _radios = New List(Of SearchReplaceRadioButton) From {
+            Choice(rbDesignation1, "colDI_Bezeichnung1", True), Choice(rbDesignation2, "colDI_Bezeichnung2", True),
+            Choice(rbArticle, "colDI_ArtikelNr", True), Choice(rbSurface, "colDI_Oberflaeche", True),
+            Choice(rbLengthA, "colDI_LaengeA", True), Choice(rbLengthB, "colDI_LaengeB", True),
+            Choice(rbMMarkingC, "colDI_SobezZ", True), Choice(rbMMarkingK, "colDI_SobezS", True),
+            Choice(rbEMarking, "colDI_CliqMarking", False), Choice(rbOrgNr, "colDI_OrgNr", False),
+            Choice(rbOrderNr, "colDI_OrderNo", False), Choice(rbOrderDate, "colDI_Lieferdatum", False, SearchReplaceRadioButton.DataType.Date),
+            Choice(rbTeilung, Nothing, False), Choice(rbColor, Nothing, False, SearchReplaceRadioButton.DataType.Color),
+            Choice(rbBracket, "colDI_LieferKlammer", True), Choice(rbOrigin, "colDI_Origin", False)}
+        For Each r In _radios
+            AddHandler r.MyRadioButton.CheckedChanged, AddressOf OnRadioButtonChanged
+        Next
+    End Sub
+
+    Private Function Choice(rb As RadioButton, columnName As String, replaceEnabled As Boolean, Optional type As SearchReplaceRadioButton.DataType = SearchReplaceRadioButton.DataType.Text) As SearchReplaceRadioButton
+        Dim column As DataGridViewColumn = If(columnName IsNot Nothing AndAlso _dgv.Columns.Contains(columnName), _dgv.Columns(columnName), Nothing)
+        Return New SearchReplaceRadioButton(rb, column) With {.ReplaceEnabled = replaceEnabled, .ButtonType = type}
+    End Function
+
+#End Region
+
 #Region "Properties"
 
 
