@@ -1,0 +1,39 @@
+''' <summary>
+''' Copying positions for a new order (OrderManager.Copy, the start of the paste-as jobs): the
+''' chosen positions become new rows without their former order mark and internal features; the
+''' others stay as they were.
+''' </summary>
+Public Class CopyTests
+
+    <Fact>
+    Public Sub OnlyTheChosenPositionsBecomeNewRowsWithoutInternalFeatures()
+        Dim source As New DsAuftrag() With {.EnforceConstraints = False}
+        source.AuftragsKopf.AddNewAuftragsKopfRow(AuftragsArt.Nachbestellung, "n")
+        Dim kept = source.Positionen.AddNewPositionenRow(source.Kopf.ID, "F")
+        Dim chosen = source.Positionen.AddNewPositionenRow(source.Kopf.ID, "F")
+        chosen.ArtikelNr = "ABC"
+        chosen.SetMerkmalUnique("L", "30/30")
+        chosen.SetMerkmalUnique(TableValues.Merkmale.Oldspos, "3")
+        source.AcceptChanges()
+
+        Dim rows As New SortedList(Of Guid, DsAuftrag.PositionenRow) From {{chosen.ID, chosen}}
+        Dim copy = OrderManager.Copy(source, CopyMode.SelectedPositions, rows)
+
+        Dim keptCopy = copy.Positionen.Single(Function(p) p.ID = kept.ID)
+        Assert.Equal(DataRowState.Unchanged, keptCopy.RowState)
+        Assert.Equal("F", keptCopy.AuftragskennzeichenID)
+
+        Dim newRow = copy.Positionen.Single(Function(p) p.ID <> kept.ID)
+        Assert.NotEqual(chosen.ID, newRow.ID)
+        Assert.Equal(DataRowState.Added, newRow.RowState)
+        Assert.Equal("N", newRow.AuftragskennzeichenID)
+        Dim features = newRow.ArtikelMerkmaleInklInternals.ToList()
+        Assert.Contains(features, Function(f) f.Merkmal = "L" AndAlso f.Auspraegung = "30/30")
+        Assert.DoesNotContain(features, Function(f) f.Merkmal = TableValues.Merkmale.Oldspos)
+
+        ' The source order is not touched.
+        Assert.Equal(2, source.Positionen.Count)
+        Assert.Equal(DataRowState.Unchanged, chosen.RowState)
+    End Sub
+
+End Class
