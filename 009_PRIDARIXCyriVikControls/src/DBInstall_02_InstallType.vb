@@ -168,7 +168,7 @@ Public Class DBInstall_02_InstallType
             If db = Resources.ComboBoxNullText Then
                 tbDbName.Enabled = False
                 tbDbName.ForeColor = SystemColors.WindowFrame
-            ElseIf Not ProgressBarDlg.CheckSQLServerWorker.CheckConnection(db) Then
+            ElseIf Not ProgressBarDlg.CheckSQLServerWorker.CheckConnection(db, If(ChbUseWinCredentials.Checked, Nothing, TbServerUser.Text), TbServerPw.Text) Then
                 Common.ExceptionHandler.ShowInformation(Resources.DbInstall_ServerConnectionFailed, "", Nothing, MessageBoxButtons.OK, "")
                 tbDbName.Enabled = False
                 tbDbName.ForeColor = SystemColors.WindowFrame

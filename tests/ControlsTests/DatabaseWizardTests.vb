@@ -64,6 +64,15 @@ Public Class DatabaseWizardTests
     End Sub
 
     <Fact>
+    Public Sub ExistingServerCheckOfTheInstallWizardTakesTheSqlLoginTheUserGives()
+        ' DBInstall_02 checks a chosen existing server with the login typed in when Windows
+        ' credentials are not used.
+        Dim check = GetType(CheckSQLServerWorker).GetMethod("CheckConnection", BindingFlags.Static Or BindingFlags.NonPublic)
+        Assert.True(CBool(check.Invoke(Nothing, {Server, "sa", SaPassword})))
+        Assert.False(CBool(check.Invoke(Nothing, {Server, "sa", SaPassword & "-wrong"})))
+    End Sub
+
+    <Fact>
     Public Sub ConnectionAddedInTheEditDialogIsKeptInTheAppConfig()
         Dim file = IO.Path.Combine(IO.Path.GetTempPath(), "AppConfig" & Guid.NewGuid().ToString("N") & ".config")
         Dim expert = String.Format("Data Source={0};Initial Catalog=Other;User ID=OtherUser;Password=Other-1", Server)

@@ -844,11 +844,16 @@ Namespace ProgressBarDlg
         ''' <summary>deprecated in favor of <see cref="InfoManager.CheckConnection"/></summary>
         ''' <param name="server"></param>
         ''' <returns></returns>
-        Friend Shared Function CheckConnection(server As String) As Boolean
+        Friend Shared Function CheckConnection(server As String, Optional userId As String = Nothing, Optional password As String = Nothing) As Boolean
 
             ' If() keeps a Nothing server out of the DataSource setter. ConnectTimeout is in
-            ' seconds, so an unreachable server fails after about two seconds.
-            Dim con As New SqlClient.SqlConnectionStringBuilder() With {.DataSource = If(server, String.Empty), .InitialCatalog = "master", .IntegratedSecurity = True, .ConnectTimeout = 2}
+            ' seconds, so an unreachable server fails after about two seconds. Without a user the
+            ' Windows login is used, with one the SQL login the user gave.
+            Dim con As New SqlClient.SqlConnectionStringBuilder() With {.DataSource = If(server, String.Empty), .InitialCatalog = "master", .IntegratedSecurity = String.IsNullOrEmpty(userId), .ConnectTimeout = 2}
+            If Not con.IntegratedSecurity Then
+                con.UserID = userId
+                con.Password = If(password, String.Empty)
+            End If
             Using sqlCon As New System.Data.SqlClient.SqlConnection(con.ConnectionString)
                 Try
                     ' Any error while opening returns False. Using still disposes the connection
