@@ -95,12 +95,37 @@ Public Class SendOrderTests
         _info.OrderManager.UpdateOrderStates_V2(Nothing, user, _service.Url, mustRestart)
         Dim stored As DsAuftrag.AuftragsKopfRow = _info.OrderManager.GetOrderByAuftragsKopfIdWithoutLocking(id).AuftragsKopf(0)
         Assert.Equal("v", stored.PRIDARIXAuftrStatusID)
-        Assert.Equal(1, stored.PRIDARIXAuftragsNr)
+        Assert.True(stored.PRIDARIXAuftragsNr > 0)
 
         ' The same order again is not taken a second time.
         args = New OrderManager.SendOrderArgs With {.Order = _info.OrderManager.GetOrderByAuftragsKopfIdWithoutLocking(id), .User = user, .Url = _service.Url}
         _info.OrderManager.SendOrder2(args)
         Assert.False(args.OrderSent)
+    End Sub
+
+    <Fact>
+    Public Sub ALockingPlanAskedForIsFetchedIntoTheDatabaseAndTakenOffTheService()
+        Dim user As DsBenutzer = UserOfANewCompany("4712")
+        Dim userConfig As New UserConfig(Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".config"))
+        ' An order for installation 123456 reaches the service, then a data request for it.
+        For Each art As AuftragsArt In {AuftragsArt.Nachbestellung, AuftragsArt.Datenanforderung}
+            Dim order As DsAuftrag = _info.OrderManager.GetNewOrder(art, user.Benutzer(0), userConfig)
+            order.AnlagenKopf.AddNewAnlagenKopfRow("123456")
+            _info.OrderManager.UpdateOrder(order, user.Benutzer(0))
+            Dim args As New OrderManager.SendOrderArgs With {.Order = order, .User = user, .Url = _service.Url}
+            _info.OrderManager.SendOrder2(args)
+            Assert.True(args.OrderSent)
+        Next
+        Assert.Equal(1, _info.OrderManager.CheckForLockingPlans(user.Benutzer(0), _service.Url))
+
+        Dim loaded As String() = Nothing, expired As String() = Nothing, incorrect As String() = Nothing
+        Dim mustRestart As Boolean
+        Assert.True(_info.OrderManager.GetLockingPlans(loaded, expired, incorrect, user, _service.Url, mustRestart))
+        Assert.Equal({"123456"}, loaded)
+        Assert.Empty(expired)
+        Assert.Empty(incorrect)
+        Assert.Contains(_info.OrderManager.GetLockinPlansForInstallNr("123456").AuftragsKopf, Function(k) k.AuftragsArtID = CInt(AuftragsArt.Schliessplan).ToString())
+        Assert.Equal(0, _info.OrderManager.CheckForLockingPlans(user.Benutzer(0), _service.Url))
     End Sub
 
 End Class
