@@ -27,6 +27,8 @@ Public Class frmEntriesFromStoredSikas
     Public Enum Modes
         SelectSika = 0
         ShowSikas = 1
+        ' The stored cards the Tools menu shows, to load one for the next steps.
+        LoadSelect = ShowSikas
     End Enum
 
     Public Property Mode As Modes
