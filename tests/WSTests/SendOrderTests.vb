@@ -103,19 +103,25 @@ Public Class SendOrderTests
         Assert.False(args.OrderSent)
     End Sub
 
+    ''' <summary>A new order of that kind for that installation, saved and sent; with a key number, one closure.</summary>
+    Private Function SendNewOrder(user As DsBenutzer, art As AuftragsArt, anlagenNr As String, Optional schlNr As String = Nothing) As DsAuftrag
+        Dim order As DsAuftrag = _info.OrderManager.GetNewOrder(art, user.Benutzer(0), New UserConfig(Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".config")))
+        order.AuftragsKopf(0).Kommission = "Commission " & anlagenNr
+        Dim installation As DsAuftrag.AnlagenKopfRow = order.AnlagenKopf.AddNewAnlagenKopfRow(anlagenNr)
+        If schlNr IsNot Nothing Then order.Schliessungen.AddNewSchliessungenRow(installation.ID, order.Auftragskennzeichen(0).ID).SchliessungsNr = schlNr
+        _info.OrderManager.UpdateOrder(order, user.Benutzer(0))
+        Dim args As New OrderManager.SendOrderArgs With {.Order = order, .User = user, .Url = _service.Url}
+        _info.OrderManager.SendOrder2(args)
+        Assert.True(args.OrderSent)
+        Return args.Order
+    End Function
+
     <Fact>
     Public Sub ALockingPlanAskedForIsFetchedIntoTheDatabaseAndTakenOffTheService()
         Dim user As DsBenutzer = UserOfANewCompany("4712")
-        Dim userConfig As New UserConfig(Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".config"))
         ' An order for installation 123456 reaches the service, then a data request for it.
-        For Each art As AuftragsArt In {AuftragsArt.Nachbestellung, AuftragsArt.Datenanforderung}
-            Dim order As DsAuftrag = _info.OrderManager.GetNewOrder(art, user.Benutzer(0), userConfig)
-            order.AnlagenKopf.AddNewAnlagenKopfRow("123456")
-            _info.OrderManager.UpdateOrder(order, user.Benutzer(0))
-            Dim args As New OrderManager.SendOrderArgs With {.Order = order, .User = user, .Url = _service.Url}
-            _info.OrderManager.SendOrder2(args)
-            Assert.True(args.OrderSent)
-        Next
+        SendNewOrder(user, AuftragsArt.Nachbestellung, "123456")
+        SendNewOrder(user, AuftragsArt.Datenanforderung, "123456")
         Assert.Equal(1, _info.OrderManager.CheckForLockingPlans(user.Benutzer(0), _service.Url))
 
         Dim loaded As String() = Nothing, expired As String() = Nothing, incorrect As String() = Nothing
@@ -126,6 +132,25 @@ Public Class SendOrderTests
         Assert.Empty(incorrect)
         Assert.Contains(_info.OrderManager.GetLockinPlansForInstallNr("123456").AuftragsKopf, Function(k) k.AuftragsArtID = CInt(AuftragsArt.Schliessplan).ToString())
         Assert.Equal(0, _info.OrderManager.CheckForLockingPlans(user.Benutzer(0), _service.Url))
+    End Sub
+
+    <Fact>
+    Public Sub TheOrdersSentAreTracked()
+        Dim user As DsBenutzer = UserOfANewCompany("4713")
+        Dim order As DsAuftrag = SendNewOrder(user, AuftragsArt.Nachbestellung, "654321")
+        Dim mustRestart As Boolean
+        Dim tracking As dsOrderTracking = _info.OrderManager.RefreshOrderTracking(user, _service.Url, mustRestart)
+        Assert.Equal("Commission 654321", tracking.OrderTracking.Single().Kommission)
+        Assert.Equal(order.AuftragsKopf(0).ID, tracking.OrderTracking.Single().MatrixAuftrID)
+    End Sub
+
+    <Fact>
+    Public Sub AKeyNumberLeadsToTheInstallationOfTheOrdersSentWithIt()
+        Dim user As DsBenutzer = UserOfANewCompany("4714")
+        SendNewOrder(user, AuftragsArt.Nachbestellung, "765432", "S-77")
+        Dim mustRestart As Boolean
+        Assert.Equal({"765432"}, _info.OrderManager.GetAnlagennummerBySchlNr("S-77", user, _service.Url, mustRestart))
+        Assert.Empty(_info.OrderManager.GetAnlagennummerBySchlNr("S-78", user, _service.Url, mustRestart))
     End Sub
 
 End Class
