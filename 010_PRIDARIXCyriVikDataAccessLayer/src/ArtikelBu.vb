@@ -34,4 +34,7 @@ Public Enum ArtikelBu
     Wartung
     ' The business unit the new-installation express wizard (009) starts with.
     ArchitecturalFinishing
+    ' Names the Taldetra import (007) uses for lines ordered and lines the supplier confirmed.
+    bestellt
+    confirmed
 End Enum

@@ -15,4 +15,7 @@ Public Enum ESchliessungsArt
     Sperrfunktion
     ZylinderAenderung
     Engineering
+    ' Names the Taldetra export (007) uses: the electronic group and its cylinders.
+    ElektronikGruppe = Master
+    ElektronikZyliner = Cylinder
 End Enum

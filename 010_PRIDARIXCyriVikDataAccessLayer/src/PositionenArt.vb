@@ -22,4 +22,11 @@ Public Enum PositionenArt
     Zylinder = Lock
     ' The lock (closure) position, as the Excel plan (009) and Taldetra (007) name it.
     Schliessung = Lock
+    Normal = Unknown
+    undefined = Unknown
+    ' An electronic key position (2, as the print code reads it) and a position that only adds
+    ' keys to its closure.
+    ESchliessung = ESchlüssel
+    Bestueckung = ESchlüssel
+    Schliessblech = Schluessel
 End Enum

@@ -256,6 +256,8 @@ Public Shared ReadOnly KundenAuftragsStatusDic As Dictionary(Of KundenAuftragsSt
             TechnicalStructureComplete
             LockingSystemheaderComplete
             Incomplete
+            ' No status given (the CMatrix import reads an empty one so).
+            none = Unknown
         End Enum
 
     End Class
