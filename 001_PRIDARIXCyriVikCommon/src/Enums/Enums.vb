@@ -71,6 +71,10 @@ Namespace Enums
         Kontrollstation
         Schliessungsaenderung
         SicherungsKarte
+        Orders
+        Lieferung
+        Janusoption
+        PLDIndienst
         ' Names the order logic (004) uses.
         OnlineReklamation
         Anlagenbestellung
@@ -121,7 +125,6 @@ Namespace Enums
         GroupKey
         HereditaryBlockingsTurbo
         KlauselNeu
-        Lieferung
         MigrationIncompleteOrder
         Miscellaneous
         Neubestellung
