@@ -810,7 +810,7 @@ Public Class TaldetraManager
 
                 platformId = result(0).Id
             Else
-                Throw New Collections.Generic.KeyNotFoundException("Platform could not be found")
+                Throw New System.Collections.Generic.KeyNotFoundException("Platform could not be found")
             End If
         End If
 
