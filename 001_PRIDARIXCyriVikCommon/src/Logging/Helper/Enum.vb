@@ -21,6 +21,12 @@ Namespace Logging.Helper
         ''' </summary>
         ''' <remarks></remarks>
         Cancel
+        ' The same results under the names the main window, its controller and the views use.
+        Executed = DoneOk
+        Success = DoneOk
+        Succeed = DoneOk
+        PartlyExecuted = Cancel
+        CancelAction = Cancel
     End Enum
 
     ''' <summary>
