@@ -64,6 +64,9 @@ Produced
         BestellungVomHerstellerAngenommen = WaitingForTechVals
         auftragEingegangen = WaitingForTechVals
         BestellungIstFertig = ReadyForProduction
+        ' Production papers printed, as the views' printing and the controller's Silca export write it.
+        OK = Produced
+        Produktionsdokumente = Produced
     End Enum
 
 'Entities fü AuftragskundenStatus
