@@ -398,7 +398,7 @@ Public Class MainViewBase
                 ' Delivery orders with a delivery address print to that address. Otherwise,
                 ' when the first attachment header has no address, the user picks one in the
                 ' address book.
-                If {AuftragsArt.Lieferung}.Contains(order.Kopf.AuftragsArt) AndAlso _
+                If {PRIDARIX.CyriVik.Common.Enums.AuftragsArt.Lieferung}.Contains(order.Kopf.AuftragsArt) AndAlso _
                 order.Kopf.AuftragsAdressenRowByFK_ALAAdresse IsNot Nothing Then
                     'DER Druck eines Lieferscheines macht evtl. gar keinen Sinn da a) Noch nicht geliefert oder b) schon Rechnung(sadresse) vorhanden....
                     .ShippingAdress = order.Kopf.AuftragsAdressenRowByFK_ALAAdresse
