@@ -91,7 +91,7 @@ Partial Public Class frmMain
         End Try
     End Sub
 
-    Private Sub HandleViewChangedEvent(ByVal sender As Object, ByVal e As Controls.ViewChangedEventArgs)
+    Private Sub HandleViewChangedEvent(ByVal sender As Object, ByVal e As ViewChangedEventArgs)
         Dim mainView As String = e.NewView.ToString.ToLower
         ' Every item in tsMainFunctions must be a ToolStripButton, because the loop variable is
         ' typed that way. Each name needs a three-character prefix followed by the view name, e.g.
