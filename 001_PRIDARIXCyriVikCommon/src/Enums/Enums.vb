@@ -128,19 +128,16 @@ Namespace Enums
         MigrationIncompleteOrder
         Miscellaneous
         Neubestellung
-        NewPlantLocking
         None
         Order
         Reparatur
         Reserviert3
         Ruecknahme
-        SAMData
         StammAuftrag
         StandAlone
         Undefiniert
         Verschrottung
         Vuhr
-        Wartung
         Zylinder
         Reorder = Nachbestellung
         Extension = Erweiterung
@@ -149,6 +146,11 @@ Namespace Enums
         Complaint = Reklamation
         SerialSystem = Serie
         [ReadOnly] = Schliessplan
+        ' The kinds the new-order and card-copy dialogs (009) create, under the stored kinds (IDs 0-10):
+        ' the new installation, and the data request that a locking-plan/SAM request and a card copy are.
+        NewPlantLocking = Neuanlage
+        SAMData = Datenanforderung
+        Wartung = Datenanforderung
     End Enum
 
     Public Enum Technologie
