@@ -1,7 +1,7 @@
 ''' <summary>
-''' The auto-fill dialog on a grid of positions, as the order-items view hands it its columns: the
-''' column's value setter may refuse a line, and the text may go to the selected lines only (the
-''' running number from the current line is in ControlsTests).
+''' The auto-fill dialog on a grid of positions, as the order-items view hands it its columns: it
+''' fills the chosen column with a text, numbered from a start in steps, from the current line, in
+''' the selected lines or in all lines, through the column's value setter.
 ''' </summary>
 Public Class AutoFillTests
 
@@ -35,6 +35,18 @@ Public Class AutoFillTests
         Next
         PositionsGrid.Part(Of NumericUpDown)(dialog, "nudIncrementStart").Value = start
         PositionsGrid.Part(Of NumericUpDown)(dialog, "nudIncrementStep").Value = stepBy
+    End Sub
+
+    <Fact>
+    Public Sub FromTheCurrentLineEachLineGetsTheTextNumberedInStepsAfterIt()
+        Using grid As New PositionsGrid("a", "b", "c", "d"), dialog = Open(grid, 1)
+            Mode(dialog, "rbFromCurrentLine")
+            Increment(dialog, "rbIncAfterText", 5, 2)
+            PositionsGrid.Part(Of ComboBox)(dialog, "cbxFillValue").Text = "Door "
+            PositionsGrid.Click(dialog, "btnOK_Click")
+
+            Assert.Equal({"a", "Door 5", "Door 7", "Door 9"}, grid.Designations())
+        End Using
     End Sub
 
     <Fact>
