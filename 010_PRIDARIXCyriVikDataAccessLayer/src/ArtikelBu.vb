@@ -37,4 +37,7 @@ Public Enum ArtikelBu
     ' Names the Taldetra import (007) uses for lines ordered and lines the supplier confirmed.
     bestellt
     confirmed
+    ' The security-technology unit, whose installations the CLIQ wizard (009) refuses.
+    Sicherheitstechnik
+    SishNotSuitable = Sicherheitstechnik
 End Enum

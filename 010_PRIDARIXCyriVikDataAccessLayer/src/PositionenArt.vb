@@ -29,4 +29,7 @@ Public Enum PositionenArt
     ESchliessung = ESchlüssel
     Bestueckung = ESchlüssel
     Schliessblech = Schluessel
+    ' The key and cylinder positions as the CLIQ wizard (009) names them.
+    Schluesselloch = Schluessel
+    Schliesszylinder = Lock
 End Enum
