@@ -39,13 +39,13 @@ Partial Public Class CliqWizard03Finish
         ' If the stored value is True, this assignment raises CheckedChanged, which records the
         ' confirmation again under the current user's login name.
         cbxScrapConfirmed.Checked = CliqWizardContext.Order.Kopf.ScrappingConfirmed
-        cbxScrapConfirmed.BackColor = If(cbxScrapConfirmed.Checked, Drawing.Color.Empty, Common.PositionLineColors.Errorbackgroundcolor)
+        cbxScrapConfirmed.BackColor = If(cbxScrapConfirmed.Checked, Drawing.Color.Empty, PRIDARIX.CyriVik.Common.PositionLineColors.Errorbackgroundcolor)
         ' Select the Return Reason
         Dim isReturn As Boolean = CliqWizardContext.OrderType = AuftragsArt.Ruecknahme
         lblReturnReason.Visible = isReturn
         cbReturnReason.Visible = isReturn
         If isReturn Then
-            cbReturnReason.DataSource = Common.EnumHelper.GetBindableList(Of ReturnReason)()
+            cbReturnReason.DataSource = PRIDARIX.CyriVik.Common.EnumHelper.GetBindableList(Of ReturnReason)()
             ' The list position must equal the enum's numeric value, because the stored reason is
             ' used directly as the index.
             cbReturnReason.SelectedIndex = CliqWizardContext.Order.Kopf.ReturnReason
@@ -88,8 +88,8 @@ Partial Public Class CliqWizard03Finish
                 Return False
             End If
 
-            ' A return order needs a reason other than k_A.
-            If CliqWizardContext.OrderType = AuftragsArt.Ruecknahme AndAlso Me.CliqWizardContext.Order.Kopf.ReturnReason = ReturnReason.k_A Then
+            ' A return order needs a reason other than Unknown (none given).
+            If CliqWizardContext.OrderType = AuftragsArt.Ruecknahme AndAlso Me.CliqWizardContext.Order.Kopf.ReturnReason = ReturnReason.Unknown Then
                 Return False
             End If
 
@@ -176,7 +176,7 @@ Partial Public Class CliqWizard03Finish
     Private Sub cbxScrapConfirmed_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbxScrapConfirmed.CheckedChanged
         ' The confirmation is stored together with the login name of the current user.
         Me.CliqWizardContext.Order.Kopf.SetScrappingConfirmed(CyriVikContext.Current.CurrentUser.AnmeldeName, cbxScrapConfirmed.Checked)
-        cbxScrapConfirmed.BackColor = If(cbxScrapConfirmed.Checked, Drawing.Color.Empty, Common.PositionLineColors.Errorbackgroundcolor)
+        cbxScrapConfirmed.BackColor = If(cbxScrapConfirmed.Checked, Drawing.Color.Empty, PRIDARIX.CyriVik.Common.PositionLineColors.Errorbackgroundcolor)
         OnStatusChanged(EventArgs.Empty)
     End Sub
 
@@ -204,7 +204,7 @@ Partial Public Class CliqWizard03Finish
     Private Sub cbReturnReason_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles cbReturnReason.SelectedIndexChanged
         ' Items are KeyValuePair(Of Integer, String), matching ValueMember "Key" and DisplayMember
         ' "Value".
-        Me.CliqWizardContext.Order.Kopf.ReturnReason = Common.EnumHelper.ParseEnum(Of ReturnReason)(CType(cbReturnReason.SelectedItem, KeyValuePair(Of Integer, String)).Key)
+        Me.CliqWizardContext.Order.Kopf.ReturnReason = PRIDARIX.CyriVik.Common.EnumHelper.ParseEnum(Of ReturnReason)(CType(cbReturnReason.SelectedItem, KeyValuePair(Of Integer, String)).Key)
         OnStatusChanged(EventArgs.Empty)
     End Sub
 
