@@ -62,4 +62,34 @@ Public Class FunctionsMatrixTests
         Assert.False(Manager.SetFunktionenByMacro(ds, "", message))
     End Sub
 
+    <Fact>
+    Public Sub ClickingACellTogglesTheFunctionOfItsKeyAndLockUnlessTheMatrixIsReadOnly()
+        Dim ds = OrderWithClosures(2)
+        Dim first = ds.Schliessungen.GetSchliessungBySPos("1")
+        Dim second = ds.Schliessungen.GetSchliessungBySPos("2")
+        For Each closure In {first, second}
+            Dim pos = ds.Positionen.AddNewPositionenRow(ds.Kopf.ID, "N")
+            pos.SchliessungenID = closure.ID
+        Next
+
+        Dim matrix As New FunctionsMatrix.MatrixView(InfoManager.Current, Drawing.Brushes.Black, Drawing.Brushes.Gray, False)
+        Dim notes As New List(Of String)
+        AddHandler matrix.Notification, Sub(sender, e) notes.Add(e.Notification)
+        matrix.DataBind(New DataView(ds.Schliessungen), New DataView(ds.Positionen), False)
+        Dim column = matrix.FindRootColumn(first)
+        Dim rowOfSecond = 1
+
+        Assert.False(column.ProcessCellClick(rowOfSecond).IsEmpty)
+        Assert.True(Closes(ds, 1, 2) OrElse Closes(ds, 2, 1))
+
+        matrix.IsReadOnly = True
+        Assert.True(column.ProcessCellClick(rowOfSecond).IsEmpty)
+        Assert.Contains(Res.Matrix_IsReadOnly, notes)
+        Assert.True(Closes(ds, 1, 2) OrElse Closes(ds, 2, 1))
+
+        matrix.IsReadOnly = False
+        Assert.False(column.ProcessCellClick(rowOfSecond).IsEmpty)
+        Assert.False(Closes(ds, 1, 2) OrElse Closes(ds, 2, 1))
+    End Sub
+
 End Class
