@@ -39,6 +39,9 @@ Public Class MainViewBase
         MassDetermination
         Summary
         OrderTracking
+        ' The names the summary and mass determination views switch by: the positions and their summary.
+        Position = OrderItems
+        PositionSummary = Summary
     End Enum
 
 #End Region

@@ -225,7 +225,7 @@ Public Class MainView_MassDetermination
             CyriVikContext.OnSwitchToView(MainViewBase.View.PositionSummary)
         Else
             ' 29.11.2010 BugTracker 3251
-            Dim args As New Events.ParentFormMethodInvokerEventArgs(Events.ParentFormMethodInvokerEventArgs.Method.CheckOrder)
+            Dim args As New PRIDARIX.CyriVik.Controls.Events.ParentFormMethodInvokerEventArgs(PRIDARIX.CyriVik.Controls.Events.ParentFormMethodInvokerEventArgs.Method.CheckOrder)
             OnMethodInvoked(Me, args)
         End If
 

@@ -179,10 +179,10 @@ Partial Public Class MainView_OrderHead
         End If
         Select Case senderName
             Case tsbDeleteOrder.Name
-                Dim args As New Events.ParentFormMethodInvokerEventArgs(Events.ParentFormMethodInvokerEventArgs.Method.DeleteCurrentOrder)
+                Dim args As New PRIDARIX.CyriVik.Controls.Events.ParentFormMethodInvokerEventArgs(PRIDARIX.CyriVik.Controls.Events.ParentFormMethodInvokerEventArgs.Method.DeleteCurrentOrder)
                 OnMethodInvoked(Me, args)
             Case tsbCheckOrder.Name
-                Dim args As New Events.ParentFormMethodInvokerEventArgs(Events.ParentFormMethodInvokerEventArgs.Method.CheckOrder)
+                Dim args As New PRIDARIX.CyriVik.Controls.Events.ParentFormMethodInvokerEventArgs(PRIDARIX.CyriVik.Controls.Events.ParentFormMethodInvokerEventArgs.Method.CheckOrder)
                 OnMethodInvoked(Me, args)
                 ' After the check, the turbo light is recomputed only for HereditaryBlockingsTurbo
                 ' orders. This reads the first header row.
@@ -191,7 +191,7 @@ Partial Public Class MainView_OrderHead
                     SetTurboAmpel(CurrentOrder.CheckTurboPossible(anzeigeTexte), anzeigeTexte)
                 End If
             Case tsbExcelExport.Name
-                Dim args As New Events.ParentFormMethodInvokerEventArgs(Events.ParentFormMethodInvokerEventArgs.Method.ExcelExport)
+                Dim args As New PRIDARIX.CyriVik.Controls.Events.ParentFormMethodInvokerEventArgs(PRIDARIX.CyriVik.Controls.Events.ParentFormMethodInvokerEventArgs.Method.ExcelExport)
                 OnMethodInvoked(Me, args)
             Case Else
                 MessageBox.Show(Localisation.Properties.Resources.Message_NotImplemented)
