@@ -89,7 +89,7 @@ Public Class FrmOptions
 
             ' Removing a page clears its Parent, so Load skips initialising it and OK skips
             ' validating it.
-            For Each t As TabPage In tbcContainer.TabPages
+            For Each t As TabPage In tbcContainer.TabPages.Cast(Of TabPage).ToList()
                 If t IsNot remain Then
                     tbcContainer.TabPages.Remove(t)
                 End If

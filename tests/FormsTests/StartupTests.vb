@@ -21,4 +21,14 @@ Public Class StartupTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub OptionsAfterAFailedConnectionCheckShowOnlyTheDatabaseTab()
+        Using options As New PRIDARIX.CyriVik.Forms.FrmOptions()
+            options.ShowOnlyOneTab(PRIDARIX.CyriVik.Forms.FrmOptions.OptionTabs.Database)
+            Dim tabs As System.Windows.Forms.TabControl = CType(options.Controls.Find("tbcContainer", True)(0), System.Windows.Forms.TabControl)
+            Assert.Equal({"tbpDatabase"}, tabs.TabPages.Cast(Of System.Windows.Forms.TabPage).Select(Function(t) t.Name).ToArray())
+            Assert.Equal("tbpDatabase", tabs.SelectedTab.Name)
+        End Using
+    End Sub
+
 End Class
