@@ -18,4 +18,9 @@ Public Enum ESchliessungsArt
     ' Names the Taldetra export (007) uses: the electronic group and its cylinders.
     ElektronikGruppe = Master
     ElektronikZyliner = Cylinder
+    ' Names the AE import (007) gives its lines: K a key (2, as it stores it), C a cylinder, any
+    ' other code a line of its own kind.
+    eStandardHauptschlüssel = Key
+    ePin = Cylinder
+    eHauptschlüsselLoesch = 10
 End Enum

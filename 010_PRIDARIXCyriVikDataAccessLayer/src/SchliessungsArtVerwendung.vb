@@ -24,4 +24,8 @@ Public Enum SchliessungsArtVerwendung
     Gruppenschliesselfunktion = Gruppenschluessel
     Schliesselfunktion = KeyOnly
     Selbstfunktion = KeyAndLock
+    ' Names the AE import (007) finds closures by: its C lines' closures are of kind E (2), its
+    ' K lines' of kind GS (1).
+    Electronical = KeyOnly
+    Mechanical = Gruppenschluessel
 End Enum
