@@ -103,7 +103,7 @@ Public Class AEimport
                         ' compares equal to String.Empty here and also throws.
                         If Merkmal = String.Empty Then Throw New Common.Exceptions.ImportException(
                             String.Format("Merkmal {0} in {1} konnte nicht übersetzt werden.", AeMerkmaleArray(i),
-                                          dateiname), Nothing)
+                                          dateiname))
 
                         If Merkmal <> "" Then
                             positionsRow.SetMerkmalUnique(Merkmal.Split("=")(0), Merkmal.Split("=")(1))
