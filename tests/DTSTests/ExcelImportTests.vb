@@ -78,4 +78,27 @@ Public Class ExcelImportTests
         Next
     End Sub
 
+    <Fact>
+    Public Sub TheCheckOfALockChartPointsAtTheCellsInError()
+        Dim file = Path.Combine(Path.GetTempPath(), "dts-" & Guid.NewGuid().ToString("N") & ".xlsx")
+        WriteLockChart(file, {("G2", "4711"), ("AA10", "2"), ("AA16", "GHS Master"), ("AA17", "A1"),
+                              ("D18", "Front door"), ("H18", "1"), ("AA18", "X"),
+                              ("D19", "Cellar"), ("G19", "6"), ("H19", "two"), ("AA19", "X")})
+        Dim errors As List(Of Exceptions.ImportException)
+        Try
+            errors = New ExcelManager().CheckExcelPlan(file, True)
+        Finally
+            IO.File.Delete(file)
+        End Try
+
+        ' A row with a function but no SPos, in the SPos column (G); a count that is no number,
+        ' in the cylinder count column (H). Rows and columns count from 0.
+        Assert.Contains(errors, Function(e) e.Message = PRIDARIX.CyriVik.Localisation.Properties.Resources.Matrix_NoSPosSet AndAlso e.Range.Location = New Drawing.Point(6, 17))
+        Assert.Contains(errors, Function(e) e.Message = PRIDARIX.CyriVik.Localisation.Properties.Resources.Validation_NotNumeric AndAlso e.Range.Location = New Drawing.Point(7, 18))
+        ' Besides them only hints that system, profile and installation type (AJ2 to AJ4) are not
+        ' set; the master key column is right.
+        Assert.Equal({1, 2, 3}, errors.Where(Function(e) e.Range.X = 35).Select(Function(e) e.Range.Y).ToArray())
+        Assert.Equal(5, errors.Count)
+    End Sub
+
 End Class
