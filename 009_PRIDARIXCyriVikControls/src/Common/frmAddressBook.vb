@@ -85,13 +85,14 @@ Public Class frmAddressBook
         dgvAddressBook.SuspendLayout()
         dgvAddressBook.AutoGenerateColumns = False
 
-        dgvAddressBook.DataSource = _bs
-        dgvAddressBook.ResumeLayout()
-
+        ' The columns are named before the grid is bound: Mono takes the cells' values at binding.
         colId.DataPropertyName = Adressbuch.IDColumn.ColumnName
         colName.DataPropertyName = Adressbuch.BenutzerNachnameColumn.ColumnName
         colCompany.DataPropertyName = Adressbuch.BenutzerFirmenname1Column.ColumnName
         colCity.DataPropertyName = Adressbuch.BenutzerOrtColumn.ColumnName
+        dgvAddressBook.DataSource = _bs
+        dgvAddressBook.ResumeLayout()
+
 
         adrDetails.InternalAddDelete = False
         adrDetails.DataSource = Adressbuch
