@@ -39,8 +39,9 @@ Public Class MainViewBase
         MassDetermination
         Summary
         OrderTracking
-        ' The names the summary and mass determination views switch by: the positions and their summary.
+        ' The names the summary, closures and mass determination views switch by: the positions and their summary.
         Position = OrderItems
+        Positions = OrderItems
         PositionSummary = Summary
     End Enum
 

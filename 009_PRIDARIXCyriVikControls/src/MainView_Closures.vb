@@ -345,9 +345,9 @@ Public Class MainView_Closures
 
                     ' System types are tested as a flag bit, ABS by equality. Any other type sets
                     ' no filter but still switches to the positions view.
-                    If (CyriVikContext.CurrentAuftragsKopfRow.AnlagenTyp And CyriVikContextAnlagenTyp.SchliessSystem) = CyriVikContextAnlagenTyp.SchliessSystem Then
+                    If (CyriVikContext.CurrentAuftragsKopfRow.AnlagenTyp And AnlagenTyp.SchliessSystem) = AnlagenTyp.SchliessSystem Then
                         CyriVikContext.CurrentPositionView.SetSposFilter(newFilter)
-                    ElseIf CyriVikContext.CurrentAuftragsKopfRow.AnlagenTyp = CyriVikContextAnlagenTyp.ABS Then
+                    ElseIf CyriVikContext.CurrentAuftragsKopfRow.AnlagenTyp = AnlagenTyp.ABS Then
                         CyriVikContext.CurrentPositionView.SetClosureNrFilter(newFilter)
                     End If
 
