@@ -148,7 +148,20 @@ Public Module IoHelper
         Public Function HasAccess(directory As DirectoryInfo, right As FileSystemRights) As Boolean
 
             ' Get the collection of authorization rules that apply to the given directory.
-            Dim acl As AuthorizationRuleCollection = directory.GetAccessControl().GetAccessRules(True, True, GetType(SecurityIdentifier))
+            Dim acl As AuthorizationRuleCollection
+            Try
+                acl = directory.GetAccessControl().GetAccessRules(True, True, GetType(SecurityIdentifier))
+            Catch ex As PlatformNotSupportedException
+                ' No Windows access rules here (Mono): the file system answers a write probe.
+                Try
+                    Dim probe As String = Path.Combine(directory.FullName, Path.GetRandomFileName())
+                    File.WriteAllBytes(probe, New Byte() {})
+                    File.Delete(probe)
+                    Return True
+                Catch
+                    Return False
+                End Try
+            End Try
 
             Return HasFileOrDirectoryAccess(right, acl)
 
@@ -156,7 +169,19 @@ Public Module IoHelper
 
         Public Function HasAccess(file As FileInfo, right As FileSystemRights) As Boolean
 
-            Dim acl As AuthorizationRuleCollection = file.GetAccessControl().GetAccessRules(True, True, GetType(SecurityIdentifier))
+            Dim acl As AuthorizationRuleCollection
+            Try
+                acl = file.GetAccessControl().GetAccessRules(True, True, GetType(SecurityIdentifier))
+            Catch ex As PlatformNotSupportedException
+                ' No Windows access rules here (Mono): the file system answers whether it opens for writing.
+                Try
+                    Using file.Open(FileMode.Open, FileAccess.Write, FileShare.ReadWrite)
+                    End Using
+                    Return True
+                Catch
+                    Return False
+                End Try
+            End Try
 
             Return HasFileOrDirectoryAccess(right, acl)
 
