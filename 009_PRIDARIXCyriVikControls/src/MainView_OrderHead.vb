@@ -403,6 +403,35 @@ Partial Public Class MainView_OrderHead
     End Function
 
     ''' <summary>
+    ''' Binds the header fields to the current order's head row (the counterpart of ClearBindings):
+    ''' commission, HBN, hint, order numbers, order date and the differing customer number; the
+    ''' quote number is written by its own handler; the installations list shows the head's
+    ''' installations by number and selects by id. _initializing keeps the change handlers quiet.
+    ''' </summary>
+    Private Sub InitializeBindings()
+        _initializing = True
+        SuspendLayout()
+        tbKommission.DataBindings.Add("Text", _bsCurOrder, "Kommission", True, DataSourceUpdateMode.OnValidation, String.Empty)
+        tbHBN.DataBindings.Add("Text", _bsCurOrder, "HBN", True, DataSourceUpdateMode.OnValidation, String.Empty)
+        tbHinweis.DataBindings.Add("Text", _bsCurOrder, "Hinweis", True, DataSourceUpdateMode.OnValidation, String.Empty)
+        tbMatrixOrderNumber.DataBindings.Add("Text", _bsCurOrder, "MatrixAuftragsNr", True, DataSourceUpdateMode.OnValidation, String.Empty)
+        tbPridarixOrderNumber.DataBindings.Add("Text", _bsCurOrder, "PRIDARIXAuftragsNr", True, DataSourceUpdateMode.OnValidation, String.Empty)
+        ndtpOrderDate.DataBindings.Add("ControlValue", _bsCurOrder, "AuftragsDatum", True, DataSourceUpdateMode.OnPropertyChanged)
+        tbForCustomer.DataBindings.Add("Text", _bsCurOrder, "AbweichendeKdNr", True, DataSourceUpdateMode.OnValidation, String.Empty)
+        tbQuoteRef.Text = CurrentAuftrag.AngebotsNummer
+
+        lbInstallations.DisplayMember = "Key"
+        lbInstallations.ValueMember = "Value"
+        lbInstallations.DataSource = BindingHelper.CreateBindableInstallationList(CurrentHeader.GetAuftragsKopf_AnlagenKopfRows, False)
+        ResumeLayout()
+        _initializing = False
+        If lbInstallations.Items.Count > 0 Then
+            lbInstallations.SelectedIndex = 0
+            OnSelectedInstallationChanged(Nothing, Nothing)
+        End If
+    End Sub
+
+    ''' <summary>
     ''' _initializing blocks the change handlers while data sources are detached.
     ''' </summary>
     Private Sub ClearBindings()
