@@ -127,9 +127,9 @@ Public Class frmEntriesFromStoredSikas
         Me.tsbSuche.Text = Localisation.Properties.Resources.SikaImport_tsbSuche_text
         Me.tsbSubmit.Text = Localisation.Properties.Resources.SikaImport_tsbSubmit_text
 
-        Me.dgvStoredSikas.Columns("Anlagennummer").HeaderText = Localisation.Properties.Resources.SikaImport_dgvCol_Installation_text
+        Me.dgvStoredSikas.Columns("AnlagenNummer").HeaderText = Localisation.Properties.Resources.SikaImport_dgvCol_Installation_text
         Me.dgvStoredSikas.Columns("SikaString").HeaderText = Localisation.Properties.Resources.SikaImport_dgvCol_Cardstring_text
-        Me.dgvStoredSikas.Columns("Einlesedatum").HeaderText = Localisation.Properties.Resources.SikaImport_dgvCol_RecordDate_text
+        Me.dgvStoredSikas.Columns("EinleseDatum").HeaderText = Localisation.Properties.Resources.SikaImport_dgvCol_RecordDate_text
 
         ' Help Files
         HelpProvider1.HelpNamespace = Global.PRIDARIX.CyriVik.Common.Configuration.CyriVikPath.CyriVikHelpFile
