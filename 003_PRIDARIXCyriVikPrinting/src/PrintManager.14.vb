@@ -245,6 +245,7 @@ Partial Public Class PrintManager
         MatrixReport = functionchart
         PrintOrderShort = functionsummary
         PrintSummePositions = productsummary
+        PrintSummePositions2 = productsummarytyp2
         PrintSummeSystemPlusMZKeys = productsummarytyp2
         Lieferschein = shippinglist
         Technische_Werte = techvalues
