@@ -1541,6 +1541,9 @@ endfunction:
       Merkmal = 4
       Anzahl = 5
       Schliessung = 6
+      ' The length (L) and surface (OF) features, as the key/cylinder express wizard (009) names them.
+      Length = MerkmalL
+      Surface = MerkmalOf
     End Enum
 
     Public ReadOnly Property IsError As Boolean
