@@ -40,4 +40,11 @@ Public Enum ArtikelBu
     ' The security-technology unit, whose installations the CLIQ wizard (009) refuses.
     Sicherheitstechnik
     SishNotSuitable = Sicherheitstechnik
+    ' Names the key/cylinder express wizard (009) uses: a series card (GnetArt, SiZy) is SV, an
+    ' installation of its own (ZylinderArt, KSA) is VA, none chosen yet is Unbekannt.
+    GnetArt = SV
+    SiZy = SV
+    ZylinderArt = VA
+    KSA = VA
+    Unspecified = Unbekannt
 End Enum
