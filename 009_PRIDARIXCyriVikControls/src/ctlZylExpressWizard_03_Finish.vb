@@ -184,14 +184,14 @@ Leave_From_Method:
             newOrder.Item(_order.Positionen.AnzahlZColumn.ColumnName) = CType(older, DsAuftrag.PositionenRow).AnzahlZ
             newOrder.Item(_order.Positionen.AnzahlSColumn.ColumnName) = CType(older, DsAuftrag.PositionenRow).AnzahlS
             ' Only the L and OF article types go into the article string.
-            newOrder.Item(_order.Positionen.ArtikelNrColumn.ColumnName) = CType(older, DsAuftrag.PositionenRow).GetArticleString(GetArticleType:={"L", "OF"})
+            newOrder.Item(_order.Positionen.ArtikelNrColumn.ColumnName) = CType(older, DsAuftrag.PositionenRow).GetArticleString("L", "OF")
             ' Format values for ol L merkmale
-            Dim ms As DsAuftrag.MerkmaleRow = CType(older, DsAuftrag.PositionenRow).GetMerkmaleValidRows(articleType:="OF").FirstOrDefault
+            Dim ms As DsAuftrag.MerkmaleRow = CType(older, DsAuftrag.PositionenRow).GetMerkmaleValidRows("OF").FirstOrDefault
             If Not IsNothing(ms) Then
                 newOrder.Item("sf") = ms.Auspraegung
             End If
 
-            Dim ml As DsAuftrag.MerkmaleRow = CType(older, DsAuftrag.PositionenRow).GetMerkmaleValidRows(articleType:="L").FirstOrDefault
+            Dim ml As DsAuftrag.MerkmaleRow = CType(older, DsAuftrag.PositionenRow).GetMerkmaleValidRows("L").FirstOrDefault
             If Not IsNothing(ml) Then
                 Dim la As String = String.Empty
                 Dim lb As String = String.Empty
