@@ -49,6 +49,10 @@ Public Enum CopyColumn As Integer
   RD = 131072
   Serienprofil = 262144
   SobezSchliessung = 524288
+  ' The columns the closures view copies by: the closure's designation, its Reide colour, its special designation.
+  Bezeichnung = SchliessungsBezeichnung
+  Reidenfarbe = RD
+  Sobez = SobezSchliessung
   LieferKlammer = 1048576
   Auftragsdatum = 2097152
   AuftragsNr = 4194304
