@@ -188,12 +188,12 @@ Public Class MainView_Closures
 
             If tsbFilterGSClosures.Checked Then
 
-                _view.RowFilter = tmpClosureFilter + "= " + CStr(Enums.SchliessungsArtVerwendung.GS)
+                _view.RowFilter = tmpClosureFilter + "= " + CStr(DataAccessLayer.SchliessungsArtVerwendung.GS)
 
                 ' The kind list gets the same filter, so the combo column only offers kinds
                 ' matching the active filter. _schlArtView is always set together with _view in
                 ' RefreshView.
-                _schlArtView.RowFilter = schlArtUsageColName + " = " + CStr(Enums.SchliessungsArtVerwendung.GS)
+                _schlArtView.RowFilter = schlArtUsageColName + " = " + CStr(DataAccessLayer.SchliessungsArtVerwendung.GS)
                 tmiReorderKeys.Enabled = dsAuftrag.Kopf.IsReadOnlySpl
                 ' Only order kinds ArtA and ArtHybrid may create new order lines from GS locks.
                 tmiNewOrderLine.Enabled = (auftragkopfType = Enums.AuftragsArt.ArtA OrElse auftragkopfType = Enums.AuftragsArt.ArtHybrid)
@@ -202,16 +202,16 @@ Public Class MainView_Closures
             ElseIf tsbFilterNonGSClosures.Checked Then
 
                 ' Shows every lock whose kind usage is numerically greater than GS.
-                _view.RowFilter = tmpClosureFilter + "> " + CStr(Enums.SchliessungsArtVerwendung.GS)
+                _view.RowFilter = tmpClosureFilter + "> " + CStr(DataAccessLayer.SchliessungsArtVerwendung.GS)
 
-                _schlArtView.RowFilter = schlArtUsageColName + " > " + CStr(Enums.SchliessungsArtVerwendung.GS)
+                _schlArtView.RowFilter = schlArtUsageColName + " > " + CStr(DataAccessLayer.SchliessungsArtVerwendung.GS)
                 tmiReorderKeys.Enabled = (False)
                 tmiNewOrderLine.Enabled = (False)
                 tmiAddElectronicKey.Enabled = (auftragkopfType = Enums.AuftragsArt.ArtHybrid)
             Else
-                _view.RowFilter = tmpClosureFilter + "= " + CStr(Enums.SchliessungsArtVerwendung.MZ)
+                _view.RowFilter = tmpClosureFilter + "= " + CStr(DataAccessLayer.SchliessungsArtVerwendung.MZ)
 
-                _schlArtView.RowFilter = schlArtUsageColName + " = " + CStr(Enums.SchliessungsArtVerwendung.MZ)
+                _schlArtView.RowFilter = schlArtUsageColName + " = " + CStr(DataAccessLayer.SchliessungsArtVerwendung.MZ)
                 tmiReorderKeys.Enabled = (False)
                 tmiNewOrderLine.Enabled = (False)
                 tmiAddElectronicKey.Enabled = (auftragkopfType = Enums.AuftragsArt.ArtHybrid)
