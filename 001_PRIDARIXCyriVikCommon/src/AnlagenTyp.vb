@@ -153,7 +153,7 @@ Public Enum AnlagenTyp
   Zkat_S = &H8000003C
   Zutritt = &H8000003D
   ' The kind the application context (013) names.
-  MSP = &H8000003E
+  MSP = &H80000047
   IndividualGS = Individualschluessel Or SpalteSchl
   PlombeZp = Plombe Or SpalteZyl
   ZutrittPL = Zutritt Or Plombe
