@@ -31,8 +31,8 @@ Public Class DatabaseWizardTests
 
     <Fact>
     Public Sub InstallStepCreatesTheDatabaseAndItsFirstUserOnTheServer()
-        Dim catalog As String = "WizTest" & Guid.NewGuid().ToString("N").Substring(0, 8)
-        Dim target = CyriVikConnectionString.GetCustomConnection(String.Format("Data Source={0};Initial Catalog={1};User ID=WizUser;Password=Wiz-1", Server, catalog), True)
+        Dim suffix As String = Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim target = CyriVikConnectionString.GetCustomConnection(String.Format("Data Source={0};Initial Catalog=WizTest{1};User ID=WizUser{1};Password=Wiz-1", Server, suffix), True)
 
         ' The state the wizard's earlier steps leave: an admin, the target, what the check found
         ' to do, the sa password and the first user.
@@ -70,6 +70,14 @@ Public Class DatabaseWizardTests
         Dim check = GetType(CheckSQLServerWorker).GetMethod("CheckConnection", BindingFlags.Static Or BindingFlags.NonPublic)
         Assert.True(CBool(check.Invoke(Nothing, {Server, "sa", SaPassword})))
         Assert.False(CBool(check.Invoke(Nothing, {Server, "sa", SaPassword & "-wrong"})))
+    End Sub
+
+    <Fact>
+    Public Sub ConnectionTestOfTheConnectionDialogsTellsAReachableDatabaseFromAWrongLogin()
+        ' The check the connection list and the edit dialog run, in its progress dialog.
+        Dim master = "Data Source={0};Initial Catalog=master;User ID=sa;Password={1}"
+        Assert.Equal(ConnectionStringWorkerResult.Success, ProgressBarDialog.CheckConnectionString(String.Format(master, Server, SaPassword)))
+        Assert.Equal(ConnectionStringWorkerResult.Failure, ProgressBarDialog.CheckConnectionString(String.Format(master, Server, SaPassword & "-wrong")))
     End Sub
 
     <Fact>
