@@ -1544,6 +1544,10 @@ endfunction:
       ' The length (L) and surface (OF) features, as the key/cylinder express wizard (009) names them.
       Length = MerkmalL
       Surface = MerkmalOf
+      ' Names the positions view (009) uses.
+      Quantity = Anzahl
+      Key = Schliessung
+      New_Order_Error = 7
     End Enum
 
     Public ReadOnly Property IsError As Boolean

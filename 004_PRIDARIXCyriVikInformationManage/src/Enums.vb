@@ -16,6 +16,10 @@ Public Enum ArticleParseError As Integer
   ' Names the dialogs (009) use.
   WrongSyntax = Syntax
   StringTooLong = Length
+  ' Names the positions grid (009) uses.
+  TooLong = Length
+  InvalidCombination = 3
+  OneOrMoreAttributesDoNotExist = 4
 End Enum
 
 Public Enum ArticleTables As Integer
@@ -53,6 +57,23 @@ Public Enum CopyColumn As Integer
   Bezeichnung = SchliessungsBezeichnung
   Reidenfarbe = RD
   Sobez = SobezSchliessung
+  ' The columns the positions grid (009) copies by.
+  NoColumn = None
+  NewLengthA = LA
+  NewLengthB = LB
+  NewSurface = [OF]
+  ArticleFromOrgnr = Artikel
+  ArtikelNr = Artikel
+  Description1 = Bezeichnung1
+  ArtikelBez = Bezeichnung1
+  Description2 = Bezeichnung2
+  NewSPos = SPos
+  NewEschlType = ESchliessung
+  NewKeyQuant = AnzahlS
+  AnzahlSchluessel = AnzahlS
+  NewCQuant = AnzahlZ
+  SobezZOrAltMarking = SobezZ
+  PluscliqMarking = Marking
   LieferKlammer = 1048576
   Auftragsdatum = 2097152
   AuftragsNr = 4194304
@@ -84,6 +105,9 @@ Public Enum HandleEditOfSchliessungsInfoResult As Integer
   Success = 0
   InstallationMissmatch = 1
   UserAbort = 2
+  ' Names the positions view (009) uses.
+  MessageBoxWasShownAndCancelWasClicked = UserAbort
+  WarningInstallationMismatch = InstallationMissmatch
 End Enum
 
 Public Enum ItemAddPosition As Integer
@@ -91,6 +115,9 @@ Public Enum ItemAddPosition As Integer
   EndOfList = 1
     ' Names the order logic (004) uses.
     AfterSelection = 2
+    ' Names the positions grid (009) uses.
+    Before = BeforeCurrent
+    After = AfterSelection
 End Enum
 
 Public Enum ItemAddType As Integer
@@ -99,6 +126,11 @@ Public Enum ItemAddType As Integer
   PlainGroupKey = 2
   CopyWithNewSPos = 3
   CopyAll = 4
+  ' Names the positions grid (009) uses.
+  Normal = Plain
+  CopyNextSpos = CopyWithNewSPos
+  CopySamePosition = CopyAll
+  Cloned = CopyAll
 End Enum
 
 Public Enum ItemDeleteResult As Integer
@@ -182,4 +214,8 @@ Public Enum SchliessungsInfoType As Integer
   Schliessungsnummer = 2
     ' Names the order logic (004) uses.
     SposWithSpos2 = SPosWithSPosKennzeichen
+    ' Names the positions view (009) uses: a key found by its SPos and marker, a closure by its number.
+    KEY = SPosWithSPosKennzeichen
+    SchlN = Schliessungsnummer
+    ClosureNumber = Schliessungsnummer
 End Enum

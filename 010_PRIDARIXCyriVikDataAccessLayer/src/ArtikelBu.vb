@@ -47,4 +47,9 @@ Public Enum ArtikelBu
     ZylinderArt = VA
     KSA = VA
     Unspecified = Unbekannt
+    ' Names the positions view (009) uses: stock articles, none, and the PBS unit.
+    Stock = STK
+    Lagerartikel = STK
+    None = Unbekannt
+    BU_PBS = 21
 End Enum

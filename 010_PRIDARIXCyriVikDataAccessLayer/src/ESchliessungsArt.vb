@@ -23,4 +23,7 @@ Public Enum ESchliessungsArt
     eStandardHauptschlüssel = Key
     ePin = Cylinder
     eHauptschlüsselLoesch = 10
+    ' Names the positions view (009) uses for the single keys whose alternative markings are checked, as the order check (004) does.
+    Schluessel = Einzelschlüssel
+    Alt = Einzelschlüssel
 End Enum

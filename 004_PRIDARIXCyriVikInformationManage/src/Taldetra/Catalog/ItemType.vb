@@ -21,6 +21,15 @@ Namespace Taldetra.Catalog
         Stock = Other
         ProgDev = ProgDevs
         Article = Key Or Cylinder Or Other Or Component
+        ' Names the positions view (009) uses: the keys of a plan, a single (cylinder) article,
+        ' a finished product and a complaint's extra part.
+        MasterKey = Key
+        GroupKey = Key
+        GroupingKey = Key
+        ElectronicKey = Key
+        [Single] = Cylinder
+        EndProduct = Cylinder
+        ComplaintExtension = Component
     End Enum
 
     Public Module ItemTypeFunctions
