@@ -170,13 +170,13 @@ Partial Public Class MainView_OrderItems
         tsbFilterECylinder.Visible = CyriVikContext.IsCurrentOrderElectronic
         tsbFilterECylinder.Checked = False
         ' The MZ-closures filter is hidden only for FMZ systems.
-        tsbFilterMZClosures.Visible = Me.SystemType <> AnlagenTyp.FMZ
+        tsbFilterMZClosures.Visible = Me.SystemType <> CyriVik.Common.AnlagenTyp.FMZ
         tsbShowCylinderGroups.Visible = CyriVikContext.HasCurrentOrderCylindergroups
 
         ' HasFlag tests the MKS_ADVANCED bit, so combined system types containing it also count.
         ' The FME test further down uses equality and matches only that exact value.
         tsbAddGroupKey.ToolTipText = If(
-            Me.SystemType.HasFlag(AnlagenTyp.MKS_ADVANCED),
+            Me.SystemType.HasFlag(CyriVik.Common.AnlagenTyp.MKS_ADVANCED),
             Resources.GroupKey_AddNew,
             Resources.GroupKey_AddNewNonPridarix)
 
@@ -193,8 +193,8 @@ Partial Public Class MainView_OrderItems
 
         ' Mks and Stock can be picked only for StandAlone orders, but Mks is checked in every
         ' case, together with SelectedItemTypes MasterKey.
-        ctlConfigTotal.rbMks.Enabled = CType(_curOrder.AuftragsArt, AuftragsArt) = AuftragsArt.StandAlone
-        ctlConfigTotal.rbStock.Enabled = CType(_curOrder.AuftragsArt, AuftragsArt) = AuftragsArt.StandAlone
+        ctlConfigTotal.rbMks.Enabled = CType(_curOrder.AuftragsArt, Enums.AuftragsArt) = Enums.AuftragsArt.StandAlone
+        ctlConfigTotal.rbStock.Enabled = CType(_curOrder.AuftragsArt, Enums.AuftragsArt) = Enums.AuftragsArt.StandAlone
         ctlConfigTotal.rbMks.Checked = True
         ctlConfigTotal.SelectedItemTypes = ItemType.MasterKey
         ctlConfigTotal.AllowedItemTypes = ItemType.MasterKey Or ItemType.GroupingKey Or ItemType.ElectronicKey Or ItemType.ComplaintExtension Or ItemType.EndProduct
@@ -202,12 +202,12 @@ Partial Public Class MainView_OrderItems
         ' These indices are chosen on every activation from the current system type. MKS_ADVANCED
         ' uses the closure-number and SobezZ columns, any other type uses the CLIQ marking
         ' columns. Read them only after activation.
-        _dgvItemsIndexSnrOrCliqMarking = If(Me.SystemType.HasFlag(AnlagenTyp.MKS_ADVANCED), colDI_SchliessungsNr.Index, colDI_CliqMarking.Index)
-        _dgvItemsIndexSobezZ = If(Me.SystemType.HasFlag(AnlagenTyp.MKS_ADVANCED), colDI_SobezZ.Index, colDI_CliqAltMarking.Index)
-        _dgvEKeysIndexSobezOrAltMarking = If(Me.SystemType = AnlagenTyp.FME, colEK_SobezS.Index, colEK_AltMarking.Index)
+        _dgvItemsIndexSnrOrCliqMarking = If(Me.SystemType.HasFlag(CyriVik.Common.AnlagenTyp.MKS_ADVANCED), colDI_SchliessungsNr.Index, colDI_CliqMarking.Index)
+        _dgvItemsIndexSobezZ = If(Me.SystemType.HasFlag(CyriVik.Common.AnlagenTyp.MKS_ADVANCED), colDI_SobezZ.Index, colDI_CliqAltMarking.Index)
+        _dgvEKeysIndexSobezOrAltMarking = If(Me.SystemType = CyriVik.Common.AnlagenTyp.FME, colEK_SobezS.Index, colEK_AltMarking.Index)
 
         ' Grids are read-only when the order cannot be written or is a MigrationIncompleteOrder.
-        _isReadOnly = Not CyriVikContext.IsCurrentOrderWriteable OrElse CyriVikContext.CurrentOrder.Kopf.AuftragsArt = AuftragsArt.MigrationIncompleteOrder
+        _isReadOnly = Not CyriVikContext.IsCurrentOrderWriteable OrElse CyriVikContext.CurrentOrder.Kopf.AuftragsArt = Enums.AuftragsArt.MigrationIncompleteOrder
         dgvItems.ReadOnly = _isReadOnly
         dgvGroupKeys.ReadOnly = _isReadOnly
         dgvElectronicKeys.ReadOnly = _isReadOnly
@@ -220,7 +220,7 @@ Partial Public Class MainView_OrderItems
         colGK_SchliessungsNr.ReadOnly = True
         colEK_SPos.ReadOnly = True
         ' The closure number can be edited only in FJA systems.
-        colEK_ClosureNumber.ReadOnly = (Me.SystemType <> AnlagenTyp.FJA)
+        colEK_ClosureNumber.ReadOnly = (Me.SystemType <> CyriVik.Common.AnlagenTyp.FJA)
 
         _dgvElectronicKeys.DefaultCellStyle.BackColor = Color.Brown
         _dgvElectronicKeys.DefaultCellStyle.BackColor = Color.BlueViolet

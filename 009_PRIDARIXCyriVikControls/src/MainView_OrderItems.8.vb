@@ -35,16 +35,16 @@ Partial Public Class MainView_OrderItems
         ' Shortcuts are cleared and reassigned on every call, even when the grid does not
         ' change. This way Ctrl+N only ever belongs to one group-key menu item, chosen by the
         ' system type.
-        Me.tmiAddBlank.ShortcutKeys = Keys.None
-        Me.tmiAddBlankNonPridarix.ShortcutKeys = Keys.None
-        Me.tmiAddGroupKey.ShortcutKeys = Keys.None
-        Me.tmiAddGroupKeyNonPridarix.ShortcutKeys = Keys.None
+        Me.tmiAddBlank.ShortcutKeys = Windows.Forms.Keys.None
+        Me.tmiAddBlankNonPridarix.ShortcutKeys = Windows.Forms.Keys.None
+        Me.tmiAddGroupKey.ShortcutKeys = Windows.Forms.Keys.None
+        Me.tmiAddGroupKeyNonPridarix.ShortcutKeys = Windows.Forms.Keys.None
 
         If grid IsNot Nothing AndAlso grid Is Me.dgvGroupKeys Then
             If Me.SystemType = AnlagenTyp.ClxNonPridarix Then
-                Me.tmiAddGroupKeyNonPridarix.ShortcutKeys = Keys.N Or Keys.Control
+                Me.tmiAddGroupKeyNonPridarix.ShortcutKeys = Windows.Forms.Keys.N Or Windows.Forms.Keys.Control
             Else
-                Me.tmiAddGroupKey.ShortcutKeys = Keys.N Or Keys.Control
+                Me.tmiAddGroupKey.ShortcutKeys = Windows.Forms.Keys.N Or Windows.Forms.Keys.Control
             End If
         End If
 

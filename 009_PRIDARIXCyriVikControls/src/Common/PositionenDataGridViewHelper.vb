@@ -138,7 +138,7 @@ Namespace Common
             Get
                 ' Without a current order, the order type falls back to Clockwork.
                 If CurOrder Is Nothing Then
-                    Return AuftragsArt.Clockwork
+                    Return Enums.AuftragsArt.Clockwork
                 Else
                     Return CurOrder.AuftragsArt
                 End If
@@ -153,7 +153,7 @@ Namespace Common
                 Else
                     retVal = CurOrder.AnlagenTyp
                     ' A Clockwork order never reports Unknown; it is read as A5Schliessung.
-                    If OrderType = AuftragsArt.Clockwork AndAlso retVal = AnlagenTyp.Unknown Then
+                    If OrderType = Enums.AuftragsArt.Clockwork AndAlso retVal = AnlagenTyp.Unknown Then
                         retVal = AnlagenTyp.A5Schliessung
                     End If
                 End If
@@ -570,7 +570,7 @@ Namespace Common
                                 ' When the order is flagged documentation-only but is not of type
                                 ' Dokumentation, the text is stored unparsed as the customer
                                 ' delivery order number.
-                                If DsOrder.Kopf.AuftragsArt <> AuftragsArt.Dokumentation AndAlso DsOrder.Kopf.DocumentationOnlyBool Then
+                                If DsOrder.Kopf.AuftragsArt <> Enums.AuftragsArt.Dokumentation AndAlso DsOrder.Kopf.DocumentationOnlyBool Then
                                     posRow.KundenLieferDokuAuftragsNr = e.Value.ToString()
                                 Else
                                     Dim sNumber As String = e.Value.ToString()
@@ -1121,7 +1121,7 @@ Namespace Common
             ' looked-up value is trimmed and upper-cased, so " ab12" matches an installation
             ' "AB12".
             If sChoice <> HandleEditOfSchliessungsInfoResult.MessageBoxWasShownAndCancelWasClicked AndAlso
-                CurOrder.AuftragsArt = AuftragsArt.Clockwork Then
+                CurOrder.AuftragsArt = Enums.AuftragsArt.Clockwork Then
                 'Check for wrong installation only for C8 order
                 'The mistake is know at this place but only after the commit, because the SchlNr is used for displaying
                 'the right installation.
@@ -1189,7 +1189,7 @@ Namespace Common
                    _isValidating OrElse _
                    e.RowIndex < 0 Then Return
                 ' Or evaluates both operands.
-                If CurOrder.IsReadOnlySpl Or CurOrder.AuftragsArt = AuftragsArt.None Then Return
+                If CurOrder.IsReadOnlySpl Or CurOrder.AuftragsArt = Enums.AuftragsArt.None Then Return
 
 
                 Dim dg As DataGridView = DirectCast(sender, DataGridView)
@@ -1882,7 +1882,7 @@ Namespace Common
                         Case "newstartspos"
                             Dim iLastSPos As Integer
                             Try
-                                If DsOrder.Kopf.AuftragsArt <> AuftragsArt.Dokumentation Then
+                                If DsOrder.Kopf.AuftragsArt <> Enums.AuftragsArt.Dokumentation Then
                                     ' For non-documentation orders, the proposal comes from the
                                     ' latest lockchart of the first installation. With no
                                     ' installation row, AnlagenKopf(0) throws and the catch below
@@ -2065,7 +2065,7 @@ Namespace Common
                 dgv.ClearSelection()
 
                 For Each dPos As DsAuftrag.PositionenRow In hlpList
-                    If _infoManager.OrderManager.DeleteDeliveryItem(dPos, False) = ItemDeleteResult.NoSuccess Then
+                    If _infoManager.OrderManager.DeleteDeliveryItem(dPos, False) <> ItemDeleteResult.Deleted Then
                         errCtr += 1
                     End If
                 Next
