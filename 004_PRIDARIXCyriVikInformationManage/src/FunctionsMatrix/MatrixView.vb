@@ -9,7 +9,7 @@ Namespace FunctionsMatrix
     ''' position view. The columns read their functions from the rows; the screens draw them, and the
     ''' Excel export writes them cell by cell.
     ''' </summary>
-    Public Class MatrixView
+    Partial Public Class MatrixView
 
         ''' <summary>Heights of the header bands: the SLA band at the top, SPos and closure type at the bottom.</summary>
         Public Shared ReadOnly SlaHeaderHeight As Integer = 30
@@ -34,6 +34,8 @@ Namespace FunctionsMatrix
                        ByVal useAdvancedGraphics As Boolean, Optional ByVal uiScaling As Single = 1.0F)
             _infManager = infManager
             Me.UseAdvancedGraphics = useAdvancedGraphics
+            _brush = brush
+            _lightBrush = lightBrush
             _uiScaling = uiScaling
         End Sub
 
@@ -86,8 +88,13 @@ Namespace FunctionsMatrix
             End Set
         End Property
 
-        Public ReadOnly Property HeaderHeight As Integer
+        ''' <summary>The band heights' sum, unless the header control has set its own height.</summary>
+        Public Property HeaderHeight As Integer
+            Set(ByVal value As Integer)
+                _headerHeight = value
+            End Set
             Get
+                If _headerHeight > 0 Then Return _headerHeight
                 Dim height As Integer = SlaHeaderHeight + DescriptionHeaderHeight + SchlArtHeaderHeight + SposHeaderHeight
                 If _isElectronicSystem Then height += ElectronicHeaderHeight
                 Return CInt(height * _uiScaling)
