@@ -47,8 +47,8 @@ Namespace FunctionsMatrix
         Protected _mouseDown As New Point(-1, -1)
 
         ' Function bits without the mechanical frame bit
-        Private Const INSIDE_BIT As MatrixFunction = MatrixFunction.INSIDE_FUNCTION And Not MatrixFunction.MECHANICAL_FRAME
-        Private Const OUTSIDE_BIT As MatrixFunction = MatrixFunction.OUTSIDE_FUNCTION And Not MatrixFunction.MECHANICAL_FRAME
+        Private Const INSIDE_BIT As MatrixFunction = MatrixFunction.ElInsideFunction And Not MatrixFunction.Mechanical
+        Private Const OUTSIDE_BIT As MatrixFunction = MatrixFunction.ElOutsideFunction And Not MatrixFunction.Mechanical
         ''' <summary>
         ''' Either electronic bit makes a range electronic. Both bits together are required for
         ''' setting all functions.
@@ -185,13 +185,13 @@ Namespace FunctionsMatrix
                 Dim mFunc As MatrixFunction = GetMaxMatrixFunction()
 
                 ' Cancel if multiple function types are selected
-                If mFunc = MatrixFunction.MULTI Then Exit Sub
+                If mFunc = MatrixFunction.Inactive Then Exit Sub
 
                 Dim allowedFunctions As MatrixFunction = GetAllowedMatrixFunctions()
 
                 ' Cancel if no function is allowed
-                If allowedFunctions = MatrixFunction.NO_FUNCTION OrElse _
-                   (allowedFunctions And MatrixFunction.MULTI) = MatrixFunction.MULTI Then
+                If allowedFunctions = MatrixFunction.None OrElse _
+                   (allowedFunctions And MatrixFunction.Inactive) = MatrixFunction.Inactive Then
 
                     Exit Sub
 
@@ -201,13 +201,13 @@ Namespace FunctionsMatrix
                 ' the frame bit here lets an allowed electronic value that carries it pass the
                 ' subset test in the loop below.
                 If (allowedFunctions And ELECTRONIC_BITS) <> 0 Then
-                    allowedFunctions = allowedFunctions Or MatrixFunction.MECHANICAL_FRAME
+                    allowedFunctions = allowedFunctions Or MatrixFunction.Mechanical
                 End If
 
                 mFunc = IncreaseMatrixFunction(mFunc)
                 ' This skips every value whose bits are not all allowed. The cycle always reaches
                 ' NO_FUNCTION, which passes the test, so the loop cannot run forever.
-                While mFunc <> MatrixFunction.NO_FUNCTION AndAlso (mFunc And allowedFunctions) <> mFunc
+                While mFunc <> MatrixFunction.None AndAlso (mFunc And allowedFunctions) <> mFunc
                     mFunc = IncreaseMatrixFunction(mFunc)
                 End While
 
@@ -405,22 +405,22 @@ Namespace FunctionsMatrix
             ' OUTSIDE_FUNCTION, INSIDE_FUNCTION and back to NO_FUNCTION. Any other value,
             ' including MULTI, restarts at NO_FUNCTION.
             Select Case mFunc
-                Case MatrixFunction.NO_FUNCTION
-                    Return MatrixFunction.MECHANICAL_FRAME
-                Case MatrixFunction.MECHANICAL_FRAME
-                    Return MatrixFunction.SET_ALL_FUNCTIONS
-                Case MatrixFunction.SET_ALL_FUNCTIONS
-                    Return MatrixFunction.OUTSIDE_FUNCTION
-                Case MatrixFunction.OUTSIDE_FUNCTION
-                    Return MatrixFunction.INSIDE_FUNCTION
+                Case MatrixFunction.None
+                    Return MatrixFunction.Mechanical
+                Case MatrixFunction.Mechanical
+                    Return MatrixFunction.All
+                Case MatrixFunction.All
+                    Return MatrixFunction.ElOutsideFunction
+                Case MatrixFunction.ElOutsideFunction
+                    Return MatrixFunction.ElInsideFunction
                 Case Else
-                    Return MatrixFunction.NO_FUNCTION
+                    Return MatrixFunction.None
             End Select
 
         End Function
 
         Private Function GetMaxMatrixFunction() As MatrixFunction
-            Dim mFunc As MatrixFunction = MatrixFunction.NO_FUNCTION
+            Dim mFunc As MatrixFunction = MatrixFunction.None
 
             For ix As Integer = _selectedRange.Left To _selectedRange.Right
                 Dim column As MatrixColumn = MatrixPainter.GetVisibleColumn(ix)
@@ -431,8 +431,8 @@ Namespace FunctionsMatrix
                     mFunc = CType(Math.Max(mFunc, column.GetCurrentMatrxFunction(iy)), MatrixFunction)
 
                     ' if there is a mixed function setting, we can abort here
-                    If (mFunc And MatrixFunction.MULTI) <> 0 Then
-                        Return MatrixFunction.MULTI
+                    If (mFunc And MatrixFunction.Inactive) <> 0 Then
+                        Return MatrixFunction.Inactive
                     End If
                 Next
             Next
@@ -1133,23 +1133,23 @@ Namespace FunctionsMatrix
                             ' Setting the mechanical frame is offered only when no electronic
                             ' functions apply to the range.
                             If AreElectrincFunctionsVisible(allowedFunctions) Then Exit Select
-                            SetMatrixFunction(MatrixFunction.MECHANICAL_FRAME)
+                            SetMatrixFunction(MatrixFunction.Mechanical)
 
                         Case "tmiRemoveAllFunc"
                             If Not IsRemoveAllFunctionsEnabled(allowedFunctions) Then Exit Select
-                            SetMatrixFunction(MatrixFunction.NO_FUNCTION)
+                            SetMatrixFunction(MatrixFunction.None)
 
                         Case "tmiSetAll"
                             If Not IsSetAllFunctionsEnabled(allowedFunctions) Then Exit Select
-                            SetMatrixFunction(MatrixFunction.SET_ALL_FUNCTIONS)
+                            SetMatrixFunction(MatrixFunction.All)
 
                         Case "tmiSetOutside", "tmiSetOutsideA5"
                             If Not IsSetOutsideFunctionEnabled(allowedFunctions, editMechanical) Then Exit Select
-                            SetMatrixFunction(MatrixFunction.OUTSIDE_FUNCTION)
+                            SetMatrixFunction(MatrixFunction.ElOutsideFunction)
 
                         Case "tmiSetInside", "tmiSetInsideA5"
                             If Not IsSetInsideFunctionEnabled(allowedFunctions, editMechanical) Then Exit Select
-                            SetMatrixFunction(MatrixFunction.INSIDE_FUNCTION)
+                            SetMatrixFunction(MatrixFunction.ElInsideFunction)
 
                         Case "tmiRemoveSelection"
                             ClearSelection()
@@ -1195,7 +1195,7 @@ Namespace FunctionsMatrix
             ' Get all allowed Matrix functions
             Dim allowedFunctions As MatrixFunction = GetAllowedMatrixFunctions()
             ' Only an exact MULTI result cancels the menu.
-            If allowedFunctions = MatrixFunction.MULTI Then
+            If allowedFunctions = MatrixFunction.Inactive Then
                 e.Cancel = True
                 Exit Sub
             End If
@@ -1235,24 +1235,24 @@ Namespace FunctionsMatrix
         End Function
 
         Private Function IsRemoveAllFunctionsEnabled(ByVal allowedFunctions As MatrixFunction) As Boolean
-            Return allowedFunctions <> MatrixFunction.NO_FUNCTION
+            Return allowedFunctions <> MatrixFunction.None
         End Function
 
         ' Determine the allowed matrix functions of the given range
         Private Function GetAllowedMatrixFunctions() As MatrixFunction
-            Dim mFunc As MatrixFunction = MatrixFunction.NO_FUNCTION
+            Dim mFunc As MatrixFunction = MatrixFunction.None
             Dim column As MatrixColumn = Nothing
             ' Each column gets the accumulated value so far. Once the MULTI bits appear, the range
             ' counts as mixed.
             For x As Integer = Me._selectedRange.Left To Me._selectedRange.Right
                 column = Me.MatrixPainter.GetVisibleColumn(x)
                 mFunc = mFunc Or column.GetAllowedMatrixFunction(Me._selectedRange.Top, _selectedRange.Bottom, mFunc)
-                If (mFunc And MatrixFunction.MULTI) = MatrixFunction.MULTI Then
-                    Return MatrixFunction.MULTI
+                If (mFunc And MatrixFunction.Inactive) = MatrixFunction.Inactive Then
+                    Return MatrixFunction.Inactive
                 End If
             Next
 
-            Dim eCas As MatrixFunction = MatrixFunction.NO_FUNCTION
+            Dim eCas As MatrixFunction = MatrixFunction.None
             ' Cylinder types are read from the rightmost selected column, the one left in column
             ' after the loop.
             For y As Int32 = Me._selectedRange.Top To Me._selectedRange.Bottom
@@ -1260,7 +1260,7 @@ Namespace FunctionsMatrix
             Next
             ' The mechanical frame always passes the mask, so only electronic bits depend on the
             ' cylinder types.
-            eCas = eCas Or MatrixFunction.MECHANICAL_FRAME
+            eCas = eCas Or MatrixFunction.Mechanical
 
             ' An electronic function remains allowed only if some selected row's cylinder type
             ' provides it.

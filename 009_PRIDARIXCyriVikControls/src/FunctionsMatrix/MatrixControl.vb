@@ -185,12 +185,12 @@ Namespace FunctionsMatrix
         Public Sub New(ByVal infManager As InfoManager, ByVal brush As Brush, ByVal lightBrush As Brush, ByVal useAdvancedGraphics As Boolean, ByVal uiScaling As Single)
             MyBase.New(infManager, brush, lightBrush, useAdvancedGraphics, uiScaling)
 
-            RefreshGraphics(InformationManager.RefreshReason.VisualStylesChanged)
+            RefreshGraphics(RefreshReason.VisualStylesChanged)
         End Sub
 
-        Public Sub RefreshGraphics(ByVal reason As InformationManager.RefreshReason)
+        Public Sub RefreshGraphics(ByVal reason As RefreshReason)
             ' Reason is a flag set, and only the visual-styles bit reloads the renderers.
-            If (reason And InformationManager.RefreshReason.VisualStylesChanged) = Global.PRIDARIX.CyriVik.InformationManager.RefreshReason.VisualStylesChanged Then
+            If (reason And RefreshReason.VisualStylesChanged) = RefreshReason.VisualStylesChanged Then
                 refreshVisualRenderer()
             End If
         End Sub

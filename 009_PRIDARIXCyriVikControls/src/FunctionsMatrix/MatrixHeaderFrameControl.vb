@@ -188,7 +188,7 @@ Namespace FunctionsMatrix
             ' column whose usage is Master. The local of the same name in
             ' SetMenuItemsVisibilityStatus tests the Schluesselplan bit of the system type
             ' instead.
-            Dim isMasterkeySystemType = isMechanicalColumn AndAlso CType(_columnForContextMenu, MechanicalColumn).SchliessungsArtVerwendung = SchliessungsArtVerwendung.Master
+            Dim isMasterkeySystemType = isMechanicalColumn AndAlso CType(_columnForContextMenu, MechanicalColumn).SchliessungsArtVerwendung = SchliessungsArtVerwendung.MasterKey
             Dim isExisting = _columnForContextMenu.SchliessungenRow.IsExisting
             Dim isOrderWriteable = CyriVikContext.IsCurrentOrderWriteable
 
@@ -276,7 +276,7 @@ Namespace FunctionsMatrix
 
                 If e.Button = System.Windows.Forms.MouseButtons.Left Then
                     ' If the user clicked on the expand/collapse button, toggle expanded state of column
-                    If col.ProcessHeaderClick(p.Y) = ClickAction.Collapse Then
+                    If col.ProcessHeaderClick(p.Y) = ClickAction.Header Then
                         ' ToggleExpanded returns False when nothing changed, and then no event or
                         ' repaint follows.
                         If col.ToggleExpanded() Then
@@ -669,7 +669,7 @@ Namespace FunctionsMatrix
                 ElseIf numberKeys > 1 AndAlso ((CInt(MatrixContainer.SystemType) And 256) = 256) Then
                     Dim numOfKeys As Integer = numberKeys
                     For counter As Integer = 1 To numOfKeys
-                        newGsPosition = InfoManager.OrderManager.AddDeliveryItem(currentOrder, currentOrder.AuftragsKopf(0), currentOrder.GetSuitableInstallation(Nothing), Nothing, Nothing, Nothing, InformationManager.ItemAddPosition.Unknown, InformationManager.ItemAddType.InFolge)
+                        newGsPosition = InfoManager.OrderManager.AddDeliveryItem(currentOrder, currentOrder.AuftragsKopf(0), currentOrder.GetSuitableInstallation(Nothing), Nothing, Nothing, Nothing, InformationManager.ItemAddPosition.EndOfList, InformationManager.ItemAddType.PlainGroupKey)
                         newGsPositions.Add(newGsPosition)
                         newGsPosition.AnzahlS = 1
                         If newClosure Is Nothing Then
@@ -681,7 +681,7 @@ Namespace FunctionsMatrix
                     Next counter
                 Else
                     'Add GS position
-                    newGsPosition = InfoManager.OrderManager.AddDeliveryItem(currentOrder, currentOrder.AuftragsKopf(0), currentOrder.GetSuitableInstallation(Nothing), Nothing, Nothing, Nothing, InformationManager.ItemAddPosition.Unknown, InformationManager.ItemAddType.InFolge)
+                    newGsPosition = InfoManager.OrderManager.AddDeliveryItem(currentOrder, currentOrder.AuftragsKopf(0), currentOrder.GetSuitableInstallation(Nothing), Nothing, Nothing, Nothing, InformationManager.ItemAddPosition.EndOfList, InformationManager.ItemAddType.PlainGroupKey)
                     newGsPositions.Add(newGsPosition)
                     InfoManager.OrderManager.ChangeSPosToNextFree(currentOrder, newGsPosition, Nothing)
                     newClosure = newGsPosition.SchliessungenRow
@@ -752,7 +752,7 @@ Namespace FunctionsMatrix
                         If (CInt(SystemType) And 256) = 256 Then
                             newOrderPosition.AnzahlS = 1
                             For index = 2 To numbereKeys
-                                newOrderPosition = InfoManager.OrderManager.AddDeliveryItem(currentClosure.Table.DataSet, newOrderPosition.AuftragsKopfRow, currentClosure.AnlagenKopfRow, Nothing, Nothing, Nothing, InformationManager.ItemAddPosition.Unknown, InformationManager.ItemAddType.InFolge)
+                                newOrderPosition = InfoManager.OrderManager.AddDeliveryItem(currentClosure.Table.DataSet, newOrderPosition.AuftragsKopfRow, currentClosure.AnlagenKopfRow, Nothing, Nothing, Nothing, InformationManager.ItemAddPosition.EndOfList, InformationManager.ItemAddType.PlainGroupKey)
                                 newOrderPosition.AnzahlS = 1
                                 newOrderPosition.SchliessungenID = currentClosure.ID
                             Next
@@ -810,11 +810,18 @@ Namespace FunctionsMatrix
                         CyriVikContext.CurrentPositionView.SetPositionNoFilter(filterValue)
                     End If
                     ' Exceptions in this handler are swallowed, and the view is then not switched.
-                    CyriVikContext.OnSwitchToView(ViewType.PositionTable)
+                    CyriVikContext.OnSwitchToView(MainViewBase.View.Positions)
                 Catch ex As Exception
 
                 End Try
             End If
+        End Sub
+
+        Private Sub tmiNewExtensionForElectronicGroup_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+            ' The group of a key column is its parent column.
+            Dim groupColumn As MatrixColumn = If(TypeOf _columnForContextMenu Is EKeyColumn, _columnForContextMenu.ParentColumn, _columnForContextMenu)
+            Dim eGroup As DsAuftrag.EGruppenRow = TryCast(groupColumn.ColumnDataRow, DsAuftrag.EGruppenRow)
+            If eGroup IsNot Nothing Then RaiseEvent NewExtensionForGroup(eGroup)
         End Sub
 
         Private Sub tmiNewOrderForGS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmiNewOrderForGS.Click
