@@ -219,4 +219,11 @@ Public Enum AnlagenTyp
   iKS5 = &H80000126
   iKSE = &H80000127
 
+  ' Kinds the main window (008) tells apart by name: values of their own.
+  FCT = &H80000128
+  SLL = &H80000129
+  Positionieranlage = &H8000012A
+  Positionieranlage_Ecotronic = &H8000012B
+  Pin = &H8000012C
+  PinGK = &H8000012D
 End Enum

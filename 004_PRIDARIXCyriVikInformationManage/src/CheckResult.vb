@@ -116,6 +116,8 @@ Public Class CheckResult
         ErrorMessage = Fehler
         Lock = Bearbeitungssperre
         OrdersLockror = Bearbeitungssperre
+        ' The name the check dialog (008) filters hints by.
+        Hint = Hinweis
     End Enum
 
     Public Enum ErrorLocation
@@ -126,6 +128,15 @@ Public Class CheckResult
         ArtikelKonfiguration
         SchliessFunktionen
         EGruppen
+        ' Locations the check dialog (008) tells apart, which no check reports yet.
+        TextEditor
+        PaymentInstructions
+        Siegeln
+        Monteur
+        ' The names the check dialog (008) jumps by: the order head and the delivery items.
+        Order = AuftragsKopf
+        OrderHead = AuftragsKopf
+        Delivery = LieferPositionen
     End Enum
 
 

@@ -7,6 +7,9 @@ Public Enum AddressType As Integer
   DeliveryAddress = 1
   BillingAddress = 2
   SenderAddress = 3
+    ' The generic addresses the main window (008) gives a new order: the editor's and the sender's.
+    Cgen = EditorAddress
+    Kgen = SenderAddress
 End Enum
 
 Public Enum ArticleParseError As Integer
@@ -88,6 +91,10 @@ Public Enum CopyMode As Integer
   SelectedPositions = 1
     ' Names the order logic (004) uses.
     Normal = AllPositions
+    ' Names the main window (008) uses: the whole locking plan, and the head with its addresses and
+    ' contacts only (a selection of no positions).
+    SplWithNewMks = AllPositions
+    HeaderAdressContact = SelectedPositions
 End Enum
 
 <Flags()>

@@ -125,6 +125,8 @@ Public Class CipExport
         Unknown = -1
         POO = 0
         COI = 1
+        ' The type the main window (008) exports a new order as: the one that is written.
+        Neu = COI
     End Enum
 #End Region
 End Class

@@ -1764,6 +1764,10 @@ Public Class TaldetraManager
 		NoSamExport = 1
 		ContainsCustDocu = 2
 		UsesMatrixPosIds = 4
+		' Names the main window (008) checks: no SAM export allowed, and the matrix position IDs that
+		' only the V14 format carries.
+		Failure = NoSamExport
+		PoliVorderSupportWarning = UsesMatrixPosIds
 	End Enum
 
 	''' <summary>
@@ -1777,6 +1781,8 @@ Public Class TaldetraManager
 		SeiteZeile_3 = 4
 		MatrixPosId = 8
 		All = 1 + 2 + 4 + 8
+		' The format the main window (008) exports SAM data in: V14, which carries every ID kind.
+		SamV14 = All
 	End Enum
 
 	''' <summary>

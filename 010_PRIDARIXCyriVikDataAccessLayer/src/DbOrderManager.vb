@@ -2736,6 +2736,8 @@ Public Class DbOrderManager
         FullOrder = 4095
         TechnischeWerte = 4096
         FullOrderTw = 8191
+        ' The name the main window (008) loads a whole order under.
+        AllTables = FullOrderTw
     End Enum
 
 End Class

@@ -46,6 +46,8 @@ Public Class TableValues
         GehtNicht
         IstSchon
         Eingeschraenkt
+        ' The name the main window (008) marks a first +CLIQ installation with.
+        IntKey = IstSchon
     End Enum
 
     'neuer Zyinderstatus 30.09.2020 siehe VertriebsprojektTAG001.xlsx
@@ -67,6 +69,9 @@ Produced
         ' Production papers printed, as the views' printing and the controller's Silca export write it.
         OK = Produced
         Produktionsdokumente = Produced
+        ' The names the main window (008) enables the production papers by.
+        PreviewProductionPaper = ReadyForProduction
+        ProductionPaperPrinted = Produced
     End Enum
 
 'Entities fü AuftragskundenStatus

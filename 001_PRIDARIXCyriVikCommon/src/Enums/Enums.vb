@@ -139,6 +139,10 @@ Namespace Enums
         Verschrottung
         Vuhr
         Zylinder
+        ' Kinds the main window (008) only compares against.
+        Reserverung
+        Cliq
+        Standby
         Reorder = Nachbestellung
         Extension = Erweiterung
         PlantExtension = Erweiterung
@@ -151,6 +155,15 @@ Namespace Enums
         NewPlantLocking = Neuanlage
         SAMData = Datenanforderung
         Wartung = Datenanforderung
+        ' The names the main window (008) uses, under the stored kinds: the locking plan, the SAM data
+        ' (special marking) order, the CLIQ additional (clone) order and the rework (return) order.
+        LockingPlan = Schliessplan
+        Sonderkennzeichnung = Datenanforderung
+        Zusatzbestellung = Klonauftrag
+        Nacharbeit = Reklamation
+        UnbekannterAuftrag = Unbekannt
+        SVAIKONizerOhneStruktur = SVA
+        SVA5IKONizerOhneStruktur = SVA
     End Enum
 
     Public Enum Technologie
