@@ -232,7 +232,7 @@ Partial Public Class MainView_Orders
             ' Returns the search string only for a system-number search or no search context, and
             ' only when a string is set.
             If _currentOrderFilter Is Nothing OrElse _
-                ((_currentOrderFilter.SearchContext <> OrderFilter.SearchContextItem.AnlagenNr AndAlso _currentOrderFilter.SearchContext <> OrderFilter.SearchContextItem.None) OrElse _
+                ((_currentOrderFilter.SearchContext <> OrderFilter.SearchContextItem.AnlagenNr AndAlso _currentOrderFilter.SearchContext <> OrderFilter.SearchContextItem.Alles) OrElse _
                  _currentOrderFilter.SearchString Is Nothing) Then
 
                 Return String.Empty

@@ -154,7 +154,7 @@ Partial Public Class MainView_Orders
         ' or papers printed.
         mayBeEnabled = (ContextSecurityHelper.MayExportTechVals AndAlso ContextSecurityHelper.MayDocumentSVA() _
                         AndAlso (currentRow IsNot Nothing) _
-        AndAlso ({KundenAuftragsStatus.ProductionPaperAvailable, KundenAuftragsStatus.ProductionPapersPrinted}.Contains(currentRow.CustomerStatus)))
+        AndAlso ({KundenAuftragsStatus.ReadyForProduction, KundenAuftragsStatus.Produced}.Contains(currentRow.CustomerStatus)))
         tmiPreviewProductionPapers.Enabled = mayBeEnabled
         tmiPrintProductionPapers.Enabled = mayBeEnabled
         tmiFinishDocuOnlyOrder.Enabled = mayBeEnabled
@@ -361,11 +361,11 @@ Partial Public Class MainView_Orders
 
                 RefreshFilterAppearance()
             Case TsmShowPendingDocuOnly.Name
-                UpdateCustomerStatusFilter(KundenAuftragsStatus.ProductionPaperAvailable, TsmShowPendingDocuOnly.Checked)
+                UpdateCustomerStatusFilter(KundenAuftragsStatus.ReadyForProduction, TsmShowPendingDocuOnly.Checked)
             Case TsmShowReadyForProdDocuOnly.Name
-                UpdateCustomerStatusFilter(KundenAuftragsStatus.ProductionPapersPrinted, TsmShowReadyForProdDocuOnly.Checked)
+                UpdateCustomerStatusFilter(KundenAuftragsStatus.Produced, TsmShowReadyForProdDocuOnly.Checked)
             Case TsmShowFinishedDocuOnly.Name
-                UpdateCustomerStatusFilter(KundenAuftragsStatus.OrderFinished, TsmShowFinishedDocuOnly.Checked)
+                UpdateCustomerStatusFilter(KundenAuftragsStatus.Erledigt, TsmShowFinishedDocuOnly.Checked)
         End Select
 
         ' a search string from a QR code is replaced by its system number
@@ -387,7 +387,7 @@ Partial Public Class MainView_Orders
                 RefreshView()
 
                 ' no order found for the searched number, search the system instead
-                If _currentOrderFilter.SearchContext = OrderFilter.SearchContextItem.Schliessnummer _
+                If _currentOrderFilter.SearchContext = OrderFilter.SearchContextItem.SchliessungsNr _
                 AndAlso
                         (Not String.IsNullOrEmpty(_currentOrderFilter.SearchString) _
                          AndAlso dgvOrders.RowCount = 0) Then
@@ -432,7 +432,7 @@ Partial Public Class MainView_Orders
     Friend Function GetSearchKontextItemByTerm(ByVal searchTerm As String) As OrderFilter.SearchContextItem
         searchTerm = searchTerm.ToUpper.Trim
         If String.IsNullOrEmpty(searchTerm) Then
-            Return OrderFilter.SearchContextItem.All
+            Return OrderFilter.SearchContextItem.Alles
         End If
 
         ' The first letter must be one of V, P, R, E, H, D, the second character a digit, and
@@ -447,10 +447,10 @@ Partial Public Class MainView_Orders
         End If
         ' Only checked when the term is not a system number.
         If searchTerm.IsObjektSchlNr Then
-            Return OrderFilter.SearchContextItem.Schliessnummer
+            Return OrderFilter.SearchContextItem.SchliessungsNr
         End If
 
-        Return OrderFilter.SearchContextItem.All
+        Return OrderFilter.SearchContextItem.Alles
     End Function
 
 #End Region

@@ -83,9 +83,9 @@ Partial Public Class MainView_Orders
         If TddDocOnly.Visible Then
             ' Each menu item is checked when the filter's CustomerStatus list holds the mapped
             ' value for that document status.
-            TsmShowPendingDocuOnly.Checked = _currentOrderFilter.CustomerStatus.Any(Function(i) i = TableValues.KundenAuftragsStatusDic(TableValues.KundenAuftragsStatus.PendingDocuments))
-            TsmShowReadyForProdDocuOnly.Checked = _currentOrderFilter.CustomerStatus.Any(Function(i) i = TableValues.KundenAuftragsStatusDic(TableValues.KundenAuftragsStatus.ReadyForProd))
-            TsmShowFinishedDocuOnly.Checked = _currentOrderFilter.CustomerStatus.Any(Function(i) i = TableValues.KundenAuftragsStatusDic(TableValues.KundenAuftragsStatus.Finished))
+            TsmShowPendingDocuOnly.Checked = _currentOrderFilter.CustomerStatus.Any(Function(i) i = TableValues.KundenAuftragsStatusDic(TableValues.KundenAuftragsStatus.ReadyForProduction))
+            TsmShowReadyForProdDocuOnly.Checked = _currentOrderFilter.CustomerStatus.Any(Function(i) i = TableValues.KundenAuftragsStatusDic(TableValues.KundenAuftragsStatus.Produced))
+            TsmShowFinishedDocuOnly.Checked = _currentOrderFilter.CustomerStatus.Any(Function(i) i = TableValues.KundenAuftragsStatusDic(TableValues.KundenAuftragsStatus.Erledigt))
             TddDocOnly.RefreshView()
         End If
 
@@ -141,7 +141,7 @@ Partial Public Class MainView_Orders
         If testanlnummer = String.Empty Then
             _currentOrderFilter.Reset()
             _currentOrderFilter.SearchString = schlNr
-            _currentOrderFilter.SearchContext = OrderFilter.SearchContextItem.ReadOnlySchlNr
+            _currentOrderFilter.SearchContext = OrderFilter.SearchContextItem.SchliessungsNr
             RefreshFilterAppearance()
             RefreshView()
             ' Relies on RefreshView having reloaded _dsOrders with the key number search just set.
@@ -185,6 +185,72 @@ Partial Public Class MainView_Orders
 
         ShowNextSteps(testanlnummer, schlNr, AktuelleRow, somethinginDB)
 
+    End Sub
+
+    ''' <summary>
+    ''' The next-steps dialog for an installation number that a search found. The locking plan is
+    ''' the order found in the list when there is one, else the latest the database holds for the
+    ''' number; the step chosen is handed on to the main form like the view's menu items.
+    ''' </summary>
+    Private Sub ShowNextSteps(anlagenNr As String, schlNr As String, splRow As DsAuftrag.AuftragsKopfRow, splInDb As Boolean)
+        Dim spl As DsAuftrag = If(splInDb AndAlso splRow IsNot Nothing,
+                                  InfoManager.OrderManager.GetOrderByAuftragsKopfIdWithoutLocking(splRow.ID),
+                                  InfoManager.OrderManager.GetLatestLockchart(anlagenNr))
+        Dim action As frmNextAction.NextAction
+        Using dlg As New frmNextAction(anlagenNr, spl, False)
+            If schlNr IsNot Nothing Then dlg.SchlNr = schlNr
+            dlg.ShowDialog(Me)
+            action = dlg.Result
+            spl = dlg.Spl
+        End Using
+        RunNextStep(action, anlagenNr.ToUpper(), schlNr, If(spl IsNot Nothing AndAlso spl.AuftragsKopf.Any, spl.AuftragsKopf(0), Nothing))
+    End Sub
+
+    ''' <summary>
+    ''' The address search: the installations whose object address fits the text, and the step the
+    ''' user picks for the one chosen.
+    ''' </summary>
+    Private Sub GetAnlageZuAdresse(suchtext As String)
+        Dim action As frmNextAction.NextAction
+        Dim anlagenNr As String
+        Dim lockingPlan As DsAuftrag.AuftragsKopfRow
+        Using dlg As New frmAdresssuche()
+            dlg.SucheAnlageByAdresse(suchtext)
+            dlg.ShowDialog(Me)
+            action = dlg.NextAktion
+            anlagenNr = dlg.Anlage
+            lockingPlan = dlg.SchliessplanAuftragskopf
+        End Using
+        If String.IsNullOrEmpty(anlagenNr) Then Exit Sub
+        RunNextStep(action, anlagenNr, Nothing, lockingPlan)
+    End Sub
+
+    ''' <summary>
+    ''' Runs the step chosen in the next-steps or the address search dialog for an installation.
+    ''' </summary>
+    Private Sub RunNextStep(action As frmNextAction.NextAction, anlagenNr As String, schlNr As String, lockingPlan As DsAuftrag.AuftragsKopfRow)
+        Select Case action
+            Case frmNextAction.NextAction.Spl
+                If lockingPlan IsNot Nothing Then
+                    LoadOrder(lockingPlan.ID)
+                Else
+                    OnMethodInvoked(Me, New PRIDARIX.CyriVik.Controls.Events.ParentFormMethodInvokerEventArgs(PRIDARIX.CyriVik.Controls.Events.ParentFormMethodInvokerEventArgs.Method.SendRequestForLockingPlan) With {.Anlagennummer = anlagenNr})
+                End If
+            Case frmNextAction.NextAction.ReorderKeys
+                OnMethodInvoked(Me, New PRIDARIX.CyriVik.Controls.Events.ParentFormMethodInvokerEventArgs(PRIDARIX.CyriVik.Controls.Events.ParentFormMethodInvokerEventArgs.Method.ShowSchlExpress) With {.Anlagennummer = anlagenNr, .SchlNr = schlNr})
+            Case frmNextAction.NextAction.ReorderCyl
+                OnMethodInvoked(Me, New PRIDARIX.CyriVik.Controls.Events.ParentFormMethodInvokerEventArgs(PRIDARIX.CyriVik.Controls.Events.ParentFormMethodInvokerEventArgs.Method.ShowZylExpress) With {.Anlagennummer = anlagenNr, .SchlNr = schlNr})
+            Case frmNextAction.NextAction.CreateExtension
+                OnMethodInvokedNewLockingExtension(Me, New PRIDARIX.CyriVik.Controls.Events.NewLockingExtensionEventArgs(PRIDARIX.CyriVik.Controls.Events.NewLockingExtensionEventArgs.Method.NewLockingExtension, lockingPlan))
+            Case frmNextAction.NextAction.CreateDocuOnlyOrder
+                OnMethodInvokedNewLockingExtension(Me, New PRIDARIX.CyriVik.Controls.Events.NewLockingExtensionEventArgs(PRIDARIX.CyriVik.Controls.Events.NewLockingExtensionEventArgs.Method.CreateNewDocuOnlyOrder, lockingPlan))
+            Case frmNextAction.NextAction.ShowLastOrders
+                SetOrderFilter(New OrderFilter(anlagenNr, OrderFilter.SearchContextItem.AnlagenNr, Nothing, True))
+            Case frmNextAction.NextAction.CliqCloneWizard
+                OnMethodInvoked(Me, New PRIDARIX.CyriVik.Controls.Events.ParentFormMethodInvokerEventArgs(PRIDARIX.CyriVik.Controls.Events.ParentFormMethodInvokerEventArgs.Method.CliqCloneWizard) With {.Anlagennummer = anlagenNr})
+            Case frmNextAction.NextAction.CliqReturnAnnouncementWizard
+                OnMethodInvoked(Me, New PRIDARIX.CyriVik.Controls.Events.ParentFormMethodInvokerEventArgs(PRIDARIX.CyriVik.Controls.Events.ParentFormMethodInvokerEventArgs.Method.CliqReturnAnnouncementWizard) With {.Anlagennummer = anlagenNr})
+        End Select
     End Sub
 
     Private Sub SetMatrixShareLable()
