@@ -69,6 +69,86 @@ Namespace FunctionsMatrix
 
 #End Region
 
+#Region "Rows and columns of the bound views"
+
+        ''' <summary>Raised through ConformationRequiredDelegate when a change needs the user's consent.</summary>
+        Public Event ConformationRequired As ConformationDelegate
+
+        Private Sub OnConformationRequired(ByVal sender As Object, ByVal e As ConformationEventArg)
+            RaiseEvent ConformationRequired(sender, e)
+        End Sub
+
+        ''' <summary>A position was added to the bound position view at rowIndex.</summary>
+        Public Sub InsertRow(ByVal rowIndex As Integer)
+            For Each column As MechanicalColumn In Columns
+                column.InsertRow(rowIndex)
+            Next
+        End Sub
+
+        ''' <summary>A position was removed from the bound position view at rowIndex.</summary>
+        Public Sub DeleteRow(ByVal rowIndex As Integer)
+            For Each column As MechanicalColumn In Columns
+                column.DeleteRow(rowIndex)
+            Next
+        End Sub
+
+        ''' <summary>The functions of a position changed: the columns read their functions again.</summary>
+        Public Sub RefreshFunctionsRow(ByVal rowIndex As Integer)
+            For Each column As MechanicalColumn In Columns
+                column.RefreshFunctions()
+            Next
+        End Sub
+
+        ''' <summary>A closure was added to the bound closure view at columnIndex.</summary>
+        Public Sub InsertColumn(ByVal closure As Global.PRIDARIX.CyriVik.DataAccessLayer.DsAuftrag.SchliessungenRow, ByVal columnIndex As Integer)
+            Dim column As New MechanicalColumn(Me)
+            column.DataBind(closure, closure)
+            columnIndex = Math.Max(0, Math.Min(columnIndex, Columns.Count))
+            Columns.Insert(columnIndex, column)
+            RebuildVisibleColumns()
+        End Sub
+
+        ''' <summary>The closure at columnIndex of the bound closure view changed.</summary>
+        Public Sub RefreshColumnHeader(ByVal columnIndex As Integer)
+            If columnIndex < 0 OrElse columnIndex >= Columns.Count Then Return
+            Columns(columnIndex).RefreshData()
+            RebuildVisibleColumns()
+        End Sub
+
+        Public Sub RemoveColumn(ByVal columnIndex As Integer)
+            If columnIndex < 0 OrElse columnIndex >= Columns.Count Then Return
+            Columns(columnIndex).Dispose()
+            Columns.RemoveAt(columnIndex)
+            RebuildVisibleColumns()
+        End Sub
+
+        Public Sub MoveColumn(ByVal oldIndex As Integer, ByVal newIndex As Integer)
+            If oldIndex < 0 OrElse oldIndex >= Columns.Count OrElse newIndex < 0 OrElse newIndex >= Columns.Count Then Return
+            Dim column As MechanicalColumn = Columns(oldIndex)
+            Columns.RemoveAt(oldIndex)
+            Columns.Insert(newIndex, column)
+            RebuildVisibleColumns()
+        End Sub
+
+        ''' <summary>Each column followed by the sub-columns its expanded state shows.</summary>
+        Private Sub RebuildVisibleColumns()
+            VisibleColumns.Clear()
+            For Each column As MechanicalColumn In Columns
+                VisibleColumns.Add(column)
+                VisibleColumns.AddRange(column.VisibleSubColumns)
+            Next
+        End Sub
+
+        Public Sub Dispose()
+            For Each column As MechanicalColumn In Columns
+                column.Dispose()
+            Next
+            Columns.Clear()
+            VisibleColumns.Clear()
+        End Sub
+
+#End Region
+
 #Region "Painting"
 
         ''' <summary>

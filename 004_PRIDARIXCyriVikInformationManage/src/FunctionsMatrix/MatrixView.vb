@@ -36,6 +36,7 @@ Namespace FunctionsMatrix
             Me.UseAdvancedGraphics = useAdvancedGraphics
             _brush = brush
             _lightBrush = lightBrush
+            ConformationRequiredDelegate = AddressOf OnConformationRequired
             _uiScaling = uiScaling
         End Sub
 
