@@ -27,7 +27,7 @@ Public Class MainViewFunctions
     ''' Typ der Anlage, für die die Positionen in der Matrix angezeigt werden
     ''' D.h. Typ der Anlage des Auftrags
     ''' </summary>
-    Private _systemType As AnlagenTyp = AnlagenTyp.None
+    Private _systemType As CyriVik.Common.AnlagenTyp = CyriVik.Common.AnlagenTyp.None
 
     ''' <summary>
     ''' View das für die Darstellung der Zeilen an die Matrix gebunden ist
@@ -87,7 +87,7 @@ Public Class MainViewFunctions
         Get
             ' _systemType is set only in ActivateControl. Before the first activation it is None,
             ' which selects FunctionsMatrix.
-            If {AnlagenTyp.VVN, AnlagenTyp.MS624}.Contains(_systemType) Then
+            If {CyriVik.Common.AnlagenTyp.VVN, CyriVik.Common.AnlagenTyp.MS624}.Contains(_systemType) Then
                 Return PrintTasks.MatrixReport
             End If
 
@@ -326,8 +326,8 @@ Public Class MainViewFunctions
 
         ' Only _systemType falls back to EVNA. matrix.SystemType keeps the header value, so tests
         ' on matrix.SystemType still see None.
-        If _systemType = AnlagenTyp.None And _orderType = Enums.AuftragsArt.Neubestellung Then
-            _systemType = AnlagenTyp.EVNA
+        If _systemType = CyriVik.Common.AnlagenTyp.None And _orderType = Enums.AuftragsArt.Neubestellung Then
+            _systemType = CyriVik.Common.AnlagenTyp.EVNA
         End If
 
         ' Eventuelle Locking-Redundanzen bereinigen:
@@ -346,7 +346,7 @@ Public Class MainViewFunctions
         Me.colPosNr.ReadOnly = True
 
         ' Macros require all VVN_LIKE bits on the matrix system type and a writable order.
-        Dim macroSupported = ((Me.matrix.SystemType And AnlagenTyp.VVN_LIKE) = AnlagenTyp.VVN_LIKE)
+        Dim macroSupported = ((Me.matrix.SystemType And CyriVik.Common.AnlagenTyp.VVN_LIKE) = CyriVik.Common.AnlagenTyp.VVN_LIKE)
         Me.txtMacro.Enabled = CyriVikContext.IsCurrentOrderWriteable AndAlso macroSupported
         Me.btnMacro.Enabled = CyriVikContext.IsCurrentOrderWriteable AndAlso macroSupported
         Me.tsbCheckOrder.Enabled = CyriVikContext.IsCurrentOrderWriteable
@@ -393,7 +393,7 @@ Public Class MainViewFunctions
         ' Without a current order header the toggle is still reset, but nothing is bound.
         If CyriVikContext.CurrentAuftragsKopfRow IsNot Nothing Then
             Me.matrix.SystemType = CyriVikContext.CurrentAuftragsKopfRow.AnlagenTyp
-            tsbAddGroupKey.ToolTipText = DirectCast(IIf((Me.matrix.SystemType And AnlagenTyp.VVN_LIKE) = AnlagenTyp.VVN_LIKE,
+            tsbAddGroupKey.ToolTipText = DirectCast(IIf((Me.matrix.SystemType And CyriVik.Common.AnlagenTyp.VVN_LIKE) = CyriVik.Common.AnlagenTyp.VVN_LIKE,
                                                    Properties.Resources.GroupKey_AddNew,
                                                    Properties.Resources.GroupKey_AddNewNonPridarix), String)
             ' Bug 35892: Daten immer neu laden. Sonst bleiben Änderungen an fremden Text-Objekten unberücksichtigt.
@@ -477,9 +477,9 @@ Public Class MainViewFunctions
     Private Sub SetMenuItemsVisibilities()
 
         ' All VVN_LIKE bits must be set. A partial match counts as a non-VVN_LIKE system.
-        Dim isPridarixAnlage As Boolean = (matrix.SystemType And AnlagenTyp.VVN_LIKE) = AnlagenTyp.VVN_LIKE
+        Dim isPridarixAnlage As Boolean = (matrix.SystemType And CyriVik.Common.AnlagenTyp.VVN_LIKE) = CyriVik.Common.AnlagenTyp.VVN_LIKE
         Dim isReadOnlySpl As Boolean = CyriVikContext.CurrentAuftragsKopfRow.IsReadOnlySpl
-        Dim showClosureButtons As Boolean = (_systemType <> AnlagenTyp.MS624 AndAlso _systemType <> AnlagenTyp.VVN)
+        Dim showClosureButtons As Boolean = (_systemType <> CyriVik.Common.AnlagenTyp.MS624 AndAlso _systemType <> CyriVik.Common.AnlagenTyp.VVN)
         Dim isDocuOrder As Boolean = CyriVikContext.CurrentAuftragsKopfRow.AuftragsArt = Enums.AuftragsArt.DokuAuftrag
         Dim isVuhrOrder As Boolean = CyriVikContext.CurrentAuftragsKopfRow.AuftragsArt = Enums.AuftragsArt.Vuhr
         Dim isSelectionBackColorEnabled As Boolean = Not isReadOnlySpl AndAlso (isDocuOrder OrElse isVuhrOrder)
@@ -490,7 +490,7 @@ Public Class MainViewFunctions
         '=========================================
         ' Add blank row
         '=========================================
-        Me.tsbAddGroupKey.Visible = Not isReadOnlySpl AndAlso Me.matrix.SystemType <> AnlagenTyp.VVN
+        Me.tsbAddGroupKey.Visible = Not isReadOnlySpl AndAlso Me.matrix.SystemType <> CyriVik.Common.AnlagenTyp.VVN
         Me.tsbInsertBlank.Visible = Not isReadOnlySpl
         Me.tsbInsertSomeBlank.Visible = Not isReadOnlySpl
         Me.tsbAddSomeBlank.Visible = Not isReadOnlySpl
@@ -542,7 +542,7 @@ Public Class MainViewFunctions
         Me.tmiConvertToZClosure.Visible = Not isReadOnlySpl AndAlso isPridarixAnlage
         Me.tmiConvertToMClosure.Visible = Not isReadOnlySpl AndAlso isPridarixAnlage
         Me.tmiApplyPlusCliqClosure.Visible = Not isReadOnlySpl AndAlso (isDocuOrder OrElse isVuhrOrder) _
-                        AndAlso _isElectronicSystem AndAlso isPridarixAnlage AndAlso (_systemType = AnlagenTyp.ABS OrElse _systemType = AnlagenTyp.EVNA)
+                        AndAlso _isElectronicSystem AndAlso isPridarixAnlage AndAlso (_systemType = CyriVik.Common.AnlagenTyp.ABS OrElse _systemType = CyriVik.Common.AnlagenTyp.EVNA)
         Me.tmiConvertToElectronic.Visible = False
         Me.tmiConvertToMechanical.Visible = False
 
@@ -550,10 +550,10 @@ Public Class MainViewFunctions
         ' Locking - Menü: Anlage
         '=========================================
         Me.sepEditLocking.Visible = Not isReadOnlySpl AndAlso isPridarixAnlage
-        Me.tmiAddGroupKey.Visible = Not isReadOnlySpl AndAlso _systemType <> AnlagenTyp.VVN
+        Me.tmiAddGroupKey.Visible = Not isReadOnlySpl AndAlso _systemType <> CyriVik.Common.AnlagenTyp.VVN
         Me.tmiAddNewGroup.Visible = Not isReadOnlySpl AndAlso _isElectronicSystem AndAlso showClosureButtons
         Me.tmiAddNewElectonicKey.Visible = Not isReadOnlySpl AndAlso _isElectronicSystem AndAlso showClosureButtons
-        Me.sepSuperiorClosures.Visible = Not isReadOnlySpl AndAlso (_isElectronicSystem AndAlso showClosureButtons OrElse _systemType <> AnlagenTyp.VVN)
+        Me.sepSuperiorClosures.Visible = Not isReadOnlySpl AndAlso (_isElectronicSystem AndAlso showClosureButtons OrElse _systemType <> CyriVik.Common.AnlagenTyp.VVN)
         '=========================================
         ' Cylinder Group
         '=========================================
@@ -665,7 +665,7 @@ Public Class MainViewFunctions
         tmiSetSPosToNextFree.Enabled = isWriteable AndAlso exactlyOneRowIsSelected
         tmiRenumberSPos.Enabled = isWriteable
         tmiNewStartSPos.Enabled = isWriteable
-        tmiRenumberOrgNr.Enabled = isWriteable AndAlso Not Me.tsbHideElecronic.Checked AndAlso (Me.matrix.SystemType And AnlagenTyp.MOD_E) = AnlagenTyp.MOD_E AndAlso CyriVikContext.CurrentOrder.GetCylinderESchliessungen().Any()
+        tmiRenumberOrgNr.Enabled = isWriteable AndAlso Not Me.tsbHideElecronic.Checked AndAlso (Me.matrix.SystemType And CyriVik.Common.AnlagenTyp.MOD_E) = CyriVik.Common.AnlagenTyp.MOD_E AndAlso CyriVikContext.CurrentOrder.GetCylinderESchliessungen().Any()
 
         ' The colour items depend only on the selection here. The parent tmiSetLineColor
         ' additionally requires a writable order and no cylinder group rows.
@@ -1142,7 +1142,7 @@ Public Class MainViewFunctions
 
         ' Here any VVN_LIKE bit makes the SPos column visible. The other checks in this class
         ' require all bits.
-        Me.colSPos.Visible = CBool((Me.matrix.SystemType And AnlagenTyp.VVN_LIKE))
+        Me.colSPos.Visible = CBool((Me.matrix.SystemType And CyriVik.Common.AnlagenTyp.VVN_LIKE))
         DataBindInstallation()
 
         Dim order = CyriVikContext.CurrentOrder
@@ -1342,11 +1342,11 @@ Public Class MainViewFunctions
 
     Private Sub RefreshSpecialFilter()
 
-        tsbFilterMZClosures.Visible = CBool((matrix.SystemType And AnlagenTyp.MZ_LIKE))
+        tsbFilterMZClosures.Visible = CBool((matrix.SystemType And CyriVik.Common.AnlagenTyp.MZ_LIKE))
 
         tsbHideElecronic.Visible = CyriVikContext.IsCurrentOrderElectronic _
-            AndAlso matrix.SystemType <> AnlagenTyp.MS624 _
-            AndAlso matrix.SystemType <> AnlagenTyp.VVN
+            AndAlso matrix.SystemType <> CyriVik.Common.AnlagenTyp.MS624 _
+            AndAlso matrix.SystemType <> CyriVik.Common.AnlagenTyp.VVN
 
         tsbFilterECylinder.Visible = CyriVikContext.IsCurrentOrderElectronic
 
@@ -1411,7 +1411,7 @@ Public Class MainViewFunctions
         Dim altMarkCol As Integer = -1
 
         'Handle PRIDARIX vs NON-PRIDARIX constellation
-        If ((Me.matrix.SystemType And AnlagenTyp.VVN_LIKE) <> AnlagenTyp.VVN_LIKE) Then
+        If ((Me.matrix.SystemType And CyriVik.Common.AnlagenTyp.VVN_LIKE) <> CyriVik.Common.AnlagenTyp.VVN_LIKE) Then
             'No PRIDARIX Anlage
             sposcolIndex = -1
             ' Systems that are not VVN_LIKE have no SPos column (-1). The marking column takes the
