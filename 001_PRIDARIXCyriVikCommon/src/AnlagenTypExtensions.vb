@@ -6,6 +6,7 @@ Public Module AnlagenTypExtensions
   ''' <summary>
   ''' Testet ob der übergebene AnlagenTyp ein PRIDARIX-Matrix-Basic-Typ ist.
   ''' </summary>
+  <System.Runtime.CompilerServices.Extension()>
   Public Function IsPridarixBasic(typ As AnlagenTyp) As Boolean
     ' Tests for exact equality, so PlusCliq combined with any further flag returns False.
     Return (typ = AnlagenTyp.MatrixClassic OrElse typ = AnlagenTyp.PlusCliq)

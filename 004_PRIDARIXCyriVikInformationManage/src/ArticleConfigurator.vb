@@ -769,7 +769,7 @@ Public Class ArticleConfigurator
     Return Me._attributeLists(attributeId)
   End Function
 
-  Public Shared Function ParseArticleString(ByVal articles As DsArtikel, ByVal articleString As String, ByRef result As ArticleParseResult, ByVal checkForAlias As Boolean) As Boolean
+  Public Shared Function ParseArticleString(ByVal articles As DsArtikel, ByVal articleString As String, ByRef result As ArticleParseResult, Optional ByVal checkForAlias As Boolean = False) As Boolean
     result = New ArticleParseResult
     Dim articleSplit(), attributeSplit() As String
     If String.IsNullOrEmpty(articleString) Then
