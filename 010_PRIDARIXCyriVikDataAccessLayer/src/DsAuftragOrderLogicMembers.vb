@@ -108,6 +108,31 @@ Partial Public Class DsAuftrag
                     Where g.Count > 1
                     Select m).ToList()
         End Function
+
+        ''' <summary>
+        ''' Swaps the order numbers of two positions, as the positions grid (009) moves one line.
+        ''' </summary>
+        Public Shared Sub SwitchAuftragsPositionenNr(row1 As PositionenRow, row2 As PositionenRow)
+            Dim nr As Integer = row1.AuftragsPositionNr
+            row1.AuftragsPositionNr = row2.AuftragsPositionNr
+            row2.AuftragsPositionNr = nr
+        End Sub
+
+        ''' <summary>
+        ''' Moves a block of selected positions (sorted by grid index) one line past the target position,
+        ''' up or down: the block and the target hand the order numbers they held out anew.
+        ''' </summary>
+        Public Shared Function MoveBlockOfPositions(posTarget As PositionenRow, fromIndex As Integer, toIndex As Integer,
+                                                    sortedRows As SortedDictionary(Of Integer, PositionenRow), up As Boolean) As Boolean
+            If posTarget Is Nothing OrElse sortedRows Is Nothing OrElse sortedRows.Count = 0 Then Return False
+            Dim rows As New List(Of PositionenRow)(sortedRows.Values)
+            Dim numbers As List(Of Integer) = rows.Select(Function(r) r.AuftragsPositionNr).Concat({posTarget.AuftragsPositionNr}).OrderBy(Function(n) n).ToList()
+            If up Then rows.Add(posTarget) Else rows.Insert(0, posTarget)
+            For i As Integer = 0 To rows.Count - 1
+                rows(i).AuftragsPositionNr = numbers(i)
+            Next
+            Return True
+        End Function
     End Class
 
 End Class
