@@ -4331,6 +4331,11 @@ namespace PRIDARIX.CyriVik.Localisation.Properties
             get { return ResourceManager.GetString("Validation_StringContainsReturnsOrTabs", resourceCulture); }
         }
 
+        public static string Validation_DataError_RejectChanges
+        {
+            get { return ResourceManager.GetString("Validation_DataError_RejectChanges", resourceCulture); }
+        }
+
         public static string Validation_StringContainsSpecialCharacters
         {
             get { return ResourceManager.GetString("Validation_StringContainsSpecialCharacters", resourceCulture); }
