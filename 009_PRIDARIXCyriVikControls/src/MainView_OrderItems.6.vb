@@ -339,12 +339,12 @@ Partial Public Class MainView_OrderItems
     Private Function PasteGetPositionRow(ByVal rowIndex As Integer) As DsAuftrag.PositionenRow
         ' An index outside the current position view gives Nothing. The callers then return False,
         ' so that cell is reported as failed rather than throwing.
-        If (rowIndex >= CurrentPositionView.CurrentView.Count OrElse _
+        If (rowIndex >= CyriVikContext.CurrentPositionView.CurrentView.Count OrElse _
                 rowIndex < 0) Then
             Return Nothing
         End If
 
-        Return CType(CurrentPositionView.CurrentView(rowIndex).Row, DsAuftrag.PositionenRow)
+        Return CType(CyriVikContext.CurrentPositionView.CurrentView(rowIndex).Row, DsAuftrag.PositionenRow)
     End Function
 #End Region
 
