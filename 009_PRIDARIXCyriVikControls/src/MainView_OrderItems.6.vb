@@ -513,7 +513,7 @@ Partial Public Class MainView_OrderItems
             ' test run to see if there is even more data to enter
             If (keyData = Keys.Tab AndAlso Not dgvItems.CurrentCell Is Nothing AndAlso CurrentAuftrag.AuftragsArt <> AuftragsArt.Bezahlt) Then
                 Dim maxvisiblecolumn As Integer = (From c As DataGridViewColumn _
-                                               In dgvItems.Columns _
+                                               In dgvItems.Columns.Cast(Of DataGridViewColumn)() _
                                                Where c.Visible _
                                                Select c.Index).Max()
 
@@ -524,7 +524,7 @@ Partial Public Class MainView_OrderItems
                     'editing must be stopped before the changes are commited
 
                     Dim firstDisplayedVisibleColumn As DataGridViewColumn = (From c As DataGridViewColumn _
-                                    In dgvItems.Columns _
+                                    In dgvItems.Columns.Cast(Of DataGridViewColumn)() _
                                     Where c.Visible _
                                     AndAlso Not c.ReadOnly _
                                     ).FirstOrDefault
