@@ -291,7 +291,7 @@ Partial Public Class OrderManager
   ''' Für bestimmte Auftragsarten ist eine dummy-Position notwendig.
   ''' </summary>
   ''' <remarks>Dies müsste als Geschäftslogik abgebildet werden.</remarks>
-  Public Shared Sub AddFirstPositionIfNeeded(ByVal order As DsAuftrag, ByVal nextFreeSpos As Boolean)
+  Public Shared Sub AddFirstPositionIfNeeded(ByVal order As DsAuftrag, Optional ByVal nextFreeSpos As Boolean = False)
 
     ' The dummy position is added only to an order with no positions at all.
     If order.Positionen.Any Then Exit Sub

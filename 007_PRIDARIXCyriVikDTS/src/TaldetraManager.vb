@@ -91,7 +91,7 @@ Public Class TaldetraManager
     ''' export allowed, no usable ID format, unknown platform, unknown closing references.
     ''' </summary>
     Public Function WriteOrderAsSamXml(ByVal taldetraFilename As FileInfo, _
-                                       ByVal suppIdFormat As SupplierIdFormat) As Boolean
+                                       Optional ByVal suppIdFormat As SupplierIdFormat = SupplierIdFormat.All) As Boolean
         If taldetraFilename Is Nothing Then
 
             Throw New ArgumentNullException("taldetraFilename")

@@ -39,10 +39,29 @@ Public Class MainViewBase
         MassDetermination
         Summary
         OrderTracking
+        ' Views the check dialog (008) names, which no view shows yet.
+        SealingView
+        Assembly
         ' The names the summary, closures and mass determination views switch by: the positions and their summary.
         Position = OrderItems
         Positions = OrderItems
         PositionSummary = Summary
+        ' The names the main window (008) switches by: the orders list (also with no order open), the head,
+        ' the functions, closures and tracking views, and the View menu's items.
+        OrderOverview = Orders
+        NewOrder = Orders
+        Order = OrderHead
+        OrderFunctions = Functions
+        Locks = Closures
+        Tracking = OrderTracking
+        ViewOrders = Orders
+        ViewOrderHead = OrderHead
+        ViewOrderItems = OrderItems
+        ViewFunctions = Functions
+        ViewClosures = Closures
+        ViewMassDetermination = MassDetermination
+        ViewSummary = Summary
+        ViewOrderTracking = OrderTracking
     End Enum
 
 #End Region
@@ -570,7 +589,7 @@ Public Class MainViewBase
         ' The default notice stays for 5000 ms and disappears with animation.
         SetNotificationText(notificationText, 5000, True)
     End Sub
-    Public Sub SetNotificationText(ByVal notificationText As String, ByVal interval As Integer, ByVal disableWithAnimation As Boolean)
+    Public Sub SetNotificationText(ByVal notificationText As String, ByVal interval As Integer, Optional ByVal disableWithAnimation As Boolean = True)
         Dim size = CreateGraphics.MeasureString(LblViewTitle.Text + notificationText, Me.LblViewTitle.Font)
         ' Text that contains a line break, or that would not fit beside the title (title plus
         ' text measured wider than the label), goes to a message box instead of the label.

@@ -164,6 +164,8 @@ Namespace Enums
         UnbekannterAuftrag = Unbekannt
         SVAIKONizerOhneStruktur = SVA
         SVA5IKONizerOhneStruktur = SVA
+        ' The kind the main window (008) filters the orders list by after fetching locking plans.
+        Template = Schliessplan
     End Enum
 
     Public Enum Technologie
