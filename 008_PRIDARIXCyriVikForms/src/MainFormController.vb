@@ -805,8 +805,8 @@ Partial Friend NotInheritable Class MainFormController
         'Aktuelle Programmversion ermitteln
         Try
             Dim successfull = InfoManager.OrderManager.GetCurrentProgramVersion(Context.CurrentUser, Config.UserConfiguration.ClientWebServiceUrl)
-            Config.UserConfiguration.CurrentProgramVersion = successfull(0)
-            Config.UserConfiguration.LastSupportedVersion = successfull(1)
+            Config.UserConfiguration.CurrentProgramVersion = New Version(successfull(0))
+            Config.UserConfiguration.LastSupportedVersion = New Version(successfull(1))
         Catch ex As Exception
         End Try
     End Sub
@@ -1613,6 +1613,12 @@ Partial Friend NotInheritable Class MainFormController
 
         End If
     End Sub
+
+    ''' <summary>Imports one .im2 file handed in by name (a start parameter), with the usual messages.</summary>
+    Friend Sub ImportImd(ByVal dateiname As String)
+        ImportImd(False, dateiname)
+    End Sub
+
     Private Sub ImportImd(ByVal quiet As Boolean, ParamArray dateinamen As String())
         If dateinamen Is Nothing OrElse Not dateinamen.Any Then Exit Sub
         If Not EnsureCurrentOrderIsClosed() Then Exit Sub

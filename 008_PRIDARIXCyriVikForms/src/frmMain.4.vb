@@ -390,8 +390,8 @@ Partial Public Class frmMain
                         ' The order must save successfully before anything else happens. On
                         ' any other result the order stays open and the external program is
                         ' not started.
-                        Dim resSaveOrder As Helper.FunctionResult = Controller.CurrentView.SaveCurrentOrder(True, True)
-                        If resSaveOrder <> Helper.FunctionResult.Succeed Then
+                        Dim resSaveOrder As Logging.Helper.FunctionResult = Controller.CurrentView.SaveCurrentOrder(True, True)
+                        If resSaveOrder <> Logging.Helper.FunctionResult.Succeed Then
                             Exit Sub
                         Else
                             ' The order is closed before the external program starts. The
@@ -638,6 +638,17 @@ Partial Public Class frmMain
                 ' not-implemented message, so a new menu or toolbar item needs a case above.
                 MessageBox.Show(Resources.Message_NotImplemented)
         End Select
+    End Sub
+
+    ''' <summary>
+    ''' Before a print or preview: tells the user when a position filter is active, as the print then
+    ''' holds only the positions the filter shows.
+    ''' </summary>
+    Private Sub OnPrintingWarnUserIfFilterIsActive(ByVal druckAnsicht As String)
+        Dim positionView = Me.CyriVikContext.CurrentPositionView
+        If positionView IsNot Nothing AndAlso positionView.Filter IsNot Nothing AndAlso positionView.Filter.IsFilterActive Then
+            ExceptionHandler.ShowInformation(Resources.FilterIsActive)
+        End If
     End Sub
 
 End Class

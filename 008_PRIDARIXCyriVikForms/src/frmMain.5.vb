@@ -386,7 +386,7 @@ Partial Public Class frmMain
             End If
         Catch ex As Exception
             ' Restore failures are logged only at debug level and never reach the user.
-            If IsDebugEnabled() Then
+            If IsDebugEnabled Then
                 Me.Log.Debug("Error while restoring window position.", ex)
             End If
         End Try
@@ -403,7 +403,7 @@ Partial Public Class frmMain
                 Me.CyriVikConfig.UserConfiguration.MainWindowRectangle = windowBounds
             End If
         Catch ex As Exception
-            If IsDebugEnabled() Then
+            If IsDebugEnabled Then
                 Me.Log.Debug("Error while saving window position.", ex)
             End If
         End Try
