@@ -218,7 +218,7 @@ Public Enum AnlagenTyp
   ZSchliessung = &H80000125
   iKS5 = &H80000126
   iKSE = &H80000127
-  HL = &H80000128
+  HL = &H8000012E
 
   ' Kinds the main window (008) tells apart by name: values of their own.
   FCT = &H80000128
