@@ -307,7 +307,7 @@ Partial Public Class MainView_OrderItems
                             mclosureItem = DirectCast(item.ParentItem, MClosureItem)
                         End If
 
-                        mclosureItem.AddEGroup(Nothing)
+                        mclosureItem.AddEGroup(DirectCast(Nothing, String))
                     End If
                 Catch ex As UserInformationException
                     ShowWarnings(ex.Message)
@@ -449,7 +449,7 @@ Partial Public Class MainView_OrderItems
 
                 If frm.ShowDialog = DialogResult.OK Then
                     Try
-                        Dim newEKey = DsOrder.Schliessungen.Single(Function(m) m.PositionNr = frm.ClosurePosNr).AddElectronicKey
+                        Dim newEKey = DsOrder.Schliessungen.Single(Function(m) m.GetSchliessungsNr() = frm.SelectedClosure).AddElectronicKey
                         DirectCast(KeyCollectionHandler, ClosureAccessCollection).AddOrRefresh(newEKey)
                     Catch
 
