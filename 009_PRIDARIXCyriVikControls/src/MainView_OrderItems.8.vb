@@ -447,6 +447,68 @@ Partial Public Class MainView_OrderItems
 
 
     ''' <summary>
+    ''' Binds the three grids to the current order: the delivery items to the context's filtered
+    ''' position view, the group keys to the order's group-key positions and the electronic keys
+    ''' to a closure tree, which the key filter works on. The grid helper is set up anew.
+    ''' </summary>
+    Private Sub InitializeBindings()
+        If Me._dataGridHelper IsNot Nothing Then
+            RemoveHandler Me._dataGridHelper.ConformationRequired, AddressOf Me.OnConformationRequired
+            RemoveHandler Me._dataGridHelper.MatrixNotification, AddressOf Me.OnMatrixNotification
+            RemoveHandler Me._dataGridHelper.InstallationListUpdateRequired, AddressOf Me.OnInstallationListUpdateRequired
+            RemoveHandler Me._dataGridHelper.ChangeCellColor, AddressOf Me.HandleChangeCellColor
+            RemoveHandler Me._dataGridHelper.ValidateAllItemPositionsCompleted, AddressOf Me.OnValidateAllItemPositionsCompleted
+            Me._dataGridHelper.Dispose()
+        End If
+        Me.dgvItems.DataSource = CyriVikContext.CurrentPositionView.CurrentView
+        Me.dgvGroupKeys.DataSource = DsOrder.Positionen.GetGroupKeyPositionen(Nothing)
+        Dim closures As New ClosureAccessCollection(DsOrder, Me.ShowElectronicLayer, CyriVikContext.Articles)
+        Me.dgvElectronicKeys.DataSource = closures
+        Me.KeyCollectionHandler = closures
+        ConfigureDataGridHelper()
+    End Sub
+
+    ''' <summary>
+    ''' Shows the commands of the grid in view (delivery items, group keys, electronic keys), the
+    ''' electronic ones only while the electronic layer is shown, and each command in its
+    ''' non-PRIDARIX form for ClxNonPridarix systems, as ActivateGrid gives the shortcuts.
+    ''' RefreshButtons_Availability enables them.
+    ''' </summary>
+    Private Sub RefreshButtons_Visibility()
+        Dim nonPridarix As Boolean = Me.SystemType = AnlagenTyp.ClxNonPridarix
+        Dim eKeys As Boolean = Me.InEKeyView AndAlso Me.ShowElectronicLayer
+        For Each item As ToolStripItem In {tsbInsertBlank, tsbInsertSomeBlank, tsbAddSomeBlank, tsbMoveUp, tsbMoveDown, tsbAssociateWithSiKa, tsbCopySika,
+                                           tmiMoveUpAndDownSeparator, tmiMoveUp, tmiMoveDown, tmiAssociateWithSiKa, tmiCopySika, tmiAddBlankNextSPos,
+                                           tmiAddBlankNextSPosCopyFunctions, tmiCopySameSPos, tmiSetSPosToNextFree, tmiRenumberSposSeparator, tmiRenumberSPos,
+                                           tmiNewStartSPos, tmiRenumberOrgNr, tmiSplitPosition, tmiDuplicateSet, tmiCylinderGroupSeparator,
+                                           tmiCylinderGroupFromSelection, tmiCylinderGroupNew, tmiCylinderGroupNewPositions, tmiCylinderGroupDeleteGroup,
+                                           tmiCylinderGroupIntegrateIntoGroup, tmiShowMarkingsInGroup}
+            item.Visible = Me.InCylinderView
+        Next
+        For Each item As ToolStripItem In {tmiAddNewGroup, tmiAddMultipleGroups, tmiAddNewGroupSeparator, tmiAddNewKey, tmiAddMultipleNewKeys,
+                                           tmiAddNewKeySeparator, tmiDeleteGroup, tmiDeleteKey, tmiRenumberGroups, tmiExpandGroups,
+                                           tmiAddNewElectronicKeyForExistingClosure, tmiNewExtensionForElectronicGroup}
+            item.Visible = eKeys
+        Next
+        For Each item As ToolStripItem In {tmiAddNewMasterkey, tmiNewOrderForGSSeparator, tmiNewOrderForGS, sepExpandCollapse, tmiExpandAll,
+                                           tmiCollapseAll, tmiDeletePosition}
+            item.Visible = Me.InEKeyView
+        Next
+        tmiAddBlank.Visible = Me.InCylinderView AndAlso Not nonPridarix
+        tmiAddBlankNonPridarix.Visible = Me.InCylinderView AndAlso nonPridarix
+        tmiCopyNextSPos.Visible = Me.InCylinderView AndAlso Not nonPridarix
+        tmiCopyNextSPosNonPridarix.Visible = Me.InCylinderView AndAlso nonPridarix
+        tmiAddGroupKey.Visible = Not Me.InCylinderView AndAlso Not nonPridarix
+        tmiAddGroupKeyNonPridarix.Visible = Not Me.InCylinderView AndAlso nonPridarix
+        tmiAddMultipleMasterkeys.Visible = Not Me.InCylinderView AndAlso Not nonPridarix
+        tmiAddMultipleGroupKeysNonPridarix.Visible = Not Me.InCylinderView AndAlso nonPridarix
+        tmiInsertNewMasterkey.Visible = Me.InEKeyView AndAlso Not nonPridarix
+        tmiInsertNewMasterkeyNonPridarix.Visible = Me.InEKeyView AndAlso nonPridarix
+        tmiDeleteMasterkey.Visible = Me.InEKeyView AndAlso Not nonPridarix
+        tmiDeleteMasterkeyNonPridarix.Visible = Me.InEKeyView AndAlso nonPridarix
+    End Sub
+
+    ''' <summary>
     ''' The helper is bound to the delivery-item grid only. Electronic columns follow the "hide
     ''' electronic" toolbar state.
     ''' </summary>

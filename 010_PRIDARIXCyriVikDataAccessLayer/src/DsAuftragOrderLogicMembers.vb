@@ -82,6 +82,26 @@ Partial Public Class DsAuftrag
                 Return SchliessungenRow.SchliessungsNr
             End Get
         End Property
+
+        ''' <summary>
+        ''' The marking (Sobez) of the position's electronic closure, as the positions view's
+        ''' PlusCliq marking column shows it; empty without one.
+        ''' </summary>
+        Public ReadOnly Property CliqMarking As String
+            Get
+                If ESchliessungenRow Is Nothing OrElse ESchliessungenRow.IsSobezNull Then Return String.Empty
+                Return ESchliessungenRow.Sobez
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' The organisation number (ESPos) of the position's electronic closure, as the positions
+        ''' view's OrgNr column shows it; empty without one.
+        ''' </summary>
+        Public Function GetOrgNrForCurrentOrder() As String
+            If ESchliessungenRow Is Nothing OrElse ESchliessungenRow.IsESPosNull Then Return String.Empty
+            Return ESchliessungenRow.ESPos.ToString()
+        End Function
     End Class
 
     Partial Public Class FunktionenRow

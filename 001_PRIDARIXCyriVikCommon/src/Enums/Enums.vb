@@ -1,4 +1,4 @@
-Namespace Enums
+﻿Namespace Enums
     ''' <summary>
     ''' Values count up from 0, so Neuanlage is 1 and Freischaltantrag is 6. 7 is never assigned.
     ''' </summary>
@@ -229,5 +229,18 @@ Namespace Enums
         Weekly
         Monthly
         Never
+    End Enum
+
+    ''' <summary>
+    ''' The column flags of an installation (AnlagenTyp) under the names the positions view (009)
+    ''' tests them by: the same bits, and SZ_Integration the installation it passes as 425.
+    ''' </summary>
+    <Flags()>
+    Public Enum SystemTypes
+        CYLINDER = AnlagenTyp.SpalteZyl
+        KEY = AnlagenTyp.SpalteSchl
+        GUARD = AnlagenTyp.SpalteSPos
+        OrgNr = AnlagenTyp.SpalteOrg
+        SZ_Integration = AnlagenTyp.Verso
     End Enum
 End Namespace

@@ -257,6 +257,45 @@ Namespace Common
             End Get
         End Property
 
+        ''' <summary>
+        ''' Takes the grid's column indices in the order the views pass them; -1 marks a column the
+        ''' view doesn't have. The width is the view's grid width.
+        ''' </summary>
+        Public Sub InitializeColumns(width As Integer, artikelNr As Integer, oberflaeche As Integer, laengeA As Integer, laengeB As Integer,
+                                     sPos As Integer, snrOrCliqMarking As Integer, anlagenKopfId As Integer, anzZyl As Integer, anzSch As Integer,
+                                     posNr As Integer, description1 As Integer, description2 As Integer, eSchliessung As Integer, orgNr As Integer,
+                                     sobezZorAltMarking As Integer, sobezS As Integer, plusCliqMarking As Integer, serienProfil As Integer,
+                                     complaintReason As Integer, lieferKlammer As Integer, auftragskennzeichen As Integer, kommission As Integer,
+                                     auftragsNr As Integer, auftragsDatum As Integer, origin As Integer)
+            _dgvItemsIndexArtikelNr = artikelNr
+            _dgvItemsIndexOberflaeche = oberflaeche
+            _dgvItemsIndexLaengeA = laengeA
+            _dgvItemsIndexLaengeB = laengeB
+            _dgvItemsIndexSPos = sPos
+            _dgvItemsIndexSnrOrCliqMarking = snrOrCliqMarking
+            _dgvItemsIndexAnlagenKopfId = anlagenKopfId
+            _dgvItemsIndexAnzZyl = anzZyl
+            _dgvItemsIndexAnzSch = anzSch
+            _dgvItemsIndexPosNr = posNr
+            _dgvItemsIndexDescription1 = description1
+            _dgvItemsIndexDescription2 = description2
+            _dgvItemsIndexESchliessung = eSchliessung
+            _dgvItemsIndexOrgNr = orgNr
+            _dgvItemsIndexSobezZorAltMarking = sobezZorAltMarking
+            _dgvItemsIndexSobezS = sobezS
+            _dgvItemsIndexPlusCliqMarking = plusCliqMarking
+            _dgvItemsIndexSerienProfil = serienProfil
+            _dgvItemsIndexComplaintReason = complaintReason
+            _dgvItemsIndexLieferKlammer = lieferKlammer
+            _dgvItemsIndexAuftragskennzeichen = auftragskennzeichen
+            _dgvItemsIndexKommission = kommission
+            _dgvItemsIndexAuftragsNr = auftragsNr
+            _dgvItemsIndexAuftragsDatum = auftragsDatum
+            _dgvItemsIndexOrigin = origin
+            _duplicateMarkings = Nothing
+            _duplicateAltMarkings = Nothing
+        End Sub
+
         Private Shared Sub ConfigureColumn(col As DataGridViewColumn, width As Integer, text As String)
             col.Width = width
             col.HeaderText = text
@@ -1204,6 +1243,69 @@ Namespace Common
                 ValidateItemPosition(dRow, e.RowIndex, dRow.AnlagenTyp)
             Catch ex As Exception
             End Try
+        End Sub
+
+        ''' <summary>
+        ''' Marks the cells of one position by the order check's rules for a position (OrderValidator):
+        ''' every checked cell is cleared first, then each finding colours its cell. Empty, text and
+        ''' planned positions are not checked.
+        ''' </summary>
+        Private Sub ValidateItemPosition(ByVal dRow As DsAuftrag.PositionenRow, ByVal rowIndex As Integer, ByVal anlTyp As AnlagenTyp)
+            Dim noMessage As String = String.Empty
+            For Each col In ValidationColumns.Where(Function(c) c >= 0).Distinct().ToList()
+                SetCellColor(rowIndex, col, noMessage)
+            Next
+            If dRow.IsEmpty OrElse dRow.IsTextPos OrElse dRow.IsPlannedPosition Then Return
+
+            If dRow.ArtikelNr = String.Empty Then
+                If dRow.AnzahlZ > 0 OrElse (DsOrder.Kopf.AnlagenTyp And AnlagenTyp.Elektronisch) = 0 Then
+                    SetCellColor(rowIndex, _dgvItemsIndexArtikelNr, Resources.CheckOrder_ArticleNotSet)
+                End If
+            Else
+                Dim article As String = dRow.ArtikelString
+                If Not _madeValidations.ContainsKey(article) Then
+                    Dim parsingResult As ArticleParseResult = Nothing
+                    ArticleConfigurator.ParseArticleString(DsArticle, article, parsingResult, False)
+                    Dim message As String = String.Empty
+                    Select Case parsingResult.ParseError
+                        Case ArticleParseError.InvalidCombination
+                            message = String.Format(Resources.Validation_ArticleStringTooLong, parsingResult.Article)
+                        Case ArticleParseError.OneOrMoreAttributesDoNotExist
+                            message = Resources.Validation_ArticleStringWrongSyntax
+                    End Select
+                    _madeValidations(article) = New Dictionary(Of Integer, String) From {{_dgvItemsIndexArtikelNr, message}}
+                End If
+                SetCellColor(rowIndex, _dgvItemsIndexArtikelNr, _madeValidations(article)(_dgvItemsIndexArtikelNr))
+                If dRow.AnzahlS + dRow.AnzahlZ = 0 Then
+                    SetCellColor(rowIndex, _dgvItemsIndexAnzZyl, Resources.CheckOrder_QuantityNotSet, CheckResult.ErrorType.Notice)
+                    SetCellColor(rowIndex, _dgvItemsIndexAnzSch, Resources.CheckOrder_QuantityNotSet, CheckResult.ErrorType.Notice)
+                End If
+            End If
+
+            If Not dRow.CheckMechanicMarkingExists(anlTyp) Then
+                SetCellColor(rowIndex, _dgvItemsIndexSnrOrCliqMarking, Resources.CheckOrder_mMarkingNotSet_Schl)
+            End If
+            If Not dRow.CheckIndividualMarkingExists(anlTyp) Then
+                SetCellColor(rowIndex, _dgvItemsIndexPlusCliqMarking, Resources.CheckOrder_eMarkingNotSet_Cyl)
+            ElseIf Not dRow.CheckIndividualMarkingLengthOkay(anlTyp) Then
+                SetCellColor(rowIndex, _dgvItemsIndexPlusCliqMarking, Resources.CheckOrder_MarkingToLong_Cyl)
+            Else
+                If _duplicateMarkings Is Nothing Then
+                    _duplicateMarkings = If(DsOrder.ESchliessungen.GetDuplicateMarkings(ESchliessungsArt.Einzelschlüssel)?.ToList(), New List(Of String))
+                End If
+                If dRow.IndividualMarking(anlTyp) <> String.Empty AndAlso _duplicateMarkings.Contains(dRow.IndividualMarking(anlTyp)) Then
+                    SetCellColor(rowIndex, _dgvItemsIndexPlusCliqMarking, Resources.CheckOrder_MarkingNotDistinct_Cyl)
+                End If
+            End If
+            If dRow.AltMarking(anlTyp) <> String.Empty AndAlso DuplicateAltMarkings.Contains(dRow.AltMarking(anlTyp)) Then
+                SetCellColor(rowIndex, _dgvItemsIndexSobezZorAltMarking, Resources.CheckOrder_AltMarkingNotDistinct_Cyl)
+            End If
+            If dRow.Bezeichnung1.ContainsSpecialChars() Then
+                SetCellColor(rowIndex, _dgvItemsIndexDescription1, Resources.Validation_StringContainsSpecialCharacters, CheckResult.ErrorType.Warning)
+            End If
+            If dRow.Bezeichnung2.ContainsSpecialChars() Then
+                SetCellColor(rowIndex, _dgvItemsIndexDescription2, Resources.Validation_StringContainsSpecialCharacters, CheckResult.ErrorType.Warning)
+            End If
         End Sub
 
         ''' <summary>
