@@ -128,7 +128,11 @@ Namespace FunctionsMatrix
             Dim nativeRect As New RECT(rect.X, rect.Y, rect.Right, rect.Bottom)
             ' RECT takes right and bottom, not width and height. Reading Handle creates the window
             ' handle if it does not exist yet.
-            NativeMethods.InvalidateRect(New HandleRef(Me, Me.Handle), nativeRect, False)
+            Try
+                NativeMethods.InvalidateRect(New HandleRef(Me, Me.Handle), nativeRect, False)
+            Catch ex As Exception When NativeMethods.IsMissing(ex)
+                Me.Invalidate(rect)
+            End Try
         End Sub
 
 #Region "MouseEvents"

@@ -64,7 +64,11 @@ Namespace FunctionsMatrix
             Dim r As New RECT(rect.X, rect.Y, rect.Right, rect.Bottom)
 
             'Force a WM_PAINT message after invalidation. the false allows optimisations.
-            NativeMethods.InvalidateRect(New HandleRef(Me, Handle), r, False)
+            Try
+                NativeMethods.InvalidateRect(New HandleRef(Me, Handle), r, False)
+            Catch ex As Exception When NativeMethods.IsMissing(ex)
+                Invalidate(rect)
+            End Try
             ' Clearing this flag forces the next menu opening to recompute item visibility through
             ' SetMenuItemsVisibilityStatus.
             _cmsVisbibiltyWasSet = False
@@ -76,15 +80,21 @@ Namespace FunctionsMatrix
             Dim rectClip As New RECT(rccli.X, rccli.Y, rccli.Right, rccli.Bottom)
             ' Scrolls horizontally by -value only. The whole client area is used as both the
             ' scroll rectangle and the clip rectangle.
-            NativeMethods.ScrollWindowEx( _
-                New HandleRef(Me, Handle), _
-                -value, _
-                0, _
-                Nothing, _
-                rect, _
-                NativeMethods.NullHandleRef, _
-                rectClip, _
-                7)
+            Try
+                NativeMethods.ScrollWindowEx( _
+                    New HandleRef(Me, Handle), _
+                    -value, _
+                    0, _
+                    Nothing, _
+                    rect, _
+                    NativeMethods.NullHandleRef, _
+                    rectClip, _
+                    7)
+            Catch ex As Exception When NativeMethods.IsMissing(ex)
+                ' OnPaint draws the columns at the body's scroll position, so repainting all of
+                ' the header shows them shifted.
+                Invalidate()
+            End Try
         End Sub
 
 

@@ -3,9 +3,16 @@ Imports System.Runtime.InteropServices
 Namespace FunctionsMatrix
     ''' <summary>
     ''' The user32 calls the matrix frames use to repaint, scroll and read the scroll thumb.
+    ''' Where user32 is missing (Mono off Windows), the frames repaint through Control.Invalidate;
+    ''' GetScrollInfo is read only on WM_HSCROLL/WM_VSCROLL, which Mono's own scroll bars do not send.
     ''' </summary>
     Friend NotInheritable Class NativeMethods
         Public Shared ReadOnly NullHandleRef As New HandleRef(Nothing, IntPtr.Zero)
+
+        ''' <summary>True for the exception a call below throws where user32 or its entry is missing.</summary>
+        Public Shared Function IsMissing(ByVal ex As Exception) As Boolean
+            Return TypeOf ex Is DllNotFoundException OrElse TypeOf ex Is EntryPointNotFoundException
+        End Function
 
         <DllImport("user32.dll")>
         Public Shared Function InvalidateRect(ByVal hWnd As HandleRef, ByRef lpRect As RECT, ByVal bErase As Boolean) As Boolean
