@@ -321,7 +321,8 @@ Partial Friend NotInheritable Class MainFormController
 
                     If _currentView.EditMenu Is Nothing Then
                         _mainForm.tmiEdit.Visible = False
-                        _mainForm.tmiEdit.DropDown = Nothing
+                        ' A new empty menu, as .NET gives an item whose drop-down is set to Nothing (Mono throws on Nothing).
+                        _mainForm.tmiEdit.DropDown = New ToolStripDropDownMenu()
                     Else
                         _mainForm.tmiEdit.Visible = True
                         _mainForm.tmiEdit.DropDown = _currentView.EditMenu
@@ -331,7 +332,7 @@ Partial Friend NotInheritable Class MainFormController
                     If _currentView.ViewMenu Is Nothing Then
                         _mainForm.tmiViewMenuSeparator.Visible = False
                         _mainForm.tmiViewMenu.Visible = False
-                        _mainForm.tmiViewMenu.DropDown = Nothing
+                        _mainForm.tmiViewMenu.DropDown = New ToolStripDropDownMenu()
                     Else
                         _mainForm.tmiViewMenuSeparator.Visible = True
                         _mainForm.tmiViewMenu.Text = _currentView.ViewMenu.Text

@@ -140,8 +140,15 @@ Public Class DBInstall_02_InstallType
     End Sub
 
     Private Shared Function GetServerList() As List(Of String)
-        Dim table As DataTable = SqlDataSourceEnumerator.Instance.GetDataSources
         Dim results As New List(Of String)
+        Dim table As DataTable
+        Try
+            table = SqlDataSourceEnumerator.Instance.GetDataSources
+        Catch ex As NotImplementedException
+            ' Mono's SqlClient can't look for servers on the network: the list stays empty and the
+            ' user types the server's name into the box.
+            Return results
+        End Try
 
         For Each row As DataRow In table.Rows
             If (String.IsNullOrEmpty(row("InstanceName").ToString) = False) Then

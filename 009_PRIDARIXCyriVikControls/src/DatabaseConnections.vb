@@ -123,7 +123,7 @@ Public Class DatabaseConnections
             If _currentConfig.ConnectionStringManager.IsActiveConnection(CType(row.DataBoundItem, ConnectionString)) Then
                 row.Cells("ActiveColumn").Value = My.Resources.Overlay_ok
             Else
-                row.Cells("ActiveColumn").Value = My.Resources.transparent_16x16
+                row.Cells("ActiveColumn").Value = My.Resources.transparent_16x16.ToBitmap()
             End If
         Next
     End Sub
