@@ -45,4 +45,6 @@ for i in $(seq 1 50); do [ -e "/tmp/.X11-unix/X$n" ] && break; sleep 0.1; done
 dotnet build CyriVik.slnx -nologo -v q | grep -E " error |Build succeeded"
 [ "${PIPESTATUS[0]}" -eq 0 ] || exit 1
 # The test assemblies run one after another: they share the SQL Server stand-in and the X server.
-DISPLAY="$disp" dotnet test CyriVik.slnx -nologo --no-build -m:1
+# Within an assembly the tests run one at a time too: Mono 6.8's JIT now and then crashes the test
+# host (SIGSEGV in mono_metadata_type_hash) when test classes start in parallel.
+DISPLAY="$disp" dotnet test CyriVik.slnx -nologo --no-build -m:1 -- xUnit.ParallelizeTestCollections=false
