@@ -9,17 +9,20 @@ Public Class CyriVikConfigTests
 
     Private ReadOnly _home As String = Path.Combine(Path.GetTempPath(), "CyriVikConfigTests_" & Guid.NewGuid().ToString("N"))
     Private ReadOnly _appConfigExisted As Boolean
+    Private ReadOnly _appConfigBytes As Byte()
 
     Public Sub New()
         Directory.CreateDirectory(_home)
         Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", _home)
         _appConfigExisted = File.Exists(CyriVikPath.AppConfigFile)
+        If _appConfigExisted Then _appConfigBytes = File.ReadAllBytes(CyriVikPath.AppConfigFile)
         CyriVikConfig.Current.Discard()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         CyriVikConfig.Current.Discard()
         If Not _appConfigExisted AndAlso File.Exists(CyriVikPath.AppConfigFile) Then File.Delete(CyriVikPath.AppConfigFile)
+        If _appConfigExisted Then File.WriteAllBytes(CyriVikPath.AppConfigFile, _appConfigBytes)
         Directory.Delete(_home, True)
     End Sub
 
@@ -49,13 +52,15 @@ Public Class CyriVikConfigTests
     Public Sub AClonedConfigurationChangesNothingInTheLiveOneUntilSaved()
         Dim live As CyriVikConfig = CyriVikConfig.Current
         Assert.False(live.UserConfiguration.CompressOnSend)
+        ' The machine-wide part may hold a program's settings already.
+        Dim sent As Boolean = live.ApplicationConfiguration.AuthenticationOrderSend
 
         Dim edited As CyriVikConfig = live.Clone()
         edited.UserConfiguration.CompressOnSend = True
-        edited.ApplicationConfiguration.AuthenticationOrderSend = True
+        edited.ApplicationConfiguration.AuthenticationOrderSend = Not sent
 
         Assert.False(live.UserConfiguration.CompressOnSend)
-        Assert.False(live.ApplicationConfiguration.AuthenticationOrderSend)
+        Assert.Equal(sent, live.ApplicationConfiguration.AuthenticationOrderSend)
         Assert.False(File.Exists(CyriVikPath.UserConfigurationFile2))
 
         edited.Save()
@@ -63,6 +68,6 @@ Public Class CyriVikConfigTests
         Assert.False(live.UserConfiguration.CompressOnSend)
         live.Discard()
         Assert.True(live.UserConfiguration.CompressOnSend)
-        Assert.True(live.ApplicationConfiguration.AuthenticationOrderSend)
+        Assert.Equal(Not sent, live.ApplicationConfiguration.AuthenticationOrderSend)
     End Sub
 End Class
