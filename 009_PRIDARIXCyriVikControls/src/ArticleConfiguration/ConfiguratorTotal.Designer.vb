@@ -1,4 +1,5 @@
 Namespace ArticleConfiguration
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Class ConfiguratorTotal
     Inherits System.Windows.Forms.UserControl
 
