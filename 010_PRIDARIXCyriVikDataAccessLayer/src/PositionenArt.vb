@@ -5,11 +5,12 @@ Public Enum PositionenArt
     Unknown = 0
     Gruppenschluessel = 1
     ESchlüssel = 2
-    ' Names the order logic (004) uses.
+    ' Names the order logic (004) uses: it adds a plain group key as Key and a delivery position
+    ' as Lock, which the positions view (009) shows by the stored kinds 1 and 0.
     GroupKey = Gruppenschluessel
     Schluessel = 3
-    Key = Schluessel
-    Lock = 4
+    Key = Gruppenschluessel
+    Lock = Unknown
     SingleCylinder = 5
     Einzelteil = 6
     MechanicalGroup = 7
@@ -17,11 +18,11 @@ Public Enum PositionenArt
     ' Names the order logic (004) uses.
     ZylinderGruppe = 9
     ' Names the imports and exports (007) use: the plain delivery position (0, as the print code
-    ' reads it) and the cylinder position, the lock.
+    ' reads it) and the cylinder position (4).
     Lieferposition = Unknown
-    Zylinder = Lock
+    Zylinder = 4
     ' The lock (closure) position, as the Excel plan (009) and Taldetra (007) name it.
-    Schliessung = Lock
+    Schliessung = Zylinder
     Normal = Unknown
     undefined = Unknown
     ' An electronic key position (2, as the print code reads it) and a position that only adds
@@ -31,5 +32,5 @@ Public Enum PositionenArt
     Schliessblech = Schluessel
     ' The key and cylinder positions as the CLIQ wizard (009) names them.
     Schluesselloch = Schluessel
-    Schliesszylinder = Lock
+    Schliesszylinder = Zylinder
 End Enum
