@@ -1,0 +1,71 @@
+Imports System.Reflection
+Imports PRIDARIX.CyriVik.ApplicationContext
+Imports PRIDARIX.CyriVik.Common.Enums
+Imports PRIDARIX.CyriVik.Controls
+Imports PRIDARIX.CyriVik.DataAccessLayer
+Imports PRIDARIX.CyriVik.InformationManager
+Imports Xunit
+
+' The order-items view as the main window joins it: made, loaded, put on the window and activated
+' on the current order of the context (an order of the information manager on the SQL Server
+' stand-in); its commands run through the view's own handler, as a click on the item does.
+Public Class OrderItemsViewTests
+    Implements IClassFixture(Of ConfiguredInformationManager)
+
+    Public Sub New(manager As ConfiguredInformationManager)
+        Dim users As New PRIDARIX.CyriVik.DataAccessLayer.Database.DsBenutzer()
+        users.AddNewBenutzer("Tester")
+        CyriVikContext.Current.CurrentUserDs = users
+    End Sub
+
+    ' A new installation with its first position, as the controller makes it after the new-order
+    ' dialog; the position has two cylinders but no article yet.
+    Private Shared Function NewInstallationOrder() As DsAuftrag
+        Dim order As DsAuftrag = InfoManager.Current.OrderManager.GetNewOrder()
+        order.AuftragsKopf.AddNewAuftragsKopfRow(AuftragsArt.Neuanlage, "n")
+        Dim installation = order.AnlagenKopf.AddNewAnlagenKopfRow()
+        Dim first = order.Positionen.AddNewPositionenRow(order.Kopf.ID, "N")
+        first.AnlagenKopfId = installation.ID
+        first.AnzahlZ = 2
+        Return order
+    End Function
+
+    Private Shared Function Part(Of T)(view As Object, name As String) As T
+        Return CType(view.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(view), T)
+    End Function
+
+    Private Shared Sub Command(view As MainView_OrderItems, item As String)
+        GetType(MainView_OrderItems).GetMethod("HandleEvents", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(view, New Object() {Part(Of ToolStripItem)(view, item), EventArgs.Empty})
+    End Sub
+
+    <Fact>
+    Public Sub AddBlankAddsAPositionTheGridShowsAndTheCheckMarksAMissingArticle()
+        Dim order = NewInstallationOrder()
+        CyriVikContext.Current.CurrentOrder = order
+        Using form As New Form() With {.Size = New Drawing.Size(1400, 900)}, view As New MainView_OrderItems() With {.Dock = DockStyle.Fill, .ToolStripLabel = New ToolStripStatusLabel()}
+            view.LoadControl()
+            form.Controls.Add(view)
+            form.Show()
+            view.ActivateControl()
+            Dim grid = Part(Of DataGridView)(view, "dgvItems")
+            Assert.Equal(1, grid.Rows.Count)
+            grid.Rows(0).Selected = True
+
+            Command(view, "tmiAddBlank")
+
+            Assert.Equal(2, order.Positionen.Count)
+            Assert.Equal(2, grid.Rows.Count)
+
+            ' The check looks at the rows on screen only: once the grid is drawn, the next command
+            ' (back to the delivery items) checks them.
+            grid.Refresh()
+            Application.DoEvents()
+            Command(view, "tsbShowDeliveryItems")
+            ' The position check marks the article cell of the first position, and not of the blank one.
+            Dim article = Part(Of DataGridViewColumn)(view, "colDI_ArtikelNr").Index
+            Dim marked = grid.Rows.Cast(Of DataGridViewRow)().Where(Function(r) r.Cells(article).Style.BackColor = PRIDARIX.CyriVik.Common.PositionLineColors.Errorbackgroundcolor)
+            Assert.Equal(2, CType(CType(marked.Single().DataBoundItem, DataRowView).Row, DsAuftrag.PositionenRow).AnzahlZ)
+        End Using
+    End Sub
+
+End Class
