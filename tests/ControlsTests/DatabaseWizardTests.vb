@@ -48,6 +48,9 @@ Public Class DatabaseWizardTests
         admin.PasswortHash = Logging.Helper.SecurityHelper.ComputeHash("secret")
         admin.Admin = True
         admin.Hauptkontakt = True
+        ' The firm as the firm page (FirmData) makes it: no licence type confirmed yet.
+        Dim firm = users.AddNewFirma()
+        admin.FilialenID = users.AddNewFiliale(firm, users.AddNewAdresse(users.AddNewLand("Germany"), "Wizard firm")).ID
 
         Dim result As DialogResult
         Using wizard As New WizardForm()
@@ -61,6 +64,8 @@ Public Class DatabaseWizardTests
         Dim im As New InfoManager(target.ConnectionString, 1)
         Dim stored = im.UserManager.GetAllUsers().Benutzer.Single(Function(u) u.AnmeldeName = "wizadmin")
         Assert.True(stored.Admin)
+        ' Every call to the order portal carries the firm's licence type: an unconfirmed one.
+        Assert.Equal(Enums.Lizenztyp.Unbekannt, OrderManager.GetAuthorizationInfoForUser(stored).Lizenztyp)
     End Sub
 
     <Fact>
