@@ -460,6 +460,25 @@ Partial Public Class MainView_OrderItems
             RemoveHandler Me._dataGridHelper.ValidateAllItemPositionsCompleted, AddressOf Me.OnValidateAllItemPositionsCompleted
             Me._dataGridHelper.Dispose()
         End If
+        ' The stored values of the delivery items and group keys by their columns (the view and the grid
+        ' helper fill the others), as the position list binds them.
+        Me.dgvItems.AutoGenerateColumns = False
+        Me.dgvGroupKeys.AutoGenerateColumns = False
+        Me.colDI_ID.DataPropertyName = DsOrder.Positionen.IDColumn.ColumnName
+        Me.colDI_AuftragsPositionenNr.DataPropertyName = DsOrder.Positionen.AuftragsPositionNrColumn.ColumnName
+        Me.colDI_Kommission.DataPropertyName = DsOrder.Positionen.KommissionColumn.ColumnName
+        Me.colDI_Bezeichnung1.DataPropertyName = DsOrder.Positionen.Bezeichnung1Column.ColumnName
+        Me.colDI_Bezeichnung2.DataPropertyName = DsOrder.Positionen.Bezeichnung2Column.ColumnName
+        Me.colDI_AnlagenKopfId.DataPropertyName = DsOrder.Positionen.AnlagenKopfIdColumn.ColumnName
+        Me.colDI_Serienprofil.DataPropertyName = DsOrder.Positionen.SerienprofilColumn.ColumnName
+        Me.colDI_AnzZylinder.DataPropertyName = DsOrder.Positionen.AnzahlZColumn.ColumnName
+        Me.colDI_AnzSchluessel.DataPropertyName = DsOrder.Positionen.AnzahlSColumn.ColumnName
+        Me.colDI_SobezZ.DataPropertyName = DsOrder.Positionen.SobezZColumn.ColumnName
+        Me.colDI_SobezS.DataPropertyName = DsOrder.Positionen.SobezSColumn.ColumnName
+        Me.colDI_AK.DataPropertyName = DsOrder.Positionen.AuftragskennzeichenIDColumn.ColumnName
+        Me.colGK_ID.DataPropertyName = DsOrder.Positionen.IDColumn.ColumnName
+        Me.colGK_AnlagenKopfId.DataPropertyName = DsOrder.Positionen.AnlagenKopfIdColumn.ColumnName
+        Me.colGK_AnzSchluessel.DataPropertyName = DsOrder.Positionen.AnzahlSColumn.ColumnName
         Me.dgvItems.DataSource = CyriVikContext.CurrentPositionView.CurrentView
         Me.dgvGroupKeys.DataSource = DsOrder.Positionen.GetGroupKeyPositionen(Nothing)
         Dim closures As New ClosureAccessCollection(DsOrder, Me.ShowElectronicLayer, CyriVikContext.Articles)

@@ -39,7 +39,7 @@ Public Class OrderItemsViewTests
     End Sub
 
     <Fact>
-    Public Sub AddBlankAddsAPositionTheGridShowsAndTheCheckMarksAMissingArticle()
+    Public Sub AddBlankAddsAPositionTheGridShowsWithItsNumberAndTheCheckMarksAMissingArticle()
         Dim order = NewInstallationOrder()
         CyriVikContext.Current.CurrentOrder = order
         Using form As New Form() With {.Size = New Drawing.Size(1400, 900)}, view As New MainView_OrderItems() With {.Dock = DockStyle.Fill, .ToolStripLabel = New ToolStripStatusLabel()}
@@ -55,6 +55,8 @@ Public Class OrderItemsViewTests
 
             Assert.Equal(2, order.Positionen.Count)
             Assert.Equal(2, grid.Rows.Count)
+            Dim number = Part(Of DataGridViewColumn)(view, "colDI_AuftragsPositionenNr").Index
+            Assert.Equal({1, 2}, grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CInt(r.Cells(number).Value)).OrderBy(Function(n) n).ToArray())
 
             ' The check looks at the rows on screen only: once the grid is drawn, the next command
             ' (back to the delivery items) checks them.
