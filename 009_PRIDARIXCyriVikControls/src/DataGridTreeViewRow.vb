@@ -9,7 +9,7 @@ Public Class DataGridTreeViewRow
 
 #Region "Member"
     ''' <summary>Der DisplayStyle für diese Zeile.</summary>
-    Private ReadOnly _rowStyle As New DataGridTreeViewStyle("RowStyle", AddressOf OnStyleChanged)
+    Private _rowStyle As New DataGridTreeViewStyle("RowStyle", AddressOf OnStyleChanged)
 
     ''' <summary>Wird wärend der Initialisierung gesetzt um unnötige Zugriffe zu unterbinden </summary>
     Private _initializing As Boolean = False
@@ -31,6 +31,19 @@ Public Class DataGridTreeViewRow
 #End Region
 
 #Region "Public Methods"
+
+    ''' <summary>
+    ''' The grid makes its new rows as copies of its row template. Mono copies a row member by member,
+    ''' so the copy would share the template's style, whose change reaches the template (a row of no
+    ''' grid); .NET makes a new row with a style of its own, and the copy gets one here too.
+    ''' </summary>
+    Public Overrides Function Clone() As Object
+        Dim row = DirectCast(MyBase.Clone(), DataGridTreeViewRow)
+        If row._rowStyle Is _rowStyle Then
+            row._rowStyle = New DataGridTreeViewStyle("RowStyle", AddressOf row.OnStyleChanged)
+        End If
+        Return row
+    End Function
 
     Public Sub Init() Implements ITreeViewDisplayRow.Init
         ' While set, Refresh and ReadValues do nothing, so changes made by InitDisplayRow do not

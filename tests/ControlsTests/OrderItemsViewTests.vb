@@ -70,4 +70,28 @@ Public Class OrderItemsViewTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub AGroupKeyAddedToTheKeysOfTheOrderIsAPositionOfTheGroupKeyGridAndALineOfTheKeyTree()
+        Dim order = NewInstallationOrder()
+        CyriVikContext.Current.CurrentOrder = order
+        Using form As New Form() With {.Size = New Drawing.Size(1400, 900)}, view As New MainView_OrderItems() With {.Dock = DockStyle.Fill, .ToolStripLabel = New ToolStripStatusLabel()}
+            view.LoadControl()
+            form.Controls.Add(view)
+            form.Show()
+            view.ActivateControl()
+            Command(view, "tsbShowGroupKeys")
+            Dim keys = Part(Of DataGridTreeView)(view, "dgvElectronicKeys")
+            Dim lines = keys.Rows.Count
+
+            ' What the view's "add group key" does with the name and number its dialog asks for.
+            Dim added = CType(keys.DataSource, PRIDARIX.CyriVik.InformationManager.ClosureAccess.ClosureAccessCollection).AddNewMasterkey("Master A", 2, True)
+
+            Dim groupKeys = Part(Of DataGridView)(view, "dgvGroupKeys")
+            Assert.Same(added, CType(groupKeys.Rows.Cast(Of DataGridViewRow)().Single().DataBoundItem, DataRowView).Row)
+            Assert.Equal(2, added.AnzahlS)
+            Assert.Equal("Master A", added.SchliessungenRow.Bezeichnung)
+            Assert.True(keys.Rows.Count > lines)
+        End Using
+    End Sub
+
 End Class
