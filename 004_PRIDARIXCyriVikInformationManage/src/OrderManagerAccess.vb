@@ -198,7 +198,7 @@ Partial Public Class OrderManager
 
         Dim firm As DsBenutzer.FirmierungenRow = If(user.FilialenRow Is Nothing, Nothing, user.FilialenRow.FirmierungenRow)
         If firm IsNot Nothing Then
-            info.Lizenztyp = firm.BestaetigteRolle
+            info.Lizenztyp = firm.BestaetigteRolleEnum
             If Not firm.IsFreischaltCodeNull Then info.Freischaltcode = firm.FreischaltCode
             If firm.KundeBekannt Then info.Status = AuthStatus.Authentifiziert
         End If
@@ -217,7 +217,7 @@ Partial Public Class OrderManager
 
         Dim firm As DsBenutzer.FirmierungenRow = If(userRow.FilialenRow Is Nothing, Nothing, userRow.FilialenRow.FirmierungenRow)
         If firm IsNot Nothing Then
-            If firm.BestaetigteRolle <> authInfo.Lizenztyp Then
+            If firm.BestaetigteRolleEnum <> authInfo.Lizenztyp Then
                 firm.BestaetigteRolle = authInfo.Lizenztyp
                 mustRestart = True
             End If
