@@ -90,7 +90,7 @@ Partial Public Class frmMain
         End Get
     End Property
 
-    Friend Shared Property WebsiteScheme As String
+    Friend Shared Property WebsiteScheme As String = My.Settings.WebsiteAddressDefaultScheme
 
     Private _lastRunUpdateOrderStates As DateTime = DateTime.MinValue
     Private _lastRunCheckForNewFromExtern As DateTime = DateTime.MinValue
