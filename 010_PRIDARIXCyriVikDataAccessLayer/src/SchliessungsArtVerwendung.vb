@@ -17,11 +17,11 @@ Public Enum SchliessungsArtVerwendung
     ' Names the order logic (004) uses.
     MasterKey = Gruppenschluessel
     Masterschlüssel = Gruppenschluessel
-    ZM_Schliessung = 64
+    ZM_Schliessung = KeyAndLock
     ' The closures view's filters: group keys and ZM closures.
     GS = Gruppenschluessel
     MZ = ZM_Schliessung
-    LokalApp_Schlüsseldaten = 128
+    LokalApp_Schlüsseldaten = KeyAndLock
     ' Names the functions matrix (004) tells its columns apart by: group keys and keys are key
     ' columns; Z and M closures (key and lock, 4 in the closure kinds) have a function on themselves.
     Gruppenschliesselfunktion = Gruppenschluessel
