@@ -1,0 +1,132 @@
+' The forms of these tests share the one UI thread of Windows Forms under Mono: one test at a time.
+<Assembly: Xunit.CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' A database installed by the program's own installer on the SQL Server stand-in, with an
+''' administrator of a company whose licence is not yet confirmed, logged in as the login dialog
+''' does it (CyriVikContext.LoginUser), and one saved new-installation order.
+''' </summary>
+Public Class LoggedInUserFixture
+
+    Public Const Login As String = "mainform"
+    Public Const Password As String = "Mainform-1"
+    Public ReadOnly OrderId As Guid
+
+    Public Sub New()
+        Dim server As String = If(Environment.GetEnvironmentVariable("SQLSTANDIN_DATASOURCE"), "127.0.0.1")
+        Dim saPassword As String = If(Environment.GetEnvironmentVariable("SQLSTANDIN_SA_PASSWORD"), "StandIn-sa-1")
+        Dim catalog As String = "FormsTest" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim connectionString As String = String.Format("Data Source={0};Initial Catalog={1};User ID=FormsTestUser;Password=FormsTest-1", server, catalog)
+        Dim sa = CyriVikConnectionString.GetCustomConnection(String.Format("Data Source={0};Initial Catalog=master;User ID=sa;Password={1}", server, saPassword), False)
+        Call New DataBaseInstaller(CyriVikConnectionString.GetCustomConnection(connectionString, False), sa, True, True).Install()
+        InfoManager.Configure(connectionString, 1)
+        ' Start-up hands its arguments on; the main window reads them (none here).
+        InfoManager.StartParameter = New ApplicationServices.StartupEventArgs(New ObjectModel.ReadOnlyCollection(Of String)(New String() {}))
+
+        Dim info As InfoManager = InfoManager.Current
+        info.DbManager.UserManager.AddAdminUser(Login, SecurityHelper.ComputeHash(Password), "Admin")
+        Dim exists As Boolean
+        Dim user As DsBenutzer = info.UserManager.Login(Login, Password, exists)
+        Dim address = user.Adressen.NewAdressenRow()
+        address.ID = Guid.NewGuid()
+        address.LandID = user.Land(0).ID
+        address.Firmenname1 = "Firm of the main window"
+        user.Adressen.AddAdressenRow(address)
+        Dim firm = user.Firmierungen.NewFirmierungenRow()
+        firm.ID = Guid.NewGuid()
+        firm.AdressenID = address.ID
+        firm.KundenNr = "4242"
+        firm.KundeBekannt = False
+        user.Firmierungen.AddFirmierungenRow(firm)
+        Dim branch = user.Filialen.NewFilialenRow()
+        branch.ID = Guid.NewGuid()
+        branch.FirmierungID = firm.ID
+        branch.AdressenID = address.ID
+        branch.KundeBekannt = False
+        user.Filialen.AddFilialenRow(branch)
+        user.Benutzer(0).FilialenID = branch.ID
+        info.UserManager.UpdateUser(user)
+
+        Assert.True(CyriVikContext.Current.LoginUser(Login, Password))
+        Dim order As DsAuftrag = info.OrderManager.GetNewOrder(AuftragsArt.Neuanlage, CyriVikContext.Current.CurrentUser,
+                                                              New UserConfig(Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".config")))
+        order.AnlagenKopf.AddNewAnlagenKopfRow("0")
+        order.AuftragsKopf(0).Kommission = "Main window test"
+        info.OrderManager.UpdateOrder(order, CyriVikContext.Current.CurrentUser)
+        OrderId = order.AuftragsKopf(0).ID
+    End Sub
+
+End Class
+
+''' <summary>
+''' The main window as start-up opens it (job 5) and the order check of the Tools menu (job 16),
+''' driven through frmMain's own menu and its controller.
+''' </summary>
+Public Class MainWindowTests
+    Implements IClassFixture(Of LoggedInUserFixture)
+
+    Private ReadOnly _fixture As LoggedInUserFixture
+
+    Public Sub New(fixture As LoggedInUserFixture)
+        _fixture = fixture
+    End Sub
+
+    Private Shared Function Find(Of T As Control)(parent As Control) As T
+        For Each c As Control In parent.Controls
+            If TypeOf c Is T Then Return DirectCast(c, T)
+            Dim inner As T = Find(Of T)(c)
+            If inner IsNot Nothing Then Return inner
+        Next
+        Return Nothing
+    End Function
+
+    Private Shared Function MenuItem(items As ToolStripItemCollection, name As String) As ToolStripItem
+        For Each item As ToolStripItem In items
+            If item.Name = name Then Return item
+            Dim dropDown = TryCast(item, ToolStripDropDownItem)
+            If dropDown IsNot Nothing Then
+                Dim inner = MenuItem(dropDown.DropDownItems, name)
+                If inner IsNot Nothing Then Return inner
+            End If
+        Next
+        Return Nothing
+    End Function
+
+    Private Shared Sub WaitUntil(condition As Func(Of Boolean))
+        Dim until As Date = Date.Now.AddSeconds(30)
+        While Not condition() AndAlso Date.Now < until
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+    End Sub
+
+    <Fact>
+    Public Sub TheMainWindowOpensOnTheOrdersViewAndTheCheckOfTheOpenOrderListsItsFindings()
+        Using main As New frmMain()
+            main.Show()
+            Application.DoEvents()
+
+            ' Start-up: the Orders view lists the saved order.
+            Dim orders As MainView_Orders = Find(Of MainView_Orders)(main)
+            Assert.NotNull(orders)
+            Assert.True(orders.Visible)
+            Dim grid As DataGridView = Find(Of DataGridView)(orders)
+            WaitUntil(Function() grid.Rows.Count > 0)
+            Assert.Contains(grid.Rows.Cast(Of DataGridViewRow), Function(r) _fixture.OrderId.Equals(r.Cells(0).Value))
+
+            ' The order opened as a double-click opens it, then Tools > Check order.
+            orders.LoadOrder(_fixture.OrderId)
+            Assert.Equal(_fixture.OrderId, CyriVikContext.Current.CurrentAuftragsId.Value)
+            Dim checkOrder As ToolStripItem = MenuItem(main.MainMenuStrip.Items, "tmiCheckOrder")
+            checkOrder.PerformClick()
+            Dim check As frmCheckOrder = frmCheckOrder.Instance
+            Assert.NotNull(check)
+            Dim findings As ListBox = DirectCast(check.Controls.Find("lstErrors", True)(0), ListBox)
+            WaitUntil(Function() findings.Items.Count > 0)
+            ' The new installation has no system yet: the check says so.
+            Assert.Contains(findings.Items.Cast(Of Object), Function(f) findings.GetItemText(f) = PRIDARIX.CyriVik.Localisation.Properties.Resources.CheckOrder_SysIsNotSet)
+            check.Close()
+        End Using
+    End Sub
+
+End Class
