@@ -2,6 +2,7 @@ Imports System.Reflection
 Imports PRIDARIX.CyriVik.ApplicationContext
 Imports PRIDARIX.CyriVik.Common.Enums
 Imports PRIDARIX.CyriVik.Controls
+Imports PRIDARIX.CyriVik.Controls.FunctionsMatrix
 Imports PRIDARIX.CyriVik.DataAccessLayer
 Imports PRIDARIX.CyriVik.InformationManager
 Imports Xunit
@@ -91,6 +92,60 @@ Public Class OrderItemsViewTests
             Assert.Equal(2, added.AnzahlS)
             Assert.Equal("Master A", added.SchliessungenRow.Bezeichnung)
             Assert.True(keys.Rows.Count > lines)
+        End Using
+    End Sub
+
+End Class
+
+' The functions view as the main window joins it (job 25): activated on the current order, it binds
+' the order's closures and positions to its matrix and grid; toggling a cell of the matrix gives the
+' key its function on the lock, and toggling it again takes the function away.
+Public Class FunctionsViewTests
+    Implements IClassFixture(Of ConfiguredInformationManager)
+
+    Public Sub New(manager As ConfiguredInformationManager)
+        Dim users As New PRIDARIX.CyriVik.DataAccessLayer.Database.DsBenutzer()
+        users.AddNewBenutzer("Tester")
+        CyriVikContext.Current.CurrentUserDs = users
+    End Sub
+
+    <Fact>
+    Public Sub TheActivatedViewShowsTheOrdersClosuresAndTogglesAFunctionOfTheOrder()
+        Dim order As DsAuftrag = InfoManager.Current.OrderManager.GetNewOrder()
+        order.AuftragsKopf.AddNewAuftragsKopfRow(AuftragsArt.Nachbestellung, "n")
+        Dim anlage = order.AnlagenKopf.AddNewAnlagenKopfRow("4711")
+        For spos = 1 To 2
+            ' A main key and a cylinder, of the installer's closure kinds, numbered 1 and 2.
+            Dim closure = order.Schliessungen.AddNewSchliessungenRow(anlage.ID, spos, Nothing, Nothing, If(spos = 1, "HS", "Z"), "N")
+            Dim pos = order.Positionen.AddNewPositionenRow(order.Kopf.ID, "N")
+            closure.SPos = spos
+            pos.AnlagenKopfId = anlage.ID
+            pos.SchliessungenID = closure.ID
+        Next
+        CyriVikContext.Current.CurrentOrder = order
+        CyriVikContext.Current.IsCurrentOrderWriteable = True
+
+        Using form As New Form() With {.Size = New Drawing.Size(1400, 900)}, view As New MainViewFunctions() With {.Dock = DockStyle.Fill, .ToolStripLabel = New ToolStripStatusLabel()}
+            ' As in the main window: the new view goes behind the one shown (the orders list), is
+            ' activated there, and comes to the front.
+            view.LoadControl()
+            form.Controls.Add(New Panel() With {.Dock = DockStyle.Fill})
+            form.Controls.Add(view)
+            form.Show()
+            view.ActivateControl()
+            view.BringToFront()
+            Application.DoEvents()
+
+            Dim grid = CType(view.Controls.Find("dgOrderPositions", True).Single(), DataGridView)
+            Assert.Equal(2, grid.Rows.Count)
+            Dim body = CType(view.Controls.Find("MatrixBodyFrame", True).Single(), MatrixBodyFrameControl)
+            body.ToggleFunction("1", "2")
+            Dim key = order.Schliessungen.GetSchliessungBySPos("1")
+            Dim lock = order.Schliessungen.GetSchliessungBySPos("2")
+            Assert.True(order.Funktionen.Any(Function(f) f.IsValid AndAlso f.XSchlID = key.ID AndAlso f.YSchlID = lock.ID))
+
+            body.ToggleFunction("1", "2")
+            Assert.False(order.Funktionen.Any(Function(f) f.IsValid AndAlso f.XSchlID = key.ID AndAlso f.YSchlID = lock.ID))
         End Using
     End Sub
 
