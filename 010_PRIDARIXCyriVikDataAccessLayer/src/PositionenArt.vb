@@ -11,7 +11,8 @@ Public Enum PositionenArt
     Schluessel = 3
     Key = Gruppenschluessel
     Lock = Unknown
-    SingleCylinder = 5
+    ' A delivery position that has got a closure of its own (it stays a delivery position, 0).
+    SingleCylinder = Unknown
     Einzelteil = 6
     MechanicalGroup = 7
     Schliessmittel = 8
