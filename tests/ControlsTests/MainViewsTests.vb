@@ -68,6 +68,11 @@ Public Class OrderItemsViewTests
             Dim article = Part(Of DataGridViewColumn)(view, "colDI_ArtikelNr").Index
             Dim marked = grid.Rows.Cast(Of DataGridViewRow)().Where(Function(r) r.Cells(article).Style.BackColor = PRIDARIX.CyriVik.Common.PositionLineColors.Errorbackgroundcolor)
             Assert.Equal(2, CType(CType(marked.Single().DataBoundItem, DataRowView).Row, DsAuftrag.PositionenRow).AnzahlZ)
+
+            ' A blank position on the next free closure number is a delivery item too.
+            Command(view, "tmiAddBlankNextSPos")
+            Assert.Equal(3, grid.Rows.Count)
+            Assert.Equal(1, order.Positionen.Where(Function(p) p.SchliessungenRow IsNot Nothing).Count())
         End Using
     End Sub
 
