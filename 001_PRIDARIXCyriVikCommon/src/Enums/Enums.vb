@@ -138,12 +138,13 @@
         Undefiniert
         Verschrottung
         Vuhr
-        Zylinder
         ' Kinds the main window (008) only compares against.
         Reserverung
         Cliq
         Standby
         Reorder = Nachbestellung
+        ' The express wizard's cylinder order is a reorder of the stored kinds.
+        Zylinder = Nachbestellung
         Extension = Erweiterung
         PlantExtension = Erweiterung
         NewInstallation = Neuanlage
