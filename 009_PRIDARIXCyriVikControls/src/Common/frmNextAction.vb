@@ -36,11 +36,12 @@ Public Class frmNextAction
     Private _SplRequested As Boolean = False
     Private _Sika As InformationManager.Sika
 
+    ' By name, so that a machine without Verdana (Mono here) gets the default family instead of an error.
     Private ReadOnly _headerFont As Font =
-            New Font(FontFamily.Families.First(Function(f) f.Name = "Verdana"), 12.0, FontStyle.Bold)
+            New Font("Verdana", 12.0, FontStyle.Bold)
 
     Private ReadOnly _stdfont As Font =
-            New Font(FontFamily.Families.First(Function(f) f.Name = "Verdana"), 10.5, FontStyle.Regular)
+            New Font("Verdana", 10.5, FontStyle.Regular)
 
     Private ReadOnly _splInfoDefaulLocation As Point = New Point(250, 75)
 
