@@ -191,10 +191,11 @@
         ' Names the order logic (004) uses.
         BUS
         WORKENVIRONMENT
-        ' Electronic kinds the new-key-groups dialog (009) tells apart.
-        Eprom
-        ICS
-        KDS
+        ' Electronic kinds the new-key-groups dialog (009) tells apart, under the kinds an order's
+        ' Technology gives: eCliq (N109 keys), other electronics (S110) and Verso (V109).
+        Eprom = ECliq
+        ICS = Elektronik
+        KDS = Verso
     End Enum
 
     Public Enum ReturnReason
