@@ -1369,7 +1369,7 @@ Public Class DbOrderManager
                 Database.LoadDataTable(trans, tmpcmd, ds.AuftragsDaten)
 
                 ' 2DA - Prod
-                If filter.OrderType = AuftragsArt.ProdErsatz.ToString("d") Then
+                If filter IsNot Nothing AndAlso filter.OrderType = AuftragsArt.ProdErsatz.ToString("d") Then
                     ' Initialize the new dsAuftrag and fill the tables (only one Auftragskopf for each B1 or Prod)
                     Dim ds2 As DsAuftrag = GetNewOrder()
 
