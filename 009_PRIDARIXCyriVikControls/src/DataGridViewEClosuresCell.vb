@@ -107,7 +107,8 @@ Public Class DataGridViewEClosuresCell
 
     Protected Overrides Sub Paint(ByVal graphics As System.Drawing.Graphics, ByVal clipBounds As System.Drawing.Rectangle, ByVal cellBounds As System.Drawing.Rectangle, ByVal rowIndex As Integer, ByVal elementState As System.Windows.Forms.DataGridViewElementStates, ByVal value As Object, ByVal formattedValue As Object, ByVal errorText As String, ByVal cellStyle As System.Windows.Forms.DataGridViewCellStyle, ByVal advancedBorderStyle As System.Windows.Forms.DataGridViewAdvancedBorderStyle, ByVal paintParts As System.Windows.Forms.DataGridViewPaintParts)
         ' The base paints the background, border and combo parts first; the icon is drawn on top.
-        MyBase.Paint(graphics, clipBounds, cellBounds, rowIndex, elementState, value, formattedValue, errorText, cellStyle, advancedBorderStyle, paintParts)
+        ' The base gets no icon: .NET writes only a text value, Mono would write the icon's name.
+        MyBase.Paint(graphics, clipBounds, cellBounds, rowIndex, elementState, value, If(TypeOf formattedValue Is Icon, Nothing, formattedValue), errorText, cellStyle, advancedBorderStyle, paintParts)
 
         Dim icon As Icon = TryCast(formattedValue, Icon)
         If icon IsNot Nothing Then
