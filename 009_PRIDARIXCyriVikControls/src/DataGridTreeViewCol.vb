@@ -262,6 +262,17 @@ Public Class DataGridTreeViewCell
     Return Nothing
   End Function
 
+  ''' <summary>
+  ''' A cell without a tree image paints no image: .NET draws nothing there, Mono would draw its
+  ''' error image.
+  ''' </summary>
+  Protected Overrides Sub Paint(ByVal graphics As Graphics, ByVal clipBounds As Rectangle, ByVal cellBounds As Rectangle, ByVal rowIndex As Integer,
+                                ByVal elementState As DataGridViewElementStates, ByVal value As Object, ByVal formattedValue As Object, ByVal errorText As String,
+                                ByVal cellStyle As DataGridViewCellStyle, ByVal advancedBorderStyle As DataGridViewAdvancedBorderStyle, ByVal paintParts As DataGridViewPaintParts)
+    If formattedValue Is Nothing Then paintParts = paintParts And Not DataGridViewPaintParts.ContentForeground
+    MyBase.Paint(graphics, clipBounds, cellBounds, rowIndex, elementState, value, formattedValue, errorText, cellStyle, advancedBorderStyle, paintParts)
+  End Sub
+
   Public Sub ToggleChildren()
     ' Passes True only when every ChildVisibilMask bit is set in the current state.
     ShowChildren((_treeState And TreeState.ChildVisibilMask) = TreeState.ChildVisibilMask)
