@@ -59,7 +59,7 @@ Public Class LoggedInUserFixture
 End Class
 
 ''' <summary>
-''' The main window as start-up opens it (job 5) and the order check of the Tools menu (job 16),
+''' The main window as start-up opens it (job 5), the order check (job 16) and user management (job 52) of its Tools menu,
 ''' driven through frmMain's own menu and its controller.
 ''' </summary>
 Public Class MainWindowTests
@@ -127,6 +127,38 @@ Public Class MainWindowTests
             Assert.Contains(findings.Items.Cast(Of Object), Function(f) findings.GetItemText(f) = PRIDARIX.CyriVik.Localisation.Properties.Resources.CheckOrder_SysIsNotSet)
             check.Close()
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub UserManagementAddsAUserWithTheTickedRightsWhoCanThenLogIn()
+        Using main As New frmMain()
+            main.Show()
+            Application.DoEvents()
+            MenuItem(main.MainMenuStrip.Items, "tmiUserManagement").PerformClick()
+            Dim users As Form = Application.OpenForms.Cast(Of Form).First(Function(f) f.Name = "frmUser")
+            Dim field = Function(name As String) users.Controls.Find(name, True)(0)
+
+            ' "Add user", as a click on the link raises it.
+            Dim addUser As LinkLabel = DirectCast(field("lnkAddUser"), LinkLabel)
+            GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
+                Invoke(addUser, New Object() {New LinkLabelLinkClickedEventArgs(addUser.Links(0))})
+            field("txtPassword").Text = "Clerk-pw1"
+            field("txtPassword2").Text = "Clerk-pw1"
+            field("txtLoginname").Text = "clerk"
+            field("txtMail").Text = "clerk@example.org"
+            field("txtPhone").Text = "0456"
+            field("txtSurname").Text = "Clerk"
+            Dim viewOrders As CheckBox = field("pnRights").Controls.OfType(Of CheckBox).Single(Function(c) "ViewOrders".Equals(c.Tag))
+            viewOrders.Checked = True
+            DirectCast(field("btnSave"), Button).PerformClick()
+            users.Dispose()
+        End Using
+
+        Dim exists As Boolean
+        Dim clerk As DsBenutzer = InfoManager.Current.UserManager.Login("clerk", "Clerk-pw1", exists)
+        Assert.NotNull(clerk)
+        Assert.False(clerk.Benutzer(0).Admin)
+        Assert.Equal({"ViewOrders"}, clerk.Benutzer_Berechtigung.Select(Function(r) r.BerechtigungsID).ToArray())
     End Sub
 
 End Class
