@@ -420,6 +420,7 @@ Partial Public Class MainView_OrderHead
         tbForCustomer.DataBindings.Add("Text", _bsCurOrder, "AbweichendeKdNr", True, DataSourceUpdateMode.OnValidation, String.Empty)
         tbQuoteRef.Text = CurrentAuftrag.AngebotsNummer
 
+        _bsCurInstallation = New BindingSource(CurrentOrder.AnlagenKopf, String.Empty)
         lbInstallations.DisplayMember = "Key"
         lbInstallations.ValueMember = "Value"
         lbInstallations.DataSource = BindingHelper.CreateBindableInstallationList(CurrentHeader.GetAuftragsKopf_AnlagenKopfRows, False)
