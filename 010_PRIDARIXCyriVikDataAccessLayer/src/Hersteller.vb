@@ -13,7 +13,8 @@ Public Enum Hersteller
     Unknown = 999
     ' Names the order logic (004) uses.
     Unbekannt = Unknown
-    BKS = 11
+    ' The house maker, whose numeric profile types the order logic maps to it (the catalogue's maker 0).
+    BKS = PRIDARIX
     CES = 12
     EVVA = 13
     KGS = 14
