@@ -973,22 +973,30 @@ Namespace Common
 
 #Region "Check consistency"
 
-            Dim parsingResult As ArticleParseResult = Nothing
-            ArticleConfigurator.ParseArticleString(DsArticle, newValue, parsingResult, False)
-            ' Parse errors other than the two listed fall through and count as valid.
-            Select Case parsingResult.ParseError
-                Case ArticleParseError.None
-                    'Nothing to do
-                Case ArticleParseError.InvalidCombination
-                    ExceptionHandler.ShowInformation(String.Format(Resources.Validation_ArticleStringTooLong, parsingResult.Article), "", Nothing, MessageBoxButtons.OK, "")
-                    Return True
-                Case ArticleParseError.OneOrMoreAttributesDoNotExist
-                    ExceptionHandler.ShowInformation(Resources.Validation_ArticleStringWrongSyntax, "", Nothing, MessageBoxButtons.OK, "")
-                    Return True
-            End Select
+            Dim articleError As String = ArticleStringError(newValue)
+            If articleError <> String.Empty Then
+                ExceptionHandler.ShowInformation(articleError, "", Nothing, MessageBoxButtons.OK, "")
+                Return True
+            End If
 #End Region
 
             Return False
+        End Function
+
+        ''' <summary>
+        ''' The message for an article string the catalogue can't parse, empty for a valid one. Parse
+        ''' errors other than the two listed fall through and count as valid.
+        ''' </summary>
+        Private Shared Function ArticleStringError(article As String) As String
+            Dim parsingResult As ArticleParseResult = Nothing
+            ArticleConfigurator.ParseArticleString(DsArticle, article, parsingResult, False)
+            Select Case parsingResult.ParseError
+                Case ArticleParseError.InvalidCombination
+                    Return String.Format(Resources.Validation_ArticleStringTooLong, parsingResult.Article)
+                Case ArticleParseError.OneOrMoreAttributesDoNotExist
+                    Return Resources.Validation_ArticleStringWrongSyntax
+            End Select
+            Return String.Empty
         End Function
 
         Private Shared Function ValidateLaengenColoumns(ByVal newValue As String) As Boolean
@@ -1264,16 +1272,7 @@ Namespace Common
             Else
                 Dim article As String = dRow.ArtikelString
                 If Not _madeValidations.ContainsKey(article) Then
-                    Dim parsingResult As ArticleParseResult = Nothing
-                    ArticleConfigurator.ParseArticleString(DsArticle, article, parsingResult, False)
-                    Dim message As String = String.Empty
-                    Select Case parsingResult.ParseError
-                        Case ArticleParseError.InvalidCombination
-                            message = String.Format(Resources.Validation_ArticleStringTooLong, parsingResult.Article)
-                        Case ArticleParseError.OneOrMoreAttributesDoNotExist
-                            message = Resources.Validation_ArticleStringWrongSyntax
-                    End Select
-                    _madeValidations(article) = New Dictionary(Of Integer, String) From {{_dgvItemsIndexArtikelNr, message}}
+                    _madeValidations(article) = New Dictionary(Of Integer, String) From {{_dgvItemsIndexArtikelNr, ArticleStringError(article)}}
                 End If
                 SetCellColor(rowIndex, _dgvItemsIndexArtikelNr, _madeValidations(article)(_dgvItemsIndexArtikelNr))
                 If dRow.AnzahlS + dRow.AnzahlZ = 0 Then
