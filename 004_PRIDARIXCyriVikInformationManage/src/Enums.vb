@@ -184,9 +184,10 @@ Public Enum PasteTarget As Integer
   NewOrder_Reklamation = 4
   NewOrderDocuOnly = 5
   NewCloneOrder = 6
-  SamePRIDARIXOrderNewArticle = 7
   SpecGroup = 8
   ' Other names of the same targets: the views' and the controller's. Callers use the names above.
+  ' The main window's File > Duplicate order: a new order from the whole order (PasteAsNewOrder).
+  SamePRIDARIXOrderNewArticle = NewOrder
   ReOrder = NewOrder_Reorder
   ReorderCyl = NewOrder_Reorder
   LockExt = NewOrder_LockingExtension

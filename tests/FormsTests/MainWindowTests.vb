@@ -59,7 +59,7 @@ Public Class LoggedInUserFixture
 End Class
 
 ''' <summary>
-''' The main window as start-up opens it (job 5), the order check (job 16) and user management (job 52) of its Tools menu,
+''' The main window as start-up opens it (job 5), File > Duplicate order (job 11), the order check (job 16) and user management (job 52) of its Tools menu,
 ''' driven through frmMain's own menu and its controller.
 ''' </summary>
 Public Class MainWindowTests
@@ -126,6 +126,27 @@ Public Class MainWindowTests
             ' The new installation has no system yet: the check says so.
             Assert.Contains(findings.Items.Cast(Of Object), Function(f) findings.GetItemText(f) = PRIDARIX.CyriVik.Localisation.Properties.Resources.CheckOrder_SysIsNotSet)
             check.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DuplicateOrderOpensACopyOfTheOpenOrder()
+        ' As the administrator (the user management test logs another user in).
+        Assert.True(CyriVikContext.Current.LoginUser(LoggedInUserFixture.Login, LoggedInUserFixture.Password))
+        Using main As New frmMain(), answer As New Timer() With {.Interval = 100}
+            main.Show()
+            Application.DoEvents()
+            Find(Of MainView_Orders)(main).LoadOrder(_fixture.OrderId)
+            ' The questions on the way (close the open order, read a security card) are answered OK.
+            AddHandler answer.Tick, Sub() Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType().Name = "frmInformationDialog").ToList().ForEach(Sub(f) f.DialogResult = DialogResult.OK)
+            answer.Start()
+            MenuItem(main.MainMenuStrip.Items, "tmiDuplicateOrder").PerformClick()
+            answer.Stop()
+
+            Assert.NotEqual(_fixture.OrderId, CyriVikContext.Current.CurrentAuftragsId.Value)
+            Assert.Equal("Main window test", CyriVikContext.Current.CurrentOrder.AuftragsKopf(0).Kommission)
+            Assert.True(Find(Of MainView_OrderHead)(main).Visible)
+            Find(Of MainView_OrderHead)(main).CloseCurrentOrder(False, False)
         End Using
     End Sub
 
