@@ -81,6 +81,11 @@ namespace PRIDARIX.CyriVik.AdvancedControls
         {
             if (_isCanceling || QuietShutdown)
                 return;
+            // Mono closes a modal form inside the DialogResult setter (.NET only after the click,
+            // when ShowNextControl has marked the end): a result the last page sets as it is left
+            // (the import wizards' finish pages) ends the wizard, it is no cancel.
+            if (NextControl == null && DialogResult != DialogResult.None && DialogResult != DialogResult.Cancel)
+                return;
 
             // A refused cancel keeps the form open.
             e.Cancel = !EnsureCancel();

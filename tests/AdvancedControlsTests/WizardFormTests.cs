@@ -20,6 +20,7 @@ namespace AdvancedControlsTests
             public bool MayLeave = true;
             public bool Skip;
             public bool MayCancel = true;
+            public DialogResult ResultOnLeave = DialogResult.None;
 
             public Page(string name, List<string> log)
             {
@@ -47,6 +48,8 @@ namespace AdvancedControlsTests
             public override bool UnloadControl()
             {
                 _log.Add("unload " + Name);
+                if (ResultOnLeave != DialogResult.None)
+                    ContainerForm.DialogResult = ResultOnLeave;
                 return MayLeave;
             }
 
@@ -159,6 +162,37 @@ namespace AdvancedControlsTests
             }, log);
             Assert.Equal(DialogResult.OK, result);
             Assert.Equal(2, (int)p2.Context["p2"]);
+        }
+
+        [Fact]
+        public void ALastPageThatSetsTheResultAsItIsLeftEndsTheWizardWithIt()
+        {
+            var log = new List<string>();
+            var p1 = new Page("p1", log);
+            var p2 = new Page("p2", log) { ResultOnLeave = DialogResult.Abort };
+            DialogResult result;
+
+            using (var form = new WizardForm())
+            {
+                form.ControlsCollection.Add(p1);
+                form.ControlsCollection.Add(p2);
+                var next = Find<Button>(form, "btnNext");
+                form.Shown += (s, e) => form.BeginInvoke((Action)(() =>
+                {
+                    next.PerformClick();
+                    next.PerformClick();
+                    if (form.Visible)
+                    {
+                        form.QuietShutdown = true;
+                        form.Close();
+                    }
+                }));
+                result = form.ShowDialog();
+            }
+
+            // As the import wizards' finish pages do: the result they set is the wizard's, no cancel.
+            Assert.Equal(DialogResult.Abort, result);
+            Assert.DoesNotContain("cancel p2", log);
         }
 
         [Fact]
