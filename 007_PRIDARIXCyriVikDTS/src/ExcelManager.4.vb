@@ -235,8 +235,9 @@ Partial Public Class ExcelManager
         ValidationHelper.CheckObjectIsNotNull(ds, "ds")
         ValidationHelper.CheckFileReadyToOpen(fileName)
 
-        ' Only locking plans and purchase orders can be imported.
-        If Not {AuftragsArt.Schliessplan, AuftragsArt.Bestellung}.Contains(orderType) Then
+        ' Only locking plans and purchase orders can be imported; the import wizard hands them
+        ' on as the new order and the extension it offers.
+        If Not {AuftragsArt.Schliessplan, AuftragsArt.Neuanlage, AuftragsArt.Bestellung, AuftragsArt.Erweiterung}.Contains(orderType) Then
             Throw New InvalidOperationException($"The order type {orderType.ToString} is not supported.")
         End If
 
@@ -254,7 +255,7 @@ Partial Public Class ExcelManager
 
             ' ds is passed ByVal. Replacing it with the copy affects only this method,
             ' including the RejectChanges on failure, and never the caller's variable.
-            If orderType = AuftragsArt.Bestellung AndAlso Not IsNothing(underlyingSpl) Then
+            If {AuftragsArt.Bestellung, AuftragsArt.Erweiterung}.Contains(orderType) AndAlso Not IsNothing(underlyingSpl) Then
                 Spl = underlyingSpl
 
                 If Not ds.IsSystemBasedExtension Then

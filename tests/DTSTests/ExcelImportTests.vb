@@ -47,7 +47,8 @@ Public Class ExcelImportTests
         order.AuftragsKopf.AddNewAuftragsKopfRow(Enums.AuftragsArt.Schliessplan, order.AuftragsStatus(0).ID)
         order.AnlagenKopf.AddNewAnlagenKopfRow()
         Try
-            Call New ExcelManager().ImportOrder(order, file, Enums.AuftragsArt.Schliessplan, "12345", Nothing, Nothing)
+            ' The kind the import wizard hands on for its "New order".
+            Call New ExcelManager().ImportOrder(order, file, Enums.AuftragsArt.Neuanlage, "12345", Nothing, Nothing)
         Finally
             IO.File.Delete(file)
         End Try
