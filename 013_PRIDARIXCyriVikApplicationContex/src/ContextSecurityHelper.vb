@@ -52,8 +52,9 @@ Public NotInheritable Class ContextSecurityHelper
         Return HasRight(UserRights.AUFTRAG_ANLEGEN)
     End Function
 
+    ''' <summary>Duplicating copies the open order: there must be one.</summary>
     Public Shared Function MayDuplicate() As Boolean
-        Return HasRight(UserRights.AUFTRAG_ANLEGEN)
+        Return HasRight(UserRights.AUFTRAG_ANLEGEN) AndAlso CyriVikContext.Current.CurrentOrder IsNot Nothing
     End Function
 
     Public Shared Function MayChangeOrder() As Boolean

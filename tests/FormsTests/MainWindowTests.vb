@@ -133,14 +133,18 @@ Public Class MainWindowTests
     Public Sub DuplicateOrderOpensACopyOfTheOpenOrder()
         ' As the administrator (the user management test logs another user in).
         Assert.True(CyriVikContext.Current.LoginUser(LoggedInUserFixture.Login, LoggedInUserFixture.Password))
+        CyriVikContext.Current.CurrentOrder = Nothing
         Using main As New frmMain(), answer As New Timer() With {.Interval = 100}
             main.Show()
             Application.DoEvents()
+            ' Without an open order there is nothing to duplicate.
+            Dim duplicate As ToolStripItem = MenuItem(main.MainMenuStrip.Items, "tmiDuplicateOrder")
+            Assert.False(duplicate.Enabled)
             Find(Of MainView_Orders)(main).LoadOrder(_fixture.OrderId)
             ' The questions on the way (close the open order, read a security card) are answered OK.
             AddHandler answer.Tick, Sub() Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType().Name = "frmInformationDialog").ToList().ForEach(Sub(f) f.DialogResult = DialogResult.OK)
             answer.Start()
-            MenuItem(main.MainMenuStrip.Items, "tmiDuplicateOrder").PerformClick()
+            duplicate.PerformClick()
             answer.Stop()
 
             Assert.NotEqual(_fixture.OrderId, CyriVikContext.Current.CurrentAuftragsId.Value)
