@@ -225,7 +225,11 @@ Partial Friend NotInheritable Class MainFormController
                     ' another ToolStrip removes it from tsMainMenu, so index _tsItemCount always
                     ' points at the next item to move.
                     For i = _tsItemCount To _mainForm.tsMainMenu.Items.Count - 1
-                        _currentView.ViewToolStrip.Items.Add(_mainForm.tsMainMenu.Items(_tsItemCount))
+                        ' Mono's Items.Add leaves the item in its former strip too (.NET takes it out),
+                        ' so it is taken out first; otherwise Item(_tsItemCount) stays the same item.
+                        Dim item As ToolStripItem = _mainForm.tsMainMenu.Items(_tsItemCount)
+                        _mainForm.tsMainMenu.Items.Remove(item)
+                        _currentView.ViewToolStrip.Items.Add(item)
                     Next
                     ' SingleInstance views are removed from the panel and the cache, unloaded and
                     ' disposed when left. Cache views are added to the cache the first time they
@@ -353,7 +357,10 @@ Partial Friend NotInheritable Class MainFormController
                             ' view's strip. The loop therefore always takes Item(0) and runs Count
                             ' times, with Count read once at the start.
                             For i = 0 To _currentView.ViewToolStrip.Items.Count - 1
-                                _mainForm.tsMainMenu.Items.Add(_currentView.ViewToolStrip.Items.Item(0))
+                                ' Taken out first for Mono, as above (the hidden view strip hid it).
+                                Dim item As ToolStripItem = _currentView.ViewToolStrip.Items.Item(0)
+                                _currentView.ViewToolStrip.Items.Remove(item)
+                                _mainForm.tsMainMenu.Items.Add(item)
                             Next
                         End If
                     End If
