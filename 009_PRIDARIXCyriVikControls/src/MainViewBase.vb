@@ -81,6 +81,30 @@ Public Class MainViewBase
         ParentCollection.TryGetValue(view, GetView)
     End Function
 
+    ''' <summary>
+    ''' Mono (6.8) lays out a ToolStripTextBox with no width, whatever size it is given, so the views'
+    ''' search boxes could not be seen; there its text box keeps the width the view's resources give
+    ''' (the default 100 without one). .NET is left as it is.
+    ''' </summary>
+    Protected Overrides Sub OnLoad(ByVal e As EventArgs)
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then
+            KeepToolStripTextBoxWidths(Me, New System.ComponentModel.ComponentResourceManager(Me.GetType()))
+        End If
+        MyBase.OnLoad(e)
+    End Sub
+
+    Private Shared Sub KeepToolStripTextBoxWidths(ByVal parent As Control, ByVal resources As System.ComponentModel.ComponentResourceManager)
+        For Each child As Control In parent.Controls
+            If TypeOf child Is ToolStrip Then
+                For Each box As ToolStripTextBox In CType(child, ToolStrip).Items.OfType(Of ToolStripTextBox)()
+                    Dim size As Object = resources.GetObject(box.Name & ".Size")
+                    box.TextBox.MinimumSize = New Size(If(TypeOf size Is Size, CType(size, Size).Width, 100), 0)
+                Next
+            End If
+            KeepToolStripTextBoxWidths(child, resources)
+        Next
+    End Sub
+
 #Region "Events"
     Public Event MethodInvoked(ByVal sender As Object, ByVal args As ParentFormMethodInvokerEventArgs)
     Public Event MethodInvokedNewLockingExtension(ByVal sender As Object, ByVal args As NewLockingExtensionEventArgs)

@@ -151,6 +151,10 @@ Public Class FunctionsViewTests
 
             body.ToggleFunction("1", "2")
             Assert.False(order.Funktionen.Any(Function(f) f.IsValid AndAlso f.XSchlID = key.ID AndAlso f.YSchlID = lock.ID))
+
+            ' Its search box has the width the view's resources give it (Mono laid it out with none).
+            Dim search = CType(view.GetType().GetProperty("tstbSearchText", BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(view), ToolStripTextBox)
+            Assert.True(search.Width > 50)
         End Using
     End Sub
 
