@@ -59,7 +59,7 @@ Public Class LoggedInUserFixture
 End Class
 
 ''' <summary>
-''' The main window as start-up opens it (job 5), File > Duplicate order (job 11), the order check (job 16) and user management (job 52) of its Tools menu,
+''' The main window as start-up opens it (job 5), File > Duplicate order (job 11), deleting from the Orders toolbar (job 12), the order check (job 16) and user management (job 52) of its Tools menu,
 ''' driven through frmMain's own menu and its controller.
 ''' </summary>
 Public Class MainWindowTests
@@ -151,6 +151,35 @@ Public Class MainWindowTests
             Assert.Equal("Main window test", CyriVikContext.Current.CurrentOrder.AuftragsKopf(0).Kommission)
             Assert.True(Find(Of MainView_OrderHead)(main).Visible)
             Find(Of MainView_OrderHead)(main).CloseCurrentOrder(False, False)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DeleteOrderOnTheOrdersToolbarDeletesTheSelectedOrder()
+        Assert.True(CyriVikContext.Current.LoginUser(LoggedInUserFixture.Login, LoggedInUserFixture.Password))
+        CyriVikContext.Current.CurrentOrder = Nothing
+        Dim order As DsAuftrag = InfoManager.Current.OrderManager.GetNewOrder(AuftragsArt.Neuanlage, CyriVikContext.Current.CurrentUser,
+                                                                             New UserConfig(Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".config")))
+        order.AnlagenKopf.AddNewAnlagenKopfRow("0")
+        InfoManager.Current.OrderManager.UpdateOrder(order, CyriVikContext.Current.CurrentUser)
+        Dim id As Guid = order.AuftragsKopf(0).ID
+        Using main As New frmMain(), answer As New Timer() With {.Interval = 100}
+            main.Show()
+            Application.DoEvents()
+            Dim toolbar As ToolStrip = DirectCast(main.Controls.Find("tsMainMenu", True)(0), ToolStrip)
+
+            Dim grid As DataGridView = Find(Of DataGridView)(Find(Of MainView_Orders)(main))
+            Dim row = Function() grid.Rows.Cast(Of DataGridViewRow).FirstOrDefault(Function(r) id.Equals(r.Cells(0).Value))
+            WaitUntil(Function() row() IsNot Nothing)
+            grid.ClearSelection()
+            row().Selected = True
+            ' The question whether to delete the selected order is answered OK.
+            AddHandler answer.Tick, Sub() Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType().Name = "frmInformationDialog").ToList().ForEach(Sub(f) f.DialogResult = DialogResult.OK)
+            answer.Start()
+            toolbar.Items("tsbDeleteOrder").PerformClick()
+            answer.Stop()
+            WaitUntil(Function() row() Is Nothing)
+            Assert.Null(row())
         End Using
     End Sub
 
