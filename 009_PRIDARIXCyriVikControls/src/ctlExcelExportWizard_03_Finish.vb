@@ -151,6 +151,9 @@ Public Class ctlExcelExportWizard_03_Finish
                 psi.UseShellExecute = True
                 proc.StartInfo = psi
                 proc.Start()
+            Catch ex As System.ComponentModel.Win32Exception
+                ' No program opens the file here; it stays written, as a PDF preview does
+                ' without a PDF reader (PrintManager.PrintOrder).
             Finally
                 proc.Dispose()
             End Try
