@@ -483,7 +483,8 @@ Public Class ctlZylExpressWizard_02_Position
         dgvItems.Columns("AnzahlZ").DataPropertyName = _order.Positionen.AnzahlZColumn.ColumnName
         dgvItems.Columns("AnzahlS").DataPropertyName = _order.Positionen.AnzahlSColumn.ColumnName
         dgvItems.Columns("Article").DataPropertyName = _order.Positionen.ArtikelNrColumn.ColumnName
-        dgvItems.Columns("sf").DataPropertyName = "sf"
+        ' The column is named SF: .NET finds a column by name ignoring case, Mono only by the exact name.
+        dgvItems.Columns("SF").DataPropertyName = "sf"
         dgvItems.Columns("la").DataPropertyName = "la"
         dgvItems.Columns("lb").DataPropertyName = "lb"
 

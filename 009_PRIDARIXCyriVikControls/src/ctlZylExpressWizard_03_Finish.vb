@@ -172,7 +172,8 @@ Leave_From_Method:
         dgvItems.Columns.Item("AnzahlZ").DataPropertyName = _order.Positionen.AnzahlZColumn.ColumnName
         dgvItems.Columns.Item("AnzahlS").DataPropertyName = _order.Positionen.AnzahlSColumn.ColumnName
         dgvItems.Columns.Item("Article").DataPropertyName = _order.Positionen.ArtikelNrColumn.ColumnName
-        dgvItems.Columns.Item("sf").DataPropertyName = "sf"
+        ' The column is named SF: .NET finds a column by name ignoring case, Mono only by the exact name.
+        dgvItems.Columns.Item("SF").DataPropertyName = "sf"
         dgvItems.Columns.Item("la").DataPropertyName = "la"
         dgvItems.Columns.Item("lb").DataPropertyName = "lb"
         ' insert values to datasource and bind datasource to datagrid
