@@ -85,10 +85,13 @@ Public Class MainViewBase
     ''' Mono (6.8) lays out a ToolStripTextBox with no width, whatever size it is given, so the views'
     ''' search boxes could not be seen; there its text box keeps the width the view's resources give
     ''' (the default 100 without one). .NET is left as it is.
+    ''' Mono also gives a view that the main window adds at its panel's size no scroll bars until
+    ''' it is resized (the order head's lower part could not be reached), so it is laid out once.
     ''' </summary>
     Protected Overrides Sub OnLoad(ByVal e As EventArgs)
         If Type.GetType("Mono.Runtime") IsNot Nothing Then
             KeepToolStripTextBoxWidths(Me, New System.ComponentModel.ComponentResourceManager(Me.GetType()))
+            PerformLayout()
         End If
         MyBase.OnLoad(e)
     End Sub

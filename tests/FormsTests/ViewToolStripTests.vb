@@ -5,7 +5,10 @@
 Public Class ViewToolStripTests
     Implements IClassFixture(Of LoggedInUserFixture)
 
+    Private ReadOnly _fixture As LoggedInUserFixture
+
     Public Sub New(fixture As LoggedInUserFixture)
+        _fixture = fixture
     End Sub
 
     <Fact>
@@ -18,6 +21,25 @@ Public Class ViewToolStripTests
             Dim toolBar As ToolStrip = main.Controls.OfType(Of ToolStrip).Single(Function(t) t.Name = "tsMainMenu")
             Dim delete As ToolStripItem = toolBar.Items.Cast(Of ToolStripItem).Single(Function(i) i.Name = "tsbDeleteOrder")
             Assert.True(delete.Visible)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TheOrderHeadOpenedFromTheMainWindowScrollsToItsLowerPart()
+        Using main As New frmMain()
+            main.Show()
+            main.WindowState = FormWindowState.Normal
+            main.Size = New Drawing.Size(1600, 1000)
+            Application.DoEvents()
+            Dim functions As ToolStrip = main.Controls.Find("tsMainFunctions", True).OfType(Of ToolStrip).Single()
+            Dim orders = main.Controls.Find("pnlContent", True)(0).Controls.OfType(Of MainView_Orders).Single()
+            orders.LoadOrder(_fixture.OrderId)
+            functions.Items("tsbOrderHead").PerformClick()
+            Application.DoEvents()
+            Dim head = main.Controls.Find("pnlContent", True)(0).Controls.OfType(Of MainView_OrderHead).Single()
+            Assert.True(head.Visible)
+            Assert.True(head.VerticalScroll.Visible)
+            head.CloseCurrentOrder(False, False)
         End Using
     End Sub
 
