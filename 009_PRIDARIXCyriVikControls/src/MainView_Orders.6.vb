@@ -161,7 +161,9 @@ Partial Public Class MainView_Orders
                 Dim strNummer As String() = InfoManager.OrderManager.GetAnlagennummerBySchlNr(schlNr, CyriVikContext.CurrentUserDs, CyriVikConfig.UserConfiguration.ClientWebServiceUrl, Nothing)
 
 
-                If IsNothing(strNummer) = False Then
+                ' The server answers a key number it does not know with no numbers (strNummer(0) threw,
+                ' which was shown as no connection).
+                If IsNothing(strNummer) = False AndAlso strNummer.Length > 0 Then
                     ' Only the first returned number is used, trimmed.
                     If IsNothing(strNummer(0)) = False Then testanlnummer = strNummer(0).Trim
                 End If
