@@ -419,6 +419,11 @@ Partial Public Class MainView_OrderHead
         ndtpOrderDate.DataBindings.Add("ControlValue", _bsCurOrder, "AuftragsDatum", True, DataSourceUpdateMode.OnPropertyChanged)
         tbForCustomer.DataBindings.Add("Text", _bsCurOrder, "AbweichendeKdNr", True, DataSourceUpdateMode.OnValidation, String.Empty)
         tbQuoteRef.Text = CurrentAuftrag.AngebotsNummer
+        ' Both address controls add to the order's addresses; the delivery address is the head's ALA address
+        ' (EndEdit writes it back there).
+        adrObject.DataSource = CurrentOrder.AuftragsAdressen
+        adrDifferingDeliveryAddress.DataSource = CurrentOrder.AuftragsAdressen
+        adrDifferingDeliveryAddress.Value = If(CurrentAuftrag.IsALAAdressenIDNull, Nothing, New Guid?(CurrentAuftrag.ALAAdressenID))
 
         _bsCurInstallation = New BindingSource(CurrentOrder.AnlagenKopf, String.Empty)
         lbInstallations.DisplayMember = "Key"

@@ -159,3 +159,41 @@ Public Class FunctionsViewTests
     End Sub
 
 End Class
+
+' The order-head view as the main window joins it (job 21): activated on an order, its address
+' controls work on the order's addresses.
+Public Class OrderHeadViewTests
+    Implements IClassFixture(Of ConfiguredInformationManager)
+
+    Public Sub New(manager As ConfiguredInformationManager)
+        Dim users As New PRIDARIX.CyriVik.DataAccessLayer.Database.DsBenutzer()
+        users.AddNewBenutzer("Tester")
+        CyriVikContext.Current.CurrentUserDs = users
+    End Sub
+
+    <Fact>
+    Public Sub TheHeadShowsTheDeliveryAddressOfTheOrderAndAddsAnObjectAddress()
+        Dim order As DsAuftrag = InfoManager.Current.OrderManager.GetNewOrder()
+        order.AuftragsKopf.AddNewAuftragsKopfRow(AuftragsArt.Neuanlage, "n")
+        order.AnlagenKopf.AddNewAnlagenKopfRow("4711")
+        Dim delivery = order.AuftragsAdressen.AddNewAuftragsAdressenRow(False)
+        order.Kopf.ALAAdressenID = delivery.ID
+        CyriVikContext.Current.CurrentOrder = order
+        CyriVikContext.Current.IsCurrentOrderWriteable = True
+
+        Using form As New Form() With {.Size = New Drawing.Size(1400, 900)}, view As New MainView_OrderHead() With {.Dock = DockStyle.Fill, .ToolStripLabel = New ToolStripStatusLabel()}
+            view.LoadControl()
+            form.Controls.Add(view)
+            form.Show()
+            view.ActivateControl()
+
+            Dim deliveryAddress As Object = view.Controls.Find("adrDifferingDeliveryAddress", True).Single()
+            Assert.Equal(New Guid?(delivery.ID), CType(deliveryAddress.Value, Guid?))
+            ' "Add address" of the object address.
+            Dim objectAddress As Object = view.Controls.Find("adrObject", True).Single()
+            objectAddress.AddAddress(False)
+            Assert.Equal(2, order.AuftragsAdressen.Count)
+        End Using
+    End Sub
+
+End Class
