@@ -188,8 +188,9 @@ Public Class KwdManager
 
         Me._postProcessClosures = New List(Of DsAuftrag.SchliessungenRow)
 
-        ' All later stages use AuftragsKopf(0) as the order head.
-        InfoManager.OrderManager.AddNewAuftragsKopfRow(Me.Order, AuftragsArt.SicherungsKarte, "pro", CyriVikContext.Current.CurrentUser, CyriVikConfig.Current.UserConfiguration)
+        ' All later stages use AuftragsKopf(0) as the order head. The file's locking plan (the data
+        ' of its security card) is the stored locking-plan kind, as ExportKWD reads it back.
+        InfoManager.OrderManager.AddNewAuftragsKopfRow(Me.Order, AuftragsArt.Schliessplan, "pro", CyriVikContext.Current.CurrentUser, CyriVikConfig.Current.UserConfiguration)
         Dim auftrag As DsAuftrag.AuftragsKopfRow = Me.Order.AuftragsKopf(0)
         auftrag.PridarixStatusDatum = Me.Header.CreateDate
 
