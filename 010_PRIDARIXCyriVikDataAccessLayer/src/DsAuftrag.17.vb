@@ -117,8 +117,9 @@ Partial Class DsAuftrag
             Dim result As Integer
 
             ' ToList takes a snapshot of the matching positions before summing. Every match adds
-            ' AnzahlS plus AnzahlZ, with no IsValid filter.
-            For Each Pos As DsAuftrag.PositionenRow In Me.Where(Function(p) p.ArtikelNr = aktuellerAnlagenTyp).ToList
+            ' AnzahlS plus AnzahlZ, with no IsValid filter. The article is compared as a number;
+            ' one that is none (DZ) cannot match and no longer throws.
+            For Each Pos As DsAuftrag.PositionenRow In Me.Where(Function(p) IsNumeric(p.ArtikelNr) AndAlso p.ArtikelNr = aktuellerAnlagenTyp).ToList
                 result += (Pos.AnzahlS + Pos.AnzahlZ)
             Next
 

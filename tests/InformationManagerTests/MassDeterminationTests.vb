@@ -40,4 +40,18 @@ Public Class MassDeterminationTests
         Assert.Equal(3, mass.Count)
     End Sub
 
+    <Fact>
+    Public Sub ALockingPlanWithLetteredArticlesCountsNoWebHostingPositions()
+        ' A read-only locking plan also counts its web-hosting positions (File > Export > XML export).
+        Dim ds As New DsAuftrag() With {.EnforceConstraints = False}
+        ds.AuftragsKopf.AddNewAuftragsKopfRow(AuftragsArt.Spl, "pro")
+        ds.AnlagenKopf.AddNewAnlagenKopfRow("4712")
+        NewPosition(ds, "DZ", 2, 1)
+
+        Dim mass = OrderManager.GetMassDetermination(ds, New DataView(ds.Positionen), New DsArtikel())
+
+        Assert.Equal(2, mass.Single(Function(m) m.ArticleString = "DZ").NumberOfLocks)
+        Assert.DoesNotContain(mass, Function(m) m.ArticleString = Res.MassDetermination_NumberOfWebHostingPositions)
+    End Sub
+
 End Class
