@@ -24,6 +24,17 @@ Public Class CyriVikFormBase : Inherits Form
         Me.Icon = My.Resources.M_Logo
     End Sub
 
+    ''' <summary>
+    ''' Mono (6.8) lays out a ToolStripTextBox with no width; there a form's tool strip text boxes keep
+    ''' the width its resources give them, as the views' do (MainViewBase). .NET is left as it is.
+    ''' </summary>
+    Protected Overrides Sub OnLoad(ByVal e As EventArgs)
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then
+            MainViewBase.KeepToolStripTextBoxWidths(Me, New ComponentResourceManager(Me.GetType()))
+        End If
+        MyBase.OnLoad(e)
+    End Sub
+
 #Region " Logging "
 
     Private _log As ILog = Nothing

@@ -96,7 +96,7 @@ Public Class MainViewBase
         MyBase.OnLoad(e)
     End Sub
 
-    Private Shared Sub KeepToolStripTextBoxWidths(ByVal parent As Control, ByVal resources As System.ComponentModel.ComponentResourceManager)
+    Friend Shared Sub KeepToolStripTextBoxWidths(ByVal parent As Control, ByVal resources As System.ComponentModel.ComponentResourceManager)
         For Each child As Control In parent.Controls
             If TypeOf child Is ToolStrip Then
                 For Each box As ToolStripTextBox In CType(child, ToolStrip).Items.OfType(Of ToolStripTextBox)()

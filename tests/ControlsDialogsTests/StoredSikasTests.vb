@@ -35,6 +35,9 @@ Public Class StoredSikasTests
         Using dialog As New frmEntriesFromStoredSikas("4811")
             Assert.Equal(1, dialog.AnzahlEintraege)
             dialog.Show()
+            ' Its search box has the width the form's resources give it (Mono laid it out with none).
+            Dim search = CType(dialog.GetType().GetProperty("tstbSuche", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).GetValue(dialog), ToolStripTextBox)
+            Assert.True(search.Width > 50)
             Dim grid = PositionsGrid.Part(Of DataGridView)(dialog, "dgvStoredSikas")
             grid.ClearSelection()
             grid.Rows(0).Selected = True
