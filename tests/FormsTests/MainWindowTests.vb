@@ -59,7 +59,7 @@ Public Class LoggedInUserFixture
 End Class
 
 ''' <summary>
-''' The main window as start-up opens it (job 5), File > Duplicate order (job 11), deleting from the Orders toolbar (job 12), the order check (job 16) and user management (job 52) of its Tools menu,
+''' The main window as start-up opens it (job 5), File > New order (job 9), File > Duplicate order (job 11), deleting from the Orders toolbar (job 12), the order check (job 16) and user management (job 52) of its Tools menu,
 ''' driven through frmMain's own menu and its controller.
 ''' </summary>
 Public Class MainWindowTests
@@ -126,6 +126,37 @@ Public Class MainWindowTests
             ' The new installation has no system yet: the check says so.
             Assert.Contains(findings.Items.Cast(Of Object), Function(f) findings.GetItemText(f) = PRIDARIX.CyriVik.Localisation.Properties.Resources.CheckOrder_SysIsNotSet)
             check.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub NewOrderOfTheKindReorderIsAStoredReorderThatAsksToReadTheSecurityCard()
+        Assert.True(CyriVikContext.Current.LoginUser(LoggedInUserFixture.Login, LoggedInUserFixture.Password))
+        CyriVikContext.Current.CurrentOrder = Nothing
+        Dim questions As New List(Of String)
+        Using main As New frmMain(), answer As New Timer() With {.Interval = 100}
+            main.Show()
+            Application.DoEvents()
+            ' In the new-order dialog the user picks Reorder and creates it; each question is answered OK.
+            AddHandler answer.Tick,
+                Sub()
+                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                        If f.GetType().Name = "frmNewOrder" AndAlso f.Visible Then
+                            DirectCast(f.Controls.Find("rbReorder", True)(0), RadioButton).Checked = True
+                            DirectCast(f.Controls.Find("btnCreate", True)(0), Button).PerformClick()
+                        ElseIf f.GetType().Name = "frmInformationDialog" Then
+                            questions.Add(f.Controls.Find("txtMessage", True)(0).Text)
+                            f.DialogResult = DialogResult.OK
+                        End If
+                    Next
+                End Sub
+            answer.Start()
+            MenuItem(main.MainMenuStrip.Items, "tmiNewOrder").PerformClick()
+            answer.Stop()
+
+            Assert.Equal("3", CyriVikContext.Current.CurrentOrder.AuftragsKopf(0).AuftragsArtID)
+            Assert.Equal({PRIDARIX.CyriVik.Localisation.Properties.Resources.Sika_QuestionReadIn}, questions)
+            Find(Of MainView_OrderHead)(main).CloseCurrentOrder(False, False)
         End Using
     End Sub
 

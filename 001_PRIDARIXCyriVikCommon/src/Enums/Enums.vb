@@ -82,7 +82,6 @@
         AuftragsSchreiben
         AusMassermittlung
         Ausland
-        Bestellung
         Direktbestellung
         Exchange
         GraphicNavision_Auftrag
@@ -145,6 +144,9 @@
         Reorder = Nachbestellung
         ' The express wizard's cylinder order is a reorder of the stored kinds.
         Zylinder = Nachbestellung
+        ' The plain order of an existing installation (new order from an installation, AE import) is the
+        ' stored reorder kind too.
+        Bestellung = Nachbestellung
         Extension = Erweiterung
         PlantExtension = Erweiterung
         NewInstallation = Neuanlage
