@@ -59,7 +59,7 @@ Public Class LoggedInUserFixture
 End Class
 
 ''' <summary>
-''' The main window as start-up opens it (job 5), File > New order (job 9), File > Duplicate order (job 11), deleting from the Orders toolbar (job 12), the order check (job 16) and user management (job 52) of its Tools menu,
+''' The main window as start-up opens it (job 5), File > New order (job 9), File > Duplicate order (job 11), deleting from the Orders toolbar (job 12), the order check (job 16), the authentication state (job 56) and user management (job 52) of its Tools menu,
 ''' driven through frmMain's own menu and its controller.
 ''' </summary>
 Public Class MainWindowTests
@@ -212,6 +212,29 @@ Public Class MainWindowTests
             WaitUntil(Function() row() Is Nothing)
             Assert.Null(row())
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub CheckAuthenticationStateNamesTheFirmsLicenceType()
+        Assert.True(CyriVikContext.Current.LoginUser(LoggedInUserFixture.Login, LoggedInUserFixture.Password))
+        Dim shown As New List(Of String)
+        Using main As New frmMain(), answer As New Timer() With {.Interval = 100}
+            main.Show()
+            Application.DoEvents()
+            AddHandler answer.Tick,
+                Sub()
+                    For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(d) d.GetType().Name = "frmInformationDialog").ToList()
+                        shown.Add(f.Controls.Find("txtMessage", True)(0).Text)
+                        f.DialogResult = DialogResult.OK
+                    Next
+                End Sub
+            answer.Start()
+            MenuItem(main.MainMenuStrip.Items, "tmiCheckAuthenticationState").PerformClick()
+            answer.Stop()
+        End Using
+        ' The firm's licence is not confirmed yet: its type is shown as the unknown one, by its text.
+        Assert.Equal({String.Format(PRIDARIX.CyriVik.Localisation.Properties.Resources.Hint_CurrentAuthenticationState,
+                                    PRIDARIX.CyriVik.Localisation.Properties.Resources.ResourceManager.GetString("Enum_Lizenztyp_Unbekannt"))}, shown)
     End Sub
 
     <Fact>
