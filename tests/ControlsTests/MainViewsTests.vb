@@ -73,6 +73,9 @@ Public Class OrderItemsViewTests
             Command(view, "tmiAddBlankNextSPos")
             Assert.Equal(3, grid.Rows.Count)
             Assert.Equal(1, order.Positionen.Where(Function(p) p.SchliessungenRow IsNot Nothing).Count())
+
+            ' Its column menu, which the main window shows under View, has a caption.
+            Assert.NotEqual("", view.ViewMenu.Text)
         End Using
     End Sub
 
