@@ -939,7 +939,9 @@ Public Class TaldetraManager
         'Order erstellen
         Dim order As DsAuftrag = InfoManager.OrderManager.GetNewOrder
 
-        Dim orderhead = order.AuftragsKopf.AddNewAuftragsKopfRow(AuftragsArt.Lieferung, "pro")
+        ' The delivered locking plan (MKS data) is the stored locking-plan kind; Lieferung is no kind
+        ' the AuftragsArt table holds.
+        Dim orderhead = order.AuftragsKopf.AddNewAuftragsKopfRow(AuftragsArt.Schliessplan, "pro")
 
         ' The order head takes the transaction ID. First() throws if the file has no transaction
         ' header, and the same applies to order headers below.
@@ -951,11 +953,11 @@ Public Class TaldetraManager
             Case MessageTypes.CustomerOrder.ToString()
                 orderhead.AuftragsArtID = CInt(AuftragsArt.Janusoption).ToString()
             Case MessageTypes.MKSData.ToString()
-                orderhead.AuftragsArtID = CInt(AuftragsArt.Lieferung).ToString()
+                orderhead.AuftragsArtID = CInt(AuftragsArt.Schliessplan).ToString()
             Case MessageTypes.RequestForData.ToString()
                 orderhead.AuftragsArtID = CInt(AuftragsArt.PLDIndienst).ToString()
             Case "Lieferdokumentation mit tech. Werten" 'Return von Felics mit den techn. Werten
-                orderhead.AuftragsArtID = CInt(AuftragsArt.Lieferung).ToString()
+                orderhead.AuftragsArtID = CInt(AuftragsArt.Schliessplan).ToString()
         End Select
 
         ' Writable orders take commission, number, customer and date from the first order header

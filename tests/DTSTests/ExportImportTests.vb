@@ -1,4 +1,4 @@
-Imports System.IO
+﻿Imports System.IO
 Imports PRIDARIX.CyriVik.DataAccessLayer
 Imports PRIDARIX.CyriVik.Common
 Imports PRIDARIX.CyriVik.DTS
@@ -108,6 +108,28 @@ Public Class ExportImportTests
                          lines.Where(Function(l) l.StartsWith("K;")).ToArray())
             ' F: the master key's two functions.
             Assert.Equal({"F;A1;1;", "F;A1;2;"}, lines.Where(Function(l) l.StartsWith("F;")).ToArray())
+        Finally
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ASamFileImportsAsTheLockingPlanItWasWrittenFrom()
+        InfoManager.Configure(_database.ConnectionString, 1)
+        Dim order = _database.SmallLockingPlan()
+        order.Kopf.AuftragsArt = Enums.AuftragsArt.Spl
+        ' A platform of the Taldetra list (P5, profile 32).
+        order.Anlage.AnlagenSystem = "P5"
+        order.Anlage.ProfilAusfuehrung = "32"
+        order.Anlage.AnlagenArt = "H"
+        Dim file = TempFile(".xml")
+        Try
+            ' PRIDARIX > Taldetra export, then Taldetra import of the file.
+            Assert.True(New TaldetraManager(order).WriteOrderAsSamXml(New FileInfo(file)))
+            Dim imported = TaldetraManager.ReadOrderFromTaldetraXml(file, True)
+
+            Assert.True(imported.Kopf.IsReadOnlySpl)
+            Assert.Equal({"4711", "P5", "32"}, {imported.Anlage.AnlagenNr, imported.Anlage.AnlagenSystem, imported.Anlage.ProfilAusfuehrung})
         Finally
             IO.File.Delete(file)
         End Try
