@@ -481,7 +481,9 @@ Partial Public Class MainView_OrderItems
         Me.colGK_AnzSchluessel.DataPropertyName = DsOrder.Positionen.AnzahlSColumn.ColumnName
         Me.dgvItems.DataSource = CyriVikContext.CurrentPositionView.CurrentView
         Me.dgvGroupKeys.DataSource = DsOrder.Positionen.GetGroupKeyPositionen(Nothing)
-        Dim closures As New ClosureAccessCollection(DsOrder, Me.ShowElectronicLayer, CyriVikContext.Articles)
+        ' The order's closures as the key tree lists them (a new empty collection lost every key and group
+        ' of the order whenever the bindings were rebuilt, and an opened order showed none).
+        Dim closures As ClosureAccessCollection = PRIDARIX.CyriVik.InformationManager.OrderManager.GetAllClosures(DsOrder, Me.ShowElectronicLayer, CyriVikContext.Articles)
         Me.dgvElectronicKeys.DataSource = closures
         Me.KeyCollectionHandler = closures
         ConfigureDataGridHelper()

@@ -103,6 +103,22 @@ Public Class OrderItemsViewTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub TheKeyTreeOfAnOpenedOrderListsTheGroupKeyItHolds()
+        Dim order = NewInstallationOrder()
+        Call New PRIDARIX.CyriVik.InformationManager.ClosureAccess.ClosureAccessCollection(order, False, Nothing).AddNewMasterkey("Master A", 2, True)
+        CyriVikContext.Current.CurrentOrder = order
+        Using form As New Form() With {.Size = New Drawing.Size(1400, 900)}, view As New MainView_OrderItems() With {.Dock = DockStyle.Fill, .ToolStripLabel = New ToolStripStatusLabel()}
+            view.LoadControl()
+            form.Controls.Add(view)
+            form.Show()
+            view.ActivateControl()
+            Command(view, "tsbShowElectronicKeys")
+            Dim keys = Part(Of DataGridTreeView)(view, "dgvElectronicKeys")
+            Assert.Contains(keys.Rows.Cast(Of DataGridViewRow)(), Function(r) CType(keys.GetDataHandler(r.Index), PRIDARIX.CyriVik.InformationManager.ClosureAccess.ClosureAccessItemBase).SchliessungenRow.Bezeichnung = "Master A")
+        End Using
+    End Sub
+
 End Class
 
 ' The functions view as the main window joins it (job 25): activated on the current order, it binds
