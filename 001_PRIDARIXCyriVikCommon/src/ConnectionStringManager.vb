@@ -37,8 +37,8 @@ Public Class ConnectionStringManager
     End Class
 
     ''' <summary>
-    ''' Keyed by the delegate's Target, so each object holds at most one handler and a second one
-    ''' from it is ignored.
+    ''' Keyed by the delegate (its object and method), so the same handler is held once and an object's
+    ''' handlers are added and removed one by one.
     ''' </summary>
     Private ReadOnly _changeDataBaseDelegates As New Dictionary(Of Object, DatabaseChangingDelegate)
 
@@ -246,14 +246,14 @@ Public Class ConnectionStringManager
     End Property
 
     Public Sub AddDatabaseChangingHandler(handler As DatabaseChangingDelegate)
-        If Not _changeDataBaseDelegates.ContainsKey(handler.Target) Then
-            _changeDataBaseDelegates(handler.Target) = handler
+        If Not _changeDataBaseDelegates.ContainsKey(handler) Then
+            _changeDataBaseDelegates(handler) = handler
         End If
     End Sub
 
     Public Sub RemoveDatabaseChangingHandler(handler As DatabaseChangingDelegate)
-        If _changeDataBaseDelegates.ContainsKey(handler.Target) Then
-            _changeDataBaseDelegates.Remove(handler.Target)
+        If _changeDataBaseDelegates.ContainsKey(handler) Then
+            _changeDataBaseDelegates.Remove(handler)
         End If
     End Sub
 

@@ -80,6 +80,25 @@ Public Class ConnectionStringTests
         Assert.Equal("Office", userConfig.LastUsedConnection)
     End Sub
 
+    <Fact>
+    Public Sub RemovingAnObjectsOrderHandlerLeavesItsRestartHandlerRegistered()
+        ' The main window registers the restart question and, while an order is open, the order's
+        ' save and close; closing the order removes only the latter.
+        Dim folder = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Dim config As New AppConfig(IO.Path.Combine(folder, "AppConfig.config"))
+        Dim manager As New ConnectionStringManager(config, New Configuration.UserConfigNeu.UserConfig(IO.Path.Combine(folder, "UserConfig.config")))
+        Dim target = config.ConnectionStringSection.Add("Office", CyriVikConnectionString.GetCustomConnection("Data Source=srv;Initial Catalog=A;Integrated Security=True", False))
+
+        Dim seen As New List(Of DatabaseChangingState)
+        Dim handler As New SwitchHandler(seen)
+        manager.AddDatabaseChangingHandler(AddressOf handler.Handle)
+        manager.AddDatabaseChangingHandler(AddressOf handler.HandleOrder)
+        manager.RemoveDatabaseChangingHandler(AddressOf handler.HandleOrder)
+
+        Assert.True(manager.ActivateConnectionString(target))
+        Assert.Equal({DatabaseChangingState.Check, DatabaseChangingState.Question, DatabaseChangingState.Commit}, seen.ToArray())
+    End Sub
+
     Private Class SwitchHandler
         Private ReadOnly _seen As List(Of DatabaseChangingState)
         Public [Stop] As Boolean
@@ -91,6 +110,9 @@ Public Class ConnectionStringTests
         Public Sub Handle(e As DatabaseChangingArgs)
             _seen.Add(e.State)
             If [Stop] AndAlso e.State = DatabaseChangingState.Check Then e.StopProcess(True)
+        End Sub
+
+        Public Sub HandleOrder(e As DatabaseChangingArgs)
         End Sub
     End Class
 End Class
