@@ -66,6 +66,19 @@ Public Class DbRoundTripTests
     End Sub
 
     <Fact>
+    Public Sub AnOrderCopiedIntoANewOneBecomesAnExtensionOfItsInstallation()
+        Dim order As DsAuftrag = _db.OrderManager.GetNewOrder()
+        Dim kopf = order.AuftragsKopf.AddNewAuftragsKopfRow(PRIDARIX.CyriVik.Common.Enums.AuftragsArt.Neuanlage, order.AuftragsStatus(0).ID)
+        order.AnlagenKopf.AddNewAnlagenKopfRow("4711")
+        order.Positionen.AddNewPositionenRow(kopf.ID, order.Auftragskennzeichen(0).ID)
+
+        Dim copy As DsAuftrag = order.CopyToNewOrder()
+
+        Assert.Equal(PRIDARIX.CyriVik.Common.Enums.AuftragsArt.Erweiterung, copy.Kopf.AuftragsArt)
+        Assert.Single(copy.Positionen)
+    End Sub
+
+    <Fact>
     Public Sub StoredSikasAreSavedTogetherAndOnlyUnusedOnesAreOfferedAgain()
         Dim ds As dsStoredSikas = _db.OrderManager.GetStoredSikas(False)
         For Each used As Boolean In {False, True, False}

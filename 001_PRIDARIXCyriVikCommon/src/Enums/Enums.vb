@@ -44,8 +44,10 @@
         Sonstige
         SplitInstallation
         Umlauf
-        Umsteuerung
-        Wartung_Pur
+        ' The copy of an order into a new one (DsAuftrag.CopyToNewOrder, the extensions made from items) is the
+        ' stored extension kind; an own value failed the copy's check against the stored kinds.
+        Umsteuerung = Erweiterung
+        Wartung_Pur = 29
         Zeitschloss
         VKB
         ' Kinds the print code tells apart by name.
