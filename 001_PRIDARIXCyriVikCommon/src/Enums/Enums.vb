@@ -84,7 +84,8 @@
         AuftragsSchreiben
         AusMassermittlung
         Ausland
-        Direktbestellung
+        ' Bestellung, which stood here as 63, is the stored reorder kind (below); the kinds after it keep their values.
+        Direktbestellung = 64
         Exchange
         GraphicNavision_Auftrag
         Inventur
