@@ -174,6 +174,12 @@ Public Class FunctionsViewTests
             ' Its search box has the width the view's resources give it (Mono laid it out with none).
             Dim search = CType(view.GetType().GetProperty("tstbSearchText", BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(view), ToolStripTextBox)
             Assert.True(search.Width > 50)
+            ' Its macro box stands in the search strip, which wraps, not in the strip's overflow (Mono drew
+            ' overflowing items over the first ones).
+            form.Width = 900
+            Application.DoEvents()
+            Dim macro = CType(view.GetType().GetProperty("txtMacro", BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(view), ToolStripItem)
+            Assert.Equal(ToolStripItemPlacement.Main, macro.Placement)
         End Using
     End Sub
 
