@@ -651,7 +651,7 @@ Public Class FrmOptions
 
     Private Shared Sub StartTeamViewer(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lnkTeamViewer.LinkClicked
         Process.Start(New ProcessStartInfo With {
-            .FileName = Path.Combine(CyriVikPath.CyriVikResourcePath.Name, Localisation.Properties.Resources.TeamViewerExecuteName),
+            .FileName = Path.Combine(CyriVikPath.CyriVikResourcePath.FullName, Localisation.Properties.Resources.TeamViewerExecuteName),
             .UseShellExecute = False})
     End Sub
 End Class

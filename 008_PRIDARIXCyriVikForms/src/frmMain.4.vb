@@ -587,7 +587,7 @@ Partial Public Class frmMain
                 Dim procStartInfo As New ProcessStartInfo
                 ' With UseShellExecute off, the file is started directly. A missing or failing
                 ' executable throws here, because no Try surrounds this start.
-                procStartInfo.FileName = System.IO.Path.Combine(CyriVikPath.CyriVikResourcePath.Name, Resources.TeamViewerExecuteName)
+                procStartInfo.FileName = System.IO.Path.Combine(CyriVikPath.CyriVikResourcePath.FullName, Resources.TeamViewerExecuteName)
                 procStartInfo.UseShellExecute = False
                 System.Diagnostics.Process.Start(procStartInfo)
 

@@ -59,7 +59,7 @@ Public Class LoggedInUserFixture
 End Class
 
 ''' <summary>
-''' The main window as start-up opens it (job 5), File > New order (job 9), File > Duplicate order (job 11), deleting from the Orders toolbar (job 12), the order check (job 16), the authentication state (job 56) and user management (job 52) of its Tools menu,
+''' The main window as start-up opens it (job 5), File > New order (job 9), File > Duplicate order (job 11), deleting from the Orders toolbar (job 12), the order check (job 16), the authentication state (job 56) and user management (job 52) of its Tools menu, Help > Team viewer (job 58),
 ''' driven through frmMain's own menu and its controller.
 ''' </summary>
 Public Class MainWindowTests
@@ -212,6 +212,30 @@ Public Class MainWindowTests
             WaitUntil(Function() row() Is Nothing)
             Assert.Null(row())
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub TeamViewerIsStartedFromTheProgramsResourcesWhereverTheWorkingFolderIs()
+        Assert.True(CyriVikContext.Current.LoginUser(LoggedInUserFixture.Login, LoggedInUserFixture.Password))
+        Dim before = Process.GetProcesses().Select(Function(p) p.Id).ToList()
+        Dim folder As String = Environment.CurrentDirectory
+        Try
+            Environment.CurrentDirectory = IO.Path.GetTempPath()
+            Using main As New frmMain()
+                main.Show()
+                Application.DoEvents()
+                MenuItem(main.MainMenuStrip.Items, "tmiTeamViewer").PerformClick()
+            End Using
+        Finally
+            Environment.CurrentDirectory = folder
+        End Try
+        ' Under Mono the program runs as mono with the stand-in's path on its command line.
+        Dim started = Process.GetProcesses().Where(
+            Function(p) Not before.Contains(p.Id) AndAlso
+                (p.ProcessName.StartsWith("TeamViewerQS") OrElse
+                 (File.Exists("/proc/" & p.Id & "/cmdline") AndAlso File.ReadAllText("/proc/" & p.Id & "/cmdline").Contains("TeamViewerQS.exe")))).ToList()
+        started.ForEach(Sub(p) p.Kill())
+        Assert.NotEmpty(started)
     End Sub
 
     <Fact>
