@@ -535,8 +535,9 @@ Public Module BasicHelper
     End Function
 
     Public Function GetPureFileName(ByVal fullFileName As String) As String
-        Dim strPath = fullFileName.Remove(fullFileName.LastIndexOf("\"c) + 1, fullFileName.Length - fullFileName.LastIndexOf("\"c) - 1)
-        Return fullFileName.Replace(strPath, "")
+        ' A name without a folder is returned as it is (removing its empty folder part threw).
+        ' Under Mono the folders of a chosen file are separated by "/".
+        Return fullFileName.Substring(fullFileName.LastIndexOfAny({"\"c, IO.Path.DirectorySeparatorChar}) + 1)
     End Function
 
     ''' <summary>
