@@ -135,4 +135,27 @@ Public Class ExportImportTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ASamFileOfAPlatformOfTheItemCatalogueImportsAgain()
+        InfoManager.Configure(_database.ConnectionString, 1)
+        ' The item catalogue that ships beside the program, as start-up reads it; the export takes
+        ' the platform from it.
+        Taldetra.Catalog.ItemCatalog.ReadFileAsync(New FileInfo(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ItemCatalog.xml")), New Language(0, "English", "EN"))
+        Assert.Empty(Taldetra.Catalog.ItemCatalog.WaitForReadCompletition())
+        Dim order = _database.SmallLockingPlan()
+        order.Kopf.AuftragsArt = Enums.AuftragsArt.Spl
+        order.Anlage.AnlagenSystem = "SK6"
+        order.Anlage.ProfilAusfuehrung = "14"
+        order.Anlage.AnlagenArt = "H"
+        Dim file = TempFile(".xml")
+        Try
+            Assert.True(New TaldetraManager(order).WriteOrderAsSamXml(New FileInfo(file)))
+            Dim imported = TaldetraManager.ReadOrderFromTaldetraXml(file, True)
+
+            Assert.Equal({"SK6", "14"}, {imported.Anlage.AnlagenSystem, imported.Anlage.ProfilAusfuehrung})
+        Finally
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
 End Class
