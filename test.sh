@@ -36,12 +36,13 @@ if ! (echo >/dev/tcp/127.0.0.1/8731) 2>/dev/null; then
 fi
 trap 'kill $sqlpid ${wspid:-} ${xpid:-} 2>/dev/null; wait $sqlpid ${wspid:-} 2>/dev/null' EXIT
 for i in $(seq 1 50); do (echo >/dev/tcp/127.0.0.1/8731) 2>/dev/null && break; sleep 0.2; done
-# One X server of our own for every test host (several xvfb-run at once can race for a display).
-n=90; while [ -e "/tmp/.X$n-lock" ] || [ -e "/tmp/.X11-unix/X$n" ]; do n=$((n + 1)); done
-disp=":$n"
-Xvfb "$disp" -screen 0 1280x1024x24 -nolisten tcp >/dev/null 2>&1 &
+# One X server of our own for every test host; it takes a free display itself and names it
+# (-displayfd), so runs side by side on one machine don't race for the same one.
+xfile=$(mktemp)
+Xvfb -displayfd 3 -screen 0 1280x1024x24 -nolisten tcp 3>"$xfile" >/dev/null 2>&1 &
 xpid=$!
-for i in $(seq 1 50); do [ -e "/tmp/.X11-unix/X$n" ] && break; sleep 0.1; done
+for i in $(seq 1 50); do [ -s "$xfile" ] && break; sleep 0.1; done
+disp=":$(head -1 "$xfile")"
 dotnet build CyriVik.slnx -nologo -v q | grep -E " error |Build succeeded"
 [ "${PIPESTATUS[0]}" -eq 0 ] || exit 1
 # The test assemblies run one after another: they share the SQL Server stand-in and the X server.
