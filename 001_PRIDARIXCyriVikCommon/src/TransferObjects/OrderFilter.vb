@@ -457,7 +457,9 @@ Namespace TransferObjects
         ' Names the order logic (004) uses.
         InstallationNumber = AnlagenNr
         SearchForKeyNummer = SchliessungsNr
-        SearchForLSNr = 10
+        ' The locking plans of an installation number (OrderManager.GetLockinPlansForInstallNr): the
+        ' installation-number search (as a value of its own the order list ignored it and gave every plan).
+        SearchForLSNr = AnlagenNr
         ' Names the position search of the screens (009) uses.
         Closure = SchliessungsNr
         MarkingPridarix = Marking
