@@ -81,8 +81,9 @@ Public Enum AnlagenTyp
 
   ' System kinds the order code uses by name, each with a bit of its own above the column flags.
   BTSNL = &H400
-  Cliq = &H800
-  ECliq = &H1000
+  ' The CLIQ kinds are electronic systems: they carry the eSchliessung bit that Electronic tests.
+  Cliq = &H800 Or ESchliessung
+  ECliq = &H1000 Or ESchliessung
   EE = &H2000
   Elektronik = &H4000
   ELS = &H8000
@@ -118,7 +119,8 @@ Public Enum AnlagenTyp
   ' aliases of the kinds that exist, and the Or of their parts for combined kinds.
   Undefined = Unbekannt
   Nichts = Unbekannt
-  Electronic = Elektronik
+  ' An electronic system is one with e-closures (the eSchliessung bit of PlusCliq, Verso, A5 and the CLIQ kinds).
+  Electronic = ESchliessung
   Elektronisch = Elektronik
   Zylinderanlage = Zylinder
   PRIDARIX = MatrixClassic
