@@ -451,8 +451,10 @@ Partial Friend NotInheritable Class MainFormController
                 dlg.Dispose()
 
                 ' Special marking orders without CliqGo drop the installation link and the
-                ' installation header again. RejectChanges on an added row detaches it.
-                If newDs.Kopf.AuftragsArt = AuftragsArt.Sonderkennzeichnung And Not newDs.Kopf.CliqGo Then
+                ' installation header again. RejectChanges on an added row detaches it. A locking-plan
+                ' or SAM-data request, the same stored kind, keeps the installation it names.
+                If newDs.Kopf.AuftragsArt = AuftragsArt.Sonderkennzeichnung And Not newDs.Kopf.CliqGo AndAlso
+                    (newDs.AnlagenKopf(0).IsAnlagenNrNull OrElse newDs.AnlagenKopf(0).AnlagenNr = "0") Then
                     newDs.AuftragsKopf_AnlagenKopf(0).RejectChanges()
                     newDs.AnlagenKopf(0).RejectChanges()
                 End If

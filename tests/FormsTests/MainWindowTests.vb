@@ -161,6 +161,35 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub NewOrderRequestForALockingPlanKeepsTheInstallationItNames()
+        Assert.True(CyriVikContext.Current.LoginUser(LoggedInUserFixture.Login, LoggedInUserFixture.Password))
+        CyriVikContext.Current.CurrentOrder = Nothing
+        Using main As New frmMain(), answer As New Timer() With {.Interval = 100}
+            main.Show()
+            Application.DoEvents()
+            ' In the new-order dialog the user asks for the locking plan of an installation; each question is answered OK.
+            AddHandler answer.Tick,
+                Sub()
+                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                        If f.GetType().Name = "frmNewOrder" AndAlso f.Visible Then
+                            DirectCast(f.Controls.Find("rbRequestForLockingPlan", True)(0), RadioButton).Checked = True
+                            f.Controls.Find("tbInstallationNumber", True)(0).Text = "E7000002"
+                            DirectCast(f.Controls.Find("btnCreate", True)(0), Button).PerformClick()
+                        ElseIf f.GetType().Name = "frmInformationDialog" Then
+                            f.DialogResult = DialogResult.OK
+                        End If
+                    Next
+                End Sub
+            answer.Start()
+            MenuItem(main.MainMenuStrip.Items, "tmiNewOrder").PerformClick()
+            answer.Stop()
+
+            Assert.Equal("E7000002", CyriVikContext.Current.CurrentOrder.Kopf.Anlage.AnlagenNr)
+            Find(Of MainView_OrderHead)(main).CloseCurrentOrder(False, False)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub DuplicateOrderOpensACopyOfTheOpenOrder()
         ' As the administrator (the user management test logs another user in).
         Assert.True(CyriVikContext.Current.LoginUser(LoggedInUserFixture.Login, LoggedInUserFixture.Password))
