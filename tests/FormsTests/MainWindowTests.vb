@@ -190,6 +190,31 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub CliqCloneWizardTakesTheElectronicLockingPlanOfItsInstallation()
+        Assert.True(CyriVikContext.Current.LoginUser(LoggedInUserFixture.Login, LoggedInUserFixture.Password))
+        ' The CLIQ plan of E7000001 and a newer mechanical plan of another installation.
+        For Each number As String In {"E7000001", "H7000001"}
+            Dim plan As DsAuftrag = InfoManager.Current.OrderManager.GetNewOrder(AuftragsArt.Schliessplan, CyriVikContext.Current.CurrentUser,
+                                                                                New UserConfig(Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".config")))
+            plan.AnlagenKopf.AddNewAnlagenKopfRow(number)
+            InfoManager.Current.OrderManager.UpdateOrder(plan, CyriVikContext.Current.CurrentUser)
+        Next
+        ' Orders > CLIQ clone wizard on the plan of E7000001; a message on the way is answered OK.
+        Dim context As New Wizards.Cliq.CliqWizardContext() With {.SuggestedAnlNr = "E7000001", .OrderType = AuftragsArt.Zusatzbestellung}
+        Using host As New Form(), firstStep As New Wizards.Cliq.CliqWizard01CollectData(context), answer As New Timer() With {.Interval = 100}
+            AddHandler answer.Tick, Sub() Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType().Name = "frmInformationDialog").ToList().ForEach(Sub(f) f.DialogResult = DialogResult.OK)
+            answer.Start()
+            host.Controls.Add(firstStep)
+            host.Show()
+            WaitUntil(Function() context.Lockchart IsNot Nothing AndAlso firstStep.ButtonNextEnabled)
+            answer.Stop()
+
+            Assert.Equal("E7000001", context.Lockchart.Kopf.Anlage.AnlagenNr)
+            Assert.True(firstStep.ButtonNextEnabled)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub DuplicateOrderOpensACopyOfTheOpenOrder()
         ' As the administrator (the user management test logs another user in).
         Assert.True(CyriVikContext.Current.LoginUser(LoggedInUserFixture.Login, LoggedInUserFixture.Password))

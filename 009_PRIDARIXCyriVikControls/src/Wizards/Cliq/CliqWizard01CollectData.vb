@@ -11,10 +11,10 @@ Public Class CliqWizard01CollectData
 
     Private ReadOnly _cont As CliqWizardContext
     ''' <summary>
-    ''' Only repair and re-order (ABV) orders may go past this step; ButtonNextEnabled checks the
-    ''' order type against this list.
+    ''' Only the kinds this wizard makes, the CLIQ additional (clone) order and the rework (return)
+    ''' order, may go past this step; ButtonNextEnabled checks the order type against this list.
     ''' </summary>
-    Private ReadOnly _allowedOrderTypes As New List(Of PRIDARIX.CyriVik.Common.Enums.AuftragsArt) From {PRIDARIX.CyriVik.Common.Enums.AuftragsArt.Reparatur, PRIDARIX.CyriVik.Common.Enums.AuftragsArt.ABV}
+    Private ReadOnly _allowedOrderTypes As New List(Of PRIDARIX.CyriVik.Common.Enums.AuftragsArt) From {PRIDARIX.CyriVik.Common.Enums.AuftragsArt.Zusatzbestellung, PRIDARIX.CyriVik.Common.Enums.AuftragsArt.Nacharbeit}
 
     ''' <summary>
     ''' Without a shared Context the instance given to the constructor is used. On first access the
