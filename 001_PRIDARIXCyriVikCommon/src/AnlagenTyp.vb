@@ -91,7 +91,9 @@ Public Enum AnlagenTyp
   Key = &H20000
   LikoTec = &H40000
   MatrixOne = &H80000
-  MSM = &H100000
+  ' A mechanical installation (the kind 010's GetAnlagenTyp gives one without electronics) has the
+  ' columns of the classic matrix: cylinders, keys, SPos and org. no.
+  MSM = &H100000 Or MatrixClassic
   PlusCliqElektronik = &H200000
   Schliessanlage_425 = &H400000
   Tresor = &H800000
