@@ -581,9 +581,9 @@ Partial Public Class DsAuftrag
             If spos Is Nothing Then Return Nothing 'KS
 
             If spos.IsGroupKeyClosure Then
-                ' A group key closure matches by a null SPos and its indicator. Any other closure
+                ' A group key closure matches by its SPos and its indicator. Any other closure
                 ' matches by SPos alone, whatever its indicator.
-                Return Me.FirstOrDefault(Function(s As SchliessungenRow) s.IsSPosNull AndAlso s.SposKennzeichen = spos.Prefix)
+                Return Me.FirstOrDefault(Function(s As SchliessungenRow) Not s.IsSPosNull AndAlso s.SPos = spos.MainPart AndAlso s.SposKennzeichen = spos.Prefix)
             Else
                 Return Me.FirstOrDefault(Function(s As SchliessungenRow) Not s.IsSPosNull AndAlso s.SPos = spos.MainPart)
             End If

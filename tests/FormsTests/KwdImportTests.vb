@@ -30,4 +30,23 @@ Public Class KwdImportTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub AKwdFileWithAGroupKeyImportsWithItsFunctions()
+        Assert.True(CyriVikContext.Current.LoginUser(LoggedInUserFixture.Login, LoggedInUserFixture.Password))
+        ' A master key A1 that opens the cylinders 1 and 2 (F lines), as File > Export > KWD writes it.
+        Dim file = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".kwd")
+        IO.File.WriteAllLines(file, {"O;KWD;1;2;20240301;pridarix-Matrix;1;1;1;1;701;103;601;512;403;;;",
+                                     "L;PRIDARIX;P5;4712;H;14;ohne Zertifikat;01.03.2024;SobezKz Zylinder: (00) SobezKz Schluessel: (00);0;0;1;1;1;+CLIQ-nein",
+                                     "A;A1;Master key;GS1;;GS;;;4712;", "C;1;Front door;Z1;;Z;;;1;4712;", "C;2;Cellar;Z2;;Z;;;1;4712;",
+                                     "F;A1;1;", "F;A1;2;"}, Text.Encoding.GetEncoding(1252))
+        Try
+            Dim imported = New PRIDARIX.CyriVik.DTS.KwdManager().Import(InfoManager.Current.OrderManager.GetNewOrder(), file, New DsArtikel())
+
+            Assert.Equal({"A1/1", "A1/2"}, imported.Funktionen.Select(Function(f) f.SchliessungenRowByFK_Schliessungen_FunktionenXSchlId.FullSPos & "/" &
+                                                                                  f.SchliessungenRowByFK_Schliessungen_FunktionenYSchlId.FullSPos).OrderBy(Function(s) s))
+        Finally
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
 End Class
