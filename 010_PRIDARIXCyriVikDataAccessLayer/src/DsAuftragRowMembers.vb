@@ -60,17 +60,19 @@ Partial Public Class DsAuftrag
         End Function
 
         ''' <summary>
-        ''' Gives the position the number after <paramref name="afterAuftragsPositionNr"/> and moves the
-        ''' later positions one down; with -1 the position gets the number after the highest one.
+        ''' Gives the position the number after <paramref name="afterAuftragsPositionNr"/> and, when another
+        ''' has that number, moves the later positions one down; with -1 the number after the highest one.
         ''' </summary>
         Public Sub SetOrderlineNumber(ByVal row As PositionenRow, ByVal afterAuftragsPositionNr As Integer)
             Dim others = Me.Where(Function(p) p.IsValid() AndAlso p IsNot row).ToList()
             If afterAuftragsPositionNr = -1 Then
                 row.AuftragsPositionNr = If(others.Any(), others.Max(Function(p) p.AuftragsPositionNr), 0) + 1
             Else
-                For Each p As PositionenRow In others.Where(Function(o) o.AuftragsPositionNr > afterAuftragsPositionNr)
-                    p.AuftragsPositionNr += 1
-                Next
+                If others.Any(Function(o) o.AuftragsPositionNr = afterAuftragsPositionNr + 1) Then
+                    For Each p As PositionenRow In others.Where(Function(o) o.AuftragsPositionNr > afterAuftragsPositionNr)
+                        p.AuftragsPositionNr += 1
+                    Next
+                End If
                 row.AuftragsPositionNr = afterAuftragsPositionNr + 1
             End If
         End Sub
