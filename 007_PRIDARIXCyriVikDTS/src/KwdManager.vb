@@ -707,7 +707,8 @@ Public Class KwdManager
                 End Select
 
                 'Auftragspositionsreihenfolge = Position in der Datei
-                Dim zylPosRow As DsAuftrag.PositionenRow = Me.Order.Positionen.AddNewPositionenRow(kopfRow.ID, schliessungsKennzeichen, PositionenArt.ZYLINDER, posNr)
+                ' The cylinder position takes the file's number: AddNewPositionenRow numbers it after the one it is given.
+                Dim zylPosRow As DsAuftrag.PositionenRow = Me.Order.Positionen.AddNewPositionenRow(kopfRow.ID, schliessungsKennzeichen, PositionenArt.ZYLINDER, posNr - 1)
 
                 If Not anlRow Is Nothing Then zylPosRow.AnlagenKopfId = anlRow.ID
                 zylPosRow.AnzahlZ = anzahlVerpackung

@@ -49,4 +49,27 @@ Public Class KwdImportTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub AKwdFileImportsTheKeysOfACylinderOntoItsPosition()
+        Assert.True(CyriVikContext.Current.LoginUser(LoggedInUserFixture.Login, LoggedInUserFixture.Password))
+        ' The master key's position 1, cylinder positions 2 and 3 (D lines) and a key for each (K lines
+        ' naming the position), as File > Export > KWD writes them.
+        Dim file = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".kwd")
+        IO.File.WriteAllLines(file, {"O;KWD;1;2;20240301;pridarix-Matrix;1;1;1;1;701;103;601;512;403;;;",
+                                     "L;PRIDARIX;P5;4712;H;14;ohne Zertifikat;01.03.2024;SobezKz Zylinder: (00) SobezKz Schluessel: (00);0;0;1;1;1;+CLIQ-nein",
+                                     "A;A1;Master key;GS1;;GS;;;4712;", "C;1;Front door;Z1;;Z;;;1;4712;", "C;2;Cellar;Z2;;Z;;;1;4712;",
+                                     "D;Front door;;;;A1/2;;;;;;0000070002/02.03.2024;1;0;;0;4712;1;;;2;;",
+                                     "D;Cellar;;;;A1/3;;;;;;0000070003/03.03.2024;1;0;;0;4712;2;;;3;;",
+                                     "K;;;;A1/1;00;;;Master key;;;0000070001/01.03.2024;3;0;0;0;4712;A1;;;1;;",
+                                     "K;;;;A1/2;00;;;Front door;;;0000070002/02.03.2024;1;0;0;1;4712;1;;;2;;",
+                                     "K;;;;A1/3;00;;;Cellar;;;0000070003/03.03.2024;1;0;0;1;4712;2;;;3;;"}, Text.Encoding.GetEncoding(1252))
+        Try
+            Dim imported = New PRIDARIX.CyriVik.DTS.KwdManager().Import(InfoManager.Current.OrderManager.GetNewOrder(), file, New DsArtikel())
+
+            Assert.Equal({"1:0:3", "2:1:1", "3:1:1"}, imported.Positionen.OrderBy(Function(p) p.AuftragsPositionNr).Select(Function(p) p.AuftragsPositionNr & ":" & p.AnzahlZ & ":" & p.AnzahlS))
+        Finally
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
 End Class
