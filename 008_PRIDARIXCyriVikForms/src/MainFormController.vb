@@ -1599,7 +1599,7 @@ Partial Friend NotInheritable Class MainFormController
         ElseIf BasicHelper.ExcelFileExtensions.Contains(fi.Extension.ToLower) Then
             ShowExcelImportWizard(Context.Articles, Nothing, fi.FullName)
         ElseIf {".ae"}.Contains(fi.Extension.ToLower) Then
-            ImportAE(fi.FullName)
+            ImportAE(fi)
         Else
             CurrentView.SetNotificationText(Localisation.Properties.Resources.Import_Error_NotSupportedFormat)
         End If
