@@ -708,7 +708,7 @@ Public Class KwdManager
 
                 'Auftragspositionsreihenfolge = Position in der Datei
                 ' The cylinder position takes the file's number: AddNewPositionenRow numbers it after the one it is given.
-                Dim zylPosRow As DsAuftrag.PositionenRow = Me.Order.Positionen.AddNewPositionenRow(kopfRow.ID, schliessungsKennzeichen, PositionenArt.ZYLINDER, posNr - 1)
+                Dim zylPosRow As DsAuftrag.PositionenRow = Me.Order.Positionen.AddNewPositionenRow(kopfRow.ID, schliessungsKennzeichen, PositionenArt.Lieferposition, posNr - 1)
 
                 If Not anlRow Is Nothing Then zylPosRow.AnlagenKopfId = anlRow.ID
                 zylPosRow.AnzahlZ = anzahlVerpackung
@@ -1054,7 +1054,7 @@ Public Class KwdManager
     ''' Creates one position from a key line. Field 14 selects the order mark: "0" gives B, "23"
     ''' gives P, and "30" gives P when a closure is known and K otherwise. Group keys add their
     ''' count to the closure's SLA, and the position takes the new total. Other keys become
-    ''' PositionenArt.ZYLINDER rows at the given number.
+    ''' PositionenArt.Lieferposition rows at the given number.
     ''' </summary>
     Private Sub AddNewKeyOnlyPosition(keyLine As GenericFileLine, isGroupKey As Boolean, auftrag As DsAuftrag.AuftragsKopfRow, anlagenID As Guid?, schliessung As DsAuftrag.SchliessungenRow,
                                       dateTimeCulture As CultureInfo, posNr As Integer)
@@ -1103,9 +1103,9 @@ Public Class KwdManager
                 schliessung.SLA += anzSchl
                 anzSchl = schliessung.SLA
             End If
-            posArt = PositionenArt.SCHLUESSEL
+            posArt = PositionenArt.Gruppenschluessel
         Else
-            posArt = PositionenArt.ZYLINDER
+            posArt = PositionenArt.Lieferposition
         End If
 
         ' A non-empty field 19 marks an ordered electronic key. No plain position is created
@@ -1439,9 +1439,9 @@ Public Class KwdManager
     Private Shared Function MakeDSaetze(auftrag As DsAuftrag, forIkonizer As Boolean) As IEnumerable(Of String)
         Dim retval As IEnumerable(Of String)
         If forIkonizer Then
-            retval = auftrag.Positionen.Where(Function(p) p.IsValid AndAlso p.PositionenArt = PositionenArt.ZYLINDER AndAlso p.SeiteZeile.StartsWith("Z")).Select(Function(pos) MakeDSatzLp(pos, auftrag.AnlagenKopf(0).AnlagenNr, forIkonizer)).ToList
+            retval = auftrag.Positionen.Where(Function(p) p.IsValid AndAlso p.PositionenArt = PositionenArt.Lieferposition AndAlso p.SeiteZeile.StartsWith("Z")).Select(Function(pos) MakeDSatzLp(pos, auftrag.AnlagenKopf(0).AnlagenNr, forIkonizer)).ToList
         Else
-            retval = auftrag.Positionen.Where(Function(p) p.IsValid AndAlso p.PositionenArt = PositionenArt.ZYLINDER).Select(Function(pos) MakeDSatzLp(pos, auftrag.AnlagenKopf(0).AnlagenNr, forIkonizer)).ToList
+            retval = auftrag.Positionen.Where(Function(p) p.IsValid AndAlso p.PositionenArt = PositionenArt.Lieferposition).Select(Function(pos) MakeDSatzLp(pos, auftrag.AnlagenKopf(0).AnlagenNr, forIkonizer)).ToList
         End If
         Return retval
     End Function
@@ -1526,7 +1526,7 @@ Public Class KwdManager
         Dim strK As String = ""
         ' Key positions take the closure's description, and other positions leave the field
         ' empty.
-        If pos.PositionenArt = PositionenArt.SCHLUESSEL Then strK = pos.SchliessungenRow.Bezeichnung
+        If pos.PositionenArt = PositionenArt.Gruppenschluessel Then strK = pos.SchliessungenRow.Bezeichnung
         l += ";" + strK
 
         strK = ""
@@ -1560,7 +1560,7 @@ Public Class KwdManager
         ' Field 15 is 1 for cylinder positions and 0 for key positions. The import reads it
         ' back as the key count, where 1 adds the keys to the cylinder position with the same
         ' number and side/row instead of creating a new position.
-        If pos.PositionenArt = PositionenArt.ZYLINDER Then strK = "1"
+        If pos.PositionenArt = PositionenArt.Lieferposition Then strK = "1"
         l += ";" + strK + ";" & anlNr
         strK = "0"
         If Not pos.IsSchliessungenIDNull Then strK = pos.SchliessungenRow.FullSPos

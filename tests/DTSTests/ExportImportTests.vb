@@ -83,8 +83,8 @@ Public Class ExportImportTests
         InfoManager.Configure(_database.ConnectionString, 1)
         Dim order = _database.SmallLockingPlan()
         order.Kopf.AuftragsArt = Enums.AuftragsArt.Spl
-        For Each pos In order.Positionen.Where(Function(p) p.AnzahlZ > 0)
-            pos.PositionenArt = PositionenArt.ZYLINDER
+        For Each pos In order.Positionen.Where(Function(p) p.AnzahlZ = 0)
+            pos.PositionenArt = PositionenArt.Gruppenschluessel
         Next
         Dim file = TempFile(".kwd")
         Try
@@ -101,8 +101,8 @@ Public Class ExportImportTests
             Assert.Equal({"D;Front door;;;;A1/2;Z200;;;;;0000070002/02.03.2024;1;0;;0;4711;1;;;2;;",
                           "D;Cellar;;;;A1/3;Z200,L=30/35;;;;;0000070003/03.03.2024;1;0;;0;4711;2;;;3;;"},
                          lines.Where(Function(l) l.StartsWith("D;")).ToArray())
-            ' K: every position with keys; the master key's article, which has no cylinder.
-            Assert.Equal({"K;;;;A1/1;00;;;Master key;;;0000070001/01.03.2024;3;0;0;0;4711;A1;S100;;1;;",
+            ' K: every position with keys; the master key's closure name and article, as it has no cylinder.
+            Assert.Equal({"K;Master key;;;A1/1;00;;;Master key;;;0000070001/01.03.2024;3;0;0;0;4711;A1;S100;;1;;",
                           "K;;;;A1/2;00;;;Front door;;;0000070002/02.03.2024;1;0;0;1;4711;1;;;2;;",
                           "K;;;;A1/3;00;;;Cellar;;;0000070003/03.03.2024;1;0;0;1;4711;2;;;3;;"},
                          lines.Where(Function(l) l.StartsWith("K;")).ToArray())

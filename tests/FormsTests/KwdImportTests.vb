@@ -67,6 +67,9 @@ Public Class KwdImportTests
             Dim imported = New PRIDARIX.CyriVik.DTS.KwdManager().Import(InfoManager.Current.OrderManager.GetNewOrder(), file, New DsArtikel())
 
             Assert.Equal({"1:0:3", "2:1:1", "3:1:1"}, imported.Positionen.OrderBy(Function(p) p.AuftragsPositionNr).Select(Function(p) p.AuftragsPositionNr & ":" & p.AnzahlZ & ":" & p.AnzahlS))
+            ' Order items lists the cylinder positions (the plain kind 0), the master key's is a group key position.
+            Assert.Equal({2, 3}, imported.Positionen.GetMatrixRows().Cast(Of DataRowView)().Select(Function(r) CType(r.Row, DsAuftrag.PositionenRow).AuftragsPositionNr))
+            Assert.Equal(PositionenArt.Gruppenschluessel, imported.Positionen.First(Function(p) p.AuftragsPositionNr = 1).PositionenArt)
         Finally
             IO.File.Delete(file)
         End Try
