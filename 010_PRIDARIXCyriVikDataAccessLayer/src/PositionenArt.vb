@@ -8,7 +8,8 @@ Public Enum PositionenArt
     ' Names the order logic (004) uses: it adds a plain group key as Key and a delivery position
     ' as Lock, which the positions view (009) shows by the stored kinds 1 and 0.
     GroupKey = Gruppenschluessel
-    Schluessel = 3
+    ' The mechanical key position the order check tells from the electronic one: the group key (1).
+    Schluessel = Gruppenschluessel
     Key = Gruppenschluessel
     Lock = Unknown
     ' A delivery position that has got a closure of its own (it stays a delivery position, 0).
@@ -18,12 +19,12 @@ Public Enum PositionenArt
     Schliessmittel = 8
     ' Names the order logic (004) uses.
     ZylinderGruppe = 9
-    ' Names the imports and exports (007) use: the plain delivery position (0, as the print code
-    ' reads it) and the cylinder position (4).
+    ' Names the imports and exports (007) use: the plain delivery position, which is the cylinder
+    ' position (0, as the print code and the views read it; the factory export writes them as cylinders).
     Lieferposition = Unknown
-    Zylinder = 4
-    ' The lock (closure) position, as the Excel plan (009) and Taldetra (007) name it.
-    Schliessung = Zylinder
+    Zylinder = Unknown
+    ' The position of a key closure (group key), as the Excel plan (009) and Taldetra (007) name it.
+    Schliessung = Gruppenschluessel
     Normal = Unknown
     undefined = Unknown
     ' An electronic key position (2, as the print code reads it) and a position that only adds

@@ -130,6 +130,9 @@ Public Class ExportImportTests
 
             Assert.True(imported.Kopf.IsReadOnlySpl)
             Assert.Equal({"4711", "P5", "32"}, {imported.Anlage.AnlagenNr, imported.Anlage.AnlagenSystem, imported.Anlage.ProfilAusfuehrung})
+            ' The master key comes back as a group-key position and the cylinders as plain ones, the kinds the views list.
+            Assert.Equal({"Master key:1", "Front door:0", "Cellar:0"},
+                         imported.Positionen.Where(Function(p) p.IsValid).OrderBy(Function(p) p.AuftragsPositionNr).Select(Function(p) p.Bezeichnung1 & ":" & CInt(p.PositionenArt)))
         Finally
             IO.File.Delete(file)
         End Try
