@@ -48,13 +48,18 @@ Public Class LoggedInUserFixture
         info.UserManager.UpdateUser(user)
 
         Assert.True(CyriVikContext.Current.LoginUser(Login, Password))
-        Dim order As DsAuftrag = info.OrderManager.GetNewOrder(AuftragsArt.Neuanlage, CyriVikContext.Current.CurrentUser,
-                                                              New UserConfig(Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".config")))
-        order.AnlagenKopf.AddNewAnlagenKopfRow("0")
-        order.AuftragsKopf(0).Kommission = "Main window test"
-        info.OrderManager.UpdateOrder(order, CyriVikContext.Current.CurrentUser)
-        OrderId = order.AuftragsKopf(0).ID
+        OrderId = SaveNewOrder(AuftragsArt.Neuanlage, "0", "Main window test").AuftragsKopf(0).ID
     End Sub
+
+    ''' <summary>A new order of the logged-in user for the installation, saved as the program saves it.</summary>
+    Public Shared Function SaveNewOrder(kind As AuftragsArt, installationNumber As String, Optional commission As String = Nothing) As DsAuftrag
+        Dim order As DsAuftrag = InfoManager.Current.OrderManager.GetNewOrder(kind, CyriVikContext.Current.CurrentUser,
+                                                                             New UserConfig(Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".config")))
+        order.AnlagenKopf.AddNewAnlagenKopfRow(installationNumber)
+        If commission IsNot Nothing Then order.AuftragsKopf(0).Kommission = commission
+        InfoManager.Current.OrderManager.UpdateOrder(order, CyriVikContext.Current.CurrentUser)
+        Return order
+    End Function
 
 End Class
 
@@ -91,6 +96,11 @@ Public Class MainWindowTests
         Next
         Return Nothing
     End Function
+
+    ''' <summary>Answers every question or message of the program OK, as a timer's tick.</summary>
+    Private Shared Sub AnswerInformationDialogsOk(sender As Object, e As EventArgs)
+        Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType().Name = "frmInformationDialog").ToList().ForEach(Sub(f) f.DialogResult = DialogResult.OK)
+    End Sub
 
     Private Shared Sub WaitUntil(condition As Func(Of Boolean))
         Dim until As Date = Date.Now.AddSeconds(30)
@@ -194,15 +204,12 @@ Public Class MainWindowTests
         Assert.True(CyriVikContext.Current.LoginUser(LoggedInUserFixture.Login, LoggedInUserFixture.Password))
         ' The CLIQ plan of E7000001 and a newer mechanical plan of another installation.
         For Each number As String In {"E7000001", "H7000001"}
-            Dim plan As DsAuftrag = InfoManager.Current.OrderManager.GetNewOrder(AuftragsArt.Schliessplan, CyriVikContext.Current.CurrentUser,
-                                                                                New UserConfig(Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".config")))
-            plan.AnlagenKopf.AddNewAnlagenKopfRow(number)
-            InfoManager.Current.OrderManager.UpdateOrder(plan, CyriVikContext.Current.CurrentUser)
+            LoggedInUserFixture.SaveNewOrder(AuftragsArt.Schliessplan, number)
         Next
         ' Orders > CLIQ clone wizard on the plan of E7000001; a message on the way is answered OK.
         Dim context As New Wizards.Cliq.CliqWizardContext() With {.SuggestedAnlNr = "E7000001", .OrderType = AuftragsArt.Zusatzbestellung}
         Using host As New Form(), firstStep As New Wizards.Cliq.CliqWizard01CollectData(context), answer As New Timer() With {.Interval = 100}
-            AddHandler answer.Tick, Sub() Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType().Name = "frmInformationDialog").ToList().ForEach(Sub(f) f.DialogResult = DialogResult.OK)
+            AddHandler answer.Tick, AddressOf AnswerInformationDialogsOk
             answer.Start()
             host.Controls.Add(firstStep)
             host.Show()
@@ -227,7 +234,7 @@ Public Class MainWindowTests
             Assert.False(duplicate.Enabled)
             Find(Of MainView_Orders)(main).LoadOrder(_fixture.OrderId)
             ' The questions on the way (close the open order, read a security card) are answered OK.
-            AddHandler answer.Tick, Sub() Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType().Name = "frmInformationDialog").ToList().ForEach(Sub(f) f.DialogResult = DialogResult.OK)
+            AddHandler answer.Tick, AddressOf AnswerInformationDialogsOk
             answer.Start()
             duplicate.PerformClick()
             answer.Stop()
@@ -243,11 +250,7 @@ Public Class MainWindowTests
     Public Sub DeleteOrderOnTheOrdersToolbarDeletesTheSelectedOrder()
         Assert.True(CyriVikContext.Current.LoginUser(LoggedInUserFixture.Login, LoggedInUserFixture.Password))
         CyriVikContext.Current.CurrentOrder = Nothing
-        Dim order As DsAuftrag = InfoManager.Current.OrderManager.GetNewOrder(AuftragsArt.Neuanlage, CyriVikContext.Current.CurrentUser,
-                                                                             New UserConfig(Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".config")))
-        order.AnlagenKopf.AddNewAnlagenKopfRow("0")
-        InfoManager.Current.OrderManager.UpdateOrder(order, CyriVikContext.Current.CurrentUser)
-        Dim id As Guid = order.AuftragsKopf(0).ID
+        Dim id As Guid = LoggedInUserFixture.SaveNewOrder(AuftragsArt.Neuanlage, "0").AuftragsKopf(0).ID
         Using main As New frmMain(), answer As New Timer() With {.Interval = 100}
             main.Show()
             Application.DoEvents()
@@ -259,7 +262,7 @@ Public Class MainWindowTests
             grid.ClearSelection()
             row().Selected = True
             ' The question whether to delete the selected order is answered OK.
-            AddHandler answer.Tick, Sub() Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType().Name = "frmInformationDialog").ToList().ForEach(Sub(f) f.DialogResult = DialogResult.OK)
+            AddHandler answer.Tick, AddressOf AnswerInformationDialogsOk
             answer.Start()
             toolbar.Items("tsbDeleteOrder").PerformClick()
             answer.Stop()
