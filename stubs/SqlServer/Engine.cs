@@ -10,6 +10,8 @@ public sealed class Engine
 {
     public readonly string Dir;
     public readonly ConcurrentDictionary<string, Procedure> Procedures = new(StringComparer.OrdinalIgnoreCase);
+    /// <summary>Per database, its open transaction (SQLite lets one connection write); locked while used.</summary>
+    public readonly Dictionary<string, Writer> Writers = new(StringComparer.OrdinalIgnoreCase);
     static int _spid = 50;
 
     public Engine(string dir, string saPassword)

@@ -28,6 +28,18 @@ public sealed class Procedure
 
 enum Flow { Next, Return, Break, Continue }
 
+/// <summary>
+/// A database's open transaction. SQLite has one writer per file where SQL Server locks rows, so while it
+/// is open the other sessions of the database run their requests on its connection, one request at a
+/// time, and a transaction of theirs there as a savepoint (Joined): they read and change the rows it has
+/// not touched as on SQL Server, and its owner never waits for them to get SQLite's write lock.
+/// </summary>
+public sealed class Writer
+{
+    public Session Owner, Joined, Using;
+    public SqliteConnection Conn;
+}
+
 public sealed class Session : IDisposable
 {
     readonly Engine _e;
@@ -38,7 +50,8 @@ public sealed class Session : IDisposable
     public string UserName => SysAdmin ? "dbo" : Login;
     public bool InMaster => Database.Equals("master", StringComparison.OrdinalIgnoreCase);
     string _loginDatabase;
-    SqliteConnection _conn;
+    SqliteConnection _conn, _own;
+    Writer _writer;
     int _tranCount;
     bool _noCount;
     long _rowCount;
@@ -50,16 +63,82 @@ public sealed class Session : IDisposable
 
     public void Dispose()
     {
-        try { if (_tranCount > 0) Engine.Exec(_conn, "ROLLBACK"); } catch { }
-        _conn?.Dispose();
-        _conn = null;
+        try { using (Enter(true)) if (_tranCount > 0) EndTransaction(false); } catch { }
+        _own?.Dispose();
+        _conn = _own = null;
     }
 
     public void Reset(bool keepTransaction)
     {
-        if (_tranCount > 0 && !keepTransaction) { try { Engine.Exec(_conn, "ROLLBACK"); } catch { } _tranCount = 0; }
+        using var entered = Enter(true);
+        if (_tranCount > 0 && !keepTransaction) { try { EndTransaction(false); } catch { } }
         _noCount = false;
         if (!Database.Equals(_loginDatabase, StringComparison.OrdinalIgnoreCase) && _tranCount == 0) Use(_loginDatabase, false);
+    }
+
+    // ---------- the database's one writer ----------
+
+    sealed class Leaving(Session s) : IDisposable { public void Dispose() => s.Leave(); }
+
+    /// <summary>Starts a request: on the connection of the database's open transaction while there is one, once
+    /// no other request runs there and no other session's transaction is open there (30 s, or lock time-out).</summary>
+    public IDisposable Enter(bool force = false)
+    {
+        lock (_e.Writers)
+        {
+            _writer = Wait(force);
+            _conn = _writer?.Conn ?? _own;
+            if (_writer != null) _writer.Using = this;
+        }
+        return new Leaving(this);
+    }
+
+    Writer Wait(bool force)
+    {
+        var until = DateTime.UtcNow.AddSeconds(30);
+        while (_e.Writers.TryGetValue(Database, out var w))
+        {
+            if ((w.Using == null || w.Using == this) && (w.Joined == null || w.Joined == this)) return w;
+            var left = until - DateTime.UtcNow;
+            if (left <= TimeSpan.Zero)
+            {
+                if (force) return w;
+                throw new TsqlException(1222, "Lock request time out period exceeded.");
+            }
+            Monitor.Wait(_e.Writers, left);
+        }
+        return null;
+    }
+
+    void Leave()
+    {
+        lock (_e.Writers)
+        {
+            if (_writer?.Using == this) _writer.Using = null;
+            if (_writer != null && _writer.Owner != this && _writer.Joined != this) { _writer = null; _conn = _own; }
+            Monitor.PulseAll(_e.Writers);
+        }
+    }
+
+    void EndTransaction(bool commit)
+    {
+        _tranCount = 0;
+        lock (_e.Writers)
+        {
+            var w = _writer;
+            if (w == null || !_e.Writers.TryGetValue(Database, out var open) || open != w) { _writer = null; _conn = _own; return; }
+            if (w.Owner == this)
+            {
+                _e.Writers.Remove(Database);
+                _writer = null;
+                Engine.Exec(_own, commit ? "COMMIT" : "ROLLBACK");
+            }
+            else
+            {
+                w.Joined = null;
+                Engine.Exec(w.Conn, (commit ? "" : $"ROLLBACK TO joined{Spid}; ") + $"RELEASE joined{Spid}");
+            }
+        }
     }
 
     // ---------- databases and catalogue ----------
@@ -77,11 +156,11 @@ public sealed class Session : IDisposable
             if (name == null) throw new TsqlException(911, $"Database '{db}' does not exist. Make sure that the name is entered correctly.");
             throw new TsqlException(916, $"The server principal \"{Login}\" is not able to access the database \"{db}\" under the current security context.", 14);
         }
-        if (_tranCount > 0) { Engine.Exec(_conn, "ROLLBACK"); _tranCount = 0; }
-        _conn?.Dispose();
+        if (_tranCount > 0) EndTransaction(false);
+        _own?.Dispose();
         Database = name;
         if (atLogin) _loginDatabase = name;
-        _conn = _e.OpenFile(name, this);
+        _conn = _own = _e.OpenFile(name, this);
         _columnTypes.Clear();
         if (!InMaster) Engine.Exec(_conn, "ATTACH DATABASE @f AS master", ("@f", _e.FileOf("master")));
         Engine.Exec(_conn, @"CREATE TABLE IF NOT EXISTS main.__procs(name NVARCHAR(128) COLLATE CI PRIMARY KEY, definition TEXT);
@@ -766,22 +845,40 @@ CREATE TEMP VIEW IF NOT EXISTS tables AS SELECT name, id AS object_id, name AS T
 
     public void BeginTransaction(Sink sink)
     {
-        if (_tranCount == 0) { Engine.Exec(_conn, "BEGIN IMMEDIATE"); sink.Transaction(8); }
+        if (_tranCount == 0)
+        {
+            lock (_e.Writers)
+            {
+                var w = Wait(false);
+                if (w == null)
+                {
+                    Engine.Exec(_own, "BEGIN IMMEDIATE");
+                    _e.Writers[Database] = _writer = new Writer { Owner = this, Using = this, Conn = _own };
+                }
+                else
+                {
+                    Engine.Exec(w.Conn, $"SAVEPOINT joined{Spid}");
+                    w.Joined = w.Using = this;
+                    _writer = w;
+                    _conn = w.Conn;
+                }
+            }
+            sink.Transaction(8);
+        }
         _tranCount++;
     }
 
     public void CommitTransaction(Sink sink)
     {
         if (_tranCount == 0) throw new TsqlException(3902, "The COMMIT TRANSACTION request has no corresponding BEGIN TRANSACTION.");
-        if (--_tranCount == 0) { Engine.Exec(_conn, "COMMIT"); sink.Transaction(9); }
+        if (--_tranCount == 0) { EndTransaction(true); sink.Transaction(9); }
     }
 
     public void RollbackTransaction(Sink sink, bool fromClient = false)
     {
         if (_tranCount == 0 && fromClient) return;
         if (_tranCount == 0) throw new TsqlException(3903, "The ROLLBACK TRANSACTION request has no corresponding BEGIN TRANSACTION.");
-        _tranCount = 0;
-        Engine.Exec(_conn, "ROLLBACK");
+        EndTransaction(false);
         sink.Transaction(10);
     }
 

@@ -495,7 +495,7 @@ public sealed class TdsConnection
         string db = _session.Database;
         try
         {
-            _session.ExecuteBatch(sql, null, sink);
+            using (_session.Enter()) _session.ExecuteBatch(sql, null, sink);
         }
         catch (TsqlException ex) { sink.Error(ex); }
         catch (Exception ex) when (ex is not IOException) { sink.Error(Unexpected(ex)); }
@@ -539,6 +539,7 @@ public sealed class TdsConnection
             bool failed = false;
             try
             {
+                using var entered = _session.Enter();
                 if (procId == 10 || name.Equals("sp_executesql", StringComparison.OrdinalIgnoreCase))
                     _session.ExecuteSql(ps, sink);
                 else if (procId != 0)
@@ -602,6 +603,7 @@ public sealed class TdsConnection
         var sink = new Sink(w, false, this);
         try
         {
+            using var entered = _session.Enter();
             switch (req)
             {
                 case 5: _session.BeginTransaction(sink); break;
