@@ -18,9 +18,14 @@ Public Class ItemCatalogTests
 
         ' The Installation control asks for the business unit of the order's supplier (PRIDARIX).
         Dim manufactorer = catalog.Manufactorer(ArtikelBu.PRIDARIX)
-        Assert.Equal({"P5", "P6", "R10", "SK6"}, manufactorer.GetAllSystems(True, False).Select(Function(s) s.Key).OrderBy(Function(k) k))
-        Assert.Equal({"14", "15", "21"}, manufactorer.GetAllSubSystems(True, False).Select(Function(s) s.Key).OrderBy(Function(k) k))
+        Assert.Equal({"D11", "E", "P5", "P6", "R10", "SK6"}, manufactorer.GetAllSystems(True, False).Select(Function(s) s.Key).OrderBy(Function(k) k))
+        Assert.Equal({"14", "15", "21", "41"}, manufactorer.GetAllSubSystems(True, False).Select(Function(s) s.Key).OrderBy(Function(k) k))
         Assert.Contains("GH", manufactorer.GetAllMksTypes(True, False).Select(Function(t) t.Name))
+        ' A series order (Installation's OnlySeries) is offered the platforms of the series installation type (SER).
+        Assert.Equal({"SK6"}, manufactorer.GetAllSystems(False, True).Select(Function(s) s.Key))
+        Assert.Equal({"16"}, manufactorer.GetAllSubSystems(False, True).Select(Function(s) s.Key))
+        Assert.Equal({"SER"}, manufactorer.GetAllMksTypes(False, True).Select(Function(t) t.Name))
+        Assert.False(catalog.Platform(ArtikelBu.PRIDARIX, "E", "41", "H", True).IsDummyOrFallback)
 
         Dim platform = catalog.Platform(ArtikelBu.PRIDARIX, "P5", "14", "H", True)
         Assert.False(platform.IsDummyOrFallback)
