@@ -275,7 +275,13 @@ Friend Class Address
 
         Dim RowExists As Boolean = (_row IsNot Nothing)
 
-        ' Add bindings for those controls
+        ' Add bindings for those controls. Mono keeps a removed binding listening to its control
+        ' (it would write the next row's values into the row it was bound to), so it writes no more.
+        For Each boundControl As Control In {tbName, tbCompany1, tbCompany2, tbZipCode, tbCity, tbStreet, tbFax, tbPhone, tbMail}
+            For Each oldBinding As Binding In boundControl.DataBindings
+                oldBinding.DataSourceUpdateMode = DataSourceUpdateMode.Never
+            Next
+        Next
         Me.tbName.DataBindings.Clear()
         Me.tbCompany1.DataBindings.Clear()
         Me.tbCompany2.DataBindings.Clear()

@@ -194,7 +194,7 @@ Public Class frmAddressBook
     End Sub
 
     Private Sub dgvAddressBook_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvAddressBook.SelectionChanged
-        If _initializing Then Exit Sub
+        If _initializing OrElse _inEditMode Then Exit Sub
 
         ' Cell 0 holds the address ID.
         If dgvAddressBook.SelectedRows.Count > 0 Then
