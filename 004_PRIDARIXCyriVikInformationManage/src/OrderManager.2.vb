@@ -42,8 +42,8 @@ Partial Public Class OrderManager
     'Adresse übernehmen.
     If Not sourceSpl.Anlage.IsAdressenIDNull Then
       Dim newAdresse = sourceSpl.Anlage.AuftragsAdressenRow.Copy(newOrder.AuftragsAdressen)
-      sourceSpl.Anlage.AdressenID = newAdresse.ID
       newOrder.AuftragsAdressen.AddAuftragsAdressenRow(newAdresse)
+      newOrder.Anlage.AdressenID = newAdresse.ID
     End If
 
     'Übersetzungstabellen für Schliessungen anlegen.
