@@ -124,8 +124,9 @@ Namespace Common
                     AddHandler _searchContextComboBox.SelectedIndexChanged, _
                         Sub(sender As Object, e As EventArgs)
                             ' Selecting an entry, also through SetSearchContext, runs the action
-                            ' named after the combo box.
-                            PerformAction(_searchContextComboBox.Name)
+                            ' named after the combo box; not while the values are pushed into the
+                            ' strip, whose caller runs the returned action afterwards.
+                            If Not _initInProcess Then PerformAction(_searchContextComboBox.Name)
                         End Sub
                 End If
             Catch ex As Exception
