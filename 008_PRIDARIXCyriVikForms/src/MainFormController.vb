@@ -1697,9 +1697,9 @@ Partial Friend NotInheritable Class MainFormController
         If IsNothing(no) Then
             no = InfoManager.OrderManager.GetNewOrder(AuftragsArt.Bestellung,
                                                         CyriVikContext.Current.CurrentUser, CyriVikConfig.Current.UserConfiguration)
-            ' The order number comes from the file name, and CInt throws when that name is not
-            ' numeric. Replace is case-sensitive and matches only ".AE".
-            no.Kopf.PRIDARIXAuftragsNr = CInt(BasicHelper.GetPureFileName(fi.Name).Replace(".AE", ""))
+            ' The order number comes from the file name without its extension (.ae or .AE), and
+            ' CInt throws when that name is not numeric.
+            no.Kopf.PRIDARIXAuftragsNr = CInt(IO.Path.GetFileNameWithoutExtension(fi.Name))
         End If
 
         If AEimport.ImportAE(no, fi.FullName) Then

@@ -85,7 +85,7 @@ Public Class MainWindowTests
         Return Nothing
     End Function
 
-    Private Shared Function MenuItem(items As ToolStripItemCollection, name As String) As ToolStripItem
+    Friend Shared Function MenuItem(items As ToolStripItemCollection, name As String) As ToolStripItem
         For Each item As ToolStripItem In items
             If item.Name = name Then Return item
             Dim dropDown = TryCast(item, ToolStripDropDownItem)
@@ -102,7 +102,7 @@ Public Class MainWindowTests
         Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType().Name = "frmInformationDialog").ToList().ForEach(Sub(f) f.DialogResult = DialogResult.OK)
     End Sub
 
-    Private Shared Sub WaitUntil(condition As Func(Of Boolean))
+    Friend Shared Sub WaitUntil(condition As Func(Of Boolean))
         Dim until As Date = Date.Now.AddSeconds(30)
         While Not condition() AndAlso Date.Now < until
             Application.DoEvents()
