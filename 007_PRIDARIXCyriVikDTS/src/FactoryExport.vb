@@ -97,7 +97,7 @@ Public Class FactoryExport
             fileName = String.Format("{0}{1}_{2}.ikn", Exportpath, _auftragsKopfZeile.Kommission, _auftragsKopfZeile.ID.ToString)
         End If
         ' An existing file of the same name is overwritten.
-        Dim sW As New System.IO.StreamWriter(fileName, False, System.Text.Encoding.GetEncoding("windows-1250"))
+        Dim sW As New System.IO.StreamWriter(fileName, False, System.Text.Encoding.GetEncoding("windows-1250")) With {.NewLine = vbCrLf}
 
         ' The build order carries dependencies. CYLINDERS fills dicMecCyl. KEYMECH fills dicMecKey
         ' and dicGroupsNo, which GROUP and KEYELEC look up. GROUP fills dicKeyGroups. KEYELEC
