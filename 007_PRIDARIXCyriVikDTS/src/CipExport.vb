@@ -65,9 +65,15 @@ Public Class CipExport
         cipOrder.Add(MakeCiPHeaderCOI(auftrag, user))
         'Positionen
         Dim posnr = 1
-        ' Rows whose article text contains "Summe" are totals and are left out so quantities are
-        ' not counted twice.
-        For Each lpos In summary.Massenermittlung.Where(Function(m) Not m.Artikel.Contains("Summe"))
+        ' The rows the mass determination adds as totals (its sum rows, named by these texts in the
+        ' user's language) are no articles and are left out so quantities are not counted twice.
+        Dim totals As String() = {Localisation.Properties.Resources.MassDetermination_Extensions, Localisation.Properties.Resources.MassDetermination_SumSobez,
+            Localisation.Properties.Resources.MassDetermination_SumGHS, Localisation.Properties.Resources.MassDetermination_SumGFS,
+            Localisation.Properties.Resources.MassDetermination_SumGroupKey, Localisation.Properties.Resources.MassDetermination_SumEPositions,
+            Localisation.Properties.Resources.MassDetermination_NumberOfWebHostingPositions, Localisation.Properties.Resources.MassDetermination_NumberOfMecanicalWebHostingPositions,
+            Localisation.Properties.Resources.MassDetermination_OverPlusKeys, Localisation.Properties.Resources.MassDetermination_CountCustDeliveryDocu,
+            Localisation.Properties.Resources.MassDetermination_SumOverAll}
+        For Each lpos In summary.Massenermittlung.Where(Function(m) Not totals.Contains(m.Artikel))
             ' Summary lines ask for next-day delivery and have no comment.
             cipOrder.Add(MakeCiPOrderLineCOI(posnr, lpos.Artikel, lpos.Anzahl, Date.Now.AddDays(1), String.Empty))
             posnr += 1

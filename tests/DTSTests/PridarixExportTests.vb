@@ -1,10 +1,13 @@
 Imports System.IO
 Imports System.Text.RegularExpressions
+Imports PRIDARIX.CyriVik.DataAccessLayer
 Imports PRIDARIX.CyriVik.DTS
+Imports PRIDARIX.CyriVik.InformationManager
+Imports PRIDARIX.CyriVik.Localisation.Properties
 Imports Xunit
 
-' The PRIDARIX menu's factory export (.ikn, job 40) through the DTS call the main window's menu
-' item makes.
+' The PRIDARIX menu's factory export (.ikn, job 40) and CIP export (job 43), each through the DTS
+' call the main window's menu item makes.
 Public Class PridarixExportTests
     Implements IClassFixture(Of OrderDatabase)
 
@@ -32,6 +35,26 @@ Public Class PridarixExportTests
             Next
         Finally
             IO.File.Delete(file)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ACipExportListsTheArticlesOfTheMassDeterminationWithoutItsTotals()
+        InfoManager.Configure(_database.ConnectionString, 1)
+        ' The master key (a group key) and the cylinders: the mass determination adds total rows
+        ' ("Total group keys", "Extra keys", "Grand total").
+        Dim order = _database.SmallLockingPlan()
+        order.Kopf.MatrixAuftragsNr = 4711
+        Dim summary = OrderManager.FillDSforXmlExport(order, New DsArtikel(), order.Positionen.DefaultView)
+        Assert.Contains(summary.Massenermittlung, Function(m) m.Artikel = Resources.MassDetermination_SumGroupKey)
+        Dim folder = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "dts-" & Guid.NewGuid().ToString("N")))
+        Try
+            Dim file = CipExport.MakeCiPFile(order, "", folder, Nothing, summary, CipExport.CIPType.Neu, True)
+
+            ' The articles of the mass determination, without its totals.
+            Assert.Equal({"S100", "Z200", "L=30/35"}, Regex.Matches(IO.File.ReadAllText(file.FullName), "articlenr=""([^""]*)""").Cast(Of Match)().Select(Function(m) m.Groups(1).Value))
+        Finally
+            folder.Delete(True)
         End Try
     End Sub
 
