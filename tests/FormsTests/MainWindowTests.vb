@@ -76,7 +76,7 @@ Public Class MainWindowTests
         _fixture = fixture
     End Sub
 
-    Private Shared Function Find(Of T As Control)(parent As Control) As T
+    Friend Shared Function Find(Of T As Control)(parent As Control) As T
         For Each c As Control In parent.Controls
             If TypeOf c Is T Then Return DirectCast(c, T)
             Dim inner As T = Find(Of T)(c)
@@ -102,7 +102,7 @@ Public Class MainWindowTests
         Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType().Name = "frmInformationDialog").ToList().ForEach(Sub(f) f.DialogResult = DialogResult.OK)
     End Sub
 
-    Friend Shared Sub WaitUntil(condition As Func(Of Boolean))
+    Private Shared Sub WaitUntil(condition As Func(Of Boolean))
         Dim until As Date = Date.Now.AddSeconds(30)
         While Not condition() AndAlso Date.Now < until
             Application.DoEvents()
