@@ -137,6 +137,9 @@ Public Class Range
         If value Is Nothing OrElse TypeOf value Is DBNull Then Return Blank.Value
         If TypeOf value Is String Then
             Dim text As String = CStr(value)
+            ' A workbook's cell can't hold a NUL character: the text is kept up to it (a lone NUL
+            ' makes an empty cell).
+            If text.IndexOf(ControlChars.NullChar) >= 0 Then text = text.Substring(0, text.IndexOf(ControlChars.NullChar))
             If text.Length = 0 Then Return Blank.Value
             Dim number As Double
             If Double.TryParse(text, NumberStyles.Float, CultureInfo.CurrentCulture, number) AndAlso

@@ -1,0 +1,50 @@
+Imports System.IO
+Imports PRIDARIX.CyriVik.AdvancedControls
+Imports PRIDARIX.CyriVik.Common
+Imports PRIDARIX.CyriVik.Controls
+Imports PRIDARIX.CyriVik.Controls.Wizards.NEUExpressWizard
+Imports PRIDARIX.CyriVik.DataAccessLayer
+Imports PRIDARIX.CyriVik.DTS
+Imports PRIDARIX.CyriVik.InformationManager
+Imports Xunit
+
+' An order of the new-installation express wizard, whose closures have no closure number: its
+' Excel export read back by the Excel import wizard (jobs 34 and 32).
+Public Class ExpressOrderClosuresTests
+    Implements IClassFixture(Of ConfiguredInformationManager)
+
+    Public Sub New(manager As ConfiguredInformationManager)
+    End Sub
+
+    ''' <summary>A master key system of two groups of two room cylinders, as the wizard's last step builds it.</summary>
+    Private Shared Function ExpressOrder() As DsAuftrag
+        Dim order As DsAuftrag = InfoManager.Current.OrderManager.GetNewOrder()
+        order.AuftragsKopf.AddNewAuftragsKopfRow(Enums.AuftragsArt.Neuanlage, "n")
+        order.AnlagenKopf.AddNewAnlagenKopfRow().AnlagenArt = "GH"
+        Using wizard As New WizardForm(), last As New CtrlNEUAnlagenWizzard05()
+            last.LoadControl(wizard)
+            last.Context("NEUExpressContext") = New CtrlNeuAnlagenWizzard01.NeuExpressContext() With {.Order = order, .AnlagenArt = "GH", .AnzGruppen = 2, .AnzZylProGruppe = 2}
+            Assert.True(last.UnloadControl())
+        End Using
+        Return order
+    End Function
+
+    ''' <summary>File > Export > Order export Excel of the order, into a new file.</summary>
+    Private Shared Function ExportExcel(order As DsAuftrag) As String
+        Dim file = Path.Combine(Path.GetTempPath(), "express-" & Guid.NewGuid().ToString("N") & ".xlsx")
+        Call New ExcelManager().ExportOrder(order, New PositionView(order.Positionen), file, New DsArtikel(), 0)
+        Return file
+    End Function
+
+    <Fact>
+    Public Sub TheCheckOfTheImportWizardFindsNoFunctionInTheEmptyMatrixCellsOfAnExport()
+        Dim file = ExportExcel(ExpressOrder())
+        Try
+            Dim notPossible = PRIDARIX.CyriVik.Localisation.Properties.Resources.Matrix_FunctionNotPossible.Split("{"c)(0)
+            Assert.DoesNotContain(New ExcelManager().CheckExcelPlan(file, True), Function(e) e.Message.StartsWith(notPossible))
+        Finally
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
+End Class
