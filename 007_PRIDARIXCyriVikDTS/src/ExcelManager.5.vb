@@ -187,7 +187,7 @@ Partial Public Class ExcelManager
 
             ' An existing closure with the same key set, number and type is reused instead of
             ' adding a second one.
-            Dim closureRow As DsAuftrag.SchliessungenRow = ds.Schliessungen.FirstOrDefault(Function(row) row.SPosKennzeichen = keySet AndAlso row.SchliessungsNr = closureNumber AndAlso row.SchliessungsArtID = matrixColumn.ClosureType)
+            Dim closureRow As DsAuftrag.SchliessungenRow = ds.Schliessungen.FirstOrDefault(Function(row) row.SPosKennzeichen = keySet AndAlso Not row.IsSchliessungsNrNull AndAlso row.SchliessungsNr = closureNumber AndAlso row.SchliessungsArtID = matrixColumn.ClosureType)
 
             If closureRow Is Nothing Then
                 ' New key set

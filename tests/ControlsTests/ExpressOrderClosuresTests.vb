@@ -47,4 +47,24 @@ Public Class ExpressOrderClosuresTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub TheExcelExportImportsAsANewOrderWithTheSameClosuresAndFunctions()
+        Dim file = ExportExcel(ExpressOrder())
+        Dim imported As DsAuftrag = InfoManager.Current.OrderManager.GetNewOrder()
+        imported.AuftragsKopf.AddNewAuftragsKopfRow(Enums.AuftragsArt.Schliessplan, "n")
+        imported.AnlagenKopf.AddNewAnlagenKopfRow()
+        Try
+            ' The kind the import wizard hands on for its "New order".
+            Call New ExcelManager().ImportOrder(imported, file, Enums.AuftragsArt.Neuanlage, "12345", Nothing, Nothing)
+        Finally
+            IO.File.Delete(file)
+        End Try
+
+        ' Each closure without a number stays a closure of its own: the master key, two group keys, four rooms.
+        Assert.Equal({"E", "E", "E", "E", "GHS", "GS", "GS"}, imported.Schliessungen.Select(Function(s) s.SchliessungsArtID).OrderBy(Function(k) k).ToArray())
+        Assert.Equal({"Room 1.1", "Room 1.2", "Room 2.1", "Room 2.2"}, imported.Positionen.Where(Function(p) p.SchliessungenRow IsNot Nothing AndAlso p.SchliessungenRow.SchliessungsArtID = "E").Select(Function(p) p.Bezeichnung1).OrderBy(Function(b) b).ToArray())
+        ' The master key opens the four rooms, each group key the two of its group.
+        Assert.Equal(8, imported.Funktionen.Where(Function(f) f.SchliessungsArtID = "X").Count())
+    End Sub
+
 End Class
