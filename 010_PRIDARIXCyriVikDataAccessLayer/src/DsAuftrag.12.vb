@@ -135,7 +135,7 @@ Partial Public Class DsAuftrag
         Public Function FindBySchlNr(ByVal schliessungsNummer As String) As SchliessungenRow
             ' SingleOrDefault returns Nothing when no row matches and throws
             ' InvalidOperationException when two or more rows share the number.
-            Return Me.Where(Function(sch As DsAuftrag.SchliessungenRow) (sch.SchliessungsNr = schliessungsNummer)).SingleOrDefault()
+            Return Me.Where(Function(sch As DsAuftrag.SchliessungenRow) (Not sch.IsSchliessungsNrNull AndAlso sch.SchliessungsNr = schliessungsNummer)).SingleOrDefault()
         End Function
 
         Public Function FindBySchlNr(ByVal schliessungsNummer As String, ByVal schlArt As SchliessungsArtVerwendung) As SchliessungenRow

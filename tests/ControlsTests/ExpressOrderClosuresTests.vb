@@ -9,7 +9,8 @@ Imports PRIDARIX.CyriVik.InformationManager
 Imports Xunit
 
 ' An order of the new-installation express wizard, whose closures have no closure number: its
-' Excel export read back by the Excel import wizard (jobs 34 and 32).
+' Excel export read back by the Excel import wizard (jobs 34 and 32), and as a locking plan in the
+' cylinder express wizard (job 45).
 Public Class ExpressOrderClosuresTests
     Implements IClassFixture(Of ConfiguredInformationManager)
 
@@ -65,6 +66,23 @@ Public Class ExpressOrderClosuresTests
         Assert.Equal({"Room 1.1", "Room 1.2", "Room 2.1", "Room 2.2"}, imported.Positionen.Where(Function(p) p.SchliessungenRow IsNot Nothing AndAlso p.SchliessungenRow.SchliessungsArtID = "E").Select(Function(p) p.Bezeichnung1).OrderBy(Function(b) b).ToArray())
         ' The master key opens the four rooms, each group key the two of its group.
         Assert.Equal(8, imported.Funktionen.Where(Function(f) f.SchliessungsArtID = "X").Count())
+    End Sub
+
+    <Fact>
+    Public Sub TheCylinderExpressWizardShowsThePositionStepOfSuchAPlan()
+        Dim plan = ExpressOrder()
+        Dim order As DsAuftrag = InfoManager.Current.OrderManager.GetNewOrder()
+        order.AuftragsKopf.AddNewAuftragsKopfRow(Enums.AuftragsArt.Zylinder, "n")
+        ' What the first step leaves for an installation of its own with the plan found for it.
+        Dim context As New ctlZylExpressWizard_01_Sika.ZylExpressContext() With {.Order = order, .SPL = plan, .BU = ArtikelBu.KSA,
+            .LastInstallation = order.AnlagenKopf.AddNewAnlagenKopfRow("4711"), .SearchedSchlNr = "S1"}
+
+        Using wizard As New WizardForm(), position As New ctlZylExpressWizard_02_Position()
+            wizard.SharedObject("ZylExpressContext") = context
+            position.LoadControl(wizard)
+            ' No closure of the plan has that number: the key number field says so.
+            Assert.Equal(PositionLineColors.Errorbackgroundcolor, position.Controls.Find("txtSchlNr", True).Single().BackColor)
+        End Using
     End Sub
 
 End Class
