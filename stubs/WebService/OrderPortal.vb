@@ -147,7 +147,8 @@ Public Class OrderPortal
                 Where(Function(k) customerOrderIds.Contains(CType(k("OrderID"), Guid)) AndAlso String.Equals(CStr(k("SchlNr")), wanted, StringComparison.OrdinalIgnoreCase)).
                 Select(Function(k) CStr(k("AnlagenNr"))).Distinct().ToArray()
             a = Unconfirmed(a)
-            Return numbers
+            ' A number no order names is answered with no array, which the callers read as not found.
+            Return If(numbers.Length = 0, Nothing, numbers)
         End SyncLock
     End Function
 

@@ -150,7 +150,8 @@ Public Class SendOrderTests
         SendNewOrder(user, AuftragsArt.Nachbestellung, "765432", "S-77")
         Dim mustRestart As Boolean
         Assert.Equal({"765432"}, _info.OrderManager.GetAnlagennummerBySchlNr("S-77", user, _service.Url, mustRestart))
-        Assert.Empty(_info.OrderManager.GetAnlagennummerBySchlNr("S-78", user, _service.Url, mustRestart))
+        ' A number no order names gets no array, which the key express wizard reads as not found.
+        Assert.Null(_info.OrderManager.GetAnlagennummerBySchlNr("S-78", user, _service.Url, mustRestart))
     End Sub
 
 End Class
