@@ -172,7 +172,7 @@ Partial Class DsAuftrag
         '''</summary>
         '''<param name="schliessungenId">Referenz auf die zugehörige Schliessung</param>
         Public Function AddNewTechnischeWerteRow(ByVal schliessungenId As Guid) As TechnischenWerteRow
-            Dim newTechnischenWerteRow As TechnischenWerteRow = NewTechnischenWerteRow
+            Dim newTechnischenWerteRow As TechnischenWerteRow = Me.NewTechnischenWerteRow
             ' The ID is given a new Guid before the row is added, so the row enters the table with
             ' its key already set. Callers never choose the ID.
             newTechnischenWerteRow.ID = Guid.NewGuid

@@ -25,6 +25,9 @@ Public Class OrderPortal
     Private Const StateExpired As String = "ex"
     Private Const StateError As String = "err"
 
+    ''' <summary>The pins of a key whose cuts and fillings a locking plan's technical values give.</summary>
+    Private Const Pins As Integer = 6
+
     ''' <summary>A provided locking plan that is not picked up within this time expires.</summary>
     Private Shared ReadOnly PlanLifetime As TimeSpan = TimeSpan.FromDays(30)
 
@@ -275,9 +278,48 @@ Public Class OrderPortal
         head("KundenNr") = request("KundenNr")
         head("PRIDARIXAuftrStatusID") = StateProvided
         head("PRIDARIXAuftragsNr") = request("PortalNr")
+        AddTechnicalValues(DirectCast(plan, DsAuftrag))
         plan.AcceptChanges()
         Return plan
     End Function
+
+    ''' <summary>
+    ''' The plan's technical values as the print, WIN export and Silca code read them
+    ''' (DsAuftrag.TechnischenWerte): every closure gets the cuts of its key by pin (KEY_4, Merkmal
+    ''' 1 to Pins, depths 1 to 9: the digits in base 9 of its SPos, with its SPos mark above them)
+    ''' and the installation's profile (KEY_5); a cylinder (every closure but a group key, mark A)
+    ''' is filled at each pin with the depths of its own key and of the keys its functions name
+    ''' (CYL_4). The installation gets its base profile and base cuts, the lowest cut of its keys a
+    ''' pin (Grundprofil, Grundkerben); the head says that the plan holds them (HasTechValues, as
+    ''' the order list reads it).
+    ''' </summary>
+    Private Shared Sub AddTechnicalValues(plan As DsAuftrag)
+        plan.TechnischenWerte.Clear()
+        Dim cuts As New Dictionary(Of Guid, Integer())
+        For Each closure As DsAuftrag.SchliessungenRow In plan.Schliessungen
+            Dim code As Integer = If(closure.IsSPosNull, 0, closure.SPos)
+            If Not closure.IsSposKennzeichenNull AndAlso closure.SposKennzeichen <> "" Then code += AscW(closure.SposKennzeichen(0)) * CInt(9 ^ (Pins - 1))
+            cuts.Add(closure.ID, Enumerable.Range(0, Pins).Select(Function(pin) 1 + (code \ CInt(9 ^ (Pins - 1 - pin))) Mod 9).ToArray())
+        Next
+        For Each installation As DsAuftrag.AnlagenKopfRow In plan.AnlagenKopf
+            Dim profile As String = If(installation.IsProfilAusfuehrungNull OrElse installation.ProfilAusfuehrung = "",
+                                       If(installation.IsAnlagenSystemNull, "", installation.AnlagenSystem), installation.ProfilAusfuehrung)
+            Dim closures As DsAuftrag.SchliessungenRow() = plan.Schliessungen.Where(Function(c) c.AnlagenKopfID = installation.ID).ToArray()
+            installation.Grundprofil = profile
+            installation.Grundkerben = Enumerable.Range(0, Pins).Select(Function(pin) CStr(closures.Select(Function(c) cuts(c.ID)(pin)).DefaultIfEmpty(1).Min())).ToArray()
+            For Each closure As DsAuftrag.SchliessungenRow In closures
+                plan.TechnischenWerte.AddNewTechnischeWerteRow(closure.ID, "KEY_5", "Name", profile)
+                Dim keys As Guid() = {closure.ID}.Concat(plan.Funktionen.Where(Function(f) f.YSchlID = closure.ID).Select(Function(f) f.XSchlID)).Where(Function(k) cuts.ContainsKey(k)).ToArray()
+                For pin As Integer = 0 To Pins - 1
+                    plan.TechnischenWerte.AddNewTechnischeWerteRow(closure.ID, "KEY_4", CStr(pin + 1), CStr(cuts(closure.ID)(pin)))
+                    If closure.IsSposKennzeichenNull OrElse closure.SposKennzeichen <> "A" Then
+                        plan.TechnischenWerte.AddNewTechnischeWerteRow(closure.ID, "CYL_4", CStr(pin + 1), String.Concat(keys.Select(Function(k) cuts(k)(pin)).Distinct().OrderBy(Function(d) d)))
+                    End If
+                Next
+            Next
+        Next
+        plan.Kopf.ContainsTechVals = True
+    End Sub
 
     Private Function Unreported(requests As DataRow(), state As String, markReported As Boolean) As String()
         Dim rows As DataRow() = requests.Where(Function(r) CStr(r("State")) = state AndAlso Not CBool(r("Reported"))).ToArray()

@@ -1,0 +1,78 @@
+''' <summary>
+''' What the program makes of the order portal's answers (through ClientWSProxy against the
+''' order-portal stand-in): the technical values and page/line ids of a locking plan it fetches, and
+''' the tracking of a shipped order.
+''' </summary>
+Partial Public Class SendOrderTests
+
+    ''' <summary>
+    ''' A new SVA installation with the platform P5, profile 32: a master key (SPos A1) that opens two
+    ''' cylinders, a position each, sent; then a request for its locking plan, which is fetched.
+    ''' </summary>
+    Private Function FetchedPlan(user As DsBenutzer, anlagenNr As String) As DsAuftrag
+        Dim order As DsAuftrag = _info.OrderManager.GetNewOrder(AuftragsArt.Neuanlage, user.Benutzer(0), New UserConfig(Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".config")))
+        Dim installation As DsAuftrag.AnlagenKopfRow = order.AnlagenKopf.AddNewAnlagenKopfRow(anlagenNr)
+        installation.AnlagenSystem = "P5"
+        installation.ProfilAusfuehrung = "32"
+        installation.AnlagenArt = "H"
+        installation.IsSVA = True
+        Dim master As DsAuftrag.SchliessungenRow = order.Schliessungen.AddNewSchliessungenRow(installation.ID, 1, "A", "GS1", "GS", "N")
+        For Each closure In {master, order.Schliessungen.AddNewSchliessungenRow(installation.ID, 1, Nothing, "Z1", "Z", "N"), order.Schliessungen.AddNewSchliessungenRow(installation.ID, 2, Nothing, "Z2", "Z", "N")}
+            Dim position As DsAuftrag.PositionenRow = order.Positionen.AddNewPositionenRow(order.AuftragsKopf(0).ID, "N")
+            position.AnlagenKopfId = installation.ID
+            position.SchliessungenID = closure.ID
+            position.Bezeichnung1 = closure.SchliessungsNr
+            position.AnzahlS = 1
+            position.AnzahlZ = If(closure Is master, 0, 1)
+            If closure IsNot master Then order.Funktionen.AddNewFunktionenRow(master.ID, closure.ID, "X")
+        Next
+        _info.OrderManager.UpdateOrder(order, user.Benutzer(0))
+        Dim args As New OrderManager.SendOrderArgs With {.Order = order, .User = user, .Url = _service.Url}
+        _info.OrderManager.SendOrder2(args)
+        Assert.True(args.OrderSent)
+        SendNewOrder(user, AuftragsArt.Datenanforderung, anlagenNr)
+
+        Dim loaded As String() = Nothing, expired As String() = Nothing, incorrect As String() = Nothing
+        Dim mustRestart As Boolean
+        _info.OrderManager.GetLockingPlans(loaded, expired, incorrect, user, _service.Url, mustRestart)
+        Return _info.OrderManager.GetLatestLockchart(anlagenNr)
+    End Function
+
+    <Fact>
+    Public Sub ADocuOnlyOrderOnAFetchedPlanIsReadyForProductionWithThePlansTechnicalValues()
+        Dim user As DsBenutzer = UserOfANewCompany("4721")
+        Dim plan As DsAuftrag = FetchedPlan(user, "312345")
+        ' The docu-only order the Orders view makes of it (MainFormController.CreateNewDocuOnlyOrder), sent.
+        Dim docu As DsAuftrag = _info.OrderManager.PasteAsNewLockingExtension2(PasteType.NewMkstoSc, plan, user.Benutzer(0), New UserConfig(Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".config")))
+        docu.Kopf.DocumentationOnly = True
+        ' Its items: keys of the master key and of the cylinder of SPos 1.
+        For Each closure In docu.Schliessungen.Where(Function(s) s.SPos = 1)
+            Dim position As DsAuftrag.PositionenRow = docu.Positionen.AddNewPositionenRow(docu.AuftragsKopf(0).ID, "N")
+            position.AnlagenKopfId = docu.Anlage.ID
+            position.SchliessungenID = closure.ID
+            position.AnzahlS = 2
+        Next
+        _info.OrderManager.UpdateOrder(docu, user.Benutzer(0))
+        Dim args As New OrderManager.SendOrderArgs With {.Order = docu, .User = user, .Url = _service.Url}
+        _info.OrderManager.SendOrder2(args)
+        Assert.True(args.OrderSent)
+
+        ' Update order states finds technical values in the plan for each of its closures.
+        Assert.Equal("1 documentation-only order(s) are ready for production.", _info.OrderManager.UpdateStatusDocOnlyOrders(user.Benutzer(0)))
+        Dim ready As DsAuftrag = _info.OrderManager.GetOrderByAuftragsKopfIdWithoutLocking(_info.OrderManager.GetOrdersForProduction().AuftragsKopf.Single().ID)
+        Assert.Equal(docu.AuftragsKopf(0).ID, ready.AuftragsKopf(0).ID)
+
+        ' The production papers and the Silca export take them over: the profile, a cut a pin, and a
+        ' cylinder's fillings hold the cuts of the master key that opens it.
+        _info.OrderManager.AddTechValsToOrder(ready)
+        Dim master As DsAuftrag.SchliessungenRow = ready.Schliessungen.Single(Function(s) s.FullSPos = "A1")
+        Dim cylinder As DsAuftrag.SchliessungenRow = ready.Schliessungen.Single(Function(s) s.FullSPos = "1")
+        For Each closure In {master, cylinder}
+            Assert.Equal("32", ready.TechnischenWerte.GetProfil(closure.ID))
+            Assert.Equal(6, ready.TechnischenWerte.GetKerben(closure.ID).Count())
+        Next
+        Assert.Equal(6, ready.TechnischenWerte.GetFüllungen(cylinder.ID).Count())
+        Assert.All(ready.TechnischenWerte.GetFüllungen(cylinder.ID), Sub(filling) Assert.Contains(ready.TechnischenWerte.GetKerben(master.ID).Single(Function(k) k.Merkmal = filling.Merkmal).Wert, filling.Wert))
+    End Sub
+
+End Class
