@@ -262,10 +262,11 @@ Partial Public Class frmMain
             Me.tmiXMLExport.Enabled = orderIsLoaded AndAlso ContextSecurityHelper.MayExportMassDetermination
             ' If every selected header allows the export, the item is enabled. Otherwise,
             ' including when some selected header refuses, the loaded order's flag decides, and
-            ' with no loaded order the result is False.
+            ' with no loaded order the result is False. KWD export is allowed by its flag or by
+            ' technical values, as ExportKwdFile allows it.
             Me.tmiSAMLockchartdata.Enabled = If(Controller.GetSelectedOrderHeader() IsNot Nothing AndAlso Controller.GetSelectedOrderHeader().All(Function(a) a.MayExportSam), True, If(orderIsLoaded, Me.CyriVikContext.CurrentAuftragsKopfRow.MayExportSam, False))
-            Me.tmiExportKWD.Enabled = If(Controller.GetSelectedOrderHeader() IsNot Nothing AndAlso Controller.GetSelectedOrderHeader().All(Function(a) a.MayExportKwd), True, If(orderIsLoaded, Me.CyriVikContext.CurrentAuftragsKopfRow.MayExportKwd, False))
-            Me.tmiExportKWDIkonizer.Enabled = If(Controller.GetSelectedOrderHeader() IsNot Nothing AndAlso Controller.GetSelectedOrderHeader().All(Function(a) a.MayExportKwd), True, If(orderIsLoaded, Me.CyriVikContext.CurrentAuftragsKopfRow.MayExportKwd, False))
+            Me.tmiExportKWD.Enabled = If(Controller.GetSelectedOrderHeader() IsNot Nothing AndAlso Controller.GetSelectedOrderHeader().All(Function(a) a.MayExportKwd OrElse a.ContainsTechVals), True, If(orderIsLoaded, Me.CyriVikContext.CurrentAuftragsKopfRow.MayExportKwd OrElse Me.CyriVikContext.CurrentAuftragsKopfRow.ContainsTechVals, False))
+            Me.tmiExportKWDIkonizer.Enabled = If(Controller.GetSelectedOrderHeader() IsNot Nothing AndAlso Controller.GetSelectedOrderHeader().All(Function(a) a.MayExportKwd OrElse a.ContainsTechVals), True, If(orderIsLoaded, Me.CyriVikContext.CurrentAuftragsKopfRow.MayExportKwd OrElse Me.CyriVikContext.CurrentAuftragsKopfRow.ContainsTechVals, False))
             Me.tmiExportWinFile.Visible = ContextSecurityHelper.MayCreateSVAInstallations AndAlso ContextSecurityHelper.MayExportTechVals
             ' With no loaded order, every selected header must contain technical values. With a
             ' loaded order, only that order's flag counts.
