@@ -28,6 +28,9 @@ Public Class OrderPortal
     ''' <summary>The pins of a key whose cuts and fillings a locking plan's technical values give.</summary>
     Private Const Pins As Integer = 6
 
+    ''' <summary>The lines of a page of a locking plan (as the production papers print it).</summary>
+    Private Const LinesPerPage As Integer = 20
+
     ''' <summary>A provided locking plan that is not picked up within this time expires.</summary>
     Private Shared ReadOnly PlanLifetime As TimeSpan = TimeSpan.FromDays(30)
 
@@ -278,7 +281,12 @@ Public Class OrderPortal
         head("KundenNr") = request("KundenNr")
         head("PRIDARIXAuftrStatusID") = StateProvided
         head("PRIDARIXAuftragsNr") = request("PortalNr")
+        ' An installation's date, where the order had none: when the portal received its first order.
+        For Each installation As DataRow In plan.Tables("AnlagenKopf").Rows.Cast(Of DataRow).Where(Function(r) r("AnlagenDatum") Is DBNull.Value)
+            installation("AnlagenDatum") = _orders.Rows.Cast(Of DataRow).Where(Function(r) Object.Equals(r("AnlagenNr"), installation("AnlagenNr"))).Min(Function(r) CDate(r("Received"))).Date
+        Next
         AddTechnicalValues(DirectCast(plan, DsAuftrag))
+        NumberPositions(DirectCast(plan, DsAuftrag), _orders.Rows.Find(request("PlanSource")))
         plan.AcceptChanges()
         Return plan
     End Function
@@ -319,6 +327,26 @@ Public Class OrderPortal
             Next
         Next
         plan.Kopf.ContainsTechVals = True
+    End Sub
+
+    ''' <summary>
+    ''' The plan's positions numbered as the vendor's plans carry them, which the Taldetra, WIN and
+    ''' KWD exports read: by page and line (Seite/Zeile, the supplier id), "S" lines for the
+    ''' positions with keys only, "Z" lines for those with cylinders, each kind counted in position
+    ''' order, LinesPerPage a page; and a position with no order of its own by the portal's number
+    ''' and date of the order it came with.
+    ''' </summary>
+    Private Shared Sub NumberPositions(plan As DsAuftrag, source As DataRow)
+        For Each position As DsAuftrag.PositionenRow In plan.Positionen.Where(Function(p) p.IsPRIDARIXAuftragsDatumNull)
+            position.PRIDARIXAuftragsNr = CInt(source("PortalNr"))
+            position.PRIDARIXAuftragsDatum = CDate(source("Received"))
+        Next
+        For Each kind As String In {"Z", "S"}
+            Dim lines As DsAuftrag.PositionenRow() = plan.Positionen.Where(Function(p) (p.AnzahlZ = 0) = (kind = "S")).OrderBy(Function(p) p.AuftragsPositionNr).ToArray()
+            For i As Integer = 0 To lines.Length - 1
+                lines(i).SeiteZeile = String.Format("{0}{1}/{2}", kind, i \ LinesPerPage + 1, i Mod LinesPerPage + 1)
+            Next
+        Next
     End Sub
 
     Private Function Unreported(requests As DataRow(), state As String, markReported As Boolean) As String()

@@ -75,4 +75,23 @@ Partial Public Class SendOrderTests
         Assert.All(ready.TechnischenWerte.GetFüllungen(cylinder.ID), Sub(filling) Assert.Contains(ready.TechnischenWerte.GetKerben(master.ID).Single(Function(k) k.Merkmal = filling.Merkmal).Wert, filling.Wert))
     End Sub
 
+    <Fact>
+    Public Sub AFetchedPlanIsWrittenAsWinFileAndToTaldetraAndImportsAgain()
+        InfoManager.Configure(_service.ConnectionString, 1)
+        Dim user As DsBenutzer = UserOfANewCompany("4722")
+        Dim file As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".xml")
+        Try
+            ' File > Export > WIN export: a C record of each closure with the profile.
+            FelicsManager.ExportFelixKomplett(FetchedPlan(user, "312346"), file)
+            Assert.Equal(3, IO.File.ReadAllLines(file).Count(Function(l) l.StartsWith("C312346") AndAlso l.Substring(17, 5).Trim() = "32"))
+
+            ' PRIDARIX > Taldetra export, then Taldetra import of the file.
+            Assert.True(New TaldetraManager(_info.OrderManager.GetLatestLockchart("312346")).WriteOrderAsSamXml(New FileInfo(file)))
+            Dim imported As DsAuftrag = TaldetraManager.ReadOrderFromTaldetraXml(file, True)
+            Assert.Equal({"GS1", "Z1", "Z2"}, imported.Positionen.OrderBy(Function(p) p.AuftragsPositionNr).Select(Function(p) p.Bezeichnung1))
+        Finally
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
 End Class
