@@ -1,7 +1,9 @@
 ' Stand-in for the vendor's order portal behind ClientWS.asmx: the operations 002's ClientWSProxy
 ' calls, each computed from the orders, reports and files this stand-in holds in its data folder
 ' (portal.xml, orders/<id>.xml, updates/, dataupdates/<database version>/<data version>.*);
-' the update files are also the catalogue files of the catalogue download path.
+' the update files are also the catalogue files of the catalogue download path. An order proper
+' moves on a step each time its customer has fetched the order states (sent, production started,
+' shipped); a documentation-only order is not produced here and stays sent.
 ' The registration is the vendor's licence check: no caller is ever confirmed (AuthInfo comes back
 ' Angelegt, or InBearbeitung once an authentication order was received) and no licence type is
 ' granted (Lizenztyp Unbekannt, no Freischaltcode).
@@ -24,6 +26,11 @@ Public Class OrderPortal
     Private Const StatePickedUp As String = "pu"
     Private Const StateExpired As String = "ex"
     Private Const StateError As String = "err"
+    Private Const StateProductionStart As String = "ps"
+    Private Const StateShipped As String = "shp"
+
+    ''' <summary>A shipment of more cylinders than this goes by freight.</summary>
+    Private Const FreightCylinders As Integer = 50
 
     ''' <summary>The pins of a key whose cuts and fillings a locking plan's technical values give.</summary>
     Private Const Pins As Integer = 6
@@ -116,6 +123,8 @@ Public Class OrderPortal
             EvaluateRequests(a.KundenNr)
             Dim states As AuftragsStatus_V2() = CustomerOrders(a.KundenNr).Select(
                 Function(r) New AuftragsStatus_V2(CType(r("ID"), Guid), CStr(r("State")), CDate(r("StateDate")), CStr(r("StateHint")), CStr(r("PortalNr")))).ToArray()
+            WorkOnOrders(a.KundenNr)
+            Save()
             a = Unconfirmed(a)
             Return states
         End SyncLock
@@ -136,6 +145,10 @@ Public Class OrderPortal
                 row("HBN") = order("HBN")
                 row("AuftrDatum") = order("AuftragsDatum")
                 row("EingangPRIDARIX") = order("Received")
+                If CStr(order("State")) = StateShipped Then
+                    row("VersandDatum") = order("StateDate")
+                    row("Bemerkung") = ShipmentRemark(order)
+                End If
                 table.Rows.Add(row)
             Next
             a = Unconfirmed(a)
@@ -172,6 +185,44 @@ Public Class OrderPortal
             a = Unconfirmed(a)
             Return {share(all), share(electronic)}
         End SyncLock
+    End Function
+
+    ''' <summary>
+    ''' The portal's work between two fetches of the order states: each of the customer's orders
+    ''' proper goes a step on, a sent one into production, one in production is shipped; a
+    ''' documentation-only order is produced by the customer, not here, and stays sent.
+    ''' </summary>
+    Private Sub WorkOnOrders(kundenNr As String)
+        For Each order As DataRow In CustomerOrders(kundenNr).Where(Function(r) IsOrder(r)).ToArray()
+            Select Case CStr(order("State"))
+                Case StateSent
+                    If Not ReceivedOrder(CType(order("ID"), Guid)).Kopf.DocumentationOnlyBool Then SetState(order, StateProductionStart, "Production started.")
+                Case StateProductionStart
+                    SetState(order, StateShipped, "Shipped: " & ShipmentRemark(order))
+            End Select
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The shipment of a shipped order, as the tracking view's carrier links read the remark
+    ''' (CyriVikContext.TrackingUrl): more than FreightCylinders cylinders go by DHL freight, an
+    ''' order without cylinders by UPS, every other one as a DHL parcel; the shipment number ends
+    ''' in the order's portal number.
+    ''' </summary>
+    Private Function ShipmentRemark(order As DataRow) As String
+        Dim cylinders As Integer = ReceivedOrder(CType(order("ID"), Guid)).Positionen.Sum(Function(p) p.AnzahlZ)
+        Dim number As Integer = CInt(order("PortalNr"))
+        If cylinders > FreightCylinders Then Return "DHL: 00340434167279" & number.ToString("D6")
+        If cylinders = 0 Then Return "UPS: 1Z" & number.ToString("D16")
+        Return "DHL: 003404341672" & number.ToString("D8")
+    End Function
+
+    ''' <summary>The order with this ID as it was received.</summary>
+    Private Function ReceivedOrder(id As Guid) As DsAuftrag
+        Dim order As DsAuftrag = DirectCast(Activator.CreateInstance(_orderType), DsAuftrag)
+        order.EnforceConstraints = False
+        order.ReadXml(OrderFile(id), XmlReadMode.IgnoreSchema)
+        Return order
     End Function
 
 #End Region

@@ -94,4 +94,23 @@ Partial Public Class SendOrderTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub AShippedOrderIsTrackedWithTheLinkOfItsCarrier()
+        Dim user As DsBenutzer = UserOfANewCompany("4723")
+        Dim id As Guid = SendNewOrder(user, AuftragsArt.Nachbestellung, "765433", "S-79").AuftragsKopf(0).ID
+        Dim mustRestart As Boolean
+        ' Update order states: sent, in production, shipped.
+        For i As Integer = 1 To 3
+            _info.OrderManager.UpdateOrderStates_V2(Nothing, user, _service.Url, mustRestart)
+        Next
+        Dim stored As DsAuftrag.AuftragsKopfRow = _info.OrderManager.GetOrderByAuftragsKopfIdWithoutLocking(id).AuftragsKopf(0)
+        Assert.Equal("shp", stored.PRIDARIXAuftrStatusID)
+
+        ' The tracking view's double-click opens the carrier's page of the shipment (no cylinders: UPS).
+        Dim remark As String = _info.OrderManager.RefreshOrderTracking(user, _service.Url, mustRestart).OrderTracking.Single().Bemerkung
+        Dim url As String = CyriVikContext.Current.TrackingUrl(remark)
+        Assert.StartsWith(String.Format(CyriVikConfig.Current.UserConfiguration.UpsUrl, ""), url)
+        Assert.EndsWith(CStr(stored.PRIDARIXAuftragsNr), url)
+    End Sub
+
 End Class
