@@ -97,8 +97,10 @@
         NichtDefiniert
         OHV
         OffenerAuftrag
-        ReBestellung
-        ReinigungCliq
+        ' The reorder with closure that a locking plan's items become (OrderManager.PasteAsNewReOrder) is the
+        ' stored reorder kind; the kinds after it keep their values.
+        ReBestellung = Nachbestellung
+        ReinigungCliq = 77
         Standardauftrag
         SubsequentDeliveryDepot
         SubsequentDeliveryOffice

@@ -1,0 +1,44 @@
+''' <summary>
+''' Orders the program makes under the names of its order kinds, saved as it saves them (jobs 19, 20 and 24):
+''' each gets one of the kinds the AuftragsArt table holds.
+''' </summary>
+Public Class StoredKindTests
+    Implements IClassFixture(Of LoggedInUserFixture)
+
+    Public Sub New(fixture As LoggedInUserFixture)
+        Assert.True(CyriVikContext.Current.LoginUser(LoggedInUserFixture.Login, LoggedInUserFixture.Password))
+    End Sub
+
+    Private Shared Function Config() As UserConfig
+        Return New UserConfig(Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".config"))
+    End Function
+
+    ''' <summary>A saved locking plan of the installation with one cylinder position on a closure of that number.</summary>
+    Private Shared Function SaveLockingPlan(installationNumber As String, closureNumber As String) As DsAuftrag
+        Dim plan As DsAuftrag = InfoManager.Current.OrderManager.GetNewOrder(AuftragsArt.Schliessplan, CyriVikContext.Current.CurrentUser, Config())
+        Dim installation = plan.AnlagenKopf.AddNewAnlagenKopfRow(installationNumber)
+        Dim closure = plan.Schliessungen.AddNewSchliessungenRow(installation.ID, 1, Nothing, closureNumber, "Z", "N")
+        Dim position = plan.Positionen.AddNewPositionenRow(plan.Kopf.ID, "N")
+        position.AnlagenKopfId = installation.ID
+        position.SchliessungenID = closure.ID
+        position.AnzahlZ = 1
+        InfoManager.Current.OrderManager.UpdateOrder(plan, CyriVikContext.Current.CurrentUser)
+        Return plan
+    End Function
+
+    <Fact>
+    Public Sub AReorderWithClosureOfALockingPlansItemIsASavedReorder()
+        Dim saved = SaveLockingPlan("E7100011", "11ZA01")
+        ' Order items > New order from items > New reorder with closure on the plan opened read-only, its item selected.
+        Dim plan = InfoManager.Current.OrderManager.GetOrderByAuftragsKopfIdWithoutLocking(saved.Kopf.ID)
+        Dim item = plan.Positionen.Single()
+        Dim copy = OrderManager.Copy(plan, CopyMode.SplWithNewMks, New SortedList(Of Guid, DsAuftrag.PositionenRow) From {{item.ID, item}})
+        Dim reorder = InfoManager.Current.OrderManager.PasteAsNewReOrder(PasteType.WithClosureInformationSameSpos, copy, CyriVikContext.Current.CurrentUser, Config())
+        InfoManager.Current.OrderManager.UpdateOrder(reorder, CyriVikContext.Current.CurrentUser)
+
+        Dim loaded = InfoManager.Current.OrderManager.GetOrderByAuftragsKopfIdWithoutLocking(reorder.Kopf.ID)
+        Assert.Equal(AuftragsArt.Nachbestellung, loaded.Kopf.AuftragsArt)
+        Assert.Equal("11ZA01", loaded.Positionen.Single().SchliessungenRow.SchliessungsNr)
+    End Sub
+
+End Class
