@@ -41,4 +41,37 @@ Public Class StoredKindTests
         Assert.Equal("11ZA01", loaded.Positionen.Single().SchliessungenRow.SchliessungsNr)
     End Sub
 
+    <Fact>
+    Public Sub TheNextStepsRequestForALockingPlanIsSavedAndSentAsADataRequest()
+        CyriVikContext.Current.CurrentOrder = Nothing
+        Using main As New frmMain(), answer As New Timer() With {.Interval = 100}
+            main.Show()
+            Application.DoEvents()
+            Dim orders = main.Controls.Find("pnlContent", True)(0).Controls.OfType(Of MainView_Orders).Single()
+            ' In the next-steps dialog of an installation without a plan the user requests the plan, types a
+            ' commission in the request dialog and submits it; messages on the way are answered OK.
+            AddHandler answer.Tick,
+                Sub()
+                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                        If f.GetType().Name = "frmNextAction" AndAlso f.Visible Then
+                            DirectCast(f.Controls.Find("btnOpenLockchart", True)(0), Button).PerformClick()
+                        ElseIf f.GetType().Name = "frmSendSikaCopy" AndAlso f.Visible Then
+                            f.Controls.Find("txtKommission", True)(0).Text = "Plan of E7100012"
+                            DirectCast(f.Controls.Find("btnSubmit", True)(0), Button).PerformClick()
+                        ElseIf f.GetType().Name = "frmInformationDialog" Then
+                            f.DialogResult = DialogResult.OK
+                        End If
+                    Next
+                End Sub
+            answer.Start()
+            ' What Enter in the Orders toolbar's key-number box looks up.
+            GetType(MainView_Orders).GetMethod("GetAnlageZurSchlNr", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(orders, New Object() {"E7100012"})
+            answer.Stop()
+        End Using
+
+        Dim request = InfoManager.Current.OrderManager.GetOrderList(New TransferObjects.OrderFilter("E7100012", TransferObjects.OrderFilter.SearchContextItem.AnlagenNr, Nothing, False)).AuftragsKopf.Single()
+        Assert.Equal("Plan of E7100012", request.Kommission)
+        Assert.Equal(AuftragsArt.Datenanforderung, request.AuftragsArt)
+    End Sub
+
 End Class

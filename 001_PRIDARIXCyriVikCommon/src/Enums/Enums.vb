@@ -163,9 +163,10 @@
         NewPlantLocking = Neuanlage
         SAMData = Datenanforderung
         Wartung = Datenanforderung
-        ' The names the main window (008) uses, under the stored kinds: the locking plan, the SAM data
-        ' (special marking) order, the CLIQ additional (clone) order and the rework (return) order.
-        LockingPlan = Schliessplan
+        ' The names the main window (008) uses, under the stored kinds: the locking-plan request (the data
+        ' request the order portal answers with a plan), the SAM data (special marking) order, the CLIQ
+        ' additional (clone) order and the rework (return) order.
+        LockingPlan = Datenanforderung
         Sonderkennzeichnung = Datenanforderung
         Zusatzbestellung = Klonauftrag
         Nacharbeit = Reklamation
