@@ -363,8 +363,10 @@ Namespace TransferObjects
         Case "Org"
           Return SearchContextItem.Org
       End Select
-      ' Any name not listed, including Nothing, throws.
-      Throw New ArgumentOutOfRangeException("name", "No recognized value.")
+      ' Another name of a context is that context: the orders list's context box holds the name
+      ' ToString gives, which for a value with several names may be another one (SearchForLSNr for
+      ' AnlagenNr). Any other name, including Nothing, throws.
+      Return CType([Enum].Parse(GetType(SearchContextItem), name), SearchContextItem)
     End Function
 
     ''' <summary>
