@@ -9,12 +9,12 @@ Public Class StoredKindTests
         Assert.True(CyriVikContext.Current.LoginUser(LoggedInUserFixture.Login, LoggedInUserFixture.Password))
     End Sub
 
-    Private Shared Function Config() As UserConfig
+    Friend Shared Function Config() As UserConfig
         Return New UserConfig(Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".config"))
     End Function
 
     ''' <summary>A saved locking plan of the installation with one cylinder position on a closure of that number.</summary>
-    Private Shared Function SaveLockingPlan(installationNumber As String, closureNumber As String) As DsAuftrag
+    Friend Shared Function SaveLockingPlan(installationNumber As String, closureNumber As String) As DsAuftrag
         Dim plan As DsAuftrag = InfoManager.Current.OrderManager.GetNewOrder(AuftragsArt.Schliessplan, CyriVikContext.Current.CurrentUser, Config())
         Dim installation = plan.AnlagenKopf.AddNewAnlagenKopfRow(installationNumber)
         Dim closure = plan.Schliessungen.AddNewSchliessungenRow(installation.ID, 1, Nothing, closureNumber, "Z", "N")

@@ -454,7 +454,9 @@ Namespace TransferObjects
       Marking = 6
       Org = 7
       HerstellerNr = 8
-      ObjectName = 9
+      ' The closure-number search as the order list (010 DbOrderManager) reads it: the key-number
+      ' search of the Orders view and the filter strip's Closure no. set SchliessungsNr.
+      ObjectName = SchliessungsNr
 
         ' Names the order logic (004) uses.
         InstallationNumber = AnlagenNr
