@@ -453,7 +453,8 @@ Namespace TransferObjects
       SchliessungsNr = 5
       Marking = 6
       Org = 7
-      HerstellerNr = 8
+      ' The HBN search as the order list (010 DbOrderManager) reads it: the filter strip's HBN sets HBN.
+      HerstellerNr = HBN
       ' The closure-number search as the order list (010 DbOrderManager) reads it: the key-number
       ' search of the Orders view and the filter strip's Closure no. set SchliessungsNr.
       ObjectName = SchliessungsNr
