@@ -49,9 +49,12 @@
         Umsteuerung = Erweiterung
         Wartung_Pur = 29
         Zeitschloss
-        VKB
+        ' The order whose SPos gaps Renumber SPos closes (CloseSPosGaps, which then closes the group-key gaps
+        ' only in the kinds that may get new closures) is the new installation, whose SPos all are its own; the
+        ' kinds after it keep their values.
+        VKB = Neuanlage
         ' Kinds the print code tells apart by name.
-        AdditionalEKey
+        AdditionalEKey = 32
         ContrEKey
         Angebot
         Auftrag
