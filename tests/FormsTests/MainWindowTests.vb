@@ -98,7 +98,7 @@ Public Class MainWindowTests
     End Function
 
     ''' <summary>Answers every question or message of the program OK, as a timer's tick.</summary>
-    Private Shared Sub AnswerInformationDialogsOk(sender As Object, e As EventArgs)
+    Friend Shared Sub AnswerInformationDialogsOk(sender As Object, e As EventArgs)
         Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType().Name = "frmInformationDialog").ToList().ForEach(Sub(f) f.DialogResult = DialogResult.OK)
     End Sub
 

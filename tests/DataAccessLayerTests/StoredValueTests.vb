@@ -4,10 +4,11 @@ Imports PRIDARIX.CyriVik.DataAccessLayer
 Imports Xunit
 
 ''' <summary>
-''' The order list under a search context of the Orders view's filter strip (job 18), as the view asks the
-''' order logic for it.
+''' Jobs of the order logic under the names of search contexts and order kinds, on orders of the database: the
+''' order list under a search context of the Orders view's filter strip (job 18), and Order items > Edit >
+''' Renumber SPos (job 22), where the items view has the order's closures close their SPos gaps.
 ''' </summary>
-Public Class OrderListSearchTests
+Public Class StoredValueTests
     Implements IClassFixture(Of InstalledDatabase)
 
     Private ReadOnly _db As DbManager
@@ -29,6 +30,24 @@ Public Class OrderListSearchTests
         ' The strip's text with the context HBN chosen in its box (a search for a part of the text).
         Dim filter As New OrderFilter() With {.SearchString = "4711", .SearchContext = OrderFilter.GetSearchContextItemByName("HBN")}
         Assert.Equal({"4711-A"}, _db.OrderManager.GetOrderList(filter).AuftragsKopf.Select(Function(k) k.HBN).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub RenumberingANewInstallationClosesTheGapsOfItsSPos()
+        Dim order As DsAuftrag = _db.OrderManager.GetNewOrder()
+        Dim kopf = order.AuftragsKopf.AddNewAuftragsKopfRow(AuftragsArt.Neuanlage, order.AuftragsStatus(0).ID)
+        Dim anlage = order.AnlagenKopf.AddNewAnlagenKopfRow("4711")
+        ' Cylinders at SPos 1, 3 and 6, each on a position of the order.
+        For Each spos As Integer In {1, 3, 6}
+            Dim closure = order.Schliessungen.AddNewSchliessungenRow(anlage.ID, spos, Nothing, Nothing, "Z", "N")
+            Dim pos = order.Positionen.AddNewPositionenRow(kopf.ID, "N")
+            pos.AnlagenKopfId = anlage.ID
+            pos.SchliessungenID = closure.ID
+        Next
+
+        order.Schliessungen.CloseSPosGaps()
+
+        Assert.Equal({1, 2, 3}, order.Schliessungen.Select(Function(s) s.SPos).OrderBy(Function(s) s).ToArray())
     End Sub
 
 End Class
