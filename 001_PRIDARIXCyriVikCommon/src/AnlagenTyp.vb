@@ -211,7 +211,9 @@ Public Enum AnlagenTyp
   REP_EF = &H8000011A
   SIP = &H8000011B
   SchliessSystem = &H8000011C
-  Schluesselplan = &H8000011D
+  ' A master-key system, whose functions the header's Set filter finds by SPos and whose header offers
+  ' master keys: a system with the SPos column (the mechanical MSM carries it).
+  Schluesselplan = SpalteSPos
   StammSystem_Rollwäsche = &H8000011E
   TT = &H8000011F
   VVN = &H80000120

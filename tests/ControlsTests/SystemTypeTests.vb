@@ -1,0 +1,78 @@
+Imports System.Reflection
+Imports PRIDARIX.CyriVik.ApplicationContext
+Imports PRIDARIX.CyriVik.Common.Enums
+Imports PRIDARIX.CyriVik.Controls
+Imports PRIDARIX.CyriVik.Controls.FunctionsMatrix
+Imports PRIDARIX.CyriVik.DataAccessLayer
+Imports PRIDARIX.CyriVik.InformationManager
+Imports Xunit
+
+' The functions and closures views (jobs 25 and 26) on an order of a mechanical installation, the kind the
+' program gives an installation without electronics: what they offer by the kinds of system they test for.
+Public Class SystemTypeTests
+    Implements IClassFixture(Of ConfiguredInformationManager)
+
+    Public Sub New(manager As ConfiguredInformationManager)
+        Dim users As New PRIDARIX.CyriVik.DataAccessLayer.Database.DsBenutzer()
+        users.AddNewBenutzer("Tester")
+        CyriVikContext.Current.CurrentUserDs = users
+    End Sub
+
+    ' The current, writable order: an extension of installation 4711 with master key A1, which opens the
+    ' cylinder at SPos 2, and a cylinder at SPos 3, each closure on a position.
+    Private Shared Function MechanicalOrder() As DsAuftrag
+        Dim order As DsAuftrag = InfoManager.Current.OrderManager.GetNewOrder()
+        order.AuftragsKopf.AddNewAuftragsKopfRow(AuftragsArt.Erweiterung, "n")
+        Dim anlage = order.AnlagenKopf.AddNewAnlagenKopfRow("4711")
+        For Each closure In {order.Schliessungen.AddNewSchliessungenRow(anlage.ID, 1, "A", Nothing, "HS", "N"),
+                             order.Schliessungen.AddNewSchliessungenRow(anlage.ID, 2, Nothing, Nothing, "Z", "N"),
+                             order.Schliessungen.AddNewSchliessungenRow(anlage.ID, 3, Nothing, Nothing, "Z", "N")}
+            Dim pos = order.Positionen.AddNewPositionenRow(order.Kopf.ID, "N")
+            pos.AnlagenKopfId = anlage.ID
+            pos.SchliessungenID = closure.ID
+        Next
+        order.Funktionen.CreateMechFunction(order.Schliessungen.GetSchliessungBySPos("A1"), order.Schliessungen.GetSchliessungBySPos("2"), Nothing)
+        CyriVikContext.Current.CurrentOrder = order
+        CyriVikContext.Current.IsCurrentOrderWriteable = True
+        Return order
+    End Function
+
+    ' As in the main window: the view goes behind the one shown, is activated there and comes to the front.
+    Private Shared Function Shown(Of T As MainViewBase)(form As Form, view As T) As T
+        view.Dock = DockStyle.Fill
+        view.ToolStripLabel = New ToolStripStatusLabel()
+        view.LoadControl()
+        form.Controls.Add(New Panel() With {.Dock = DockStyle.Fill})
+        form.Controls.Add(view)
+        form.Show()
+        view.ActivateControl()
+        view.BringToFront()
+        Application.DoEvents()
+        Return view
+    End Function
+
+    Private Shared Function Part(Of T)(owner As Object, name As String) As T
+        Return CType(owner.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(owner), T)
+    End Function
+
+    ' The positions the positions view's filter leaves, by SPos of their closure.
+    Private Shared Function FilteredSPos() As String()
+        Return CyriVikContext.Current.CurrentPositionView.CurrentView.Cast(Of DataRowView).Select(Function(r) CType(r.Row, DsAuftrag.PositionenRow).SchliessungenRow.FullSPos).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub SetFilterOnAMasterKeyColumnOfTheFunctionsHeaderFiltersTheItemsByTheSPosItOpens()
+        MechanicalOrder()
+        Using form As New Form() With {.Size = New Drawing.Size(1400, 900)}, view = Shown(form, New MainViewFunctions())
+            ' The header's context menu on the master key's column: Set filter.
+            Dim header = view.Controls.Find("MatrixHeaderFrame", True).OfType(Of MatrixHeaderFrameControl).Single()
+            Dim matrix = view.Controls.Find("matrix", True).OfType(Of MatrixControl).Single()
+            Dim column = matrix.MatrixPainter.VisibleColumns.OfType(Of PRIDARIX.CyriVik.InformationManager.FunctionsMatrix.MechanicalColumn).Single(Function(c) c.SchliessungenRow.FullSPos = "A1")
+            GetType(MatrixHeaderFrameControl).GetField("_columnForContextMenu", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(header, column)
+            GetType(MatrixHeaderFrameControl).GetMethod("tmiSetFilter_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(header, New Object() {Nothing, EventArgs.Empty})
+
+            Assert.Equal({"2"}, FilteredSPos())
+        End Using
+    End Sub
+
+End Class
