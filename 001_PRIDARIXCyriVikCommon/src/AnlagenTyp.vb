@@ -217,7 +217,9 @@ Public Enum AnlagenTyp
   StammSystem_Rollwäsche = &H8000011E
   TT = &H8000011F
   VVN = &H80000120
-  VVN_LIKE = &H80000121
+  ' A PRIDARIX installation, as the functions view tells it from one of another make (macros, SPos column,
+  ' PRIDARIX item menus): the columns of the classic matrix (PRIDARIX), which the mechanical MSM carries.
+  VVN_LIKE = PRIDARIX
   VerkaufesVSV = &H80000122
   XPOS = &H80000123
   XT = &H80000124

@@ -61,6 +61,15 @@ Public Class SystemTypeTests
     End Function
 
     <Fact>
+    Public Sub TheFunctionsViewTakesAMacroForAWritableOrder()
+        MechanicalOrder()
+        Using form As New Form() With {.Size = New Drawing.Size(1400, 900)}, view = Shown(form, New MainViewFunctions())
+            Assert.True(Part(Of ToolStripItem)(view, "txtMacro").Enabled)
+            Assert.True(Part(Of ToolStripItem)(view, "btnMacro").Enabled)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SetFilterOnAMasterKeyColumnOfTheFunctionsHeaderFiltersTheItemsByTheSPosItOpens()
         MechanicalOrder()
         Using form As New Form() With {.Size = New Drawing.Size(1400, 900)}, view = Shown(form, New MainViewFunctions())
