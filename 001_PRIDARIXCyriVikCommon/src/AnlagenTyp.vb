@@ -210,7 +210,9 @@ Public Enum AnlagenTyp
   REP_CliQ = &H80000119
   REP_EF = &H8000011A
   SIP = &H8000011B
-  SchliessSystem = &H8000011C
+  ' A locking system whose functions the closures view's Set filter finds by SPos: a system with the SPos
+  ' column (SpalteSPos, which the mechanical MSM carries).
+  SchliessSystem = SpalteSPos
   ' A master-key system, whose functions the header's Set filter finds by SPos and whose header offers
   ' master keys: a system with the SPos column (the mechanical MSM carries it).
   Schluesselplan = SpalteSPos

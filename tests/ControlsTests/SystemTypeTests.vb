@@ -84,4 +84,18 @@ Public Class SystemTypeTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub SetFilterOnAGroupKeyOfTheClosuresViewFiltersTheItemsByTheSPosItOpens()
+        MechanicalOrder()
+        Using form As New Form() With {.Size = New Drawing.Size(1400, 900)}, view = Shown(form, New MainView_Closures())
+            ' The group keys' list: the master key selected, Set filter of its context menu.
+            Dim grid = view.Controls.Find("dgClosures", True).OfType(Of DataGridView).Single()
+            grid.ClearSelection()
+            grid.Rows.Cast(Of DataGridViewRow).Single(Function(r) CType(CType(r.DataBoundItem, DataRowView).Row, DsAuftrag.SchliessungenRow).FullSPos = "A1").Selected = True
+            GetType(MainView_Closures).GetMethod("cmsGrid_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(view, New Object() {Part(Of ToolStripItem)(view, "tmiSetFilter"), EventArgs.Empty})
+
+            Assert.Equal({"2"}, FilteredSPos())
+        End Using
+    End Sub
+
 End Class
