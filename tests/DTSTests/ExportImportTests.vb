@@ -161,4 +161,26 @@ Public Class ExportImportTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ATaldetraRequestForDataImportsAsADataRequest()
+        InfoManager.Configure(_database.ConnectionString, 1)
+        Dim order = _database.SmallLockingPlan()
+        ' A platform of the Taldetra list (P5, profile 32).
+        order.Anlage.AnlagenSystem = "P5"
+        order.Anlage.ProfilAusfuehrung = "32"
+        order.Anlage.AnlagenArt = "H"
+        Dim file = TempFile(".xml")
+        Try
+            ' The plan written as a Taldetra file whose transaction names a request for data, then PRIDARIX > Taldetra import.
+            Assert.True(New TaldetraManager(order).WriteOrderAsSamXml(New FileInfo(file)))
+            IO.File.WriteAllText(file, IO.File.ReadAllText(file).Replace("MKS_Data", "RequestForData"))
+            Dim imported = TaldetraManager.ReadOrderFromTaldetraXml(file, True)
+
+            Assert.Equal(Enums.AuftragsArt.Datenanforderung, imported.Kopf.AuftragsArt)
+            Assert.Equal("4711", imported.Anlage.AnlagenNr)
+        Finally
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
 End Class

@@ -79,9 +79,10 @@
         Orders
         Lieferung
         Janusoption
-        PLDIndienst
+        ' A Taldetra file's request for data is the stored data request; the kinds after it keep their values.
+        PLDIndienst = Datenanforderung
         ' Names the order logic (004) uses.
-        OnlineReklamation
+        OnlineReklamation = 57
         Anlagenbestellung
         Anlagenklausur
         AuftragsSchreiben
