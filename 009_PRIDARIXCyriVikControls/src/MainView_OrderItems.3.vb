@@ -209,6 +209,10 @@ Partial Public Class MainView_OrderItems
         ' Grids are read-only when the order cannot be written or is a MigrationIncompleteOrder.
         _isReadOnly = Not CyriVikContext.IsCurrentOrderWriteable OrElse CyriVikContext.CurrentOrder.Kopf.AuftragsArt = Enums.AuftragsArt.MigrationIncompleteOrder
         dgvItems.ReadOnly = _isReadOnly
+        ' The designer's column flags follow the grid's (Mono keeps them apart from it).
+        For Each column As DataGridViewColumn In dgvItems.Columns
+            column.ReadOnly = _isReadOnly
+        Next
         dgvGroupKeys.ReadOnly = _isReadOnly
         dgvElectronicKeys.ReadOnly = _isReadOnly
 
