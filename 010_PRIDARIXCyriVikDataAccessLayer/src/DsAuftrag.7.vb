@@ -185,6 +185,11 @@ Partial Public Class DsAuftrag
 
     Public Function CreateNewCylinderGroupBevor(posRow As PositionenRow, anz As Integer, ByRef fehlertext As String) As Boolean
         Dim startNr As Integer = posRow.AuftragsPositionNr
+        ' An installation without electronics takes no group, and then no position moves.
+        If Not (Anlage.IseCliq OrElse Anlage.AnlagenTyp.HasFlag(Global.PRIDARIX.CyriVik.Common.AnlagenTyp.PlusCliq) OrElse Anlage.IsVerso) Then
+            fehlertext = Resources.CylinderGroup_Errors_NoElectronic
+            Return False
+        End If
 
         ' Positions from posRow onward are moved up by anz to free the numbers startNr to startNr
         ' + anz - 1 for the new pseudo positions.
