@@ -389,6 +389,9 @@ Partial Public Class MainView_OrderItems
             Return
         End If
 
+        ' The current row is taken anew on each change: Mono raises the change for a click before
+        ' the row is selected, and for an added row before the helper has filled it.
+        _currentItem = Nothing
         Try
             If (InEKeyView) Then
                 'use PositionRow from ClosureAccessItem, in case of Mclosureposition or Eclosureposition

@@ -44,4 +44,34 @@ Partial Public Class OrderItemsViewTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ARowClickedInTheItemsGridIsTheRowTheConfiguratorWrites()
+        Dim order = NewInstallationOrder()
+        Dim second = order.Positionen.AddNewPositionenRow(order.Kopf.ID, "N")
+        Using form As New Form(), view = ShownView(order, form)
+            Dim grid = Part(Of DataGridView)(view, "dgvItems")
+            Dim cell = grid.GetCellDisplayRectangle(1, 1, False)
+            For Each handler In {"OnMouseDown", "OnMouseUp"}
+                GetType(Control).GetMethod(handler, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grid, {New MouseEventArgs(MouseButtons.Left, 1, cell.X + 5, cell.Y + 5, 0)})
+            Next
+
+            Assert.Equal({second}, Part(Of ConfiguratorObject)(view, "ctlConfiguratorObject").Items)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ABlankRowAddedOnTheNextSPosIsTheRowTheConfiguratorWritesWithItsInstallation()
+        Dim order = NewInstallationOrder()
+        Using form As New Form(), view = ShownView(order, form)
+            Part(Of DataGridView)(view, "dgvItems").Rows(0).Selected = True
+
+            Command(view, "tmiAddBlankNextSPos")
+
+            Dim added = order.Positionen.Single(Function(p) p.AuftragsPositionNr = 2)
+            Dim configurator = Part(Of ConfiguratorObject)(view, "ctlConfiguratorObject")
+            Assert.Equal({added}, configurator.Items)
+            Assert.Same(order.AnlagenKopf.Single(), configurator.Installation)
+        End Using
+    End Sub
+
 End Class
