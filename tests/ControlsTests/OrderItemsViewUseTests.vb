@@ -74,4 +74,30 @@ Partial Public Class OrderItemsViewTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ThreeCopiedRowsPastedOnTheNextSPosComeInAsThreeRowsWithTheirArticles()
+        Dim order = NewInstallationOrder()
+        Dim first = order.Positionen.Single()
+        first.ArtikelNr = "DZ"
+        Dim second = order.Positionen.AddNewPositionenRow(order.Kopf.ID, "N")
+        second.AnlagenKopfId = first.AnlagenKopfId
+        second.ArtikelNr = "KZ"
+        order.Positionen.AddNewPositionenRow(order.Kopf.ID, "N").AnlagenKopfId = first.AnlagenKopfId
+        Using form As New Form(), view = ShownView(order, form)
+            Dim grid = Part(Of DataGridView)(view, "dgvItems")
+            For Each row As DataGridViewRow In grid.Rows
+                row.Selected = True
+            Next
+            Command(view, "tmiCopyToMemory")
+            grid.ClearSelection()
+            grid.Rows(0).Selected = True
+
+            Command(view, "tmiCopyNextSPos")
+
+            Dim pasted = order.Positionen.Where(Function(p) p.AuftragsPositionNr > 3).ToList()
+            Assert.Equal(3, pasted.Count)
+            Assert.Equal({"", "DZ", "KZ"}, pasted.Select(Function(p) If(p.IsArtikelNrNull, "", p.ArtikelNr)).OrderBy(Function(a) a).ToArray())
+        End Using
+    End Sub
+
 End Class

@@ -1752,13 +1752,15 @@ Namespace Common
 
 
                             Dim pos As DsAuftrag.PositionenRow = Nothing
+                            ' The copied rows' items are read before the first insert, after which
+                            ' Mono's grid rows no longer hold them.
+                            Dim copiedItems = memoryItems.Cast(Of DataGridViewRow)().Select(Function(r) CType(r.DataBoundItem, DataRowView)).ToList()
                             Try
                                 ' Every copy is inserted before the same selected row. After the
                                 ' loop, pos holds the item made from memoryItems(0), and that item
                                 ' is selected.
                                 For indx As Integer = memoryItems.Count - 1 To 0 Step -1
-                                    Dim dgvRow As DataGridViewRow = memoryItems(indx)
-                                    pos = _infoManager.OrderManager.AddDeliveryItem(DsOrder, CurOrder, DirectCast(Nothing, DsAuftrag.AnlagenKopfRow), CType(_dgvItems.DataSource, DataView), CType(dgvRow.DataBoundItem, DataRowView), dRowView, ItemAddPosition.Before, ItemAddType.CopySamePosition)
+                                    pos = _infoManager.OrderManager.AddDeliveryItem(DsOrder, CurOrder, DirectCast(Nothing, DsAuftrag.AnlagenKopfRow), CType(_dgvItems.DataSource, DataView), copiedItems(indx), dRowView, ItemAddPosition.Before, ItemAddType.CopySamePosition)
                                     ' A copied position with code "A" becomes "N" and loses its
                                     ' page and line values.
                                     If Not pos.IsAuftragskennzeichenIDNull AndAlso
@@ -1790,10 +1792,11 @@ Namespace Common
                             ' One dictionary is passed to every AddDeliveryItem call of this
                             ' action, so whatever it collects is shared across all copied items.
                             Dim pridarixDocuNumsByInstallation As New Dictionary(Of Integer, Integer)
+                            ' As above, the copied rows' items are read before the first insert.
+                            Dim copiedItems = memoryItems.Cast(Of DataGridViewRow)().Select(Function(r) CType(r.DataBoundItem, DataRowView)).ToList()
                             Try
                                 For indx As Integer = memoryItems.Count - 1 To 0 Step -1
-                                    Dim dgvRow As DataGridViewRow = memoryItems(indx)
-                                    pos = _infoManager.OrderManager.AddDeliveryItem(DsOrder, CurOrder, DirectCast(Nothing, DsAuftrag.AnlagenKopfRow), CType(_dgvItems.DataSource, DataView), CType(dgvRow.DataBoundItem, DataRowView), dRowView, ItemAddPosition.Before, ItemAddType.CopyNextSpos, pridarixDocuNumsByInstallation)
+                                    pos = _infoManager.OrderManager.AddDeliveryItem(DsOrder, CurOrder, DirectCast(Nothing, DsAuftrag.AnlagenKopfRow), CType(_dgvItems.DataSource, DataView), copiedItems(indx), dRowView, ItemAddPosition.Before, ItemAddType.CopyNextSpos, pridarixDocuNumsByInstallation)
 
                                     If Not pos.IsAuftragskennzeichenIDNull AndAlso _
                                            pos.AuftragskennzeichenID = "A" Then
