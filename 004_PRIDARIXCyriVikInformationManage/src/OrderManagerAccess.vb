@@ -183,7 +183,8 @@ Partial Public Class OrderManager
     ''' <summary>
     ''' The AuthInfo that goes with every call to the order service: the company's customer
     ''' number, its installation (company) id, its confirmed licence type and activation code, the
-    ''' user's rights and the program and database versions.
+    ''' company's rights (every right of the user's data set, the list UpdateRechte takes back from
+    ''' the answer) and the program and database versions.
     ''' </summary>
     Public Shared Function GetAuthorizationInfoForUser(user As DsBenutzer.BenutzerRow) As AuthInfo
         CheckObjectIsNotNull(user, "user")
@@ -191,7 +192,7 @@ Partial Public Class OrderManager
         Dim info As New AuthInfo With {
             .KundenNr = user.KundenNr,
             .InstID = user.InstallationsId,
-            .Rechte = UserManager.EncodeUserRoles(user),
+            .Rechte = String.Join(",", user.MyDataSet.Berechtigungen.Where(Function(r) r.IsValid()).Select(Function(r) r.ID & "$" & r.BezeichnungsID)),
             .ProgramVersion = CyriVikVersion.ProductVersion.ToString,
             .DatabaseVersion = CyriVikVersion.DatabaseVersion.ToString,
             .Status = AuthStatus.Angelegt}

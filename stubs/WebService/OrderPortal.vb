@@ -577,7 +577,8 @@ Public Class OrderPortal
 
     ''' <summary>
     ''' The caller's AuthInfo as a customer not yet confirmed: InBearbeitung once an authentication
-    ''' order of this installation was received, otherwise Angelegt; no licence type, no code.
+    ''' order of this installation was received, otherwise Angelegt; no licence type, no code. The
+    ''' company's rights (Rechte) go back as they came: the portal withdraws none and grants none.
     ''' </summary>
     Private Function Unconfirmed(a As AuthInfo) As AuthInfo
         Dim instId As Guid = a.InstID
