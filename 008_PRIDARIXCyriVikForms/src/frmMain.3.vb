@@ -68,12 +68,11 @@ Partial Public Class frmMain
 
         Control.CheckForIllegalCrossThreadCalls = False
 
-        ' Both threads run alongside the rest of the load, and Load returns without waiting for
-        ' them. STA is set because Windows Forms UI and COM-based components require a
-        ' single-threaded apartment.
-        Dim thrNewsScreen As New System.Threading.Thread(AddressOf Me.ShowNewsScreen)
-        thrNewsScreen.SetApartmentState(ApartmentState.STA)
-        thrNewsScreen.Start()
+        ' The news screen, and the message when the website can't be reached, are shown through the
+        ' main window's thread once Load has returned: shown from a thread of their own, they froze
+        ' the whole program under Mono. The temporary PDFs are removed alongside the rest of the
+        ' load, on an STA thread as Windows Forms and COM-based components require.
+        Me.BeginInvoke(New MethodInvoker(AddressOf Me.ShowNewsScreen))
 
         Dim thrRemoveTmpPdfs As New System.Threading.Thread(AddressOf Me.RemoveTmpPdfs)
         thrRemoveTmpPdfs.SetApartmentState(ApartmentState.STA)
