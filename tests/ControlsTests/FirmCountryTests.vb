@@ -1,0 +1,57 @@
+Imports PRIDARIX.CyriVik.Common
+Imports PRIDARIX.CyriVik.Common.Logging.Helper
+Imports PRIDARIX.CyriVik.Controls.UserData
+Imports PRIDARIX.CyriVik.DataAccessLayer
+Imports PRIDARIX.CyriVik.DataAccessLayer.Database
+Imports PRIDARIX.CyriVik.InformationManager
+Imports PRIDARIX.CyriVik.Install
+Imports Xunit
+
+Partial Public Class DatabaseWizardTests
+
+    ''' <summary>
+    ''' Jobs 48 and 53: a firm the database wizard makes in a country of its list (Australia) shows
+    ''' that country on Options' Firm tab, which then takes the firm's data without a new pick.
+    ''' </summary>
+    <Fact>
+    Public Sub FirmOfTheWizardShowsItsCountryInTheOptions()
+        Dim suffix As String = Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim target = CyriVikConnectionString.GetCustomConnection(String.Format("Data Source={0};Initial Catalog=WizFirm{1};User ID=WizFirm{1};Password=Wiz-1", Server, suffix), True)
+        Dim sa = CyriVikConnectionString.GetCustomConnection(String.Format("Data Source={0};Initial Catalog=master;User ID=sa;Password={1}", Server, SaPassword), False)
+        Call New DataBaseInstaller(target, sa, True, True).Install()
+
+        ' The wizard's user and firm pages (its country list is DBInstall_01's), then its install step's save.
+        Dim users As New DsBenutzer()
+        DbUserManager.FillLeanderWithDefaultValues(users.Laender)
+        Dim admin = users.AddNewBenutzer("Wizard")
+        admin.AnmeldeName = "wizfirm"
+        admin.PasswortHash = SecurityHelper.ComputeHash("secret")
+        admin.Admin = True
+        Using form As New Form(), page As New FirmData()
+            form.Controls.Add(page)
+            form.Show()
+            page.Init(users, admin)
+            page.Controls.Find("txtCustomerId", True)(0).Text = "4711"
+            For Each field In {"txtFirmName1", "txtStreet", "txtZip", "txtCity"}
+                page.Controls.Find(field, True)(0).Text = "Firm " & field
+            Next
+            page.Controls.Find("txtMail", True)(0).Text = "firm@example.com"
+            page.Controls.Find("cboCountry", True)(0).Text = "Australia"
+            Assert.True(page.PersistChanges())
+        End Using
+        Dim im As New InfoManager(target.ConnectionString, 0)
+        im.UserManager.UpdateUser(users)
+        im.UserManager.AddAllRightForUser(admin)
+
+        Dim exists As Boolean
+        Dim user As DsBenutzer = im.UserManager.Login("wizfirm", "secret", exists)
+        Using form As New Form(), tab As New FirmData()
+            form.Controls.Add(tab)
+            form.Show()
+            tab.Init(user, user.Benutzer(0))
+            Assert.Equal("Australia", tab.Controls.Find("cboCountry", True)(0).Text)
+            Assert.True(tab.PersistChanges())
+        End Using
+    End Sub
+
+End Class
