@@ -31,7 +31,8 @@ Public Class FrmOptions
 
 #Region "Member"
     ''' <summary>
-    ''' Read by the caller after the dialog closes. It changes only when authentication is reset.
+    ''' Read by the caller after the dialog closes. It changes when authentication is reset or the
+    ''' database is switched (HandleDatabaseChanging).
     ''' </summary>
     Friend UserMustLoginAgain As LogoutReason = LogoutReason.NoNewsletterPost
     Friend KundenNrChanged As Boolean = False
@@ -50,6 +51,7 @@ Public Class FrmOptions
         ' All edits go to this copy. It is written back only in btnOK_Click, so Cancel leaves the
         ' stored settings untouched.
         _config = CyriVikConfig.Clone
+        _config.ConnectionStringManager.AddDatabaseChangingHandler(AddressOf HandleDatabaseChanging)
 
         'Init TabPages
         If (tbpUserData.Parent IsNot Nothing) Then
@@ -218,9 +220,11 @@ Public Class FrmOptions
             Return False
         End If
         ' The Original row version is read by ordinal. Each row's current KundenNr is compared
-        ' with its original value as text, and any difference sets the flag.
+        ' with its original value as text, and any difference sets the flag. After a switch of the
+        ' database it stays unset: the program restarts on the other one, and the question to resend
+        ' the authentication order would keep the old program from ending.
         Dim columnNumber As Integer = CyriVikContext.CurrentUserDs.Firmierungen.KundenNrColumn.Ordinal
-        KundenNrChanged = (From Row As DsBenutzer.FirmierungenRow In CyriVikContext.CurrentUserDs.Firmierungen _
+        KundenNrChanged = UserMustLoginAgain <> LogoutReason.DatabaseChanged AndAlso (From Row As DsBenutzer.FirmierungenRow In CyriVikContext.CurrentUserDs.Firmierungen _
                                     Where Row.KundenNr <> Row(columnNumber, DataRowVersion.Original).ToString).Any
         InfoManager.UserManager.UpdateUser(CyriVikContext.CurrentUserDs)
         Return True
@@ -542,6 +546,20 @@ Public Class FrmOptions
         Return True
     End Function
 
+
+    ''' <summary>
+    ''' A database switch made here (Activate, or Finish of the database wizard) restarts the
+    ''' program once the options are saved: OK, then the main window logs on again. Restarted from
+    ''' within the dialog, the program stayed alive beside the new one and the connection the user
+    ''' added and activated was never saved.
+    ''' </summary>
+    Private Sub HandleDatabaseChanging(ByVal e As AppConfig.DatabaseChangingArgs)
+        If e.State = AppConfig.DatabaseChangingState.BeforeCommit AndAlso e.RestartAfterCommit Then
+            e.RestartAfterCommit = False
+            UserMustLoginAgain = LogoutReason.DatabaseChanged
+            BeginInvoke(New MethodInvoker(AddressOf btnOK.PerformClick))
+        End If
+    End Sub
 
     Private Sub btnCreateDatabase_Click(sender As Object, e As EventArgs) Handles btnCreateDatabase.Click
         DatabaseInstallationWizzard.Show(True, _config)
