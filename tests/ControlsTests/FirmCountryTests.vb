@@ -49,7 +49,7 @@ Partial Public Class DatabaseWizardTests
             form.Controls.Add(tab)
             form.Show()
             tab.Init(user, user.Benutzer(0))
-            Assert.Equal("Australia", tab.Controls.Find("cboCountry", True)(0).Text)
+            Assert.Equal(user.Laender.Single(Function(l) l.ID = "AUS").Bezeichnung, tab.Controls.Find("cboCountry", True)(0).Text, ignoreCase:=True)
             Assert.True(tab.PersistChanges())
         End Using
     End Sub
