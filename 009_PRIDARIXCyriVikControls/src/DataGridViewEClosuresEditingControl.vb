@@ -67,7 +67,6 @@ Public Class DataGridViewEClosuresEditingControl
             destRect.X = (e.Bounds.Width - destRect.Width) \ 2
             e.Graphics.DrawIcon(ico, destRect)
         End If
-        e.Graphics.Dispose()
 
     End Sub
 

@@ -100,4 +100,22 @@ Partial Public Class OrderItemsViewTests
         End Using
     End Sub
 
+    ' The E closure cell's editor draws its closure kinds on the surface it is handed, which Mono's combo
+    ' box hands it again for the next item (disposed after the first one, a click on the cell ended the
+    ' program).
+    <Fact>
+    Public Sub TheEClosureCellsEditorDrawsAgainOnTheSurfaceItIsHanded()
+        Using form As New Form(), editor As New DataGridViewEClosuresEditingControl()
+            editor.Items.AddRange({CInt(ECylinderType.MM), CInt(ECylinderType.E)})
+            form.Controls.Add(editor)
+            form.Show()
+            Dim draw = GetType(ComboBox).GetMethod("OnDrawItem", BindingFlags.Instance Or BindingFlags.NonPublic)
+            Using surface As New Drawing.Bitmap(120, 40), g = Drawing.Graphics.FromImage(surface)
+                For Each index In {0, 1}
+                    draw.Invoke(editor, {New DrawItemEventArgs(g, editor.Font, New Drawing.Rectangle(0, 20 * index, 120, 20), index, DrawItemState.None)})
+                Next
+            End Using
+        End Using
+    End Sub
+
 End Class
