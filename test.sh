@@ -47,5 +47,6 @@ dotnet build CyriVik.slnx -nologo -v q | grep -E " error |Build succeeded"
 [ "${PIPESTATUS[0]}" -eq 0 ] || exit 1
 # The test assemblies run one after another: they share the SQL Server stand-in and the X server.
 # Within an assembly the tests run one at a time too: Mono 6.8's JIT now and then crashes the test
-# host (SIGSEGV in mono_metadata_type_hash) when test classes start in parallel.
-DISPLAY="$disp" dotnet test CyriVik.slnx -nologo --no-build -m:1 -- xUnit.ParallelizeTestCollections=false
+# host (SIGSEGV in mono_metadata_type_hash) when test classes start in parallel. A test that waits
+# on a dialog nobody answers is stopped after 5 minutes and named (blame), and the run goes on.
+DISPLAY="$disp" dotnet test CyriVik.slnx -nologo --no-build -m:1 --blame-hang-timeout 5m --blame-hang-dump-type none -- xUnit.ParallelizeTestCollections=false
