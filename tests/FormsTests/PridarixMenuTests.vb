@@ -43,6 +43,9 @@ Public Class PridarixMenuTests
         Dim folder = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N")))
         Dim file = Path.Combine(folder.FullName, "4711.ae")
         IO.File.WriteAllLines(file, {"Z;1;1;;DZ;;30;30;MS;1;Front door", "Z;2;2;;DZ;;30;35;MS;2;Cellar"})
+        ' The dialog opens in the last import folder. Were that one gone, Mono's dialog would show its
+        ' own last folder, and if that is gone too, Open stops on a message box of its own.
+        CyriVikConfig.Current.UserConfiguration.LastAEimportPath = folder.FullName
         Using main As New frmMain()
             main.Show()
             Application.DoEvents()
