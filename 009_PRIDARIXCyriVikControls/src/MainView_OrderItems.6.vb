@@ -721,6 +721,7 @@ Partial Public Class MainView_OrderItems
         End If
 
         Try
+            If dgvGroupKeys.Rows(e.RowIndex).DataBoundItem Is Nothing Then Exit Sub
             Dim dr As DsAuftrag.PositionenRow
 
             Select Case e.ColumnIndex
