@@ -181,6 +181,7 @@ Partial Class DsAuftrag
             Dim copyEgruppe As EGruppenRow = eGruppenTable.NewEGruppenRow
             copyEgruppe.ItemArray = Me.ItemArray
             copyEgruppe.ID = Guid.NewGuid()
+            Masters(copyEgruppe.ID) = ID
             Return copyEgruppe
         End Function
 

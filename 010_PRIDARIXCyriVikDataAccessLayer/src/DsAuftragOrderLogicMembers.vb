@@ -42,13 +42,18 @@ Partial Public Class DsAuftrag
         End Property
 
         ''' <summary>
-        ''' The group this one stands for in the order it was copied from; copies keep the ID.
+        ''' The group this one was copied from: Copy, which gives the copy a new ID, notes the master
+        ''' under it (in a shared list, as an order the copy is merged into holds new rows of it); a
+        ''' group that no Copy made (a copy that keeps the ID) is its own master.
         ''' </summary>
         Public ReadOnly Property IDMaster As Guid
             Get
-                Return ID
+                Dim master As Guid
+                Return If(Masters.TryGetValue(ID, master), master, ID)
             End Get
         End Property
+
+        Friend Shared ReadOnly Masters As New Dictionary(Of Guid, Guid)
     End Class
 
     Partial Public Class SchliessungenRow
