@@ -61,7 +61,7 @@ Public Class OrderPortal
                            {"HBN", GetType(String)}, {"AuftragsDatum", GetType(DateTime)}, {"PortalNr", GetType(Integer)}, {"State", GetType(String)},
                            {"StateDate", GetType(DateTime)}, {"StateHint", GetType(String)}, {"PlanSource", GetType(Guid)}, {"Reported", GetType(Boolean)})
         _orders.PrimaryKey = {_orders.Columns("ID")}
-        _keys = AddTable("Keys", {"OrderID", GetType(Guid)}, {"SchlNr", GetType(String)}, {"AnlagenNr", GetType(String)})
+        _keys = AddTable("Keys", {"OrderID", GetType(Guid)}, {"SchlNr", GetType(String)}, {"AnlagenNr", GetType(String)}, {"Place", GetType(String)})
         _clients = AddTable("Clients", {"InstID", GetType(Guid)}, {"KundenNr", GetType(String)}, {"ProgramVersion", GetType(String)}, {"LastSeen", GetType(DateTime)})
         _clients.PrimaryKey = {_clients.Columns("InstID")}
         _reports = AddTable("Reports", {"Received", GetType(DateTime)}, {"KundenNr", GetType(String)}, {"InstID", GetType(Guid)}, {"OsFullName", GetType(String)},
@@ -338,6 +338,7 @@ Public Class OrderPortal
         Next
         AddTechnicalValues(DirectCast(plan, DsAuftrag))
         NumberPositions(DirectCast(plan, DsAuftrag), _orders.Rows.Find(request("PlanSource")))
+        GiveKeyNumbers(DirectCast(plan, DsAuftrag), request)
         plan.AcceptChanges()
         Return plan
     End Function
@@ -397,6 +398,30 @@ Public Class OrderPortal
             For i As Integer = 0 To lines.Length - 1
                 lines(i).SeiteZeile = String.Format("{0}{1}/{2}", kind, i \ LinesPerPage + 1, i Mod LinesPerPage + 1)
             Next
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The vendor numbers every closure of a plan it delivers: a closure without a key number gets
+    ''' the one given before to its place in the installation (SposKennzeichen and SPos), else the
+    ''' first number of the form IsObjektSchlNr checks (00ZA01, 00ZA02, ...) that no held key has.
+    ''' The numbers given are kept with the keys, so the key-number look-up finds them too.
+    ''' </summary>
+    Private Sub GiveKeyNumbers(plan As DsAuftrag, request As DataRow)
+        For Each closure As DsAuftrag.SchliessungenRow In plan.Schliessungen.Where(Function(c) c.IsSchliessungsNrNull OrElse c.SchliessungsNr.Trim() = "")
+            Dim anlagenNr As String = closure.AnlagenKopfRow.AnlagenNr
+            Dim place As String = If(closure.IsSposKennzeichenNull, "", closure.SposKennzeichen) & If(closure.IsSPosNull, "", CStr(closure.SPos))
+            Dim given As DataRow = _keys.Rows.Cast(Of DataRow).FirstOrDefault(Function(k) Object.Equals(k("AnlagenNr"), anlagenNr) AndAlso Object.Equals(k("Place"), place))
+            If given Is Nothing Then
+                Dim n As Integer = 0
+                Dim number As String
+                Do
+                    n += 1
+                    number = String.Format("{0:D2}ZA{1:D2}", n \ 100, n Mod 100)
+                Loop While _keys.Rows.Cast(Of DataRow).Any(Function(k) String.Equals(CStr(k("SchlNr")), number, StringComparison.OrdinalIgnoreCase))
+                given = _keys.Rows.Add(request("ID"), number, anlagenNr, place)
+            End If
+            closure.SchliessungsNr = CStr(given("SchlNr"))
         Next
     End Sub
 

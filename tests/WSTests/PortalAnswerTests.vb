@@ -7,21 +7,22 @@ Partial Public Class SendOrderTests
 
     ''' <summary>
     ''' A new SVA installation with the platform P5, profile 32: a master key (SPos A1) that opens two
-    ''' cylinders, a position each, sent; then a request for its locking plan, which is fetched.
+    ''' cylinders, a position each, sent (with the key numbers GS1, Z1, Z2 or, not numbered, none);
+    ''' then a request for its locking plan, which is fetched.
     ''' </summary>
-    Private Function FetchedPlan(user As DsBenutzer, anlagenNr As String) As DsAuftrag
+    Private Function FetchedPlan(user As DsBenutzer, anlagenNr As String, Optional numbered As Boolean = True) As DsAuftrag
         Dim order As DsAuftrag = _info.OrderManager.GetNewOrder(AuftragsArt.Neuanlage, user.Benutzer(0), New UserConfig(Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".config")))
         Dim installation As DsAuftrag.AnlagenKopfRow = order.AnlagenKopf.AddNewAnlagenKopfRow(anlagenNr)
         installation.AnlagenSystem = "P5"
         installation.ProfilAusfuehrung = "32"
         installation.AnlagenArt = "H"
         installation.IsSVA = True
-        Dim master As DsAuftrag.SchliessungenRow = order.Schliessungen.AddNewSchliessungenRow(installation.ID, 1, "A", "GS1", "GS", "N")
-        For Each closure In {master, order.Schliessungen.AddNewSchliessungenRow(installation.ID, 1, Nothing, "Z1", "Z", "N"), order.Schliessungen.AddNewSchliessungenRow(installation.ID, 2, Nothing, "Z2", "Z", "N")}
+        Dim master As DsAuftrag.SchliessungenRow = order.Schliessungen.AddNewSchliessungenRow(installation.ID, 1, "A", If(numbered, "GS1", Nothing), "GS", "N")
+        For Each closure In {master, order.Schliessungen.AddNewSchliessungenRow(installation.ID, 1, Nothing, If(numbered, "Z1", Nothing), "Z", "N"), order.Schliessungen.AddNewSchliessungenRow(installation.ID, 2, Nothing, If(numbered, "Z2", Nothing), "Z", "N")}
             Dim position As DsAuftrag.PositionenRow = order.Positionen.AddNewPositionenRow(order.AuftragsKopf(0).ID, "N")
             position.AnlagenKopfId = installation.ID
             position.SchliessungenID = closure.ID
-            position.Bezeichnung1 = closure.SchliessungsNr
+            If numbered Then position.Bezeichnung1 = closure.SchliessungsNr
             position.AnzahlS = 1
             position.AnzahlZ = If(closure Is master, 0, 1)
             If closure IsNot master Then order.Funktionen.AddNewFunktionenRow(master.ID, closure.ID, "X")
