@@ -403,7 +403,8 @@ Public Class OrderPortal
 
     ''' <summary>
     ''' The vendor numbers every closure of a plan it delivers: a closure without a key number gets
-    ''' the one given before to its place in the installation (SposKennzeichen and SPos), else the
+    ''' the one given before to its place in the installation (SposKennzeichen and SPos) that no other
+    ''' closure of the plan has (closures without SPos share the place ""), else the
     ''' first number of the form IsObjektSchlNr checks (00ZA01, 00ZA02, ...) that no held key has.
     ''' The numbers given are kept with the keys, so the key-number look-up finds them too.
     ''' </summary>
@@ -411,7 +412,8 @@ Public Class OrderPortal
         For Each closure As DsAuftrag.SchliessungenRow In plan.Schliessungen.Where(Function(c) c.IsSchliessungsNrNull OrElse c.SchliessungsNr.Trim() = "")
             Dim anlagenNr As String = closure.AnlagenKopfRow.AnlagenNr
             Dim place As String = If(closure.IsSposKennzeichenNull, "", closure.SposKennzeichen) & If(closure.IsSPosNull, "", CStr(closure.SPos))
-            Dim given As DataRow = _keys.Rows.Cast(Of DataRow).FirstOrDefault(Function(k) Object.Equals(k("AnlagenNr"), anlagenNr) AndAlso Object.Equals(k("Place"), place))
+            Dim given As DataRow = _keys.Rows.Cast(Of DataRow).FirstOrDefault(Function(k) Object.Equals(k("AnlagenNr"), anlagenNr) AndAlso Object.Equals(k("Place"), place) AndAlso
+                Not plan.Schliessungen.Any(Function(c) Not c.IsSchliessungsNrNull AndAlso c.SchliessungsNr = CStr(k("SchlNr"))))
             If given Is Nothing Then
                 Dim n As Integer = 0
                 Dim number As String
