@@ -97,4 +97,23 @@ Public Class DbRoundTripTests
         Assert.Equal(3, _db.OrderManager.GetStoredSikas(False).StoredSikas.Count(Function(r) r.Anlagennummer = "DAL-1"))
     End Sub
 
+    ' Next steps > Contact (issue 36): the installation's contact row the order manager writes must not
+    ' keep the order list from loading.
+    <Fact>
+    Public Sub AnInstallationWithAnAssignedContactIsListedByTheOrderList()
+        Dim order As DsAuftrag = _db.OrderManager.GetNewOrder()
+        Dim kopf = order.AuftragsKopf.AddNewAuftragsKopfRow(PRIDARIX.CyriVik.Common.Enums.AuftragsArt.Neuanlage, order.AuftragsStatus(0).ID)
+        order.AnlagenKopf.AddNewAnlagenKopfRow("K7654321")
+        Assert.True(_db.OrderManager.UpdateOrderNeu(order, "test", Nothing, Nothing))
+        Dim book = _db.OrderManager.GetAddressBook()
+        Dim contact = book.AddNewAuftragsAdressenRow(True)
+        _db.OrderManager.UpdateAddressBook(book)
+
+        Assert.True(_db.OrderManager.AssociatAdressWithInstallation("K7654321", contact))
+
+        Dim list As DsAuftrag = _db.OrderManager.GetOrderList(New PRIDARIX.CyriVik.Common.TransferObjects.OrderFilter())
+        Assert.NotNull(list)
+        Assert.Contains(list.AuftragsKopf, Function(k) k.ID = kopf.ID)
+    End Sub
+
 End Class
