@@ -21,8 +21,7 @@ Partial Public Class DsAuftrag
         auftkopf.AuftragsArt = Common.Enums.AuftragsArt.PP
         auftkopf.AuftragsDatum = Date.Today
         auftkopf.Erledigt = False
-        ' A status row with Bezeichnung "n" must exist, because First throws when there is none.
-        auftkopf.KundenAuftragsStatusRow = KundenAuftragsStatus.First(Function(k) k.Bezeichnung = "n")
+        auftkopf.CustomerStatus = TableValues.KundenAuftragsStatus.Neu
         ' The planning order's number, status date and creator are not carried into the reorder.
         auftkopf.SetPRIDARIXAuftragsNrNull()
         auftkopf.SetPridarixStatusDatumNull()

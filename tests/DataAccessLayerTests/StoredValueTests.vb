@@ -50,4 +50,27 @@ Public Class StoredValueTests
         Assert.Equal({1, 2, 3}, order.Schliessungen.Select(Function(s) s.SPos).OrderBy(Function(s) s).ToArray())
     End Sub
 
+    ' Orders context menu > Planned items fetch (issue 45): the plan's planned items become a reorder of call-offs.
+    <Fact>
+    Public Sub ThePlannedItemsOfALockingPlanBecomeAReorderTheDatabaseTakes()
+        Dim plan As DsAuftrag = _db.OrderManager.GetNewOrder()
+        Dim kopf = plan.AuftragsKopf.AddNewAuftragsKopfRow(AuftragsArt.Schliessplan, plan.AuftragsStatus(0).ID)
+        Dim anlage = plan.AnlagenKopf.AddNewAnlagenKopfRow("4545")
+        ' A planned cylinder at SPos 1 (a closure, quantities 0/0) and an ordered one at SPos 2.
+        For Each spos As Integer In {1, 2}
+            Dim pos = plan.Positionen.AddNewPositionenRow(kopf.ID, "N")
+            pos.AnlagenKopfId = anlage.ID
+            pos.SchliessungenID = plan.Schliessungen.AddNewSchliessungenRow(anlage.ID, spos, Nothing, Nothing, "Z", "N").ID
+            pos.AnzahlZ = spos - 1
+        Next
+
+        Dim order As DsAuftrag = plan.SwitchSpLtoPpReorder()
+
+        Assert.True(_db.OrderManager.UpdateOrderNeu(order, "test", Nothing, Nothing))
+        Dim saved As DsAuftrag = _db.OrderManager.GetOrderByAuftragsKopfId(kopf.ID)
+        Assert.Equal(AuftragsArt.Nachbestellung, saved.Kopf.AuftragsArt)
+        Assert.Equal({1}, saved.Positionen.Select(Function(p) p.SchliessungenRow.SPos).ToArray())
+        Assert.Equal("A", saved.Positionen.Single().AuftragskennzeichenID)
+    End Sub
+
 End Class

@@ -38,8 +38,9 @@
         NeueSerie
         PB
         Pluspostenliste
-        PP
-        Prod
+        ' The order a locking plan's planned items are fetched into is the stored reorder; the kinds after it keep their values.
+        PP = Nachbestellung
+        Prod = 23
         ProdErsatz
         Sonstige
         SplitInstallation
