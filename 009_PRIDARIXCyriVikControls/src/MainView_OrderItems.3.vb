@@ -156,9 +156,16 @@ Partial Public Class MainView_OrderItems
     ''' <summary>
     ''' AndAlso skips the header checks when there is no current order, which leaves the column
     ''' hidden. Otherwise the column shows if the header has a delivery date or an order number.
+    ''' The grids let go of a closed order's positions (ActivateControl binds them again): Send order
+    ''' saves the closed order on its worker thread, where grids still bound to it moved their current
+    ''' cell and froze the program under Mono.
     ''' </summary>
     Private Sub CurrentOrderChanged(sender As Object, e As EventArgs)
         Me.ShowDeliveryDateOrderColumn = CyriVikContext.CurrentAuftragsKopfRow IsNot Nothing AndAlso (CyriVikContext.CurrentAuftragsKopfRow.ContainsDeliveryDate OrElse CyriVikContext.CurrentAuftragsKopfRow.ContainsOrderNo)
+        If CyriVikContext.CurrentOrder Is Nothing Then
+            dgvItems.DataSource = Nothing
+            dgvGroupKeys.DataSource = Nothing
+        End If
     End Sub
 
     Public Overrides Sub ActivateControl()
