@@ -707,8 +707,7 @@ Public Class KwdManager
                 End Select
 
                 'Auftragspositionsreihenfolge = Position in der Datei
-                ' The cylinder position takes the file's number: AddNewPositionenRow numbers it after the one it is given.
-                Dim zylPosRow As DsAuftrag.PositionenRow = Me.Order.Positionen.AddNewPositionenRow(kopfRow.ID, schliessungsKennzeichen, PositionenArt.Lieferposition, posNr - 1)
+                Dim zylPosRow As DsAuftrag.PositionenRow = Me.Order.Positionen.AddNewPositionenRow(kopfRow.ID, schliessungsKennzeichen, PositionenArt.Lieferposition, posNr)
 
                 If Not anlRow Is Nothing Then zylPosRow.AnlagenKopfId = anlRow.ID
                 zylPosRow.AnzahlZ = anzahlVerpackung

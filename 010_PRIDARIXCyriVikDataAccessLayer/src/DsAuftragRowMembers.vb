@@ -43,37 +43,35 @@ Partial Public Class DsAuftrag
     Partial Public Class PositionenDataTable
 
         ''' <summary>
-        ''' Adds a new position of the order with the given order mark and kind. It is numbered
-        ''' after <paramref name="afterAuftragsPositionNr"/>, or last when that is -1.
+        ''' Adds a new position of the order with the given order mark and kind, numbered by
+        ''' SetOrderlineNumber with <paramref name="auftragsPositionNr"/>.
         ''' </summary>
         Public Function AddNewPositionenRow(ByVal auftragsKopfId As Guid, ByVal auftragskennzeichenId As String,
                                            Optional ByVal positionenArt As PositionenArt = PositionenArt.Unknown,
-                                           Optional ByVal afterAuftragsPositionNr As Integer = -1) As PositionenRow
+                                           Optional ByVal auftragsPositionNr As Integer = -1) As PositionenRow
             Dim row As PositionenRow = Me.NewPositionenRow()
             row.ID = Guid.NewGuid()
             row.AuftragsKopfID = auftragsKopfId
             row.AuftragskennzeichenID = auftragskennzeichenId
             row.PositionenArt = positionenArt
             Me.AddPositionenRow(row)
-            SetOrderlineNumber(row, afterAuftragsPositionNr)
+            SetOrderlineNumber(row, auftragsPositionNr)
             Return row
         End Function
 
         ''' <summary>
-        ''' Gives the position the number after <paramref name="afterAuftragsPositionNr"/> and, when another
-        ''' has that number, moves the later positions one down; with -1 the number after the highest one.
+        ''' Gives the position the number <paramref name="auftragsPositionNr"/> its caller means it to have (one
+        ''' read from a file, or one the caller made room for or renumbers after); with 0 the lowest number no
+        ''' other position has, with -1 the number after the highest one. No other position is moved.
         ''' </summary>
-        Public Sub SetOrderlineNumber(ByVal row As PositionenRow, ByVal afterAuftragsPositionNr As Integer)
+        Public Sub SetOrderlineNumber(ByVal row As PositionenRow, ByVal auftragsPositionNr As Integer)
             Dim others = Me.Where(Function(p) p.IsValid() AndAlso p IsNot row).ToList()
-            If afterAuftragsPositionNr = -1 Then
+            If auftragsPositionNr = -1 Then
                 row.AuftragsPositionNr = If(others.Any(), others.Max(Function(p) p.AuftragsPositionNr), 0) + 1
+            ElseIf auftragsPositionNr = 0 Then
+                row.AuftragsPositionNr = Enumerable.Range(1, others.Count + 1).First(Function(nr) Not others.Any(Function(o) o.AuftragsPositionNr = nr))
             Else
-                If others.Any(Function(o) o.AuftragsPositionNr = afterAuftragsPositionNr + 1) Then
-                    For Each p As PositionenRow In others.Where(Function(o) o.AuftragsPositionNr > afterAuftragsPositionNr)
-                        p.AuftragsPositionNr += 1
-                    Next
-                End If
-                row.AuftragsPositionNr = afterAuftragsPositionNr + 1
+                row.AuftragsPositionNr = auftragsPositionNr
             End If
         End Sub
 

@@ -30,18 +30,19 @@ Public Class RowValidityTests
     End Sub
 
     <Fact>
-    Public Sub NewPositionsAreNumberedAfterTheGivenOneOrLast()
+    Public Sub NewPositionsTakeTheGivenNumberTheLowestFreeOneOrTheNextAfterTheHighest()
         Dim ds As New DsAuftrag() With {.EnforceConstraints = False}
         Dim kopf = Guid.NewGuid()
         Dim first = ds.Positionen.AddNewPositionenRow(kopf, "N")
-        Dim second = ds.Positionen.AddNewPositionenRow(kopf, "N")
-        Dim between = ds.Positionen.AddNewPositionenRow(kopf, "N", PositionenArt.Unknown, 1)
+        Dim given = ds.Positionen.AddNewPositionenRow(kopf, "N", PositionenArt.Unknown, 3)
+        Dim lowestFree = ds.Positionen.AddNewPositionenRow(kopf, "N", PositionenArt.Unknown, 0)
+        Dim last = ds.Positionen.AddNewPositionenRow(kopf, "N")
 
-        Assert.Equal({1, 3, 2}, {first.AuftragsPositionNr, second.AuftragsPositionNr, between.AuftragsPositionNr})
+        Assert.Equal({1, 3, 2, 4}, {first.AuftragsPositionNr, given.AuftragsPositionNr, lowestFree.AuftragsPositionNr, last.AuftragsPositionNr})
 
         first.Delete()
         ds.Positionen.SeriallyNumberAuftragsPositionenNr(0)
-        Assert.Equal({2, 1}, {second.AuftragsPositionNr, between.AuftragsPositionNr})
+        Assert.Equal({2, 1, 3}, {given.AuftragsPositionNr, lowestFree.AuftragsPositionNr, last.AuftragsPositionNr})
     End Sub
 
 End Class

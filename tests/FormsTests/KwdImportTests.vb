@@ -75,4 +75,34 @@ Public Class KwdImportTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub AKwdFileWithTwoGroupKeysImportsWithTheFilesPositionNumbers()
+        Assert.True(CyriVikContext.Current.LoginUser(LoggedInUserFixture.Login, LoggedInUserFixture.Password))
+        ' A grand master key A1 (position 1) and a group key A2 (position 2), as every GH plan with GS keys has,
+        ' and the cylinder positions 3 and 4 whose keys' K lines, after the group keys, name them.
+        Dim file = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".kwd")
+        IO.File.WriteAllLines(file, {"O;KWD;1;2;20261215;pridarix-Matrix;1;1;1;1;701;103;601;512;403;;;",
+                                     "L;PRIDARIX;SK6;H7770002;GH;15;ohne Zertifikat;10.12.2026;SobezKz Zylinder: (00) SobezKz Schluessel: (00);0;0;1;1;1;+CLIQ-nein",
+                                     "A;A1;GHS;00ZA21;;GHS;;;H7770002;", "A;A2;GS1;00ZA22;;GS;;;H7770002;",
+                                     "C;1;Door one;00ZA23;;E;;;1;H7770002;", "C;2;Door two;00ZA24;;Z;;;1;H7770002;",
+                                     "D;Room 1;;;;Z1/1;Z531,L=35/30,OF=MV;;;;;0000000008/11.12.2026;1;0;;0;H7770002;1;;;3;;",
+                                     "D;Room 2;;;;Z1/2;Z531,L=30/30,OF=MV;;;;;0000000008/11.12.2026;2;0;;0;H7770002;2;;;4;;",
+                                     "K;GHS;;;S1/1;00;;;GHS;;;0000000008/11.12.2026;1;0;0;0;H7770002;A1;;;1;;",
+                                     "K;GS1;;;S1/2;00;;;GS1;;;0000000008/11.12.2026;1;0;0;0;H7770002;A2;;;2;;",
+                                     "K;;;;Z1/1;00;;;Room 1;;;0000000008/11.12.2026;3;0;0;1;H7770002;1;;;3;;",
+                                     "K;;;;Z1/2;00;;;Room 2;;;0000000008/11.12.2026;4;0;0;1;H7770002;2;;;4;;",
+                                     "F;A1;1;", "F;A1;2;", "F;A2;1;", "F;2;2;"}, Text.Encoding.GetEncoding(1252))
+        Try
+            Dim imported = New PRIDARIX.CyriVik.DTS.KwdManager().Import(InfoManager.Current.OrderManager.GetNewOrder(), file, New DsArtikel())
+
+            ' Number, page/line, closure and keys of each position, as the file gives them.
+            Assert.Equal({"1:S1/1:A1:1", "2:S1/2:A2:1", "3:Z1/1:1:3", "4:Z1/2:2:4"},
+                         imported.Positionen.OrderBy(Function(p) p.AuftragsPositionNr).Select(Function(p) p.AuftragsPositionNr & ":" & p.SeiteZeile & ":" & p.SchliessungenRow.FullSPos & ":" & p.AnzahlS))
+            Assert.Equal({"2/2", "A1/1", "A1/2", "A2/1"}, imported.Funktionen.Select(Function(f) f.SchliessungenRowByFK_Schliessungen_FunktionenXSchlId.FullSPos & "/" &
+                                                                                                f.SchliessungenRowByFK_Schliessungen_FunktionenYSchlId.FullSPos).OrderBy(Function(s) s))
+        Finally
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
 End Class
