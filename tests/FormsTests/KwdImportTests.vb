@@ -105,4 +105,28 @@ Public Class KwdImportTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub TheKwdExportOfAGrandMasterAndAMasterKeySystemImportsWithItsInstallationTypeAndProfile()
+        Assert.True(CyriVikContext.Current.LoginUser(LoggedInUserFixture.Login, LoggedInUserFixture.Password))
+        ' File > Export > KWD writes the installation type's and the profile's names (Grand master key system,
+        ' Vector 1; Master key system, 30), which the import reads back.
+        For Each platform In {({"SK6", "GH", "15"}), ({"P6", "H", "30"})}
+            Dim plan As DsAuftrag = InfoManager.Current.OrderManager.GetOrderByAuftragsKopfIdWithoutLocking(_fixture.OrderId)
+            plan.AuftragsKopf(0).AuftragsArt = AuftragsArt.Spl
+            plan.AnlagenKopf(0).AnlagenNr = "4713"
+            plan.AnlagenKopf(0).AnlagenSystem = platform(0)
+            plan.AnlagenKopf(0).AnlagenArt = platform(1)
+            plan.AnlagenKopf(0).ProfilAusfuehrung = platform(2)
+            Dim file = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".kwd")
+            Try
+                PRIDARIX.CyriVik.DTS.KwdManager.ExportKWD(plan, file, False)
+                Dim imported = New PRIDARIX.CyriVik.DTS.KwdManager().Import(InfoManager.Current.OrderManager.GetNewOrder(), file, New DsArtikel())
+
+                Assert.Equal(platform, {imported.AnlagenKopf(0).AnlagenSystem, imported.AnlagenKopf(0).AnlagenArt, imported.AnlagenKopf(0).ProfilAusfuehrung})
+            Finally
+                IO.File.Delete(file)
+            End Try
+        Next
+    End Sub
+
 End Class
