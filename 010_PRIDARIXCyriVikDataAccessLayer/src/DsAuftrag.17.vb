@@ -108,7 +108,7 @@ Partial Class DsAuftrag
         Public Function GetEGroupPositions(eGroupId As Guid) As IEnumerable(Of DsAuftrag.PositionenRow)
             ' Unlike the other queries, rows are not passed through IsValid here. The result is
             ' evaluated anew on each enumeration.
-            Return Me.Where(Function(p As PositionenRow) Not p.IsESchliessungenIDNull AndAlso p.ESchliessungenID = eGroupId)
+            Return Me.Where(Function(p As PositionenRow) Not p.IsESchliessungenIDNull AndAlso Not p.ESchliessungenRow.IsEGruppenIDNull AndAlso p.ESchliessungenRow.EGruppenID = eGroupId)
         End Function
 
         Public Function GetAnzahlWebHostingPositionen() As Integer
