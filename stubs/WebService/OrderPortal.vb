@@ -18,6 +18,8 @@ Public Class OrderPortal
     Private Shared ReadOnly LockingPlanArt As String = CInt(Enums.AuftragsArt.Schliessplan).ToString()
     Private Shared ReadOnly DataRequestArt As String = CInt(Enums.AuftragsArt.Datenanforderung).ToString()
     Private Shared ReadOnly AuthenticationArt As String = CInt(Enums.AuftragsArt.Freischaltantrag).ToString()
+    Private Shared ReadOnly NewInstallationArts As String() = {CInt(Enums.AuftragsArt.Neuanlage).ToString(), CInt(Enums.AuftragsArt.Serie).ToString()}
+    Private Shared ReadOnly ExtensionArt As String = CInt(Enums.AuftragsArt.Erweiterung).ToString()
 
     ' Order state codes (the program's TableValues.Auftragsstatus).
     Private Const StateSent As String = "v"
@@ -276,9 +278,10 @@ Public Class OrderPortal
     End Function
 
     ''' <summary>
-    ''' A pending request is answered from the newest order held for its installation number;
-    ''' without an installation number, or with one no held order has, it is faulty. A provided plan
-    ''' not picked up within PlanLifetime expires.
+    ''' A pending request is answered from the newest new installation or series order held for its
+    ''' installation number (with none, from the newest order held for it); without an installation
+    ''' number, or with one no held order has, it is faulty. A provided plan not picked up within
+    ''' PlanLifetime expires.
     ''' </summary>
     Private Sub EvaluateRequests(kundenNr As String)
         For Each request As DataRow In CustomerOrders(kundenNr).Where(Function(r) CStr(r("ArtID")) = DataRequestArt).ToArray()
@@ -287,7 +290,7 @@ Public Class OrderPortal
                 Dim anlagenNr As String = If(request("AnlagenNr") Is DBNull.Value, "", CStr(request("AnlagenNr")))
                 Dim source As DataRow = _orders.Rows.Cast(Of DataRow).
                     Where(Function(r) IsOrder(r) AndAlso anlagenNr <> "" AndAlso String.Equals(If(r("AnlagenNr") Is DBNull.Value, "", CStr(r("AnlagenNr"))), anlagenNr, StringComparison.OrdinalIgnoreCase)).
-                    OrderByDescending(Function(r) CDate(r("Received"))).FirstOrDefault()
+                    OrderByDescending(Function(r) NewInstallationArts.Contains(CStr(r("ArtID")))).ThenByDescending(Function(r) CDate(r("Received"))).FirstOrDefault()
                 If source IsNot Nothing Then
                     request("PlanSource") = source("ID")
                     SetState(request, StateProvided, "Locking plan provided.")
@@ -301,13 +304,19 @@ Public Class OrderPortal
     End Sub
 
     ''' <summary>
-    ''' The request's plan: a copy of its source order under the request's ID, every other row ID
-    ''' of the copy new, as a locking plan (AuftragsArt Schliessplan) of the requesting customer.
+    ''' The request's plan: a copy of its source order with the closures of the extensions sent for
+    ''' its installation after it (AddClosures), under the request's ID, every other row ID of the
+    ''' copy new, as a locking plan (AuftragsArt Schliessplan) of the requesting customer.
     ''' </summary>
     Private Function LockingPlan(request As DataRow) As DataSet
         Dim plan As DataSet = DirectCast(Activator.CreateInstance(_orderType), DataSet)
         plan.EnforceConstraints = False
         plan.ReadXml(OrderFile(CType(request("PlanSource"), Guid)), XmlReadMode.IgnoreSchema)
+        Dim source As DataRow = _orders.Rows.Find(request("PlanSource"))
+        For Each extension As DataRow In _orders.Rows.Cast(Of DataRow).Where(Function(r) CStr(r("ArtID")) = ExtensionArt AndAlso String.Equals(TryCast(r("AnlagenNr"), String), CStr(source("AnlagenNr")), StringComparison.OrdinalIgnoreCase) AndAlso
+                                                                                 CDate(r("Received")) > CDate(source("Received"))).OrderBy(Function(r) CDate(r("Received"))).ToArray()
+            AddClosures(DirectCast(plan, DsAuftrag), extension)
+        Next
 
         Dim newIds As New Dictionary(Of Guid, Guid) From {{CType(request("PlanSource"), Guid), CType(request("ID"), Guid)}}
         Dim orderTables As DataTable() = plan.Tables.Cast(Of DataTable).Where(Function(t) Not LookupTables.Contains(t.TableName)).ToArray()
@@ -341,6 +350,74 @@ Public Class OrderPortal
         GiveKeyNumbers(DirectCast(plan, DsAuftrag), request)
         plan.AcceptChanges()
         Return plan
+    End Function
+
+    ''' <summary>
+    ''' Takes an extension's closures of the plan's installations into the plan, with their
+    ''' positions, the functions that open them, their groups, electronic closures and features,
+    ''' under the plan's head and its installation of the same number; the positions carry the
+    ''' extension's portal number and date and are numbered after the plan's.
+    ''' A closure at a place (ClosurePlace) the plan holds is the newer version of that closure: it
+    ''' keeps the closure's ID, so the functions of its key on other closures stay, and the rows of
+    ''' each kind it brings (positions, functions, groups, ...) take the place of those of that kind
+    ''' the closure had.
+    ''' </summary>
+    Private Sub AddClosures(plan As DsAuftrag, extension As DataRow)
+        Dim part As DsAuftrag = ReceivedOrder(CType(extension("ID"), Guid))
+        NumberPositions(part, extension)
+        ' LoadDataRow below finds a plan row by its original version only.
+        plan.AcceptChanges()
+        Dim newIds As New Dictionary(Of Guid, Guid) From {{part.Kopf.ID, plan.Kopf.ID}}
+        For Each installation As DsAuftrag.AnlagenKopfRow In part.AnlagenKopf
+            Dim same As DsAuftrag.AnlagenKopfRow = plan.AnlagenKopf.FirstOrDefault(Function(i) String.Equals(TryCast(i("AnlagenNr"), String), TryCast(installation("AnlagenNr"), String), StringComparison.OrdinalIgnoreCase))
+            If same IsNot Nothing Then newIds.Add(installation.ID, same.ID)
+        Next
+        For Each closure As DsAuftrag.SchliessungenRow In part.Schliessungen.Where(Function(c) Not newIds.ContainsKey(c.AnlagenKopfID)).ToArray()
+            RemoveWithChildren(closure)
+        Next
+        For Each closure As DsAuftrag.SchliessungenRow In part.Schliessungen.Where(Function(c) Not c.IsSPosNull)
+            Dim same As DsAuftrag.SchliessungenRow = plan.Schliessungen.FirstOrDefault(Function(c) c.AnlagenKopfID = newIds(closure.AnlagenKopfID) AndAlso ClosurePlace(c) = ClosurePlace(closure))
+            If same Is Nothing Then Continue For
+            newIds.Add(closure.ID, same.ID)
+            For Each relation As DataRelation In plan.Schliessungen.ChildRelations.Cast(Of DataRelation).Where(Function(r) r.RelationName <> "FK_Schliessungen_FunktionenXSchlId" AndAlso closure.GetChildRows(r.RelationName).Any())
+                For Each child As DataRow In same.GetChildRows(relation)
+                    RemoveWithChildren(child)
+                Next
+            Next
+        Next
+        For Each position As DsAuftrag.PositionenRow In part.Positionen.Where(Function(p) p.IsSchliessungenIDNull).ToArray()
+            RemoveWithChildren(position)
+        Next
+        Dim lastPositionNr As Integer = plan.Positionen.Select(Function(p) p.AuftragsPositionNr).DefaultIfEmpty(0).Max()
+        For Each position As DsAuftrag.PositionenRow In part.Positionen
+            position.AuftragsPositionNr += lastPositionNr
+        Next
+        For Each table As DataTable In {part.Schliessungen, part.Funktionen, part.EGruppen, part.ESchliessungen, part.EFunktionen, part.Positionen, part.Merkmale}
+            For Each row As DataRow In table.Rows
+                If table Is part.Merkmale AndAlso {"AuftragsPositionenID", "SchliessungenID", "EGruppenID", "ESchliessungenID"}.All(Function(c) row(c) Is DBNull.Value) Then Continue For
+                For Each column As DataColumn In table.Columns.Cast(Of DataColumn).Where(Function(c) c.DataType Is GetType(Guid) AndAlso Not c.ReadOnly)
+                    Dim newId As Guid
+                    If row(column) IsNot DBNull.Value AndAlso newIds.TryGetValue(CType(row(column), Guid), newId) Then row(column) = newId
+                Next
+                plan.Tables(table.TableName).LoadDataRow(row.ItemArray, False)
+            Next
+        Next
+    End Sub
+
+    ''' <summary>Takes the row out of its table, with the rows that hang on it.</summary>
+    Private Shared Sub RemoveWithChildren(row As DataRow)
+        If row.RowState = DataRowState.Detached Then Exit Sub
+        For Each relation As DataRelation In row.Table.ChildRelations
+            For Each child As DataRow In row.GetChildRows(relation)
+                RemoveWithChildren(child)
+            Next
+        Next
+        row.Table.Rows.Remove(row)
+    End Sub
+
+    ''' <summary>A closure's place in its installation: SposKennzeichen and SPos ("" without them).</summary>
+    Private Shared Function ClosurePlace(closure As DsAuftrag.SchliessungenRow) As String
+        Return If(closure.IsSposKennzeichenNull, "", closure.SposKennzeichen) & If(closure.IsSPosNull, "", CStr(closure.SPos))
     End Function
 
     ''' <summary>
@@ -411,7 +488,7 @@ Public Class OrderPortal
     Private Sub GiveKeyNumbers(plan As DsAuftrag, request As DataRow)
         For Each closure As DsAuftrag.SchliessungenRow In plan.Schliessungen.Where(Function(c) c.IsSchliessungsNrNull OrElse c.SchliessungsNr.Trim() = "")
             Dim anlagenNr As String = closure.AnlagenKopfRow.AnlagenNr
-            Dim place As String = If(closure.IsSposKennzeichenNull, "", closure.SposKennzeichen) & If(closure.IsSPosNull, "", CStr(closure.SPos))
+            Dim place As String = ClosurePlace(closure)
             Dim given As DataRow = _keys.Rows.Cast(Of DataRow).FirstOrDefault(Function(k) Object.Equals(k("AnlagenNr"), anlagenNr) AndAlso Object.Equals(k("Place"), place) AndAlso
                 Not plan.Schliessungen.Any(Function(c) Not c.IsSchliessungsNrNull AndAlso c.SchliessungsNr = CStr(k("SchlNr"))))
             If given Is Nothing Then

@@ -31,8 +31,12 @@ Partial Public Class SendOrderTests
         Dim args As New OrderManager.SendOrderArgs With {.Order = order, .User = user, .Url = _service.Url}
         _info.OrderManager.SendOrder2(args)
         Assert.True(args.OrderSent)
-        SendNewOrder(user, AuftragsArt.Datenanforderung, anlagenNr)
+        Return PlanFetchedAgain(user, anlagenNr)
+    End Function
 
+    ''' <summary>A request for the installation's locking plan, sent; the plan fetched.</summary>
+    Private Function PlanFetchedAgain(user As DsBenutzer, anlagenNr As String) As DsAuftrag
+        SendNewOrder(user, AuftragsArt.Datenanforderung, anlagenNr)
         Dim loaded As String() = Nothing, expired As String() = Nothing, incorrect As String() = Nothing
         Dim mustRestart As Boolean
         _info.OrderManager.GetLockingPlans(loaded, expired, incorrect, user, _service.Url, mustRestart)
