@@ -375,7 +375,7 @@ Public Class TaldetraManager
 
                     Dim orderlineType = GetOrderlineType(posRow)
 
-                    If orderlineType <> VAL_OrderlineTypes.Key OrElse
+                    If orderlineType <> VAL_OrderlineTypes.mechKey OrElse
 						Not posRow.IsArtikelNrNull OrElse
 						posRow.AnzahlS <> 0 Then
                         ' The line ID is the position ID, so all line features below link by
@@ -400,14 +400,14 @@ Public Class TaldetraManager
                         insLine.UsesTaldetraCatalog = False
 
                         Select Case orderlineType
-                            Case VAL_OrderlineTypes.Key
+                            Case VAL_OrderlineTypes.mechKey
                                 insLine.KeyCode_ME_ID = posRow.SchliessungenID
-                            Case VAL_OrderlineTypes.Space
+                            Case VAL_OrderlineTypes.mechCyl
                                 insLine.CylinderCode_ME_ID = posRow.SchliessungenID
                                 If Not posRow.SchliessungenRow.IstOhneSchluessel Then
                                     insLine.KeyCode_ME_ID = posRow.SchliessungenID
                                 End If
-                            Case VAL_OrderlineTypes.ElectronicKey
+                            Case VAL_OrderlineTypes.eKey
                                 insLine.KeyCode_EL_ID = posRow.ESchliessungenID
                                 insLine.KeyCode_ME_ID = posRow.SchliessungenID
                                 ' The electronic closing's designation replaces the position text
@@ -418,10 +418,10 @@ Public Class TaldetraManager
                                 If Not posRow.ESchliessungenRow.IsSobezNull Then
                                     insLine.Description2 = posRow.ESchliessungenRow.Sobez
                                 End If
-                            Case VAL_OrderlineTypes.ElectronicSpace
+                            Case VAL_OrderlineTypes.eCyl
                                 insLine.CylinderCode_ME_ID = posRow.SchliessungenID
                                 insLine.CylinderCode_EL_ID = posRow.ESchliessungenID
-                            Case VAL_OrderlineTypes.Other
+                            Case VAL_OrderlineTypes.others
                                 ' Each programming-key position gets its own new key coding of
                                 ' type P, number 0, named after the installation number.
                                 If posRow.IsProgrammierSchluessel Then
@@ -1711,18 +1711,18 @@ Public Class TaldetraManager
     End Function
 
     ''' <summary>
-    ''' No closing gives Other if anything is ordered, and CylinderGroup otherwise. With a closing,
-    ''' keys only (AnzahlZ 0, AnzahlS &gt; 0) give Key or ElectronicKey, and anything else gives
-    ''' Space or ElectronicSpace.
+    ''' No closing gives others if anything is ordered, and txt otherwise. With a closing,
+    ''' keys only (AnzahlZ 0, AnzahlS &gt; 0) give mechKey or eKey, and anything else gives
+    ''' mechCyl or eCyl.
     ''' </summary>
     Private Shared Function GetOrderlineType(ByVal posRow As DsAuftrag.PositionenRow) As VAL_OrderlineTypes
         If posRow.IsSchliessungenIDNull Then
             'Not Key Not Zyl
             If posRow.AnzahlS > 0 OrElse posRow.AnzahlZ > 0 _
                     OrElse Not posRow.ArtikelNr = String.Empty Then
-                Return VAL_OrderlineTypes.Other
+                Return VAL_OrderlineTypes.others
             Else
-                Return VAL_OrderlineTypes.CylinderGroup
+                Return VAL_OrderlineTypes.txt
             End If
 
         Else
@@ -1733,21 +1733,21 @@ Public Class TaldetraManager
                 If noCylinderLine Then
 
                     'Einfacher Schlüssel
-                    Return VAL_OrderlineTypes.Key
+                    Return VAL_OrderlineTypes.mechKey
 
                 Else
                     'Einfacher Zylinder bzw. Zylindergruppeneinzelposition
-                    Return VAL_OrderlineTypes.Space
+                    Return VAL_OrderlineTypes.mechCyl
                 End If
 
             Else
                 If noCylinderLine Then
 
-                    Return VAL_OrderlineTypes.ElectronicKey
+                    Return VAL_OrderlineTypes.eKey
                 Else
                     'Elektronik Zylinderwerte
 
-                    Return VAL_OrderlineTypes.ElectronicSpace
+                    Return VAL_OrderlineTypes.eCyl
                 End If
 
             End If

@@ -139,6 +139,26 @@ Public Class ExportImportTests
     End Sub
 
     <Fact>
+    Public Sub ATaldetraExportImportedAgainHasItsKeyAndCylinderLinesConfirmed()
+        InfoManager.Configure(_database.ConnectionString, 1)
+        Dim order = _database.SmallLockingPlan()
+        order.Kopf.AuftragsArt = Enums.AuftragsArt.Spl
+        order.Anlage.AnlagenSystem = "P5"
+        order.Anlage.ProfilAusfuehrung = "32"
+        order.Anlage.AnlagenArt = "H"
+        Dim file = TempFile(".xml")
+        Try
+            Assert.True(New TaldetraManager(order).WriteOrderAsSamXml(New FileInfo(file)))
+            Dim imported = TaldetraManager.ReadOrderFromTaldetraXml(file, True)
+
+            ' The master key's line (mechKey) and the cylinders' lines (mechCyl) are lines the import confirms.
+            Assert.Equal({"S100", "Z200", "Z200"}, imported.Positionen.Where(Function(p) p.IsValid AndAlso p.ArtikelBU = ArtikelBu.confirmed).OrderBy(Function(p) p.AuftragsPositionNr).Select(Function(p) p.ArtikelNr))
+        Finally
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ASamFileOfAPlatformOfTheItemCatalogueImportsAgain()
         InfoManager.Configure(_database.ConnectionString, 1)
         ' The item catalogue that ships beside the program, as start-up reads it; the export takes

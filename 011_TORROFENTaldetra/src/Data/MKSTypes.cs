@@ -72,16 +72,7 @@ namespace TORROFEN.Taldetra.Data
     eKey = 2,
     eCyl = 3,
     txt = 4,
-    others = 5,
-
-    // Line kinds of the DTS export, which writes the name (ToString) as OrderlineType; own
-    // values, so that the name written is always the one set.
-    Key = 6,
-    Space = 7,
-    ElectronicKey = 8,
-    ElectronicSpace = 9,
-    Other = 10,
-    CylinderGroup = 11
+    others = 5
   }
 
   #region 27xx - Coding key and cylinder enumerations
