@@ -590,7 +590,10 @@ Public Class DataGridTreeView
                 Next
 
                 ' All removable items are passed in one call. Items that refuse removal are
-                ' counted and reported afterwards.
+                ' counted and reported afterwards. The current cell is let go first, while its
+                ' row and item still stand: Mono's grid kept the cell of a removed last row, and
+                ' the next click into the grid ended the program.
+                CurrentCell = Nothing
                 Me._treeHandler.Remove(removeListe.ToArray)
             End If
 

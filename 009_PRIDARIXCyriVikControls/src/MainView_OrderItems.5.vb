@@ -463,6 +463,9 @@ Partial Public Class MainView_OrderItems
                 If item Is Nothing OrElse Not TypeOf item Is EGroupItem Then Exit Sub
 
                 Try
+                    ' As in DeleteSeletedRows, the grid lets go of its current cell while the
+                    ' group's rows still stand.
+                    dgvElectronicKeys.CurrentCell = Nothing
                     DirectCast(item, EGroupItem).Remove(AddressOf OnConformationRequired)
                 Catch ex As UserInformationException
                     ShowWarnings(ex.Message)

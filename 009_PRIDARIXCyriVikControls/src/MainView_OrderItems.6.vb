@@ -790,6 +790,13 @@ Partial Public Class MainView_OrderItems
         End Try
     End Sub
 
+    ' The row whose cell the group-key grid's editor was opened on.
+    Private _groupKeyEditRow As DataRow
+
+    Private Sub dgvGroupKeys_CellBeginEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellCancelEventArgs) Handles dgvGroupKeys.CellBeginEdit
+        _groupKeyEditRow = TryCast(dgvGroupKeys.Rows(e.RowIndex).DataBoundItem, DataRowView)?.Row
+    End Sub
+
     Private Sub dgvGroupKeys_CellValuePushed(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellValueEventArgs) Handles dgvGroupKeys.CellValuePushed
         If (_curOrder Is Nothing) Then
             Exit Sub
@@ -807,6 +814,10 @@ Partial Public Class MainView_OrderItems
             Select Case e.ColumnIndex
                 Case colGK_Bezeichnung.Index
                     dr = DirectCast(DirectCast(dgvGroupKeys.Rows(e.RowIndex).DataBoundItem, DataRowView).Row, DsAuftrag.PositionenRow)
+                    ' Mono's grid ends an edit under the row index it was opened on, also when
+                    ' rows were added or removed meanwhile and another position stands there:
+                    ' that edit's text is not that position's name.
+                    If dgvGroupKeys.IsCurrentCellInEditMode AndAlso dgvGroupKeys.CurrentCellAddress.Y = e.RowIndex AndAlso dr IsNot _groupKeyEditRow Then Exit Sub
                     ' Writes happen only when the value changed, so re-committing the same text
                     ' does not modify the closure row.
                     If dr.SchliessungenRow.IsBezeichnungNull OrElse Not dr.SchliessungenRow.Bezeichnung.Equals(val) Then

@@ -26,4 +26,84 @@ Partial Public Class OrderItemsViewTests
         End Using
     End Sub
 
+    ' A click on a cell of the grid, as the mouse gives it.
+    Private Shared Sub ClickCell(grid As DataGridView, column As Integer, row As Integer)
+        Dim cell = grid.GetCellDisplayRectangle(column, row, False)
+        For Each handler In {"OnMouseDown", "OnMouseUp"}
+            GetType(Control).GetMethod(handler, System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic).Invoke(grid, {New MouseEventArgs(MouseButtons.Left, 1, cell.X + 5, cell.Y + 5, 0)})
+        Next
+    End Sub
+
+    ' Takes each dialog of the view at its first choice (OK, Yes), a new group key named "Main MK".
+    Private Shared Sub AcceptDialogs(sender As Object, e As EventArgs)
+        For Each dialog In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal).ToList()
+            If TypeOf dialog Is PRIDARIX.CyriVik.Controls.frm2InputBoxes Then DirectCast(dialog, PRIDARIX.CyriVik.Controls.frm2InputBoxes).ValueText1 = "Main MK"
+            dialog.DialogResult = DirectCast(dialog.AcceptButton, Button).DialogResult
+        Next
+    End Sub
+
+    ' Delete item on the last group key, Delete key on the last electronic key and Delete group on the
+    ' last group (issue 42): Mono's grid kept the cell of the removed last row as its current cell, and
+    ' the next click into the grid ended the program (ArgumentOutOfRangeException in OnCellLeave).
+    <Xunit.Fact>
+    Public Sub AClickIntoAKeyGridAfterItsLastRowWasDeletedGoesOn()
+        Dim order = NewInstallationOrder()
+        order.AnlagenKopf.Single().Elektronik = True
+        Dim keys As New PRIDARIX.CyriVik.InformationManager.ClosureAccess.ClosureAccessCollection(order, False, Nothing)
+        keys.AddNewMasterkey("Master A", 1, True)
+        keys.AddNewMasterkey("Master B", 1, True)
+        Using form As New Form(), view = ShownView(order, form), answer As New Timer() With {.Interval = 100}
+            AddHandler answer.Tick, AddressOf AcceptDialogs
+            answer.Start()
+            ' A group with a key under the last master key (its position row follows it, hidden).
+            Command(view, "tsbShowElectronicKeys")
+            Dim eKeys = Part(Of DataGridView)(view, "dgvElectronicKeys")
+            Dim description = Part(Of DataGridViewColumn)(view, "colEK_Description").Index
+            ClickCell(eKeys, description, eKeys.Rows.Count - 2)
+            Command(view, "tmiAddNewGroup")
+            Dim group = eKeys.Rows.Count - 1
+            ClickCell(eKeys, description, group)
+            Command(view, "tmiAddMultipleNewKeys")
+            For Each delete In {"tmiDeleteKey", "tmiDeleteGroup"}
+                ClickCell(eKeys, description, eKeys.Rows.Count - 1)
+                Command(view, delete)
+                ClickCell(eKeys, description, 0)
+            Next
+            Xunit.Assert.Equal(group, eKeys.Rows.Count)
+
+            Command(view, "tsbShowGroupKeys")
+            Dim groupKeys = Part(Of DataGridView)(view, "dgvGroupKeys")
+            Dim name = Part(Of DataGridViewColumn)(view, "colGK_Bezeichnung").Index
+            ClickCell(groupKeys, name, 1)
+            Command(view, "tmiDeleteItem")
+            ClickCell(groupKeys, name, 0)
+            Xunit.Assert.Equal(1, groupKeys.Rows.Count)
+        End Using
+    End Sub
+
+    ' The names of the group-key grid (issue 42): Mono's grid ended the edit of a Name cell under the row
+    ' index it was opened on after Add multiple masterkeys or Delete item had put another key there, so a
+    ' key's name was blanked or took the name of another key.
+    <Xunit.Fact>
+    Public Sub GroupKeyNamesStayWithTheirKeysThroughAddMultipleMasterkeysAndDeleteItem()
+        Dim order = NewInstallationOrder()
+        Using form As New Form(), view = ShownView(order, form), answer As New Timer() With {.Interval = 100}
+            AddHandler answer.Tick, AddressOf AcceptDialogs
+            answer.Start()
+            Command(view, "tsbShowGroupKeys")
+            Dim grid = Part(Of DataGridView)(view, "dgvGroupKeys")
+            Dim name = Part(Of DataGridViewColumn)(view, "colGK_Bezeichnung").Index
+            Command(view, "tmiAddGroupKey")
+            Command(view, "tmiAddMultipleMasterkeys")
+            Command(view, "tmiAddMultipleMasterkeys")
+            ClickCell(grid, name, 2)
+            grid.EditingControl.Text = "Desk MK"
+            ClickCell(grid, name, 1)
+
+            Command(view, "tmiDeleteItem")
+
+            Xunit.Assert.Equal({"Main MK", "Desk MK"}, grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CType(CType(r.DataBoundItem, DataRowView).Row, PRIDARIX.CyriVik.DataAccessLayer.DsAuftrag.PositionenRow).SchliessungenRow.Bezeichnung))
+        End Using
+    End Sub
+
 End Class

@@ -2161,12 +2161,15 @@ Namespace Common
                 hlpList = New List(Of DsAuftrag.PositionenRow)
 
                 ' The rows are collected before anything is deleted, because deletions change
-                ' SelectedRows; the selection is then cleared.
+                ' SelectedRows; the selection is then cleared, and the current cell let go while
+                ' its row still stands (its edit goes to its own position): Mono's grid kept the
+                ' cell of a removed last row, and the next click into the grid ended the program.
                 For Each row As DataGridViewRow In dgv.SelectedRows
                     hlpList.Add(CType(CType(row.DataBoundItem, DataRowView).Row, DsAuftrag.PositionenRow))
                 Next
 
                 dgv.ClearSelection()
+                dgv.CurrentCell = Nothing
 
                 For Each dPos As DsAuftrag.PositionenRow In hlpList
                     If _infoManager.OrderManager.DeleteDeliveryItem(dPos, False) <> ItemDeleteResult.Deleted Then
