@@ -555,7 +555,7 @@ Public Class TaldetraManager
             End If
 
 
-            ' Only electronic groups and cylinders are written. Other kinds are skipped.
+            ' Only the keys of electronic groups and electronic cylinders are written. Other kinds are skipped.
             If eGroup.Art = ESchliessungsArt.ElektronikGruppe Then
                 Dim cme As New MKS_CodingKey_EL
                 cme.KeyCode_EL_ID = eGroup.ID

@@ -34,11 +34,13 @@ Public Enum ArtikelBu
     Wartung
     ' The business unit the new-installation express wizard (009) starts with.
     ArchitecturalFinishing
-    ' Names the Taldetra import (007) uses for lines ordered and lines the supplier confirmed.
-    bestellt
-    confirmed
-    ' The security-technology unit, whose installations the CLIQ wizard (009) refuses.
-    Sicherheitstechnik
+    ' Names the Taldetra import (007) uses for lines ordered and lines the supplier confirmed; the
+    ' configurator, the order check and the exports read them as the business unit of the plan's lines.
+    bestellt = Unbekannt ' no unit of its own: PRIDARIX's catalogue, as a line without installation
+    confirmed = PRIDARIX ' PRIDARIX's own unit, as the plan's key and cylinder lines carry it
+    ' The security-technology unit, whose installations the CLIQ wizard (009) refuses (16, as it was
+    ' numbered after the two names above).
+    Sicherheitstechnik = 16
     SishNotSuitable = Sicherheitstechnik
     ' Names the key/cylinder express wizard (009) uses: a series card (GnetArt, SiZy) is SV, an
     ' installation of its own (ZylinderArt, KSA) is VA, none chosen yet is Unbekannt.

@@ -318,7 +318,7 @@ Partial Public Class DsAuftrag
                 newRow.SchliessungsArtID = schlArtId ' Standard elektronische Schließung
                 ' Haben wir keinen externen Zylinder, brauchen wir einen Spos und ein SposKennz für die Nichschlüssel.
                 If Not (CBool(anlagenkopfRow.AnlagenTyp And 4)) Then
-                    Dim freeSPos As FullSPos = GetNextFreeSpos(newRow.SchliessungsArtRow.Verwendung = SchliessungsArtVerwendung.KeyOnly) ' Nichtschlüssel erzeugen
+                    Dim freeSPos As FullSPos = GetNextFreeSpos(newRow.SchliessungsArtRow.Verwendung = SchliessungsArtVerwendung.Gruppenschluessel) ' Nichtschlüssel erzeugen
                     spos = freeSPos.Spos
                     sposKennz = freeSPos.Indicator
                 End If

@@ -15,8 +15,9 @@ Public Enum ESchliessungsArt
     Sperrfunktion
     ZylinderAenderung
     Engineering
-    ' Names the Taldetra export (007) uses: the electronic group and its cylinders.
-    ElektronikGruppe = Master
+    ' Names the Taldetra export (007) uses: the keys of an electronic group, which it writes as key codings
+    ' (its import reads one back as a key, 2), and the electronic cylinders.
+    ElektronikGruppe = Key
     ElektronikZyliner = Cylinder
     ' Names the AE import (007) gives its lines: K a key (2, as it stores it), C a cylinder, any
     ' other code a line of its own kind.

@@ -159,6 +159,83 @@ Public Class ExportImportTests
     End Sub
 
     <Fact>
+    Public Sub AnImportedTaldetraCylinderLineIsAnArticleOfItsPlatform()
+        InfoManager.Configure(_database.ConnectionString, 1)
+        Taldetra.Catalog.ItemCatalog.ReadFileAsync(New FileInfo(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ItemCatalog.xml")), New Language(0, "English", "EN"))
+        Assert.Empty(Taldetra.Catalog.ItemCatalog.WaitForReadCompletition())
+        Dim order = _database.SmallLockingPlan()
+        order.Kopf.AuftragsArt = Enums.AuftragsArt.Spl
+        order.Anlage.AnlagenSystem = "P6"
+        order.Anlage.ProfilAusfuehrung = "30"
+        order.Anlage.AnlagenArt = "H"
+        For Each cylinder In order.Positionen.Where(Function(p) p.ArtikelNr = "Z200")
+            cylinder.ArtikelNr = "DZ"
+        Next
+        Dim file = TempFile(".xml")
+        Try
+            Assert.True(New TaldetraManager(order).WriteOrderAsSamXml(New FileInfo(file)))
+            Dim imported = TaldetraManager.ReadOrderFromTaldetraXml(file, True)
+
+            ' Order items configures a line with the business unit it carries: the double cylinder of P6 / 30.
+            Dim line = imported.Positionen.First(Function(p) p.IsValid AndAlso p.ArtikelNr = "DZ")
+            Assert.True(New ArticleConfigurator(line, line.ArtikelBU, New DsArtikel()).IsKnown)
+        Finally
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AMasterKeyAddedToAnECliqPlanIsWrittenAsAKeyToTaldetra()
+        InfoManager.Configure(_database.ConnectionString, 1)
+        Dim order = _database.SmallLockingPlan()
+        order.Kopf.AuftragsArt = Enums.AuftragsArt.Spl
+        order.Anlage.AnlagenSystem = "E"
+        order.Anlage.ProfilAusfuehrung = "41"
+        order.Anlage.AnlagenArt = "H"
+        ' Order items > Add new masterkey: a plain group key on the next free SPos.
+        Dim master = InfoManager.Current.OrderManager.AddDeliveryItem(order, order.AuftragsKopf(0), order.Anlage, Nothing, Nothing, Nothing, ItemAddPosition.EndOfList, ItemAddType.PlainGroupKey)
+        InfoManager.Current.OrderManager.ChangeSPosToNextFree(order, master, Nothing)
+        master.SeiteZeile = "A2/1"
+        Dim file = TempFile(".xml")
+        Try
+            Assert.True(New TaldetraManager(order).WriteOrderAsSamXml(New FileInfo(file)))
+            Assert.Equal("A2", master.SchliessungenRow.FullSPos)
+        Finally
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TheElectronicKeyLinesOfATaldetraExportHaveTheirKeyCodings()
+        InfoManager.Configure(_database.ConnectionString, 1)
+        Dim order = _database.SmallLockingPlan()
+        order.Kopf.AuftragsArt = Enums.AuftragsArt.Spl
+        order.Anlage.AnlagenSystem = "E"
+        order.Anlage.ProfilAusfuehrung = "41"
+        order.Anlage.AnlagenArt = "H"
+        ' An electronic group of the master key with two keys, as Order items > Add multiple groups makes it.
+        Dim group = order.Schliessungen.First(Function(s) s.SchliessungsArtID = "GS").AddElectronicGroup("Staff")
+        For i As Integer = 1 To 2
+            Dim key As DsAuftrag.PositionenRow = Nothing
+            group.AddKey(key)
+            key.PRIDARIXAuftragsNr = 70004
+            key.PRIDARIXAuftragsDatum = New Date(2024, 3, 4)
+            key.SeiteZeile = "E1/" & i
+        Next
+        Dim file = TempFile(".xml")
+        Try
+            Assert.True(New TaldetraManager(order).WriteOrderAsSamXml(New FileInfo(file)))
+            Dim xml = XDocument.Load(file)
+
+            Dim keyLines = xml.Root.Elements("MKS_InstallationLines").Where(Function(l) l.Element("OrderlineType").Value = "eKey").Select(Function(l) l.Element("KeyCode_EL_ID").Value).ToList()
+            Assert.Equal(2, keyLines.Count)
+            Assert.Equal(keyLines.OrderBy(Function(id) id), xml.Root.Elements("MKS_CodingKey_EL").Select(Function(c) c.Element("KeyCode_EL_ID").Value).OrderBy(Function(id) id))
+        Finally
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ASamFileOfAPlatformOfTheItemCatalogueImportsAgain()
         InfoManager.Configure(_database.ConnectionString, 1)
         ' The item catalogue that ships beside the program, as start-up reads it; the export takes
