@@ -567,8 +567,16 @@ Public Class TaldetraManager
                 If Not eGroup.IsSobezNull Then
                     cme.KeyCodeName = eGroup.Sobez
                 End If
+                cme.EL_LevelID = eGroup.EGruppenID
 
                 taldetraCol.Add(cme)
+
+                ' The key's group is written once, as the level its EL_LevelID names.
+                If Not taldetraCol.GetAll.OfType(Of MKS_KeyLevel_EL).Any(Function(l) l.MKS_KeyLevel_EL_ID = eGroup.EGruppenID) Then
+                    taldetraCol.Add(New MKS_KeyLevel_EL With {.MKS_KeyLevel_EL_ID = eGroup.EGruppenID,
+                                                            .Description = eGroup.EGruppenRow.Bezeichnung,
+                                                            .Position = eGroup.EGruppenRow.PositionNr})
+                End If
 
             ElseIf eGroup.Art = ESchliessungsArt.ElektronikZyliner Then
                 Dim cme As New MKS_CodingCylinder_EL

@@ -206,7 +206,7 @@ Public Class ExportImportTests
     End Sub
 
     <Fact>
-    Public Sub TheElectronicKeyLinesOfATaldetraExportHaveTheirKeyCodings()
+    Public Sub TheElectronicKeysOfATaldetraExportImportAgainInTheirGroup()
         InfoManager.Configure(_database.ConnectionString, 1)
         Dim order = _database.SmallLockingPlan()
         order.Kopf.AuftragsArt = Enums.AuftragsArt.Spl
@@ -225,11 +225,12 @@ Public Class ExportImportTests
         Dim file = TempFile(".xml")
         Try
             Assert.True(New TaldetraManager(order).WriteOrderAsSamXml(New FileInfo(file)))
-            Dim xml = XDocument.Load(file)
+            Dim imported = TaldetraManager.ReadOrderFromTaldetraXml(file, True)
 
-            Dim keyLines = xml.Root.Elements("MKS_InstallationLines").Where(Function(l) l.Element("OrderlineType").Value = "eKey").Select(Function(l) l.Element("KeyCode_EL_ID").Value).ToList()
-            Assert.Equal(2, keyLines.Count)
-            Assert.Equal(keyLines.OrderBy(Function(id) id), xml.Root.Elements("MKS_CodingKey_EL").Select(Function(c) c.Element("KeyCode_EL_ID").Value).OrderBy(Function(id) id))
+            ' Both keys come back as confirmed Bestueckung positions, in a group named as in the plan.
+            Dim keys = imported.Positionen.Where(Function(p) p.IsValid AndAlso Not p.IsESchliessungenIDNull).ToList()
+            Assert.Equal({"Staff", "Staff"}, keys.Select(Function(p) p.ESchliessungenRow.EGruppenRow.Bezeichnung))
+            Assert.All(keys, Sub(p) Assert.True(p.PositionenArt = PositionenArt.Bestueckung AndAlso p.ArtikelBU = ArtikelBu.confirmed))
         Finally
             IO.File.Delete(file)
         End Try
