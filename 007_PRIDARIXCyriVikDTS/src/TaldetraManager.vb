@@ -1461,6 +1461,9 @@ Public Class TaldetraManager
                             If eKey.Count > 0 Then
                                 .ID = New Guid(eKey(0).KeyCode_EL_ID.ToString)
                                 .ESPos = eKey(0).KeyCodeNumber.Value
+                                ' The key's name and marking, as the export writes them (Description, KeyCodeName).
+                                If eKey(0).Description IsNot Nothing Then .Bezeichnung = eKey(0).Description
+                                If eKey(0).KeyCodeName IsNot Nothing Then .Sobez = eKey(0).KeyCodeName
                                 .EGruppenID = New Guid(eKey(0).EL_LevelID.ToString)
                                 .ESchliessungsArt = 2
                                 posRow.PositionenArt = PositionenArt.Bestueckung

@@ -217,7 +217,7 @@ Public Class ExportImportTests
         Dim group = order.Schliessungen.First(Function(s) s.SchliessungsArtID = "GS").AddElectronicGroup("Staff")
         For i As Integer = 1 To 2
             Dim key As DsAuftrag.PositionenRow = Nothing
-            group.AddKey(key)
+            group.AddKey(key).Bezeichnung = "Key " & i
             key.PRIDARIXAuftragsNr = 70004
             key.PRIDARIXAuftragsDatum = New Date(2024, 3, 4)
             key.SeiteZeile = "E1/" & i
@@ -227,9 +227,10 @@ Public Class ExportImportTests
             Assert.True(New TaldetraManager(order).WriteOrderAsSamXml(New FileInfo(file)))
             Dim imported = TaldetraManager.ReadOrderFromTaldetraXml(file, True)
 
-            ' Both keys come back as confirmed Bestueckung positions, in a group named as in the plan.
+            ' Both keys come back with their names as confirmed Bestueckung positions, in a group named as in the plan.
             Dim keys = imported.Positionen.Where(Function(p) p.IsValid AndAlso Not p.IsESchliessungenIDNull).ToList()
             Assert.Equal({"Staff", "Staff"}, keys.Select(Function(p) p.ESchliessungenRow.EGruppenRow.Bezeichnung))
+            Assert.Equal({"Key 1", "Key 2"}, keys.Select(Function(p) p.ESchliessungenRow.Bezeichnung).OrderBy(Function(n) n))
             Assert.All(keys, Sub(p) Assert.True(p.PositionenArt = PositionenArt.Bestueckung AndAlso p.ArtikelBU = ArtikelBu.confirmed))
         Finally
             IO.File.Delete(file)
