@@ -20,6 +20,34 @@ Public Class ExportImportTests
         Return Path.Combine(Path.GetTempPath(), "dts-" & Guid.NewGuid().ToString("N") & extension)
     End Function
 
+    ''' <summary>The small locking plan as a locking plan (Spl) of a master key system on the platform.</summary>
+    Private Function SamPlan(system As String, profile As String) As DsAuftrag
+        InfoManager.Configure(_database.ConnectionString, 1)
+        Dim order = _database.SmallLockingPlan()
+        order.Kopf.AuftragsArt = Enums.AuftragsArt.Spl
+        order.Anlage.AnlagenSystem = system
+        order.Anlage.ProfilAusfuehrung = profile
+        order.Anlage.AnlagenArt = "H"
+        Return order
+    End Function
+
+    ''' <summary>PRIDARIX > Taldetra export of the order, then PRIDARIX > Taldetra import of the file it wrote.</summary>
+    Private Shared Function TaldetraImportOfItsExport(order As DsAuftrag) As DsAuftrag
+        Dim file = TempFile(".xml")
+        Try
+            Assert.True(New TaldetraManager(order).WriteOrderAsSamXml(New FileInfo(file)))
+            Return TaldetraManager.ReadOrderFromTaldetraXml(file, True)
+        Finally
+            IO.File.Delete(file)
+        End Try
+    End Function
+
+    ''' <summary>The item catalogue that ships beside the program, as start-up reads it; the export takes the platform from it.</summary>
+    Private Shared Sub ReadShippedItemCatalogue()
+        Taldetra.Catalog.ItemCatalog.ReadFileAsync(New FileInfo(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ItemCatalog.xml")), New Language(0, "English", "EN"))
+        Assert.Empty(Taldetra.Catalog.ItemCatalog.WaitForReadCompletition())
+    End Sub
+
     <Fact>
     Public Sub AnOrderExportedAsIm2AndImportedAgainIsTheSameOrder()
         Dim order = _database.SmallLockingPlan()
@@ -140,58 +168,29 @@ Public Class ExportImportTests
 
     <Fact>
     Public Sub ATaldetraExportImportedAgainHasItsKeyAndCylinderLinesConfirmed()
-        InfoManager.Configure(_database.ConnectionString, 1)
-        Dim order = _database.SmallLockingPlan()
-        order.Kopf.AuftragsArt = Enums.AuftragsArt.Spl
-        order.Anlage.AnlagenSystem = "P5"
-        order.Anlage.ProfilAusfuehrung = "32"
-        order.Anlage.AnlagenArt = "H"
-        Dim file = TempFile(".xml")
-        Try
-            Assert.True(New TaldetraManager(order).WriteOrderAsSamXml(New FileInfo(file)))
-            Dim imported = TaldetraManager.ReadOrderFromTaldetraXml(file, True)
+        Dim imported = TaldetraImportOfItsExport(SamPlan("P5", "32"))
 
-            ' The master key's line (mechKey) and the cylinders' lines (mechCyl) are lines the import confirms.
-            Assert.Equal({"S100", "Z200", "Z200"}, imported.Positionen.Where(Function(p) p.IsValid AndAlso p.ArtikelBU = ArtikelBu.confirmed).OrderBy(Function(p) p.AuftragsPositionNr).Select(Function(p) p.ArtikelNr))
-        Finally
-            IO.File.Delete(file)
-        End Try
+        ' The master key's line (mechKey) and the cylinders' lines (mechCyl) are lines the import confirms.
+        Assert.Equal({"S100", "Z200", "Z200"}, imported.Positionen.Where(Function(p) p.IsValid AndAlso p.ArtikelBU = ArtikelBu.confirmed).OrderBy(Function(p) p.AuftragsPositionNr).Select(Function(p) p.ArtikelNr))
     End Sub
 
     <Fact>
     Public Sub AnImportedTaldetraCylinderLineIsAnArticleOfItsPlatform()
-        InfoManager.Configure(_database.ConnectionString, 1)
-        Taldetra.Catalog.ItemCatalog.ReadFileAsync(New FileInfo(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ItemCatalog.xml")), New Language(0, "English", "EN"))
-        Assert.Empty(Taldetra.Catalog.ItemCatalog.WaitForReadCompletition())
-        Dim order = _database.SmallLockingPlan()
-        order.Kopf.AuftragsArt = Enums.AuftragsArt.Spl
-        order.Anlage.AnlagenSystem = "P6"
-        order.Anlage.ProfilAusfuehrung = "30"
-        order.Anlage.AnlagenArt = "H"
+        Dim order = SamPlan("P6", "30")
+        ReadShippedItemCatalogue()
         For Each cylinder In order.Positionen.Where(Function(p) p.ArtikelNr = "Z200")
             cylinder.ArtikelNr = "DZ"
         Next
-        Dim file = TempFile(".xml")
-        Try
-            Assert.True(New TaldetraManager(order).WriteOrderAsSamXml(New FileInfo(file)))
-            Dim imported = TaldetraManager.ReadOrderFromTaldetraXml(file, True)
+        Dim imported = TaldetraImportOfItsExport(order)
 
-            ' Order items configures a line with the business unit it carries: the double cylinder of P6 / 30.
-            Dim line = imported.Positionen.First(Function(p) p.IsValid AndAlso p.ArtikelNr = "DZ")
-            Assert.True(New ArticleConfigurator(line, line.ArtikelBU, New DsArtikel()).IsKnown)
-        Finally
-            IO.File.Delete(file)
-        End Try
+        ' Order items configures a line with the business unit it carries: the double cylinder of P6 / 30.
+        Dim line = imported.Positionen.First(Function(p) p.IsValid AndAlso p.ArtikelNr = "DZ")
+        Assert.True(New ArticleConfigurator(line, line.ArtikelBU, New DsArtikel()).IsKnown)
     End Sub
 
     <Fact>
     Public Sub AMasterKeyAddedToAnECliqPlanIsWrittenAsAKeyToTaldetra()
-        InfoManager.Configure(_database.ConnectionString, 1)
-        Dim order = _database.SmallLockingPlan()
-        order.Kopf.AuftragsArt = Enums.AuftragsArt.Spl
-        order.Anlage.AnlagenSystem = "E"
-        order.Anlage.ProfilAusfuehrung = "41"
-        order.Anlage.AnlagenArt = "H"
+        Dim order = SamPlan("E", "41")
         ' Order items > Add new masterkey: a plain group key on the next free SPos.
         Dim master = InfoManager.Current.OrderManager.AddDeliveryItem(order, order.AuftragsKopf(0), order.Anlage, Nothing, Nothing, Nothing, ItemAddPosition.EndOfList, ItemAddType.PlainGroupKey)
         InfoManager.Current.OrderManager.ChangeSPosToNextFree(order, master, Nothing)
@@ -207,12 +206,7 @@ Public Class ExportImportTests
 
     <Fact>
     Public Sub TheElectronicKeysOfATaldetraExportImportAgainInTheirGroup()
-        InfoManager.Configure(_database.ConnectionString, 1)
-        Dim order = _database.SmallLockingPlan()
-        order.Kopf.AuftragsArt = Enums.AuftragsArt.Spl
-        order.Anlage.AnlagenSystem = "E"
-        order.Anlage.ProfilAusfuehrung = "41"
-        order.Anlage.AnlagenArt = "H"
+        Dim order = SamPlan("E", "41")
         ' An electronic group of the master key with two keys, as Order items > Add multiple groups makes it.
         Dim group = order.Schliessungen.First(Function(s) s.SchliessungsArtID = "GS").AddElectronicGroup("Staff")
         For i As Integer = 1 To 2
@@ -222,42 +216,22 @@ Public Class ExportImportTests
             key.PRIDARIXAuftragsDatum = New Date(2024, 3, 4)
             key.SeiteZeile = "E1/" & i
         Next
-        Dim file = TempFile(".xml")
-        Try
-            Assert.True(New TaldetraManager(order).WriteOrderAsSamXml(New FileInfo(file)))
-            Dim imported = TaldetraManager.ReadOrderFromTaldetraXml(file, True)
+        Dim imported = TaldetraImportOfItsExport(order)
 
-            ' Both keys come back with their names as confirmed Bestueckung positions, in a group named as in the plan.
-            Dim keys = imported.Positionen.Where(Function(p) p.IsValid AndAlso Not p.IsESchliessungenIDNull).ToList()
-            Assert.Equal({"Staff", "Staff"}, keys.Select(Function(p) p.ESchliessungenRow.EGruppenRow.Bezeichnung))
-            Assert.Equal({"Key 1", "Key 2"}, keys.Select(Function(p) p.ESchliessungenRow.Bezeichnung).OrderBy(Function(n) n))
-            Assert.All(keys, Sub(p) Assert.True(p.PositionenArt = PositionenArt.Bestueckung AndAlso p.ArtikelBU = ArtikelBu.confirmed))
-        Finally
-            IO.File.Delete(file)
-        End Try
+        ' Both keys come back with their names as confirmed Bestueckung positions, in a group named as in the plan.
+        Dim keys = imported.Positionen.Where(Function(p) p.IsValid AndAlso Not p.IsESchliessungenIDNull).ToList()
+        Assert.Equal({"Staff", "Staff"}, keys.Select(Function(p) p.ESchliessungenRow.EGruppenRow.Bezeichnung))
+        Assert.Equal({"Key 1", "Key 2"}, keys.Select(Function(p) p.ESchliessungenRow.Bezeichnung).OrderBy(Function(n) n))
+        Assert.All(keys, Sub(p) Assert.True(p.PositionenArt = PositionenArt.Bestueckung AndAlso p.ArtikelBU = ArtikelBu.confirmed))
     End Sub
 
     <Fact>
     Public Sub ASamFileOfAPlatformOfTheItemCatalogueImportsAgain()
-        InfoManager.Configure(_database.ConnectionString, 1)
-        ' The item catalogue that ships beside the program, as start-up reads it; the export takes
-        ' the platform from it.
-        Taldetra.Catalog.ItemCatalog.ReadFileAsync(New FileInfo(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ItemCatalog.xml")), New Language(0, "English", "EN"))
-        Assert.Empty(Taldetra.Catalog.ItemCatalog.WaitForReadCompletition())
-        Dim order = _database.SmallLockingPlan()
-        order.Kopf.AuftragsArt = Enums.AuftragsArt.Spl
-        order.Anlage.AnlagenSystem = "SK6"
-        order.Anlage.ProfilAusfuehrung = "14"
-        order.Anlage.AnlagenArt = "H"
-        Dim file = TempFile(".xml")
-        Try
-            Assert.True(New TaldetraManager(order).WriteOrderAsSamXml(New FileInfo(file)))
-            Dim imported = TaldetraManager.ReadOrderFromTaldetraXml(file, True)
+        Dim order = SamPlan("SK6", "14")
+        ReadShippedItemCatalogue()
+        Dim imported = TaldetraImportOfItsExport(order)
 
-            Assert.Equal({"SK6", "14"}, {imported.Anlage.AnlagenSystem, imported.Anlage.ProfilAusfuehrung})
-        Finally
-            IO.File.Delete(file)
-        End Try
+        Assert.Equal({"SK6", "14"}, {imported.Anlage.AnlagenSystem, imported.Anlage.ProfilAusfuehrung})
     End Sub
 
     <Fact>
