@@ -102,6 +102,36 @@ Public Class MainWindowTests
         Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType().Name = "frmInformationDialog").ToList().ForEach(Sub(f) f.DialogResult = DialogResult.OK)
     End Sub
 
+    ''' <summary>Each tick of the timer notes the text of every message of the program and answers it OK.</summary>
+    Friend Shared Sub NoteAndAnswerInformationDialogs(answer As Timer, messages As List(Of String))
+        AddHandler answer.Tick,
+            Sub()
+                For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(d) d.GetType().Name = "frmInformationDialog").ToList()
+                    messages.Add(f.Controls.Find("txtMessage", True)(0).Text)
+                    f.DialogResult = DialogResult.OK
+                Next
+            End Sub
+    End Sub
+
+    ''' <summary>Runs the action with the user's web-service URL pointed at an order-portal stand-in of its own
+    ''' (its data in the folder) on a free loopback port; afterwards the URL is set back.</summary>
+    Friend Shared Sub WithOrderPortal(folder As String, action As Action)
+        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        probe.Start()
+        Dim url As String = String.Format("http://127.0.0.1:{0}/ClientWS.asmx", CType(probe.LocalEndpoint, Net.IPEndPoint).Port)
+        probe.Stop()
+        Dim endpoint As New WebServiceStandIn.SoapEndpoint(New WebServiceStandIn.OrderPortal(folder))
+        endpoint.Start(url)
+        Dim formerUrl As String = CyriVikConfig.Current.UserConfiguration.ClientWebServiceUrl
+        CyriVikConfig.Current.UserConfiguration.ClientWebServiceUrl = url
+        Try
+            action()
+        Finally
+            CyriVikConfig.Current.UserConfiguration.ClientWebServiceUrl = formerUrl
+            endpoint.Stop()
+        End Try
+    End Sub
+
     Private Shared Sub WaitUntil(condition As Func(Of Boolean))
         Dim until As Date = Date.Now.AddSeconds(30)
         While Not condition() AndAlso Date.Now < until
@@ -302,13 +332,7 @@ Public Class MainWindowTests
         Using main As New frmMain(), answer As New Timer() With {.Interval = 100}
             main.Show()
             Application.DoEvents()
-            AddHandler answer.Tick,
-                Sub()
-                    For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(d) d.GetType().Name = "frmInformationDialog").ToList()
-                        shown.Add(f.Controls.Find("txtMessage", True)(0).Text)
-                        f.DialogResult = DialogResult.OK
-                    Next
-                End Sub
+            NoteAndAnswerInformationDialogs(answer, shown)
             answer.Start()
             MenuItem(main.MainMenuStrip.Items, "tmiCheckAuthenticationState").PerformClick()
             answer.Stop()

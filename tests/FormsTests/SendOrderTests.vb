@@ -13,46 +13,32 @@ Partial Public Class MainWindowTests
         Dim order As DsAuftrag = LoggedInUserFixture.SaveNewOrder(AuftragsArt.Neuanlage, "0")
         order.Positionen.AddNewPositionenRow(order.Kopf.ID, "N").AnlagenKopfId = order.AnlagenKopf(0).ID
         InfoManager.Current.OrderManager.UpdateOrder(order, CyriVikContext.Current.CurrentUser)
-        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        probe.Start()
-        Dim url As String = String.Format("http://127.0.0.1:{0}/ClientWS.asmx", CType(probe.LocalEndpoint, Net.IPEndPoint).Port)
-        probe.Stop()
         Dim folder As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
-        Dim endpoint As New WebServiceStandIn.SoapEndpoint(New WebServiceStandIn.OrderPortal(folder))
-        endpoint.Start(url)
-        Dim formerUrl As String = CyriVikConfig.Current.UserConfiguration.ClientWebServiceUrl
-        CyriVikConfig.Current.UserConfiguration.ClientWebServiceUrl = url
         Dim sent As String = String.Format(PRIDARIX.CyriVik.Localisation.Properties.Resources.SendOrder_Success, 1)
         Dim messages As New List(Of String)
         Dim movedOnTheWorker As Boolean
-        Try
-            Using main As New frmMain(), answer As New Timer() With {.Interval = 100}
-                main.Show()
-                Application.DoEvents()
-                Find(Of MainView_Orders)(main).LoadOrder(order.Kopf.ID)
-                MenuItem(main.MainMenuStrip.Items, "tmiOrderItems").PerformClick()
-                ' The quantity of the item typed in and taken with Return, not saved.
-                Dim grid As DataGridView = DirectCast(main.Controls.Find("dgvItems", True)(0), DataGridView)
-                grid.CurrentCell = grid.Rows(0).Cells("colDI_AnzZylinder")
-                grid.BeginEdit(True)
-                grid.EditingControl.Text = "2"
-                Assert.True(grid.EndEdit())
-                ' A move of the grid's current cell off the window's thread (Mono's X11 scrolls the grid) froze the program.
-                AddHandler grid.CurrentCellChanged, Sub() movedOnTheWorker = movedOnTheWorker OrElse grid.InvokeRequired
-                AddHandler answer.Tick, Sub() Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType().Name = "frmInformationDialog").ToList().ForEach(
-                    Sub(f)
-                        messages.Add(f.Controls.Find("txtMessage", True)(0).Text)
-                        f.DialogResult = DialogResult.OK
-                    End Sub)
-                answer.Start()
-                DirectCast(main.Controls.Find("tsMainMenu", True)(0), ToolStrip).Items("tsbSendOrder").PerformClick()
-                WaitUntil(Function() messages.Contains(sent))
-                answer.Stop()
-            End Using
-        Finally
-            CyriVikConfig.Current.UserConfiguration.ClientWebServiceUrl = formerUrl
-            endpoint.Stop()
-        End Try
+        WithOrderPortal(folder,
+            Sub()
+                Using main As New frmMain(), answer As New Timer() With {.Interval = 100}
+                    main.Show()
+                    Application.DoEvents()
+                    Find(Of MainView_Orders)(main).LoadOrder(order.Kopf.ID)
+                    MenuItem(main.MainMenuStrip.Items, "tmiOrderItems").PerformClick()
+                    ' The quantity of the item typed in and taken with Return, not saved.
+                    Dim grid As DataGridView = DirectCast(main.Controls.Find("dgvItems", True)(0), DataGridView)
+                    grid.CurrentCell = grid.Rows(0).Cells("colDI_AnzZylinder")
+                    grid.BeginEdit(True)
+                    grid.EditingControl.Text = "2"
+                    Assert.True(grid.EndEdit())
+                    ' A move of the grid's current cell off the window's thread (Mono's X11 scrolls the grid) froze the program.
+                    AddHandler grid.CurrentCellChanged, Sub() movedOnTheWorker = movedOnTheWorker OrElse grid.InvokeRequired
+                    NoteAndAnswerInformationDialogs(answer, messages)
+                    answer.Start()
+                    DirectCast(main.Controls.Find("tsMainMenu", True)(0), ToolStrip).Items("tsbSendOrder").PerformClick()
+                    WaitUntil(Function() messages.Contains(sent))
+                    answer.Stop()
+                End Using
+            End Sub)
         Assert.Contains(sent, messages)
         Assert.False(movedOnTheWorker)
         Dim received As New DataSet()

@@ -45,34 +45,20 @@ Public Class ViewToolStripTests
 
     <Fact>
     Public Sub AKeyNumberTheServerDoesNotKnowIsReportedAsNotFound()
-        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        probe.Start()
-        Dim url As String = String.Format("http://127.0.0.1:{0}/ClientWS.asmx", CType(probe.LocalEndpoint, Net.IPEndPoint).Port)
-        probe.Stop()
-        Dim endpoint As New WebServiceStandIn.SoapEndpoint(New WebServiceStandIn.OrderPortal(Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))))
-        endpoint.Start(url)
-        Dim formerUrl As String = CyriVikConfig.Current.UserConfiguration.ClientWebServiceUrl
-        CyriVikConfig.Current.UserConfiguration.ClientWebServiceUrl = url
         Dim messages As New List(Of String)
-        Try
-            Using main As New frmMain(), answer As New Timer() With {.Interval = 100}
-                main.Show()
-                Application.DoEvents()
-                Dim orders = main.Controls.Find("pnlContent", True)(0).Controls.OfType(Of MainView_Orders).Single()
-                AddHandler answer.Tick, Sub() Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType().Name = "frmInformationDialog").ToList().ForEach(
-                    Sub(f)
-                        messages.Add(f.Controls.Find("txtMessage", True)(0).Text)
-                        f.DialogResult = DialogResult.OK
-                    End Sub)
-                answer.Start()
-                ' What Enter in the key-number box looks up.
-                GetType(MainView_Orders).GetMethod("GetAnlageZurSchlNr", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(orders, New Object() {"4711"})
-                answer.Stop()
-            End Using
-        Finally
-            CyriVikConfig.Current.UserConfiguration.ClientWebServiceUrl = formerUrl
-            endpoint.Stop()
-        End Try
+        MainWindowTests.WithOrderPortal(Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N")),
+            Sub()
+                Using main As New frmMain(), answer As New Timer() With {.Interval = 100}
+                    main.Show()
+                    Application.DoEvents()
+                    Dim orders = main.Controls.Find("pnlContent", True)(0).Controls.OfType(Of MainView_Orders).Single()
+                    MainWindowTests.NoteAndAnswerInformationDialogs(answer, messages)
+                    answer.Start()
+                    ' What Enter in the key-number box looks up.
+                    GetType(MainView_Orders).GetMethod("GetAnlageZurSchlNr", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(orders, New Object() {"4711"})
+                    answer.Stop()
+                End Using
+            End Sub)
         Assert.NotEmpty(messages)
         Assert.DoesNotContain(PRIDARIX.CyriVik.Localisation.Properties.Resources.SchlNrSuche_NoConnection, messages)
     End Sub
