@@ -50,6 +50,25 @@ Public Class StoredValueTests
         Assert.Equal({1, 2, 3}, order.Schliessungen.Select(Function(s) s.SPos).OrderBy(Function(s) s).ToArray())
     End Sub
 
+    ' Order items > Edit > New start SPos on an extension (issue 55): the plan's numbered closures keep their SPos.
+    <Fact>
+    Public Sub ANewStartSPosOfAnExtensionRenumbersOnlyItsNewClosures()
+        Dim order As DsAuftrag = _db.OrderManager.GetNewOrder()
+        Dim kopf = order.AuftragsKopf.AddNewAuftragsKopfRow(AuftragsArt.Erweiterung, order.AuftragsStatus(0).ID)
+        Dim anlage = order.AnlagenKopf.AddNewAnlagenKopfRow("4711")
+        ' The plan's cylinders 00ZA01 and 00ZA02 at SPos 1 and 2, new ones at SPos 7 and 9.
+        For Each spos As Integer In {1, 2, 7, 9}
+            Dim closure = order.Schliessungen.AddNewSchliessungenRow(anlage.ID, spos, Nothing, If(spos < 3, "00ZA0" & spos, Nothing), "Z", "N")
+            Dim pos = order.Positionen.AddNewPositionenRow(kopf.ID, "N")
+            pos.AnlagenKopfId = anlage.ID
+            pos.SchliessungenID = closure.ID
+        Next
+
+        order.SetNewStartSPos(1)
+
+        Assert.Equal({1, 2, 3, 4}, order.Positionen.Select(Function(p) p.SchliessungenRow.SPos).ToArray())
+    End Sub
+
     ' Orders context menu > Planned items fetch (issue 45): the plan's planned items become a reorder of call-offs.
     <Fact>
     Public Sub ThePlannedItemsOfALockingPlanBecomeAReorderTheDatabaseTakes()

@@ -1,14 +1,14 @@
 ''' <summary>
 ''' A position that gets a closure of its own takes the next free position number (SPos) of the
-''' order (ChangeSPosToNextFree, as the order items view calls it).
+''' order (ChangeSPosToNextFree, as the order items view calls it); a key number typed into a
+''' reorder's position gives it that closure of the plan (HandleEditOfSchliessungsInfo, as the
+''' order items view's closure number cell calls it).
 ''' </summary>
 Public Class SPosTests
 
-    <Fact>
-    Public Sub PositionsGetTheNextFreeSPosInTurn()
+    ''' <summary>A reorder of installation 4711 with its closures at SPos 1 and 2.</summary>
+    Private Shared Function ReorderWithTwoClosures() As DsAuftrag
         InfoManager.Configure("Data Source=127.0.0.1;Initial Catalog=CyriVik2;User ID=none;Password=none", 1)
-        Dim manager = InfoManager.Current.OrderManager
-
         Dim ds As New DsAuftrag() With {.EnforceConstraints = False}
         ds.AuftragsKopf.AddNewAuftragsKopfRow(AuftragsArt.Nachbestellung, "n")
         Dim anlage = ds.AnlagenKopf.AddNewAnlagenKopfRow("4711")
@@ -21,6 +21,14 @@ Public Class SPosTests
         Next
         ds.Schliessungen.AddNewSchliessungenRow(anlage.ID, 1, Nothing, Nothing, "HS", "N")
         ds.Schliessungen.AddNewSchliessungenRow(anlage.ID, 2, Nothing, Nothing, "HS", "N")
+        Return ds
+    End Function
+
+    <Fact>
+    Public Sub PositionsGetTheNextFreeSPosInTurn()
+        Dim manager = InfoManager.Current.OrderManager
+        Dim ds = ReorderWithTwoClosures()
+        Dim anlage = ds.AnlagenKopf(0)
 
         Dim first = ds.Positionen.AddNewPositionenRow(ds.Kopf.ID, "N")
         first.AnlagenKopfId = anlage.ID
@@ -35,6 +43,21 @@ Public Class SPosTests
         Assert.Equal("E", first.SchliessungenRow.SchliessungsArtID)
         Assert.Equal(4, ds.Schliessungen.Count)
         Assert.Equal({1, 2, 3, 4}, ds.Schliessungen.Select(Function(c) c.SPos).OrderBy(Function(n) n).ToArray())
+    End Sub
+
+    ' Issue 55: the reorder's kind is the one whose positions take the plan's closures by key number.
+    <Fact>
+    Public Sub AKeyNumberTypedIntoAReorderPositionGivesItThatClosureOfThePlan()
+        Dim ds = ReorderWithTwoClosures()
+        Dim closure = ds.Schliessungen(1)
+        closure.SchliessungsNr = "00ZA02"
+        Dim pos = ds.Positionen.AddNewPositionenRow(ds.Kopf.ID, "N")
+        pos.AnlagenKopfId = ds.AnlagenKopf(0).ID
+
+        Dim result = InfoManager.Current.OrderManager.HandleEditOfSchliessungsInfo("00ZA02", SchliessungsInfoType.SchlN, pos, ds, "E", Nothing)
+
+        Assert.Equal(HandleEditOfSchliessungsInfoResult.Success, result)
+        Assert.Same(closure, pos.SchliessungenRow)
     End Sub
 
 End Class

@@ -27,8 +27,10 @@
         Klonauftrag
         Reklamation
         ' Kinds the order code uses by name.
-        Aw_Bestell
-        BasisPaket
+        ' The order of one installation whose numbered closures keep their SPos while the new ones are numbered
+        ' from the start SPos (DsAuftrag.SetNewStartSPos) is the stored extension kind; the kinds after it keep their values.
+        Aw_Bestell = Erweiterung
+        BasisPaket = 12
         Einzeln
         Ersatzauftrag
         Installation
@@ -91,14 +93,18 @@
         Ausland
         ' Bestellung, which stood here as 63, is the stored reorder kind (below); the kinds after it keep their values.
         Direktbestellung = 64
-        Exchange
-        GraphicNavision_Auftrag
+        ' The order that takes only closure numbers, not SPos (OrderManager.HandleEditOfSchliessungsInfo), is the
+        ' stored reorder kind; the kinds after it keep their values.
+        Exchange = Nachbestellung
+        GraphicNavision_Auftrag = 66
         Inventur
         KABA
         Lieferanfrage
-        MainOrderDepot
-        MainOrderOffice
-        Nachforderung
+        ' The orders that take only SPos, no closure numbers (OrderManager.HandleEditOfSchliessungsInfo), are the
+        ' stored new installation and series; the kinds after them keep their values.
+        MainOrderDepot = Neuanlage
+        MainOrderOffice = Serie
+        Nachforderung = 72
         NichtDefiniert
         OHV
         OffenerAuftrag
@@ -107,9 +113,11 @@
         ReBestellung = Nachbestellung
         ReinigungCliq = 77
         Standardauftrag
-        SubsequentDeliveryDepot
-        SubsequentDeliveryOffice
-        Vorgabe
+        ' The orders whose closures are found in the installation's stock, else get a new SPos
+        ' (OrderManager.HandleEditOfSchliessungsInfo), are the stored extension kind; the kinds after them keep their values.
+        SubsequentDeliveryDepot = Erweiterung
+        SubsequentDeliveryOffice = Erweiterung
+        Vorgabe = 81
         WebHosting
         Zugangskontrolle
         ' Name the application context (013) uses.
