@@ -57,8 +57,9 @@ Public NotInheritable Class ContextSecurityHelper
         Return HasRight(UserRights.AUFTRAG_ANLEGEN) AndAlso CyriVikContext.Current.CurrentOrder IsNot Nothing
     End Function
 
+    ''' <summary>Changing the open order needs its lock, which this client holds unless another one opened it.</summary>
     Public Shared Function MayChangeOrder() As Boolean
-        Return HasRight(UserRights.AUFTRAG_BEARBEITEN)
+        Return HasRight(UserRights.AUFTRAG_BEARBEITEN) AndAlso CyriVikContext.Current.IsCurrentOrderLocked
     End Function
 
     Public Shared Function MaySave() As Boolean
