@@ -250,6 +250,7 @@ Partial Public Class OrderManager
         copiedSource.Positionen.Clear()
         copiedSource.ESchliessungen.Clear()
         copiedSource.EGruppen.Clear()
+        copiedSource.TechnischenWerte.Clear()
         copiedSource.Schliessungen.Clear()
 
         For Each fr In copiedSource.AuftragsKopf_AnlagenKopf

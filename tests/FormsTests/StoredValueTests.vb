@@ -66,6 +66,22 @@ Public Class StoredValueTests
     End Sub
 
     <Fact>
+    Public Sub TheCliqGoOrderOfAPlanWithTechnicalValuesIsASavedReorderOfItsItems()
+        Dim saved = SaveLockingPlan("E9100011", "55ZA01")
+        ' Next steps > Order parts on the fetched plan of an E9 installation, whose closure has its technical values:
+        ' the order MainFormController.NewOrderECliq2CliqGo makes of the plan's summary (issue 61).
+        Dim plan = InfoManager.Current.OrderManager.GetOrderByAuftragsKopfIdWithoutLocking(saved.Kopf.ID)
+        plan.TechnischenWerte.AddNewTechnischeWerteRow(plan.Schliessungen.Single().ID, "KEY_5", "Name", "P1")
+        Dim copy = OrderManager.Copy(plan, CopyMode.HeaderAdressContact)
+        Dim order = InfoManager.Current.OrderManager.PasteAsNewOrderFromSummary(copy, CyriVikContext.Current.CurrentUser, Config())
+        InfoManager.Current.OrderManager.UpdateOrder(order, CyriVikContext.Current.CurrentUser)
+
+        Dim loaded = InfoManager.Current.OrderManager.GetOrderByAuftragsKopfIdWithoutLocking(order.Kopf.ID)
+        Assert.Equal(AuftragsArt.Nachbestellung, loaded.Kopf.AuftragsArt)
+        Assert.Equal(1, loaded.Positionen.Single().AnzahlZ)
+    End Sub
+
+    <Fact>
     Public Sub TheNextStepsRequestForALockingPlanIsSavedAndSentAsADataRequest()
         ' In the next-steps dialog of an installation without a plan the user requests the plan, then types a
         ' commission in the request dialog and submits it.

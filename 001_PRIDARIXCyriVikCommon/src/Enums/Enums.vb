@@ -89,8 +89,10 @@
         Anlagenbestellung
         Anlagenklausur
         AuftragsSchreiben
-        AusMassermittlung
-        Ausland
+        ' The CLIQ Go order made of a plan's summary (OrderManager.PasteAsNewOrderFromSummary) is the stored reorder
+        ' kind, as New order gives a CLIQ Go order; the kinds after it keep their values.
+        AusMassermittlung = Nachbestellung
+        Ausland = 62
         ' Bestellung, which stood here as 63, is the stored reorder kind (below); the kinds after it keep their values.
         Direktbestellung = 64
         ' The order that takes only closure numbers, not SPos (OrderManager.HandleEditOfSchliessungsInfo), is the
