@@ -940,6 +940,8 @@ Partial Friend NotInheritable Class MainFormController
                     CreateNewDocuOnlyOrder(e)
                 Case NewLockingExtensionEventArgs.Method.ReadLockingMarking
                     PlanpositionenAbrufen(e)
+                Case NewLockingExtensionEventArgs.Method.OrderParts
+                    NewOrderECliq2CliqGo(e.Order)
                 Case Else
                     Throw New ArgumentOutOfRangeException
             End Select

@@ -246,6 +246,8 @@ Partial Public Class MainView_Orders
                 OnMethodInvokedNewLockingExtension(Me, New PRIDARIX.CyriVik.Controls.Events.NewLockingExtensionEventArgs(PRIDARIX.CyriVik.Controls.Events.NewLockingExtensionEventArgs.Method.NewLockingExtension, lockingPlan))
             Case frmNextAction.NextAction.CreateDocuOnlyOrder
                 OnMethodInvokedNewLockingExtension(Me, New PRIDARIX.CyriVik.Controls.Events.NewLockingExtensionEventArgs(PRIDARIX.CyriVik.Controls.Events.NewLockingExtensionEventArgs.Method.CreateNewDocuOnlyOrder, lockingPlan))
+            Case frmNextAction.NextAction.OrderParts
+                If lockingPlan IsNot Nothing Then OnMethodInvokedNewLockingExtension(Me, New PRIDARIX.CyriVik.Controls.Events.NewLockingExtensionEventArgs(PRIDARIX.CyriVik.Controls.Events.NewLockingExtensionEventArgs.Method.OrderParts, lockingPlan))
             Case frmNextAction.NextAction.ShowLastOrders
                 SetOrderFilter(New OrderFilter(anlagenNr, OrderFilter.SearchContextItem.AnlagenNr, Nothing, True))
             Case frmNextAction.NextAction.CliqCloneWizard

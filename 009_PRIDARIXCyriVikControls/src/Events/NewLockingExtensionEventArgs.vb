@@ -8,6 +8,7 @@ Public Class NewLockingExtensionEventArgs
         NewMKSAsCopy
         CreateNewDocuOnlyOrder
         PlanpositionenAbrufen
+        OrderParts
         ' Other names of the same methods: callers use the names above.
         NewMKS = NewMKSAsCopy
         CreateDocuOnly = CreateNewDocuOnlyOrder
