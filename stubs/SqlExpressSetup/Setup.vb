@@ -2,6 +2,7 @@
 ' SQL Server itself can't be installed here; the server is the SQL Server stand-in of stubs/.
 ' This program checks the command line the installer builds, as the setup would, and reports
 ' the result through its exit code: 0 for a good command line, 87 (invalid parameter) otherwise.
+' The instance it installs takes the sa password it is given (/SECURITYMODE=SQL /SAPWD=...).
 Module Setup
 
     Function Main(args As String()) As Integer
@@ -31,6 +32,13 @@ Module Setup
         If Not String.Equals(options("ACTION"), "Install", StringComparison.OrdinalIgnoreCase) Then
             Console.Error.WriteLine("Unsupported action: " & options("ACTION"))
             Return 87
+        End If
+
+        ' The sa password, noted in the SQL Server stand-in's data folder (start.sh's) for its next login.
+        If options.ContainsKey("SECURITYMODE") Then
+            Dim folder As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "SqlServerStandIn")
+            IO.Directory.CreateDirectory(folder)
+            IO.File.WriteAllText(IO.Path.Combine(folder, options("INSTANCENAME").ToUpperInvariant() & ".sapwd"), options("SAPWD"))
         End If
 
         Console.WriteLine("SQL Server Express instance {0} installed (stand-in; the server is the SQL Server stand-in).", options("INSTANCENAME"))

@@ -30,7 +30,7 @@ public static class Server
                 default: Console.Error.WriteLine("usage: SqlServerStandIn [--port 1433] [--instance NAME] [--data DIR] [--sa-password PW] [--no-browser]"); return 2;
             }
         }
-        Engine = new Engine(data, saPassword);
+        Engine = new Engine(data, saPassword, instance);
         // 127.0.0.1, and any other loopback address the machine's name resolves to (127.0.1.1 on Debian).
         var addresses = new List<IPAddress> { IPAddress.Loopback };
         try { addresses.AddRange(Dns.GetHostAddresses(Environment.MachineName).Where(a => a.AddressFamily == AddressFamily.InterNetwork && IPAddress.IsLoopback(a) && !a.Equals(IPAddress.Loopback))); }

@@ -17,8 +17,13 @@ Public NotInheritable Class SqlStandIn
     Public ReadOnly Property SaPassword As String
 
     Public Sub New()
+        Me.New(Nothing, Path.Combine(Path.GetTempPath(), "sqlstandin-" & Guid.NewGuid().ToString("N")))
+    End Sub
+
+    ''' <summary>With an instance name, always one of its own that serves that instance from the data folder.</summary>
+    Friend Sub New(instance As String, dataFolder As String)
         Dim password As String = Environment.GetEnvironmentVariable("SQLSTANDIN_SA_PASSWORD")
-        If Not String.IsNullOrEmpty(password) AndAlso Listens(1433) Then
+        If instance Is Nothing AndAlso Not String.IsNullOrEmpty(password) AndAlso Listens(1433) Then
             DataSource = "127.0.0.1"
             SaPassword = password
             Return
@@ -29,10 +34,10 @@ Public NotInheritable Class SqlStandIn
             build.WaitForExit()
         End Using
         Dim port As Integer = FreePort()
-        _dataFolder = Path.Combine(Path.GetTempPath(), "sqlstandin-" & Guid.NewGuid().ToString("N"))
+        _dataFolder = dataFolder
         SaPassword = "Tests-sa-1"
-        _process = Process.Start(New ProcessStartInfo("dotnet", String.Format("""{0}"" --port {1} --data ""{2}"" --sa-password {3} --no-browser",
-                                 Path.Combine(folder, "bin", "Release", "net10.0", "SqlServerStandIn.dll"), port, _dataFolder, SaPassword)) With {.UseShellExecute = False})
+        _process = Process.Start(New ProcessStartInfo("dotnet", String.Format("""{0}"" --port {1} --data ""{2}"" --sa-password {3} --no-browser{4}",
+                                 Path.Combine(folder, "bin", "Release", "net10.0", "SqlServerStandIn.dll"), port, _dataFolder, SaPassword, If(instance Is Nothing, "", " --instance " & instance))) With {.UseShellExecute = False})
         For i As Integer = 1 To 150
             If Listens(port) Then Exit For
             Threading.Thread.Sleep(200)
