@@ -62,8 +62,9 @@ Public NotInheritable Class ContextSecurityHelper
         Return HasRight(UserRights.AUFTRAG_BEARBEITEN) AndAlso CyriVikContext.Current.IsCurrentOrderLocked
     End Function
 
+    ''' <summary>Saving writes the open order: it must be changeable (MayChangeOrder).</summary>
     Public Shared Function MaySave() As Boolean
-        Return HasRight(UserRights.AUFTRAG_BEARBEITEN)
+        Return MayChangeOrder()
     End Function
 
     Public Shared Function MayDeleteOrder() As Boolean

@@ -1,7 +1,7 @@
 ''' <summary>
 ''' An order another client holds (its lock row in AuftragsSperren) opens read-only (issue 59): the main
 ''' window's CurrentOrderChanged takes the order's writeability from ContextSecurityHelper.MayChangeOrder,
-''' which asked only for the edit right. Tools > Unlock orders lets it go; then it opens writeable.
+''' which asked only for the edit right; Save order is not offered for it. Tools > Unlock orders lets it go; then it opens writeable.
 ''' </summary>
 Partial Public Class MainWindowTests
 
@@ -20,6 +20,7 @@ Partial Public Class MainWindowTests
             Assert.False(CyriVikContext.Current.IsCurrentOrderLocked)
             Assert.False(CyriVikContext.Current.IsCurrentOrderWriteable)
             Assert.Contains("[" & PRIDARIX.CyriVik.Localisation.Properties.Resources.ReadOnly.ToUpper & "]", main.Text)
+            Assert.False(MenuItem(main.MainMenuStrip.Items, "tmiSaveOrder").Enabled)
             orders.CloseCurrentOrder(False, False)
 
             ' Tools > Unlock orders: the order's row selected, Unlock, then the dialog is left.
