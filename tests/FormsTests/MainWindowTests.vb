@@ -317,10 +317,17 @@ Public Class MainWindowTests
             Environment.CurrentDirectory = folder
         End Try
         ' Under Mono the program runs as mono with the stand-in's path on its command line.
+        ' A process of the machine that ends while the list is read is passed over.
         Dim started = Process.GetProcesses().Where(
-            Function(p) Not before.Contains(p.Id) AndAlso
-                (p.ProcessName.StartsWith("TeamViewerQS") OrElse
-                 (File.Exists("/proc/" & p.Id & "/cmdline") AndAlso File.ReadAllText("/proc/" & p.Id & "/cmdline").Contains("TeamViewerQS.exe")))).ToList()
+            Function(p)
+                Try
+                    Return Not before.Contains(p.Id) AndAlso
+                        (p.ProcessName.StartsWith("TeamViewerQS") OrElse
+                         (File.Exists("/proc/" & p.Id & "/cmdline") AndAlso File.ReadAllText("/proc/" & p.Id & "/cmdline").Contains("TeamViewerQS.exe")))
+                Catch ex As Exception When TypeOf ex Is InvalidOperationException OrElse TypeOf ex Is IOException
+                    Return False
+                End Try
+            End Function).ToList()
         started.ForEach(Sub(p) p.Kill())
         Assert.NotEmpty(started)
     End Sub
