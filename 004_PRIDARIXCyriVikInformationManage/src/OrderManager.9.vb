@@ -359,6 +359,9 @@ Partial Public Class OrderManager
                 Case 0
                     AddMassDeterminationRow(dsMass, details, posi, sumLock, sumKey)
                 Case 1
+                    ' The electronic keys of a view holding them are left to GetMassDetermination,
+                    ' which adds each of them once ("separate details for epositions").
+                    If posi.PositionenArt = 2 AndAlso Not posi.IsProgrammierSchluessel Then Continue For
                     AddMassDeterminationRowType2(dsMass, details, posi, sumLock, sumKey)
             End Select
 

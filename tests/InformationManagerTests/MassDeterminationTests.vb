@@ -54,4 +54,23 @@ Public Class MassDeterminationTests
         Assert.DoesNotContain(mass, Function(m) m.ArticleString = Res.MassDetermination_NumberOfWebHostingPositions)
     End Sub
 
+    <Fact>
+    Public Sub TheExportOfAnOrderWithElectronicKeysCountsEachKeyOnce()
+        ' PRIDARIX > CIP export and the send's XML/CIP export pass all positions, electronic keys too.
+        Dim ds As New DsAuftrag() With {.EnforceConstraints = False}
+        ds.AuftragsKopf.AddNewAuftragsKopfRow(AuftragsArt.Neuanlage, "n").MatrixAuftragsNr = 4711
+        Dim closure = ds.Schliessungen.AddNewSchliessungenRow(ds.AnlagenKopf.AddNewAnlagenKopfRow("4711").ID, 1, Nothing, Nothing, "HS", "N")
+        NewPosition(ds, "DZ", 1, 0).SchliessungenID = closure.ID
+        Dim group = closure.AddElectronicGroup("Staff1")
+        For i As Integer = 1 To 2
+            Dim position As DsAuftrag.PositionenRow = Nothing
+            group.AddKey(position)
+            position.ArtikelNr = "N109"
+        Next
+
+        Dim export = OrderManager.FillDSforXmlExport(ds, New DsArtikel(), ds.Positionen.DefaultView)
+
+        Assert.Equal("2", export.Massenermittlung.Single(Function(m) m.Artikel = "N109").AnzahlSchluessel)
+    End Sub
+
 End Class
