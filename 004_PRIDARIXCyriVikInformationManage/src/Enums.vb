@@ -184,12 +184,13 @@ Public Enum PasteTarget As Integer
   NewOrder_Reklamation = 4
   NewOrderDocuOnly = 5
   NewCloneOrder = 6
-  SpecGroup = 8
   ' Other names of the same targets: the views' and the controller's. Callers use the names above.
   ' The main window's File > Duplicate order: a new order from the whole order (PasteAsNewOrder).
   SamePRIDARIXOrderNewArticle = NewOrder
   ReOrder = NewOrder_Reorder
   ReorderCyl = NewOrder_Reorder
+  ' The closures view's Reorder keys: a reorder of the selected group keys.
+  SpecGroup = NewOrder_Reorder
   LockExt = NewOrder_LockingExtension
   Extension = NewOrder_LockingExtension
   ComplaintOrder = NewOrder_Reklamation

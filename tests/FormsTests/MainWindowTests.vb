@@ -64,7 +64,7 @@ Public Class LoggedInUserFixture
 End Class
 
 ''' <summary>
-''' The main window as start-up opens it (job 5), File > New order (job 9), File > Duplicate order (job 11), deleting from the Orders toolbar (job 12), the order check (job 16), the authentication state (job 56) and user management (job 52) of its Tools menu, Help > Team viewer (job 58),
+''' The main window as start-up opens it (job 5), File > New order (job 9), File > Duplicate order (job 11), deleting from the Orders toolbar (job 12), the order check (job 16), the authentication state (job 56) and user management (job 52) of its Tools menu, Help > Team viewer (job 58), the Closures view's Reorder keys (issue 56),
 ''' driven through frmMain's own menu and its controller.
 ''' </summary>
 Public Class MainWindowTests
@@ -379,6 +379,51 @@ Public Class MainWindowTests
         Assert.NotNull(clerk)
         Assert.False(clerk.Benutzer(0).Admin)
         Assert.Equal({"ViewOrders"}, clerk.Benutzer_Berechtigung.Select(Function(r) r.BerechtigungsID).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub ReorderKeysInTheClosuresViewMakesAReorderOfTheSelectedGroupKeys()
+        Assert.True(CyriVikContext.Current.LoginUser(LoggedInUserFixture.Login, LoggedInUserFixture.Password))
+        CyriVikContext.Current.CurrentOrder = Nothing
+        ' A locking plan with two group keys (A1, A2) and a cylinder, a position each.
+        Dim plan = LoggedInUserFixture.SaveNewOrder(AuftragsArt.Schliessplan, "H5600001")
+        For Each closure In {plan.Schliessungen.AddNewSchliessungenRow(plan.Anlage.ID, 1, "A", "GS1", "GS", "N"),
+                             plan.Schliessungen.AddNewSchliessungenRow(plan.Anlage.ID, 2, "A", "GS2", "GS", "N"),
+                             plan.Schliessungen.AddNewSchliessungenRow(plan.Anlage.ID, 1, Nothing, "Z1", "Z", "N")}
+            Dim position = plan.Positionen.AddNewPositionenRow(plan.Kopf.ID, "N")
+            position.AnlagenKopfId = plan.Anlage.ID
+            position.SchliessungenID = closure.ID
+            position.AnzahlS = 3
+        Next
+        InfoManager.Current.OrderManager.UpdateOrder(plan, CyriVikContext.Current.CurrentUser)
+        Using main As New frmMain(), answer As New Timer() With {.Interval = 100}
+            main.Show()
+            Application.DoEvents()
+            Find(Of MainView_Orders)(main).LoadOrder(plan.Kopf.ID)
+            DirectCast(main.Controls.Find("tsMainFunctions", True)(0), ToolStrip).Items("tsbClosures").PerformClick()
+            Application.DoEvents()
+            ' Both group keys selected, then Reorder keys of the grid's menu; the questions on the way are answered OK.
+            Dim grid = DirectCast(Find(Of MainView_Closures)(main).Controls.Find("dgClosures", True)(0), DataGridView)
+            grid.ClearSelection()
+            For Each row In grid.Rows.Cast(Of DataGridViewRow).Where(Function(r) CType(CType(r.DataBoundItem, DataRowView).Row, DsAuftrag.SchliessungenRow).SchliessungsArtID = "GS")
+                row.Selected = True
+            Next
+            AddHandler answer.Tick, AddressOf AnswerInformationDialogsOk
+            answer.Start()
+            grid.ContextMenuStrip.Items("tmiReorderKeys").PerformClick()
+            answer.Stop()
+
+            Dim reorder = CyriVikContext.Current.CurrentOrder
+            Assert.Equal(AuftragsArt.Nachbestellung, reorder.Kopf.AuftragsArt)
+            Assert.Equal({"GS1", "GS2"}, reorder.Positionen.Select(Function(p) p.SchliessungenRow.SchliessungsNr).OrderBy(Function(n) n))
+            ' File > Save order.
+            answer.Start()
+            MenuItem(main.MainMenuStrip.Items, "tmiSaveOrder").PerformClick()
+            answer.Stop()
+            Dim saved = InfoManager.Current.OrderManager.GetOrderByAuftragsKopfIdWithoutLocking(reorder.Kopf.ID)
+            Assert.Equal({"GS1", "GS2"}, saved.Positionen.Select(Function(p) p.SchliessungenRow.SchliessungsNr).OrderBy(Function(n) n))
+            Find(Of MainView_OrderHead)(main).CloseCurrentOrder(False, False)
+        End Using
     End Sub
 
 End Class
