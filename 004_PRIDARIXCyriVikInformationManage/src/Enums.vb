@@ -207,7 +207,6 @@ Public Enum PasteType As Integer
   WithClosureInformationNextFreeSpos = 2
   PositionsOnly = 3
   Copy = 4
-  Value = 5
   ' Other names of the same kinds: the views' and the controller's. Callers use the names above.
   [Default] = WithClosureInformationSameSpos
   KeyReorder = WithClosureInformationSameSposKeyReorder
@@ -215,6 +214,8 @@ Public Enum PasteType As Integer
   ExtensionCloned = WithClosureInformationNextFreeSpos
   NewSctoSc = WithClosureInformationNextFreeSpos
   NewMkstoSc = WithClosureInformationSameSpos
+  ' The closures view's Reorder keys: the selected group keys with their closures, as Order items' new reorder with closure.
+  Value = WithClosureInformationSameSpos
 End Enum
 
 Public Enum SchliessungsInfoType As Integer

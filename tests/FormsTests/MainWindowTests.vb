@@ -423,6 +423,9 @@ Public Class MainWindowTests
             Dim saved = InfoManager.Current.OrderManager.GetOrderByAuftragsKopfIdWithoutLocking(reorder.Kopf.ID)
             Assert.Equal({"GS1", "GS2"}, saved.Positionen.Select(Function(p) p.SchliessungenRow.SchliessungsNr).OrderBy(Function(n) n))
             Find(Of MainView_OrderHead)(main).CloseCurrentOrder(False, False)
+            ' The plan keeps its closures.
+            Dim planSaved = InfoManager.Current.OrderManager.GetOrderByAuftragsKopfIdWithoutLocking(plan.Kopf.ID)
+            Assert.Equal({"GS1", "GS2", "Z1"}, planSaved.Positionen.Select(Function(p) p.SchliessungenRow.SchliessungsNr).OrderBy(Function(n) n))
         End Using
     End Sub
 
