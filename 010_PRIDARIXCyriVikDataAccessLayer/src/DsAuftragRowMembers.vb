@@ -61,8 +61,9 @@ Partial Public Class DsAuftrag
 
         ''' <summary>
         ''' Gives the position the number <paramref name="auftragsPositionNr"/> its caller means it to have (one
-        ''' read from a file, or one the caller made room for or renumbers after); with 0 the lowest number no
-        ''' other position has, with -1 the number after the highest one. No other position is moved.
+        ''' read from a file, or one the caller made room for or renumbers after); when another position has
+        ''' that number, it and the later ones move one down. With 0 the lowest number no other position has,
+        ''' with -1 the number after the highest one.
         ''' </summary>
         Public Sub SetOrderlineNumber(ByVal row As PositionenRow, ByVal auftragsPositionNr As Integer)
             Dim others = Me.Where(Function(p) p.IsValid() AndAlso p IsNot row).ToList()
@@ -71,6 +72,11 @@ Partial Public Class DsAuftrag
             ElseIf auftragsPositionNr = 0 Then
                 row.AuftragsPositionNr = Enumerable.Range(1, others.Count + 1).First(Function(nr) Not others.Any(Function(o) o.AuftragsPositionNr = nr))
             Else
+                If others.Any(Function(o) o.AuftragsPositionNr = auftragsPositionNr) Then
+                    For Each p As PositionenRow In others.Where(Function(o) o.AuftragsPositionNr >= auftragsPositionNr)
+                        p.AuftragsPositionNr += 1
+                    Next
+                End If
                 row.AuftragsPositionNr = auftragsPositionNr
             End If
         End Sub

@@ -48,9 +48,8 @@ Public Class ExpressOrderClosuresTests
         End Try
     End Sub
 
-    <Fact>
-    Public Sub TheExcelExportImportsAsANewOrderWithTheSameClosuresAndFunctions()
-        Dim file = ExportExcel(ExpressOrder())
+    ''' <summary>File > Import > Order import Excel of the file as a new order; the file is deleted.</summary>
+    Private Shared Function ImportExcel(file As String) As DsAuftrag
         Dim imported As DsAuftrag = InfoManager.Current.OrderManager.GetNewOrder()
         imported.AuftragsKopf.AddNewAuftragsKopfRow(Enums.AuftragsArt.Schliessplan, "n")
         imported.AnlagenKopf.AddNewAnlagenKopfRow()
@@ -60,12 +59,27 @@ Public Class ExpressOrderClosuresTests
         Finally
             IO.File.Delete(file)
         End Try
+        Return imported
+    End Function
+
+    <Fact>
+    Public Sub TheExcelExportImportsAsANewOrderWithTheSameClosuresAndFunctions()
+        Dim imported = ImportExcel(ExportExcel(ExpressOrder()))
 
         ' Each closure without a number stays a closure of its own: the master key, two group keys, four rooms.
         Assert.Equal({"E", "E", "E", "E", "GHS", "GS", "GS"}, imported.Schliessungen.Select(Function(s) s.SchliessungsArtID).OrderBy(Function(k) k).ToArray())
         Assert.Equal({"Room 1.1", "Room 1.2", "Room 2.1", "Room 2.2"}, imported.Positionen.Where(Function(p) p.SchliessungenRow IsNot Nothing AndAlso p.SchliessungenRow.SchliessungsArtID = "E").Select(Function(p) p.Bezeichnung1).OrderBy(Function(b) b).ToArray())
         ' The master key opens the four rooms, each group key the two of its group.
         Assert.Equal(8, imported.Funktionen.Where(Function(f) f.SchliessungsArtID = "X").Count())
+    End Sub
+
+    <Fact>
+    Public Sub TheExcelExportImportsWithADistinctNumberForEachPosition()
+        Dim imported = ImportExcel(ExportExcel(ExpressOrder()))
+
+        ' The group keys' positions, made first from their columns, and the positions of the sheet's six rows
+        ' (rooms and the empty ones), which take the rows' numbers 1 to 6: each position a number of its own.
+        Assert.Equal(Enumerable.Range(1, 9), imported.Positionen.Select(Function(p) p.AuftragsPositionNr).OrderBy(Function(n) n))
     End Sub
 
     <Fact>

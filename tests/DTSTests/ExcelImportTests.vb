@@ -64,16 +64,16 @@ Public Class ExcelImportTests
         Assert.Equal("GHS Master", master.Bezeichnung)
         Assert.Equal(3, order.Schliessungen.Count)
 
-        ' The master key's position first, then one delivery position per row, each with a
-        ' closure of its own that the master key opens (X in its column on both rows).
+        ' One delivery position per row, numbered as the rows (1, 2), then the master key's position, each
+        ' row with a closure of its own that the master key opens (X in its column on both rows).
         Dim positions = order.Positionen.OrderBy(Function(p) p.AuftragsPositionNr).ToList()
         Assert.Equal(3, positions.Count)
-        Assert.Equal(master.ID, positions(0).SchliessungenID)
-        Assert.Equal(2, positions(0).AnzahlS)
-        Assert.Equal({"Front door", "1", "2", "Z200"}, {positions(1).Bezeichnung1, CStr(positions(1).AnzahlZ), CStr(positions(1).AnzahlS), positions(1).ArtikelNr})
-        Assert.Equal({"Cellar", "1", "0", "Z200"}, {positions(2).Bezeichnung1, CStr(positions(2).AnzahlZ), CStr(positions(2).AnzahlS), positions(2).ArtikelNr})
-        Assert.Equal("30/35", positions(2).GetMerkmaleRows().Single(Function(m) m.Merkmal = "L").Auspraegung)
-        For Each door In {positions(1), positions(2)}
+        Assert.Equal(master.ID, positions(2).SchliessungenID)
+        Assert.Equal(2, positions(2).AnzahlS)
+        Assert.Equal({"Front door", "1", "2", "Z200"}, {positions(0).Bezeichnung1, CStr(positions(0).AnzahlZ), CStr(positions(0).AnzahlS), positions(0).ArtikelNr})
+        Assert.Equal({"Cellar", "1", "0", "Z200"}, {positions(1).Bezeichnung1, CStr(positions(1).AnzahlZ), CStr(positions(1).AnzahlS), positions(1).ArtikelNr})
+        Assert.Equal("30/35", positions(1).GetMerkmaleRows().Single(Function(m) m.Merkmal = "L").Auspraegung)
+        For Each door In {positions(0), positions(1)}
             Assert.NotEqual(master.ID, door.SchliessungenID)
             Assert.Single(order.Funktionen.Where(Function(f) f.XSchlID = master.ID AndAlso f.YSchlID = door.SchliessungenID AndAlso f.SchliessungsArtID = "X"))
         Next
