@@ -19,19 +19,21 @@ Public Enum ArtikelBu
     SV = SimonsVoss
     N
     MLE
-    Zylinder
-    Kunde
+    ' The card of an installation of its own (Sika's VA, profile type up to 50), which the card check
+    ' of the installation orders and the silent data request want; Kunde keeps its 15.
+    Zylinder = VA
+    Kunde = 15
     STK
     Fertigung
     EDM
     VA
     Door
-    ' Names the dialogs (009) use: Object and NichtDefiniert are Objekt and Unbekannt; a card of
-    ' SV reads as mechatronic.
+    ' Names the dialogs (009) use: Object and NichtDefiniert are Objekt and Unbekannt; the card New
+    ' order requests an extension's plan for is one of an installation of its own (VA, as Zylinder).
     [Object] = Objekt
     NichtDefiniert = Unbekannt
-    Mechatrik = SV
-    Wartung
+    Mechatrik = VA
+    Wartung = 12 ' as it was numbered after Mechatrik = SV
     ' The business unit the new-installation express wizard (009) starts with.
     ArchitecturalFinishing
     ' Names the Taldetra import (007) uses for lines ordered and lines the supplier confirmed; the
@@ -49,9 +51,10 @@ Public Enum ArtikelBu
     ZylinderArt = VA
     KSA = VA
     Unspecified = Unbekannt
-    ' Names the positions view (009) uses: stock articles, none, and the PBS unit.
+    ' Names the positions view (009) uses: stock articles, none, and the PBS unit, whose card gives a
+    ' position its series profile and closure number (Sika's SV, series).
     Stock = STK
     Lagerartikel = STK
     None = Unbekannt
-    BU_PBS = 21
+    BU_PBS = SV
 End Enum

@@ -53,4 +53,19 @@ Public Class OrderRulesTests
         Assert.False(result.Errors.Any(Function(e) e.Message = Res.CheckOrder_TelNotSet))
     End Sub
 
+    <Fact>
+    Public Sub TheCardOfAnInstallationFitsAnExtensionOfIt()
+        Dim ds As New DsAuftrag() With {.EnforceConstraints = False}
+        ds.AuftragsKopf.AddNewAuftragsKopfRow(AuftragsArt.Erweiterung, "n")
+        ds.AnlagenKopf.AddNewAnlagenKopfRow("H3100001")
+        ' The card of installation H3100001 (GH on SK6, profile type 31: an installation of its own), as the
+        ' reader hands it on; New order > Locking installation extension > Read from card checks it so.
+        Dim card As New Sika("H3100001  GH SK6       12325        01022024T1        ABC31D 2024")
+        Dim message As String = String.Empty
+
+        Assert.True(OrderManager.IsSiKaOrderCompliant(card, ds.Kopf, message), message)
+        ' Without the profile type the card reads as a series card (SV, by its profile 25): refused.
+        Assert.False(OrderManager.IsSiKaOrderCompliant(New Sika("H3100001  GH SK6       12325        01022024T1        ABC"), ds.Kopf, message))
+    End Sub
+
 End Class
