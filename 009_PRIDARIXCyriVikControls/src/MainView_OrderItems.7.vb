@@ -608,8 +608,13 @@ Partial Public Class MainView_OrderItems
 
     Public Overrides Function SaveCurrentOrder(force As Boolean, allowCancel As Boolean) As FunctionResult
 
-        ' Pending edits are ended before the base class saves.
+        ' Pending edits are ended before the base class saves, and an editor of the group-key grid
+        ' that could not be ended is closed: the first save of a new order rebuilds the grid's rows,
+        ' and Mono's grid, which does not leave a cell whose editor stands open, kept the cell of the
+        ' removed row as its current cell; the next click into the grid, Send order or Close order
+        ' ended the program.
         EndEdit()
+        dgvGroupKeys.CancelEdit()
         Return MyBase.SaveCurrentOrder(force, allowCancel)
 
     End Function
