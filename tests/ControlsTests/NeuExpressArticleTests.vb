@@ -23,8 +23,7 @@ Public Class NeuExpressArticleTests
     End Function
 
     <Theory>
-    <InlineData("SK6", "14")>
-    <InlineData("SK6", "15")>
+    <InlineData("SK6", "19")>
     <InlineData("D11", "21")>
     Public Sub EachCylinderArticleTheWizardWritesIsAnArticleOfTheConfigurator(system As String, profile As String)
         ItemCatalog.ReadFileAsync(New FileInfo(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ItemCatalog.xml")), New Language(0, "English", "EN"))

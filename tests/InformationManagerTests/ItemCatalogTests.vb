@@ -19,7 +19,7 @@ Public Class ItemCatalogTests
         ' The Installation control asks for the business unit of the order's supplier (PRIDARIX).
         Dim manufactorer = catalog.Manufactorer(ArtikelBu.PRIDARIX)
         Assert.Equal({"D11", "E", "P5", "P6", "R10", "SK6"}, manufactorer.GetAllSystems(True, False).Select(Function(s) s.Key).OrderBy(Function(k) k))
-        Assert.Equal({"14", "15", "18", "21", "30", "32", "33", "41"}, manufactorer.GetAllSubSystems(True, False).Select(Function(s) s.Key).OrderBy(Function(k) k))
+        Assert.Equal({"14", "15", "18", "19", "21", "30", "32", "33", "41"}, manufactorer.GetAllSubSystems(True, False).Select(Function(s) s.Key).OrderBy(Function(k) k))
         Assert.Contains("GH", manufactorer.GetAllMksTypes(True, False).Select(Function(t) t.Name))
         ' A series order (Installation's OnlySeries) is offered the platforms of the series installation type (SER).
         Assert.Equal({"SK6"}, manufactorer.GetAllSystems(False, True).Select(Function(s) s.Key))
