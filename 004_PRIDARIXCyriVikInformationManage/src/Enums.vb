@@ -222,8 +222,8 @@ Public Enum SchliessungsInfoType As Integer
   SPos = 0
   SPosWithSPosKennzeichen = 1
   Schliessungsnummer = 2
-    ' Names the order logic (004) uses.
-    SposWithSpos2 = SPosWithSPosKennzeichen
+    ' Names the order logic (004) uses: the plain SPos number (OrderManager.HandleEditOfSchliessungsInfo reads it as a number).
+    SposWithSpos2 = SPos
     ' Names the positions view (009) uses: a key found by its SPos and marker, a closure by its number.
     KEY = SPosWithSPosKennzeichen
     SchlN = Schliessungsnummer

@@ -2,7 +2,8 @@
 ''' A position that gets a closure of its own takes the next free position number (SPos) of the
 ''' order (ChangeSPosToNextFree, as the order items view calls it); a key number typed into a
 ''' reorder's position gives it that closure of the plan (HandleEditOfSchliessungsInfo, as the
-''' order items view's closure number cell calls it).
+''' order items view's closure number cell calls it), and an SPos typed into a new installation's
+''' position the closure of that SPos, while a reorder refuses it (as its SP pos. cell calls it).
 ''' </summary>
 Public Class SPosTests
 
@@ -58,6 +59,32 @@ Public Class SPosTests
 
         Assert.Equal(HandleEditOfSchliessungsInfoResult.Success, result)
         Assert.Same(closure, pos.SchliessungenRow)
+    End Sub
+
+    ' Issue 55: the order items view's SP pos. cell passes a plain SPos number.
+    <Fact>
+    Public Sub AnSPosTypedIntoANewInstallationPositionGivesItTheClosureOfThatSPos()
+        Dim ds = ReorderWithTwoClosures()
+        ds.Kopf.AuftragsArt = AuftragsArt.Neuanlage
+        Dim pos = ds.Positionen.AddNewPositionenRow(ds.Kopf.ID, "N")
+        pos.AnlagenKopfId = ds.AnlagenKopf(0).ID
+        Dim manager = InfoManager.Current.OrderManager
+
+        Assert.Equal(HandleEditOfSchliessungsInfoResult.Success, manager.HandleEditOfSchliessungsInfo("2", SchliessungsInfoType.SPos, pos, ds, "E", Nothing))
+        Assert.Same(ds.Schliessungen(1), pos.SchliessungenRow)
+        manager.HandleEditOfSchliessungsInfo("3", SchliessungsInfoType.SPos, pos, ds, "E", Nothing)
+        Assert.Equal(3, pos.SchliessungenRow.SPos)
+    End Sub
+
+    ' Issue 55: reorders take closure numbers only; an SPos typed there gets the handler's message.
+    <Fact>
+    Public Sub AnSPosTypedIntoAReorderPositionIsRefusedWithTheReorderMessage()
+        Dim ds = ReorderWithTwoClosures()
+        Dim pos = ds.Positionen.AddNewPositionenRow(ds.Kopf.ID, "N")
+        pos.AnlagenKopfId = ds.AnlagenKopf(0).ID
+
+        Dim ex = Assert.Throws(Of NotSupportedException)(Sub() InfoManager.Current.OrderManager.HandleEditOfSchliessungsInfo("2", SchliessungsInfoType.SPos, pos, ds, "E", Nothing))
+        Assert.Equal("Bei Nachbestellungen dürfen keine SPOS vergeben werden.", ex.Message)
     End Sub
 
 End Class
