@@ -3,7 +3,8 @@
 ''' order (ChangeSPosToNextFree, as the order items view calls it); a key number typed into a
 ''' reorder's position gives it that closure of the plan (HandleEditOfSchliessungsInfo, as the
 ''' order items view's closure number cell calls it), and an SPos typed into a new installation's
-''' position the closure of that SPos, while a reorder refuses it (as its SP pos. cell calls it).
+''' position the closure of that SPos, on an extension a new one where the plan has none, while a
+''' reorder refuses it (as its SP pos. cell calls it).
 ''' </summary>
 Public Class SPosTests
 
@@ -74,6 +75,19 @@ Public Class SPosTests
         Assert.Same(ds.Schliessungen(1), pos.SchliessungenRow)
         manager.HandleEditOfSchliessungsInfo("3", SchliessungsInfoType.SPos, pos, ds, "E", Nothing)
         Assert.Equal(3, pos.SchliessungenRow.SPos)
+    End Sub
+
+    ' Issue 55: on an extension an SPos that is not in the plan gives the position a new closure.
+    <Fact>
+    Public Sub AnSPosNotInThePlanTypedIntoAnExtensionPositionGivesItANewClosure()
+        Dim ds = ReorderWithTwoClosures()
+        ds.Kopf.AuftragsArt = AuftragsArt.Erweiterung
+        Dim pos = ds.Positionen.AddNewPositionenRow(ds.Kopf.ID, "N")
+        pos.AnlagenKopfId = ds.AnlagenKopf(0).ID
+
+        Assert.Equal(HandleEditOfSchliessungsInfoResult.Success, InfoManager.Current.OrderManager.HandleEditOfSchliessungsInfo("5", SchliessungsInfoType.SPos, pos, ds, "E", Nothing))
+        Assert.Equal(5, pos.SchliessungenRow.SPos)
+        Assert.Equal(3, ds.Schliessungen.Count)
     End Sub
 
     ' Issue 55: reorders take closure numbers only; an SPos typed there gets the handler's message.

@@ -50,9 +50,9 @@ Namespace Logging.Helper
         InstallationMissmatch
         AlreadyExists
         AnlagenNrNotFoundWithinActualOrder
-        ' Names the order logic (004) uses.
+        ' Names the order logic (004) uses; a closure found under another installation is not compatible.
         Ok = Found
-        NotCompatible
+        NotCompatible = InstallationMissmatch
     End Enum
 
     ''' <summary>
