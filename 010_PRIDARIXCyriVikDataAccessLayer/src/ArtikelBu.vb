@@ -26,8 +26,10 @@ Public Enum ArtikelBu
     STK
     Fertigung
     EDM
-    VA
-    Door
+    ' Sika's VA, the card of an installation of its own (profile type up to 50), is PRIDARIX's object unit, which
+    ' GetArticleBuByProfile gives such a profile (as SV, above 50, is SimonsVoss); Door keeps its 20.
+    VA = Objekt
+    Door = 20
     ' Names the dialogs (009) use: Object and NichtDefiniert are Objekt and Unbekannt; the card New
     ' order requests an extension's plan for is one of an installation of its own (VA, as Zylinder).
     [Object] = Objekt
