@@ -106,8 +106,10 @@
         ' stored new installation and series; the kinds after them keep their values.
         MainOrderDepot = Neuanlage
         MainOrderOffice = Serie
-        Nachforderung = 72
-        NichtDefiniert
+        ' The data request an extension's card sends in the background (OrderManager.SendSilentDataRequest) is the
+        ' stored data request kind; the kinds after it keep their values.
+        Nachforderung = Datenanforderung
+        NichtDefiniert = 73
         OHV
         OffenerAuftrag
         ' The reorder with closure that a locking plan's items become (OrderManager.PasteAsNewReOrder) is the
