@@ -26,16 +26,20 @@ Public Class SPosTests
         Return ds
     End Function
 
+    ''' <summary>A new position of the order's installation, without a closure.</summary>
+    Private Shared Function NewPositionOfTheInstallation(ds As DsAuftrag) As DsAuftrag.PositionenRow
+        Dim position = ds.Positionen.AddNewPositionenRow(ds.Kopf.ID, "N")
+        position.AnlagenKopfId = ds.AnlagenKopf(0).ID
+        Return position
+    End Function
+
     <Fact>
     Public Sub PositionsGetTheNextFreeSPosInTurn()
         Dim manager = InfoManager.Current.OrderManager
         Dim ds = ReorderWithTwoClosures()
-        Dim anlage = ds.AnlagenKopf(0)
 
-        Dim first = ds.Positionen.AddNewPositionenRow(ds.Kopf.ID, "N")
-        first.AnlagenKopfId = anlage.ID
-        Dim second = ds.Positionen.AddNewPositionenRow(ds.Kopf.ID, "N")
-        second.AnlagenKopfId = anlage.ID
+        Dim first = NewPositionOfTheInstallation(ds)
+        Dim second = NewPositionOfTheInstallation(ds)
 
         manager.ChangeSPosToNextFree(ds, first, Nothing)
         manager.ChangeSPosToNextFree(ds, second, Nothing)
@@ -53,8 +57,7 @@ Public Class SPosTests
         Dim ds = ReorderWithTwoClosures()
         Dim closure = ds.Schliessungen(1)
         closure.SchliessungsNr = "00ZA02"
-        Dim pos = ds.Positionen.AddNewPositionenRow(ds.Kopf.ID, "N")
-        pos.AnlagenKopfId = ds.AnlagenKopf(0).ID
+        Dim pos = NewPositionOfTheInstallation(ds)
 
         Dim result = InfoManager.Current.OrderManager.HandleEditOfSchliessungsInfo("00ZA02", SchliessungsInfoType.SchlN, pos, ds, "E", Nothing)
 
@@ -67,8 +70,7 @@ Public Class SPosTests
     Public Sub AnSPosTypedIntoANewInstallationPositionGivesItTheClosureOfThatSPos()
         Dim ds = ReorderWithTwoClosures()
         ds.Kopf.AuftragsArt = AuftragsArt.Neuanlage
-        Dim pos = ds.Positionen.AddNewPositionenRow(ds.Kopf.ID, "N")
-        pos.AnlagenKopfId = ds.AnlagenKopf(0).ID
+        Dim pos = NewPositionOfTheInstallation(ds)
         Dim manager = InfoManager.Current.OrderManager
 
         Assert.Equal(HandleEditOfSchliessungsInfoResult.Success, manager.HandleEditOfSchliessungsInfo("2", SchliessungsInfoType.SPos, pos, ds, "E", Nothing))
@@ -82,8 +84,7 @@ Public Class SPosTests
     Public Sub AnSPosNotInThePlanTypedIntoAnExtensionPositionGivesItANewClosure()
         Dim ds = ReorderWithTwoClosures()
         ds.Kopf.AuftragsArt = AuftragsArt.Erweiterung
-        Dim pos = ds.Positionen.AddNewPositionenRow(ds.Kopf.ID, "N")
-        pos.AnlagenKopfId = ds.AnlagenKopf(0).ID
+        Dim pos = NewPositionOfTheInstallation(ds)
 
         Assert.Equal(HandleEditOfSchliessungsInfoResult.Success, InfoManager.Current.OrderManager.HandleEditOfSchliessungsInfo("5", SchliessungsInfoType.SPos, pos, ds, "E", Nothing))
         Assert.Equal(5, pos.SchliessungenRow.SPos)
@@ -94,8 +95,7 @@ Public Class SPosTests
     <Fact>
     Public Sub AnSPosTypedIntoAReorderPositionIsRefusedWithTheReorderMessage()
         Dim ds = ReorderWithTwoClosures()
-        Dim pos = ds.Positionen.AddNewPositionenRow(ds.Kopf.ID, "N")
-        pos.AnlagenKopfId = ds.AnlagenKopf(0).ID
+        Dim pos = NewPositionOfTheInstallation(ds)
 
         Dim ex = Assert.Throws(Of NotSupportedException)(Sub() InfoManager.Current.OrderManager.HandleEditOfSchliessungsInfo("2", SchliessungsInfoType.SPos, pos, ds, "E", Nothing))
         Assert.Equal("Bei Nachbestellungen dürfen keine SPOS vergeben werden.", ex.Message)
