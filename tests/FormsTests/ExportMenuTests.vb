@@ -1,4 +1,4 @@
-''' <summary>File > Export of the main window (job 37) for the order selected in the Orders view.</summary>
+''' <summary>File > Export of the main window (job 37) for the order selected in the Orders view or open.</summary>
 Partial Public Class MainWindowTests
 
     <Fact>
@@ -23,6 +23,32 @@ Partial Public Class MainWindowTests
             Assert.True(MenuItem(main.MainMenuStrip.Items, "tmiExportWinFile").Enabled)
             Assert.True(MenuItem(main.MainMenuStrip.Items, "tmiExportKWD").Enabled)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub XmlExportOfAFetchedLockingPlanOrASentLockingPlanRequestIsRefusedAndWritesNothing()
+        Assert.True(CyriVikContext.Current.LoginUser(LoggedInUserFixture.Login, LoggedInUserFixture.Password))
+        CyriVikContext.Current.CurrentOrder = Nothing
+        Dim folder = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N")))
+        CyriVikConfig.Current.UserConfiguration.XmlExportPath = folder.FullName
+        ' A locking plan as Get locking plans stores it (picked up), a locking-plan request as Update order states leaves it (provided).
+        Dim plan As DsAuftrag = LoggedInUserFixture.SaveNewOrder(AuftragsArt.Schliessplan, "312348")
+        plan.Kopf.PRIDARIXAuftrStatusID = "pu"
+        Dim request As DsAuftrag = LoggedInUserFixture.SaveNewOrder(AuftragsArt.Datenanforderung, "312348")
+        request.Kopf.PRIDARIXAuftrStatusID = "pro"
+        Using main As New frmMain()
+            main.Show()
+            Application.DoEvents()
+            For Each order As DsAuftrag In {plan, request}
+                InfoManager.Current.OrderManager.UpdateOrder(order, CyriVikContext.Current.CurrentUser)
+                Find(Of MainView_Orders)(main).LoadOrder(order.Kopf.ID)
+                Assert.Equal({PRIDARIX.CyriVik.Localisation.Properties.Resources.XMLExportFailed_NoLockingPlansOrRequests},
+                             PridarixMenuTests.ClickNotingErrors(main, "tmiXMLExport"))
+            Next
+            CyriVikContext.Current.CurrentOrder = Nothing
+        End Using
+        Assert.Empty(folder.GetFiles())
+        folder.Delete(True)
     End Sub
 
 End Class

@@ -15,7 +15,7 @@ Public Class PridarixMenuTests
     ''' Clicks the main window's menu item; in the open dialog the file's name is typed and Open
     ''' clicked, an error is noted and closed. Returns the errors.
     ''' </summary>
-    Private Shared Function ClickNotingErrors(main As frmMain, item As String, Optional file As String = Nothing) As List(Of String)
+    Friend Shared Function ClickNotingErrors(main As frmMain, item As String, Optional file As String = Nothing) As List(Of String)
         Dim errors As New List(Of String)
         Using answer As New Timer() With {.Interval = 100}
             AddHandler answer.Tick,

@@ -101,7 +101,9 @@
         GraphicNavision_Auftrag = 66
         Inventur
         KABA
-        Lieferanfrage
+        ' The locking-plan request, whose XML export OrderManager.ExportMassDeterminationAsXml refuses, is the stored
+        ' data request kind; the kinds after it keep their values.
+        Lieferanfrage = Datenanforderung
         ' The orders that take only SPos, no closure numbers (OrderManager.HandleEditOfSchliessungsInfo), are the
         ' stored new installation and series; the kinds after them keep their values.
         MainOrderDepot = Neuanlage
@@ -123,9 +125,11 @@
         SubsequentDeliveryOffice = Erweiterung
         Vorgabe = 81
         WebHosting
-        Zugangskontrolle
+        ' The locking plan, whose XML export OrderManager.ExportMassDeterminationAsXml refuses, is the stored locking
+        ' plan kind; the kinds after it keep their values.
+        Zugangskontrolle = Schliessplan
         ' Name the application context (013) uses.
-        Ewa
+        Ewa = 84
         ' Kinds the screens (009) tell apart by name.
         ABV
         Abrechnung
