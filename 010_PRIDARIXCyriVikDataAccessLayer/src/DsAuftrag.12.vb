@@ -193,7 +193,7 @@ Partial Public Class DsAuftrag
 
             ' ToTable with distinct = True gives one row per TYP/Merkmal pair, which becomes one
             ' output column each.
-            Dim dv As DataTable = MyDataSet.TechnischenWerte.AsDataView.ToTable(True, "TYP", "Merkmal") ' Spalten ausgeschnitten
+            Dim dv As DataTable = MyDataSet.TechnischenWerte.DefaultView.ToTable(True, "TYP", "Merkmal") ' Spalten ausgeschnitten
 
             dv.Columns.Add("sort", GetType(Integer))
             For Each row As DataRow In dv.Rows

@@ -92,4 +92,28 @@ Public Class StoredValueTests
         Assert.Equal("A", saved.Positionen.Single().AuftragskennzeichenID)
     End Sub
 
+    ' File > Export > Order export Excel and the printed views of technical values (issue 67): a fetched
+    ' plan's values, one column for each TYP/Merkmal, in the order the code sorts them.
+    <Fact>
+    Public Sub TheTechnicalValuesOfALockingPlanAreReadForPrintAndExport()
+        Dim plan As DsAuftrag = _db.OrderManager.GetNewOrder()
+        plan.AuftragsKopf.AddNewAuftragsKopfRow(AuftragsArt.Schliessplan, plan.AuftragsStatus(0).ID)
+        Dim anlage = plan.AnlagenKopf.AddNewAnlagenKopfRow("H2900001")
+        ' A cylinder at SPos 1 as the vendor delivers it: the cuts of its key by pin, its fillings and profiles.
+        Dim closure = plan.Schliessungen.AddNewSchliessungenRow(anlage.ID, 1, Nothing, "00ZA03", "Z", "N")
+        For Each typ In {"KEY_4", "CYL_4"}
+            For Each pin In {"2", "10", "1"}
+                plan.TechnischenWerte.AddNewTechnischeWerteRow(closure.ID, typ, pin, pin & "5")
+            Next
+        Next
+        plan.TechnischenWerte.AddNewTechnischeWerteRow(closure.ID, "KEY_5", "Name", "P19")
+        plan.TechnischenWerte.AddNewTechnischeWerteRow(closure.ID, "CYL_5", "Name", "P19")
+
+        Dim values As DataTable = plan.Schliessungen.GetTechnicalValuesForPrint(Nothing, Nothing)
+
+        Assert.Equal({"KEY_4:1", "KEY_4:2", "KEY_4:10", "KEY_5:Name", "ZYL_4:1", "ZYL_4:2", "ZYL_4:10"},
+                     values.Columns.Cast(Of DataColumn).Skip(3).Select(Function(c) c.ColumnName).ToArray())
+        Assert.Equal({"1", "00ZA03", "105", "P19"}, {values.Rows(0)(0), values.Rows(0)(1), values.Rows(0)("ZYL_4:10"), values.Rows(0)("KEY_5:Name")})
+    End Sub
+
 End Class
