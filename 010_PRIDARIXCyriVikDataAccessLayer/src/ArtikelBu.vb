@@ -17,8 +17,11 @@ Public Enum ArtikelBu
     PRIDARIX = Objekt
     SimonsVoss = 11
     SV = SimonsVoss
-    N
-    MLE
+    ' The unit a parsed article has when nothing gives it one (ArticleParseResult, which the order items,
+    ' search/replace and the cylinder express wizard write to the line): no unit of its own, PRIDARIX's
+    ' catalogue, as a line without installation (bestellt).
+    N = Unbekannt
+    MLE = 13 ' as it was numbered after N
     ' The card of an installation of its own (Sika's VA, profile type up to 50), which the card check
     ' of the installation orders and the silent data request want; Kunde keeps its 15.
     Zylinder = VA

@@ -6,6 +6,7 @@ Imports PRIDARIX.CyriVik.Controls.Wizards.NEUExpressWizard
 Imports PRIDARIX.CyriVik.DataAccessLayer
 Imports PRIDARIX.CyriVik.DTS
 Imports PRIDARIX.CyriVik.InformationManager
+Imports PRIDARIX.CyriVik.InformationManager.Taldetra.Catalog
 Imports Xunit
 
 ' An order of the new-installation express wizard, whose closures have no closure number: its
@@ -97,6 +98,47 @@ Public Class ExpressOrderClosuresTests
             ' No closure of the plan has that number: the key number field says so.
             Assert.Equal(PositionLineColors.Errorbackgroundcolor, position.Controls.Find("txtSchlNr", True).Single().BackColor)
         End Using
+    End Sub
+
+    ' The cylinder express wizard on the fetched plan of an SK6 SW express installation (issue 69): Plus takes the
+    ' plan's half cylinder, chosen from the closure's articles, as an article of the catalogue, without asking.
+    <Fact>
+    Public Sub ThePositionStepTakesThePlansCylinderArticleWithoutAsking()
+        ItemCatalog.ReadFileAsync(New FileInfo(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ItemCatalog.xml")), New Language(0, "English", "EN"))
+        Assert.Empty(ItemCatalog.WaitForReadCompletition())
+        Dim plan As DsAuftrag = InfoManager.Current.OrderManager.GetNewOrder()
+        Dim kopf = plan.AuftragsKopf.AddNewAuftragsKopfRow(Enums.AuftragsArt.Schliessplan, plan.AuftragsStatus(0).ID)
+        Dim order As DsAuftrag = InfoManager.Current.OrderManager.GetNewOrder()
+        order.AuftragsKopf.AddNewAuftragsKopfRow(Enums.AuftragsArt.Zylinder, "n")
+        ' The plan's installation, and the new order's as the first step copies it from the plan.
+        For Each installation In {plan.AnlagenKopf.AddNewAnlagenKopfRow("H2900001"), order.AnlagenKopf.AddNewAnlagenKopfRow("H2900001")}
+            installation.AnlagenSystem = "SK6"
+            installation.ProfilAusfuehrung = "19"
+            installation.AnlagenArt = "GH"
+        Next
+        plan.Anlage.AnlagenDatum = New Date(2026, 12, 16)
+        Dim cylinder = plan.Positionen.AddNewPositionenRow(kopf.ID, "N")
+        cylinder.AnlagenKopfId = plan.Anlage.ID
+        cylinder.AnzahlZ = 1
+        cylinder.SchliessungenRow = plan.Schliessungen.AddNewSchliessungenRow(plan.Anlage.ID, 1, Nothing, "00ZA03", "Z", "N")
+        cylinder.SetArtikelString("Z532,L=30,OF=MV")
+        InfoManager.Current.OrderManager.UpdateOrder(plan, Nothing, False)
+        Dim context As New ctlZylExpressWizard_01_Sika.ZylExpressContext() With {.Order = order, .SPL = plan, .BU = ArtikelBu.KSA,
+            .Artikel = InfoManager.Current.ArticleManager.LoadArticleDataBase(), .LastInstallation = order.Anlage, .SearchedSchlNr = "00ZA03"}
+
+        Using wizard As New WizardForm(), position As New ctlZylExpressWizard_02_Position(), answer As New Timer() With {.Interval = 200}
+            wizard.SharedObject("ZylExpressContext") = context
+            wizard.ControlsCollection.Add(position)
+            wizard.Show()
+            ' A question is answered No, which leaves the line out.
+            AddHandler answer.Tick, Sub() Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal).ToList().ForEach(Sub(f) f.DialogResult = DialogResult.No)
+            answer.Start()
+            position.Controls.Find("txtCyl", True).Single().Text = "1"
+            DirectCast(position.Controls.Find("CbxOriginArticles", True).Single(), ComboBox).SelectedItem = "Z532,L=30,OF=MV"
+            DirectCast(position.Controls.Find("btnPlus", True).Single(), Button).PerformClick()
+        End Using
+
+        Assert.Equal("Z532", order.Positionen.Single().ArtikelNr)
     End Sub
 
 End Class
