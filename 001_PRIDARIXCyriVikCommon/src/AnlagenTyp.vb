@@ -123,7 +123,8 @@ Public Enum AnlagenTyp
   Nichts = Unbekannt
   ' An electronic system is one with e-closures (the eSchliessung bit of PlusCliq, Verso, A5 and the CLIQ kinds).
   Electronic = ESchliessung
-  Elektronisch = Elektronik
+  ' The same electronic system, as the positions view (009) and the order check (004) test it by name.
+  Elektronisch = ESchliessung
   Zylinderanlage = Zylinder
   PRIDARIX = MatrixClassic
   HatEinzelAnlagenStruktur = &H80000020

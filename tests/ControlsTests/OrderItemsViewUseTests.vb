@@ -100,6 +100,20 @@ Partial Public Class OrderItemsViewTests
         End Using
     End Sub
 
+    ' Issue 66: an eCLIQ installation is an electronic system, whose reorder shows the closure number a key
+    ' number is typed into; a mechanical installation's reorder does not.
+    <Fact>
+    Public Sub AnECliqReorderShowsTheClosureNumberAndAMechanicalOneDoesNot()
+        For Each anlagenSystem In {"E", "P6"}
+            Dim order = NewInstallationOrder()
+            order.Kopf.AuftragsArt = PRIDARIX.CyriVik.Common.Enums.AuftragsArt.Nachbestellung
+            order.AnlagenKopf(0).AnlagenSystem = anlagenSystem
+            Using form As New Form(), view = ShownView(order, form)
+                Assert.Equal(anlagenSystem = "E", Part(Of DataGridViewColumn)(view, "colDI_SchliessungsNr").Visible)
+            End Using
+        Next
+    End Sub
+
     ' The E closure cell's editor draws its closure kinds on the surface it is handed, which Mono's combo
     ' box hands it again for the next item (disposed after the first one, a click on the cell ended the
     ' program).
