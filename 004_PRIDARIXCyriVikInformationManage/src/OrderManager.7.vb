@@ -452,6 +452,17 @@ Partial Public Class OrderManager
         'this is to add it to bestand.
         'With changeset 3985 this added to bestand approach was completly hacked. The mas is not added to bestand.
         'Therefore we build a method to copy the closure.
+        ' The closure of that number held for the position's installation is copied into the order and
+        ' given to the position; one held for another installation is not compatible.
+        FindSpos = Function()
+                       Dim held = SearchSchliessungWithinInventory(schlInfo, installationsNummer, oStats)
+                       If held Is Nothing Then Return If(GetAnlageForKeyNumber(schlInfo) Is Nothing, ClosureSearchResult.NotFound, ClosureSearchResult.NotCompatible)
+                       closureFound = held.CopyTo(order.Schliessungen)
+                       closureFound.AnlagenKopfID = posRow.AnlagenKopfId
+                       order.Schliessungen.AddSchliessungenRow(closureFound)
+                       ChangeSchliessungForPosition(posRow, closureFound, conformation)
+                       Return oStats
+                   End Function
 
         Select Case order.AuftragsKopf(0).AuftragsArt
             Case AuftragsArt.MainOrderDepot, AuftragsArt.MainOrderOffice

@@ -114,6 +114,26 @@ Partial Public Class OrderItemsViewTests
         Next
     End Sub
 
+    ' Issue 66: a key number of the installation's plan that the reorder does not hold, typed into a position
+    ' (as the order items view's paste into its closure number passes it), gives the position that closure, copied
+    ' into the reorder.
+    <Fact>
+    Public Sub AKeyNumberOfThePlanNotInTheReorderGivesThePositionThatClosure()
+        Dim manager = PRIDARIX.CyriVik.InformationManager.InfoManager.Current.OrderManager
+        Dim plan = manager.GetNewOrder()
+        plan.AuftragsKopf.AddNewAuftragsKopfRow(PRIDARIX.CyriVik.Common.Enums.AuftragsArt.Schliessplan, "n")
+        plan.Schliessungen.AddNewSchliessungenRow(plan.AnlagenKopf.AddNewAnlagenKopfRow("E6600001").ID, 2, "A", "00ZA02", "HS", "N")
+        manager.UpdateOrder(plan, Nothing, False)
+        Dim reorder = manager.GetNewOrder()
+        reorder.AuftragsKopf.AddNewAuftragsKopfRow(PRIDARIX.CyriVik.Common.Enums.AuftragsArt.Nachbestellung, "n")
+        Dim pos = reorder.Positionen.AddNewPositionenRow(reorder.Kopf.ID, "N")
+        pos.AnlagenKopfId = reorder.AnlagenKopf.AddNewAnlagenKopfRow("E6600001").ID
+
+        Assert.Equal(PRIDARIX.CyriVik.InformationManager.HandleEditOfSchliessungsInfoResult.Success, manager.HandleEditOfSchliessungsInfo("00ZA02", PRIDARIX.CyriVik.InformationManager.SchliessungsInfoType.ClosureNumber, pos, reorder, "E", Nothing))
+        Assert.Equal("00ZA02", pos.SchliessungenRow.SchliessungsNr)
+        Assert.Same(reorder.AnlagenKopf(0), pos.SchliessungenRow.AnlagenKopfRow)
+    End Sub
+
     ' The E closure cell's editor draws its closure kinds on the surface it is handed, which Mono's combo
     ' box hands it again for the next item (disposed after the first one, a click on the cell ended the
     ' program).
