@@ -78,6 +78,14 @@ Partial Public Class MainView_OrderItems
         If grid IsNot Nothing Then
             If Object.ReferenceEquals(grid, Me.dgvGroupKeys) Then
                 AddHandler Me.dgvGroupKeys.SelectionChanged, AddressOf Me.OnDataGridSelectionChanged
+                ' The closure types a group key may take (the group-key kinds of the Closures view), by
+                ' the IDs the cell shows, and an empty entry for no type.
+                Me._closureTypeDictionary = New Dictionary(Of String, String) From {{String.Empty, String.Empty}}
+                For Each closureType As DsAuftrag.SchliessungsArtRow In DsOrder.SchliessungsArt.Select(DsOrder.SchliessungsArt.VerwendungColumn.ColumnName & " = " & CStr(SchliessungsArtVerwendung.GS))
+                    Me._closureTypeDictionary(closureType.ID) = closureType.ID
+                Next
+                Me.colGK_SchliessungsartID.Items.Clear()
+                Me.colGK_SchliessungsartID.Items.AddRange(Me._closureTypeDictionary.Keys.ToArray())
                 Me.dgvItems.Visible = False
                 Me.dgvGroupKeys.Visible = True
                 Me.dgvElectronicKeys.Visible = False

@@ -26,6 +26,25 @@ Partial Public Class OrderItemsViewTests
         End Using
     End Sub
 
+    ' The Closure type ID cell of a group key (issue 65): its list and the check's closure types were never
+    ' filled, so its editor stood blank, its check failed and Mono's grid did not leave the cell.
+    <Xunit.Fact>
+    Public Sub AGroupKeysClosureTypeChosenInItsCellIsTakenAndTheCellLeft()
+        Dim order = NewInstallationOrder()
+        Dim key = New PRIDARIX.CyriVik.InformationManager.ClosureAccess.ClosureAccessCollection(order, False, Nothing).AddNewMasterkey("Master A", 1, True)
+        Using form As New Form(), view = ShownView(order, form)
+            Command(view, "tsbShowGroupKeys")
+            Dim grid = Part(Of DataGridView)(view, "dgvGroupKeys")
+            ClickCell(grid, Part(Of DataGridViewColumn)(view, "colGK_SchliessungsartID").Index, 0)
+            DirectCast(grid.EditingControl, ComboBox).SelectedItem = "GS"
+
+            ClickCell(grid, Part(Of DataGridViewColumn)(view, "colGK_Bezeichnung").Index, 0)
+
+            Xunit.Assert.Equal("GS", key.SchliessungenRow.SchliessungsArtID)
+            Xunit.Assert.Equal(Part(Of DataGridViewColumn)(view, "colGK_Bezeichnung").Index, grid.CurrentCell.ColumnIndex)
+        End Using
+    End Sub
+
     ' A click on a cell of the grid, as the mouse gives it.
     Private Shared Sub ClickCell(grid As DataGridView, column As Integer, row As Integer)
         Dim cell = grid.GetCellDisplayRectangle(column, row, False)
