@@ -134,6 +134,29 @@ Partial Public Class OrderItemsViewTests
         Assert.Same(reorder.AnlagenKopf(0), pos.SchliessungenRow.AnlagenKopfRow)
     End Sub
 
+    ' An SP pos typed and Return, then Add blank and Add blank next SPos (issue 64): Mono's grid checked the
+    ' SP pos cell again against the new row the add put at its place ("The installation is missing.") and
+    ' kept a cell of the old rows; the next click into the grid ended the program.
+    <Fact>
+    Public Sub BlankRowsAddedRightAfterAnSPosWasTypedComeInAndTheGridGoesOn()
+        Dim order = NewInstallationOrder()
+        Using form As New Form(), view = ShownView(order, form), answer As New Timer() With {.Interval = 100}
+            AddHandler answer.Tick, AddressOf AcceptDialogs
+            answer.Start()
+            Dim grid = Part(Of DataGridView)(view, "dgvItems")
+            Dim sPos = Part(Of DataGridViewColumn)(view, "colDI_SPos").Index
+            ClickCell(grid, sPos, 0)
+            grid.EditingControl.Text = "3"
+            GetType(Control).GetMethod("ProcessDialogKey", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grid.EditingControl, {Keys.Enter})
+
+            Command(view, "tmiAddBlank")
+            Command(view, "tmiAddBlankNextSPos")
+            ClickCell(grid, sPos, 0)
+
+            Assert.Equal(3, order.Positionen.Where(Function(p) Not p.IsAnlagenKopfIdNull).Count())
+        End Using
+    End Sub
+
     ' The E closure cell's editor draws its closure kinds on the surface it is handed, which Mono's combo
     ' box hands it again for the next item (disposed after the first one, a click on the cell ended the
     ' program).

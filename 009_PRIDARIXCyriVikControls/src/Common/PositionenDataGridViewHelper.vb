@@ -1434,6 +1434,11 @@ Namespace Common
 
                             If WarnAddingToFilteredList() <> DialogResult.OK Then Return
 
+                            ' The grid lets go of its current cell while the rows still stand (its
+                            ' edit goes to its own position): Mono's grid checked it again against
+                            ' the new row the add put at its place ("The installation is missing.")
+                            ' and kept a cell of the old rows; the next click ended the program.
+                            _dgvItems.CurrentCell = Nothing
                             Dim newItem As DsAuftrag.PositionenRow = Nothing
                             Dim addPosition As ItemAddPosition = ItemAddPosition.Before
                             ' Only these four actions insert before the selected row. The others,
@@ -1468,6 +1473,8 @@ Namespace Common
                             If IsNothing(dsPos) Then addPos = ItemAddPosition.After
 
                             If WarnAddingToFilteredList() = DialogResult.OK Then
+                                ' As for Add blank, the grid lets go of its current cell first.
+                                _dgvItems.CurrentCell = Nothing
                                 Try
                                     newPosRow = _infoManager.OrderManager.AddDeliveryItem(DsOrder,
                                         CurOrder,
