@@ -1543,6 +1543,11 @@ Namespace Common
                             _dgvItems.Invalidate()
 
                         Case "copytomemory"
+                            ' Each copied row keeps its item: Mono's grid builds its rows anew when
+                            ' a paste adds positions, and the rows in the memory then hold none.
+                            For Each row As DataGridViewRow In _dgvItems.SelectedRows
+                                row.Tag = row.DataBoundItem
+                            Next
                             CyriVikContext.Current.CopiedPositions = _dgvItems.SelectedRows
 
                         Case "countforward"
@@ -1759,9 +1764,9 @@ Namespace Common
 
 
                             Dim pos As DsAuftrag.PositionenRow = Nothing
-                            ' The copied rows' items are read before the first insert, after which
-                            ' Mono's grid rows no longer hold them.
-                            Dim copiedItems = memoryItems.Cast(Of DataGridViewRow)().Select(Function(r) CType(r.DataBoundItem, DataRowView)).ToList()
+                            ' The copied rows' items, as copy to memory kept them with the rows:
+                            ' Mono's grid rows no longer hold them after an insert.
+                            Dim copiedItems = memoryItems.Cast(Of DataGridViewRow)().Select(Function(r) CType(r.Tag, DataRowView)).ToList()
                             Try
                                 ' Every copy is inserted before the same selected row. After the
                                 ' loop, pos holds the item made from memoryItems(0), and that item
@@ -1799,8 +1804,8 @@ Namespace Common
                             ' One dictionary is passed to every AddDeliveryItem call of this
                             ' action, so whatever it collects is shared across all copied items.
                             Dim pridarixDocuNumsByInstallation As New Dictionary(Of Integer, Integer)
-                            ' As above, the copied rows' items are read before the first insert.
-                            Dim copiedItems = memoryItems.Cast(Of DataGridViewRow)().Select(Function(r) CType(r.DataBoundItem, DataRowView)).ToList()
+                            ' As above, the copied rows' items as copy to memory kept them.
+                            Dim copiedItems = memoryItems.Cast(Of DataGridViewRow)().Select(Function(r) CType(r.Tag, DataRowView)).ToList()
                             Try
                                 For indx As Integer = memoryItems.Count - 1 To 0 Step -1
                                     pos = _infoManager.OrderManager.AddDeliveryItem(DsOrder, CurOrder, DirectCast(Nothing, DsAuftrag.AnlagenKopfRow), CType(_dgvItems.DataSource, DataView), copiedItems(indx), dRowView, ItemAddPosition.Before, ItemAddType.CopyNextSpos, pridarixDocuNumsByInstallation)
