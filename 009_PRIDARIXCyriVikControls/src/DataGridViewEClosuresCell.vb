@@ -105,6 +105,13 @@ Public Class DataGridViewEClosuresCell
 
     End Function
 
+    Public Overrides Function ParseFormattedValue(ByVal formattedValue As Object, ByVal cellStyle As DataGridViewCellStyle, ByVal formattedValueTypeConverter As TypeConverter, ByVal valueTypeConverter As TypeConverter) As Object
+        ' A cell without a closure type has no formatted value and stays empty: Mono's grid parsed
+        ' its empty text with the Integer converter on leaving it and refused the change.
+        If formattedValue Is Nothing OrElse formattedValue.Equals(String.Empty) Then Return Nothing
+        Return MyBase.ParseFormattedValue(formattedValue, cellStyle, formattedValueTypeConverter, valueTypeConverter)
+    End Function
+
     Protected Overrides Sub Paint(ByVal graphics As System.Drawing.Graphics, ByVal clipBounds As System.Drawing.Rectangle, ByVal cellBounds As System.Drawing.Rectangle, ByVal rowIndex As Integer, ByVal elementState As System.Windows.Forms.DataGridViewElementStates, ByVal value As Object, ByVal formattedValue As Object, ByVal errorText As String, ByVal cellStyle As System.Windows.Forms.DataGridViewCellStyle, ByVal advancedBorderStyle As System.Windows.Forms.DataGridViewAdvancedBorderStyle, ByVal paintParts As System.Windows.Forms.DataGridViewPaintParts)
         ' The base paints the background, border and combo parts first; the icon is drawn on top.
         ' The base gets no icon: .NET writes only a text value, Mono would write the icon's name.
