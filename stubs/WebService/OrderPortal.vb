@@ -426,9 +426,10 @@ Public Class OrderPortal
     ''' 1 to Pins, depths 1 to 9: the digits in base 9 of its SPos, with its SPos mark above them)
     ''' and the installation's profile (KEY_5); a cylinder (every closure but a group key, mark A)
     ''' is filled at each pin with the depths of its own key and of the keys its functions name
-    ''' (CYL_4). The installation gets its base profile and base cuts, the lowest cut of its keys a
-    ''' pin (Grundprofil, Grundkerben); the head says that the plan holds them (HasTechValues, as
-    ''' the order list reads it).
+    ''' (CYL_4) and gets the profile too (CYL_5), as the vendor's plans carry it. The installation
+    ''' gets its base profile and base cuts, the lowest cut of its keys a pin (Grundprofil,
+    ''' Grundkerben); the head says that the plan holds them (HasTechValues, as the order list
+    ''' reads it).
     ''' </summary>
     Private Shared Sub AddTechnicalValues(plan As DsAuftrag)
         plan.TechnischenWerte.Clear()
@@ -446,6 +447,7 @@ Public Class OrderPortal
             installation.Grundkerben = Enumerable.Range(0, Pins).Select(Function(pin) CStr(closures.Select(Function(c) cuts(c.ID)(pin)).DefaultIfEmpty(1).Min())).ToArray()
             For Each closure As DsAuftrag.SchliessungenRow In closures
                 plan.TechnischenWerte.AddNewTechnischeWerteRow(closure.ID, "KEY_5", "Name", profile)
+                If closure.IsSposKennzeichenNull OrElse closure.SposKennzeichen <> "A" Then plan.TechnischenWerte.AddNewTechnischeWerteRow(closure.ID, "CYL_5", "Name", profile)
                 Dim keys As Guid() = {closure.ID}.Concat(plan.Funktionen.Where(Function(f) f.YSchlID = closure.ID).Select(Function(f) f.XSchlID)).Where(Function(k) cuts.ContainsKey(k)).ToArray()
                 For pin As Integer = 0 To Pins - 1
                     plan.TechnischenWerte.AddNewTechnischeWerteRow(closure.ID, "KEY_4", CStr(pin + 1), CStr(cuts(closure.ID)(pin)))
