@@ -200,7 +200,10 @@ Public Enum AnlagenTyp
   FME = &H8000010E
   FMZ = &H8000010F
   Freitext = &H80000110
-  MKS_ADVANCED = &H80000111
+  ' The maker's own (advanced) systems, whose order items take typed closure numbers (Closure no., SobezZ) and
+  ' whose group keys are the maker's: every kind the program stores (MSM, ECliq, Cliq, CliqGo, Verso_R12), which
+  ' share no bit; so no bit of its own, as None and Keine.
+  MKS_ADVANCED = Unbekannt
   MOD_E = &H80000112
   MOnly = &H80000113
   MS624 = &H80000114

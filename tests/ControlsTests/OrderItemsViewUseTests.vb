@@ -114,24 +114,41 @@ Partial Public Class OrderItemsViewTests
         Next
     End Sub
 
-    ' Issue 66: a key number of the installation's plan that the reorder does not hold, typed into a position
-    ' (as the order items view's paste into its closure number passes it), gives the position that closure, copied
-    ' into the reorder.
+    ' Issue 66: a key number of the installation's plan that the reorder does not hold, typed into a position's
+    ' Closure no. (the handled closure-info column of every stored kind, MKS_ADVANCED), gives the position that
+    ' closure, copied into the reorder.
     <Fact>
     Public Sub AKeyNumberOfThePlanNotInTheReorderGivesThePositionThatClosure()
+        Dim reorder = ECliqReorderAfterAPlanHolding("E6600001", "00ZA02", "E6600001")
+        Using form As New Form(), view = ShownView(reorder, form)
+            TypeIntoClosureNumber(view, "00ZA02")
+
+            Assert.Equal("00ZA02", reorder.Positionen.Single().SchliessungenRow?.SchliessungsNr)
+        End Using
+    End Sub
+
+    ' A reorder of the eCLIQ installation reordered (its first position on it), after the plan of planned holding the
+    ' key number (an E key) was saved.
+    Private Shared Function ECliqReorderAfterAPlanHolding(planned As String, keyNumber As String, reordered As String) As DsAuftrag
         Dim manager = PRIDARIX.CyriVik.InformationManager.InfoManager.Current.OrderManager
         Dim plan = manager.GetNewOrder()
         plan.AuftragsKopf.AddNewAuftragsKopfRow(PRIDARIX.CyriVik.Common.Enums.AuftragsArt.Schliessplan, "n")
-        plan.Schliessungen.AddNewSchliessungenRow(plan.AnlagenKopf.AddNewAnlagenKopfRow("E6600001").ID, 2, "A", "00ZA02", "HS", "N")
+        plan.Schliessungen.AddNewSchliessungenRow(plan.AnlagenKopf.AddNewAnlagenKopfRow(planned).ID, 2, "A", keyNumber, "E", "N")
         manager.UpdateOrder(plan, Nothing, False)
-        Dim reorder = manager.GetNewOrder()
-        reorder.AuftragsKopf.AddNewAuftragsKopfRow(PRIDARIX.CyriVik.Common.Enums.AuftragsArt.Nachbestellung, "n")
-        Dim pos = reorder.Positionen.AddNewPositionenRow(reorder.Kopf.ID, "N")
-        pos.AnlagenKopfId = reorder.AnlagenKopf.AddNewAnlagenKopfRow("E6600001").ID
+        Dim reorder = NewInstallationOrder()
+        reorder.Kopf.AuftragsArt = PRIDARIX.CyriVik.Common.Enums.AuftragsArt.Nachbestellung
+        reorder.AnlagenKopf(0).AnlagenNr = reordered
+        reorder.AnlagenKopf(0).AnlagenSystem = "E"
+        Return reorder
+    End Function
 
-        Assert.Equal(PRIDARIX.CyriVik.InformationManager.HandleEditOfSchliessungsInfoResult.Success, manager.HandleEditOfSchliessungsInfo("00ZA02", PRIDARIX.CyriVik.InformationManager.SchliessungsInfoType.ClosureNumber, pos, reorder, "E", Nothing))
-        Assert.Equal("00ZA02", pos.SchliessungenRow.SchliessungsNr)
-        Assert.Same(reorder.AnlagenKopf(0), pos.SchliessungenRow.AnlagenKopfRow)
+    ' The text typed into the first position's Closure no. cell and the edit ended, as Return does.
+    Private Shared Sub TypeIntoClosureNumber(view As MainView_OrderItems, text As String)
+        Dim grid = Part(Of DataGridView)(view, "dgvItems")
+        grid.CurrentCell = grid.Rows(0).Cells(Part(Of DataGridViewColumn)(view, "colDI_SchliessungsNr").Index)
+        grid.BeginEdit(True)
+        grid.EditingControl.Text = text
+        grid.EndEdit()
     End Sub
 
     ' An SP pos typed and Return, then Add blank and Add blank next SPos (issue 64): Mono's grid checked the
