@@ -112,8 +112,9 @@ Public Enum HandleEditOfSchliessungsInfoResult As Integer
   Success = 0
   InstallationMissmatch = 1
   UserAbort = 2
-  ' Names the positions view (009) uses.
-  MessageBoxWasShownAndCancelWasClicked = UserAbort
+  ' Names the positions view (009) uses: the installation mismatch it answers with its message (UserAbort is the
+  ' cancelled confirmation of deleting a master key position).
+  MessageBoxWasShownAndCancelWasClicked = InstallationMissmatch
   WarningInstallationMismatch = InstallationMissmatch
 End Enum
 

@@ -127,6 +127,25 @@ Partial Public Class OrderItemsViewTests
         End Using
     End Sub
 
+    ' Issue 66: a key number held in another installation's plan, typed into a reorder's Closure no., is refused
+    ' with the view's installation-mismatch message (the handler's InstallationMissmatch).
+    <Fact>
+    Public Sub AKeyNumberOfAnotherInstallationsPlanTypedIntoAReorderGetsTheMismatchMessage()
+        Dim reorder = ECliqReorderAfterAPlanHolding("E6600002", "00ZA04", "E6600003")
+        Dim messages As New List(Of String)
+        Using form As New Form(), view = ShownView(reorder, form), answer As New Timer() With {.Interval = 100}
+            AddHandler answer.Tick, Sub() Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType().Name = "frmInformationDialog").ToList().ForEach(
+                Sub(f)
+                    messages.Add(f.Controls.Find("txtMessage", True)(0).Text)
+                    f.DialogResult = DialogResult.OK
+                End Sub)
+            answer.Start()
+            TypeIntoClosureNumber(view, "00ZA04")
+
+            Assert.Equal({PRIDARIX.CyriVik.Localisation.Properties.Resources.AssociateClosure_InstallationMissmatch}, messages)
+        End Using
+    End Sub
+
     ' A reorder of the eCLIQ installation reordered (its first position on it), after the plan of planned holding the
     ' key number (an E key) was saved.
     Private Shared Function ECliqReorderAfterAPlanHolding(planned As String, keyNumber As String, reordered As String) As DsAuftrag
