@@ -116,14 +116,21 @@ Partial Public Class OrderItemsViewTests
 
     ' Issue 66: a key number of the installation's plan that the reorder does not hold, typed into a position's
     ' Closure no. (the handled closure-info column of every stored kind, MKS_ADVANCED), gives the position that
-    ' closure, copied into the reorder.
+    ' closure, copied into the reorder. A master key's asks "Convert this closure to a group key?"; Yes takes the
+    ' row out of the grid while its cell is checked: Mono's grid checked the text again against the next row
+    ' (merging it into the group key) and ended the program in CommitEdit, also for the last row.
     <Fact>
     Public Sub AKeyNumberOfThePlanNotInTheReorderGivesThePositionThatClosure()
         Dim reorder = ECliqReorderAfterAPlanHolding("E6600001", "00ZA02", "E6600001")
-        Using form As New Form(), view = ShownView(reorder, form)
+        reorder.Positionen.AddNewPositionenRow(reorder.Kopf.ID, "N").AnlagenKopfId = reorder.Positionen(0).AnlagenKopfId
+        Using form As New Form(), view = ShownView(reorder, form), answer As New Timer() With {.Interval = 100}
+            AddHandler answer.Tick, AddressOf AcceptDialogs
+            answer.Start()
+            TypeIntoClosureNumber(view, "00ZA02")
             TypeIntoClosureNumber(view, "00ZA02")
 
             Assert.Equal("00ZA02", reorder.Positionen.Single().SchliessungenRow?.SchliessungsNr)
+            Assert.Equal(PositionenArt.GroupKey, reorder.Positionen.Single().PositionenArt)
         End Using
     End Sub
 
@@ -147,12 +154,12 @@ Partial Public Class OrderItemsViewTests
     End Sub
 
     ' A reorder of the eCLIQ installation reordered (its first position on it), after the plan of planned holding the
-    ' key number (an E key) was saved.
+    ' key number (a master key) was saved.
     Private Shared Function ECliqReorderAfterAPlanHolding(planned As String, keyNumber As String, reordered As String) As DsAuftrag
         Dim manager = PRIDARIX.CyriVik.InformationManager.InfoManager.Current.OrderManager
         Dim plan = manager.GetNewOrder()
         plan.AuftragsKopf.AddNewAuftragsKopfRow(PRIDARIX.CyriVik.Common.Enums.AuftragsArt.Schliessplan, "n")
-        plan.Schliessungen.AddNewSchliessungenRow(plan.AnlagenKopf.AddNewAnlagenKopfRow(planned).ID, 2, "A", keyNumber, "E", "N")
+        plan.Schliessungen.AddNewSchliessungenRow(plan.AnlagenKopf.AddNewAnlagenKopfRow(planned).ID, 2, "A", keyNumber, "HS", "N")
         manager.UpdateOrder(plan, Nothing, False)
         Dim reorder = NewInstallationOrder()
         reorder.Kopf.AuftragsArt = PRIDARIX.CyriVik.Common.Enums.AuftragsArt.Nachbestellung

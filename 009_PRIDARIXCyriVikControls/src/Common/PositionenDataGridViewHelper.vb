@@ -850,13 +850,19 @@ Namespace Common
                 String.Empty, _
                 e.FormattedValue.ToString.Trim.ToUpper)
 
-            ' Setting Cancel keeps the focus in the cell until a valid value is entered.
-            e.Cancel = ValidateCell(newValue, dgv.Rows(e.RowIndex).Cells(e.ColumnIndex), dRow)
+            ' Setting Cancel keeps the focus in the cell until a valid value is entered. A cell whose
+            ' row the check took out of the grid (its position made a group key) has nothing left to
+            ' commit: Mono's grid would commit to the cell it moved to, or to none (NullReference).
+            Dim cell As DataGridViewCell = dgv.Rows(e.RowIndex).Cells(e.ColumnIndex)
+            e.Cancel = ValidateCell(newValue, cell, dRow) OrElse cell.DataGridView Is Nothing
         End Sub
 
 
         Friend Function ValidateCell(ByVal newValue As String, ByVal cell As DataGridViewCell, ByRef underlyingPositionenRow As PositionenRow) As Boolean
             Try
+                ' While a cell is checked the grid checks none again: Mono's grid, moving its current
+                ' cell off a row the check takes out, checked the text again against the next row.
+                _isValidating = True
                 Select Case cell.ColumnIndex
 
                     Case _dgvItemsIndexAnlagenKopfId
