@@ -180,8 +180,9 @@ Partial Public Class MainView_OrderItems
         tsbFilterMZClosures.Visible = Me.SystemType <> CyriVik.Common.AnlagenTyp.FMZ
         tsbShowCylinderGroups.Visible = CyriVikContext.HasCurrentOrderCylindergroups
 
-        ' HasFlag tests the MKS_ADVANCED bit, so combined system types containing it also count.
-        ' The FME test further down uses equality and matches only that exact value.
+        ' MKS_ADVANCED has no bit of its own (Unbekannt), so HasFlag holds for every system type and
+        ' the tooltip is the maker's own text. The FME test further down uses equality and matches
+        ' only that exact value.
         tsbAddGroupKey.ToolTipText = If(
             Me.SystemType.HasFlag(CyriVik.Common.AnlagenTyp.MKS_ADVANCED),
             Resources.GroupKey_AddNew,
@@ -206,9 +207,9 @@ Partial Public Class MainView_OrderItems
         ctlConfigTotal.SelectedItemTypes = ItemType.MasterKey
         ctlConfigTotal.AllowedItemTypes = ItemType.MasterKey Or ItemType.GroupingKey Or ItemType.ElectronicKey Or ItemType.ComplaintExtension Or ItemType.EndProduct
 
-        ' These indices are chosen on every activation from the current system type. MKS_ADVANCED
-        ' uses the closure-number and SobezZ columns, any other type uses the CLIQ marking
-        ' columns. Read them only after activation.
+        ' These indices are chosen on every activation. HasFlag(MKS_ADVANCED) holds for every system
+        ' type (Unbekannt, no bit), so the closure-number and SobezZ columns are taken, never the
+        ' CLIQ marking columns. Read them only after activation.
         _dgvItemsIndexSnrOrCliqMarking = If(Me.SystemType.HasFlag(CyriVik.Common.AnlagenTyp.MKS_ADVANCED), colDI_SchliessungsNr.Index, colDI_CliqMarking.Index)
         _dgvItemsIndexSobezZ = If(Me.SystemType.HasFlag(CyriVik.Common.AnlagenTyp.MKS_ADVANCED), colDI_SobezZ.Index, colDI_CliqAltMarking.Index)
         _dgvEKeysIndexSobezOrAltMarking = If(Me.SystemType = CyriVik.Common.AnlagenTyp.FME, colEK_SobezS.Index, colEK_AltMarking.Index)
