@@ -11,12 +11,21 @@ Imports Xunit
 ' on the current order of the context (an order of the information manager on the SQL Server
 ' stand-in); its commands run through the view's own handler, as a click on the item does.
 Public Class OrderItemsViewTests
-    Implements IClassFixture(Of ConfiguredInformationManager)
+    Implements IClassFixture(Of ConfiguredInformationManager), IDisposable
 
+    Private ReadOnly _principal As Security.Principal.IPrincipal = Threading.Thread.CurrentPrincipal
+
+    ' The tester may make electronic orders: to any other user the installation details of an eCLIQ order
+    ' refuse its system E with a message.
     Public Sub New(manager As ConfiguredInformationManager)
         Dim users As New PRIDARIX.CyriVik.DataAccessLayer.Database.DsBenutzer()
         users.AddNewBenutzer("Tester")
         CyriVikContext.Current.CurrentUserDs = users
+        Threading.Thread.CurrentPrincipal = New Security.Principal.GenericPrincipal(New Security.Principal.GenericIdentity("Tester"), {PRIDARIX.CyriVik.Common.UserRights.A4_AUFTRAEGE_ERSTELLEN})
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Threading.Thread.CurrentPrincipal = _principal
     End Sub
 
     ' A new installation with its first position, as the controller makes it after the new-order
