@@ -426,10 +426,10 @@ Public Class OrderPortal
     ''' 1 to Pins, depths 1 to 9: the digits in base 9 of its SPos, with its SPos mark above them)
     ''' and the installation's profile (KEY_5); a cylinder (every closure but a group key, mark A)
     ''' is filled at each pin with the depths of its own key and of the keys its functions name
-    ''' (CYL_4) and gets the profile too (CYL_5), as the vendor's plans carry it. The installation
-    ''' gets its base profile and base cuts, the lowest cut of its keys a pin (Grundprofil,
-    ''' Grundkerben); the head says that the plan holds them (HasTechValues, as the order list
-    ''' reads it).
+    ''' (CYL_4) and gets the profile too (CYL_5), as the technical-values print (010
+    ''' GetTechnicalValuesForPrint) requires. The installation gets its base profile and base cuts,
+    ''' the lowest cut of its keys a pin (Grundprofil, Grundkerben); the head says that the plan
+    ''' holds them (HasTechValues, as the order list reads it).
     ''' </summary>
     Private Shared Sub AddTechnicalValues(plan As DsAuftrag)
         plan.TechnischenWerte.Clear()
