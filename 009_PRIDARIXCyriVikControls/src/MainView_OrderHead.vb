@@ -292,6 +292,12 @@ Partial Public Class MainView_OrderHead
             head.SetALAAdressenIDNull()
         End If
 
+        ' Mono's EndEdit reads nothing back from the bound boxes: a box whose text is not its column's
+        ' value (typed, not yet validated) is written to the head row here.
+        For Each b As Binding In _bsCurOrder.CurrencyManager.Bindings
+            If b.PropertyName = "Text" AndAlso b.Control.Text <> head(b.BindingMemberInfo.BindingField).ToString() Then b.WriteValue()
+        Next
+
         ' This runs after the ALA reference is set, so the header change is part of the committed
         ' edit.
         _bsCurOrder.EndEdit()

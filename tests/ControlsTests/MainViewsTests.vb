@@ -262,4 +262,29 @@ Public Class OrderHeadViewTests
         End Using
     End Sub
 
+    ' Save order on the tool bar with the cursor still in the HBN box (issue 73): the click does not take the
+    ' focus, so the box is never validated; the save still takes what stands in it into the head row.
+    <Fact>
+    Public Sub SaveOrderTakesTheHbnStillBeingTyped()
+        Dim order As DsAuftrag = InfoManager.Current.OrderManager.GetNewOrder()
+        order.AuftragsKopf.AddNewAuftragsKopfRow(AuftragsArt.Neuanlage, "n")
+        order.AnlagenKopf.AddNewAnlagenKopfRow("4711")
+        CyriVikContext.Current.CurrentOrder = order
+        CyriVikContext.Current.IsCurrentOrderWriteable = True
+
+        Using form As New Form() With {.Size = New Drawing.Size(1400, 900)}, view As New MainView_OrderHead() With {.Dock = DockStyle.Fill, .ToolStripLabel = New ToolStripStatusLabel()}
+            view.LoadControl()
+            form.Controls.Add(view)
+            form.Show()
+            view.ActivateControl()
+            Dim hbn = view.Controls.Find("tbHBN", True).Single()
+            hbn.Focus()
+            hbn.Text = "HBN-P5"
+
+            view.SaveCurrentOrder(True, True)
+
+            Assert.Equal("HBN-P5", order.Kopf.HBN)
+        End Using
+    End Sub
+
 End Class
