@@ -492,6 +492,7 @@ Partial Public Class MainView_OrderItems
         ' The order's closures as the key tree lists them (a new empty collection lost every key and group
         ' of the order whenever the bindings were rebuilt, and an opened order showed none).
         Dim closures As ClosureAccessCollection = PRIDARIX.CyriVik.InformationManager.OrderManager.GetAllClosures(DsOrder, Me.ShowElectronicLayer, CyriVikContext.Articles)
+        closures.Filter = CyriVikContext.CurrentKeyFilter
         Me.dgvElectronicKeys.DataSource = closures
         Me.KeyCollectionHandler = closures
         ConfigureDataGridHelper()

@@ -128,6 +128,41 @@ Public Class OrderItemsViewTests
         End Using
     End Sub
 
+    ' Issue 75: the key search of the filter strip (Description + Start search key) leaves the lines of the keys
+    ' it finds in the key tree of an eCLIQ order, and Show all keys shows every line again.
+    <Fact>
+    Public Sub TheKeySearchShowsTheKeysItFindsAndShowAllKeysShowsAllAgain()
+        Dim order = NewInstallationOrder()
+        order.AnlagenKopf(0).AnlagenSystem = "E"
+        Dim master = New PRIDARIX.CyriVik.InformationManager.ClosureAccess.ClosureAccessCollection(order, False, Nothing).AddNewMasterkey("Master A", 2, True).SchliessungenRow
+        For Each group In {"Staff", "Guests"}
+            Dim eGroup = master.AddElectronicGroup(group)
+            eGroup.AddKey().Bezeichnung = group & " key 1"
+            eGroup.AddKey().Bezeichnung = group & " key 2"
+        Next
+        CyriVikContext.Current.CurrentOrder = order
+        ' A key filter of its own, as the program has one view: the key trees of the views other tests left listen to the context's.
+        CyriVikContext.Current.CurrentKeyFilter = New PRIDARIX.CyriVik.InformationManager.KeyFilter()
+        Using form As New Form() With {.Size = New Drawing.Size(1400, 900)}, view As New MainView_OrderItems() With {.Dock = DockStyle.Fill, .ToolStripLabel = New ToolStripStatusLabel()}
+            view.LoadControl()
+            form.Controls.Add(view)
+            form.Show()
+            view.ActivateControl()
+            Command(view, "tsbShowElectronicKeys")
+            Dim keys = Part(Of DataGridTreeView)(view, "dgvElectronicKeys")
+            Dim shown = Function() keys.Rows.Cast(Of DataGridViewRow)().Where(Function(r) r.Visible).Select(Function(r) CType(keys.GetDataHandler(r.Index), PRIDARIX.CyriVik.InformationManager.ClosureAccess.ClosureAccessItemBase).Description).ToArray()
+            Dim all = shown()
+            Dim context = Part(Of ToolStripComboBox)(view, "tscbSearchKeyContext")
+            context.SelectedItem = context.Items.Cast(Of PRIDARIX.CyriVik.Controls.Common.ComboBoxItem)().Single(Function(i) CStr(i.Value) = "description")
+            Part(Of ToolStripItem)(view, "tstbSearchKeyText").Text = "Guests key"
+            Part(Of ToolStripItem)(view, "tsbStartSearchKey").PerformClick()
+            Assert.Equal({"Guests key 1", "Guests key 2"}, shown())
+
+            Part(Of ToolStripItem)(view, "tsbShowAllKeys").PerformClick()
+            Assert.Equal(all, shown())
+        End Using
+    End Sub
+
 End Class
 
 ' The functions view as the main window joins it (job 25): activated on the current order, it binds
