@@ -128,17 +128,20 @@ Public Class OrderItemsViewTests
         End Using
     End Sub
 
-    ' Issue 75: the key search of the filter strip (Description + Start search key) leaves the lines of the keys
-    ' it finds in the key tree of an eCLIQ order, and Show all keys shows every line again.
+    ' Issue 75: the key search of the filter strip (Marking + Start search key) leaves the line of the key it
+    ' finds in the key tree of an eCLIQ order, and Show all keys shows every line again.
     <Fact>
-    Public Sub TheKeySearchShowsTheKeysItFindsAndShowAllKeysShowsAllAgain()
+    Public Sub TheKeySearchShowsTheKeyItFindsAndShowAllKeysShowsAllAgain()
         Dim order = NewInstallationOrder()
         order.AnlagenKopf(0).AnlagenSystem = "E"
         Dim master = New PRIDARIX.CyriVik.InformationManager.ClosureAccess.ClosureAccessCollection(order, False, Nothing).AddNewMasterkey("Master A", 2, True).SchliessungenRow
         For Each group In {"Staff", "Guests"}
             Dim eGroup = master.AddElectronicGroup(group)
-            eGroup.AddKey().Bezeichnung = group & " key 1"
-            eGroup.AddKey().Bezeichnung = group & " key 2"
+            For i = 1 To 2
+                Dim key = eGroup.AddKey()
+                key.Bezeichnung = group & " key " & i
+                key.Sobez = group & "EK" & i
+            Next
         Next
         CyriVikContext.Current.CurrentOrder = order
         ' A key filter of its own, as the program has one view: the key trees of the views other tests left listen to the context's.
@@ -153,10 +156,10 @@ Public Class OrderItemsViewTests
             Dim shown = Function() keys.Rows.Cast(Of DataGridViewRow)().Where(Function(r) r.Visible).Select(Function(r) CType(keys.GetDataHandler(r.Index), PRIDARIX.CyriVik.InformationManager.ClosureAccess.ClosureAccessItemBase).Description).ToArray()
             Dim all = shown()
             Dim context = Part(Of ToolStripComboBox)(view, "tscbSearchKeyContext")
-            context.SelectedItem = context.Items.Cast(Of PRIDARIX.CyriVik.Controls.Common.ComboBoxItem)().Single(Function(i) CStr(i.Value) = "description")
-            Part(Of ToolStripItem)(view, "tstbSearchKeyText").Text = "Guests key"
+            context.SelectedItem = context.Items.Cast(Of PRIDARIX.CyriVik.Controls.Common.ComboBoxItem)().Single(Function(i) CStr(i.Value) = "marking")
+            Part(Of ToolStripItem)(view, "tstbSearchKeyText").Text = "GuestsEK2"
             Part(Of ToolStripItem)(view, "tsbStartSearchKey").PerformClick()
-            Assert.Equal({"Guests key 1", "Guests key 2"}, shown())
+            Assert.Equal({"Guests key 2"}, shown())
 
             Part(Of ToolStripItem)(view, "tsbShowAllKeys").PerformClick()
             Assert.Equal(all, shown())

@@ -45,7 +45,8 @@ Namespace Common
               Case FilterClosure
                 _keyFilter.ClosureNo = searchString.ToUpper
               Case FilterMarking
-                _keyFilter.Marking = searchString
+                ' Seal keys hold their marking in Marking, every other electronic key in Mark (EClosureItem).
+                If IsSeal() Then _keyFilter.Marking = searchString Else _keyFilter.Mark = searchString
               Case FilterDescription
                 _keyFilter.Description = searchString
               Case FilterOrg
@@ -68,8 +69,8 @@ Namespace Common
         If Not String.IsNullOrEmpty(_keyFilter.ClosureNo) Then
           tb.Text = _keyFilter.ClosureNo
           SetSearchContext(FilterClosure)
-        ElseIf Not String.IsNullOrEmpty(_keyFilter.Marking) Then
-          tb.Text = _keyFilter.Marking
+        ElseIf Not String.IsNullOrEmpty(_keyFilter.Marking) OrElse Not String.IsNullOrEmpty(_keyFilter.Mark) Then
+          tb.Text = _keyFilter.Marking & _keyFilter.Mark
           SetSearchContext(FilterMarking)
         ElseIf Not String.IsNullOrEmpty(_keyFilter.SPos) Then
           tb.Text = _keyFilter.SPos
@@ -117,7 +118,7 @@ Namespace Common
         Case SearchContextItem.SchliessungsNr
           If CanShowClosureNumber(CurrentOrderType, CurrentSystemType) Then Return FindValueKey.ClosureNo
         Case SearchContextItem.Marking
-          If CurrentlyShowElectronic Then Return FindValueKey.Marking
+          If CurrentlyShowElectronic Then Return If(IsSeal(), FindValueKey.Marking, FindValueKey.Mark)
         Case SearchContextItem.Org
           If CurrentlyShowElectronic Then Return FindValueKey.Org
       End Select
@@ -141,6 +142,8 @@ Namespace Common
           _keyFilter.SetOrgValues(values)
         Case FindValueKey.Marking
           _keyFilter.SetMarkingValues(values)
+        Case FindValueKey.Mark
+          _keyFilter.SetMarkValues(values)
         Case Else
           Return
       End Select
@@ -182,7 +185,11 @@ Namespace Common
     End Function
 
     Private Function FilterText() As String
-      Return String.Join(vbTab, _keyFilter.SPos, _keyFilter.ClosureNo, _keyFilter.Marking, _keyFilter.Description, _keyFilter.Org)
+      Return String.Join(vbTab, _keyFilter.SPos, _keyFilter.ClosureNo, _keyFilter.Marking, _keyFilter.Mark, _keyFilter.Description, _keyFilter.Org)
+    End Function
+
+    Private Function IsSeal() As Boolean
+      Return CurrentSystemType = AnlagenTyp.Plombe OrElse CurrentSystemType = AnlagenTyp.PlombeZp
     End Function
 
 #Region "private Members"
