@@ -342,7 +342,7 @@ Partial Public Class DsAuftrag
             End Get
             Set(ByVal value As String)
                 Dim merkmalen As String()
-                merkmalen = value.Split(",")
+                merkmalen = value.TrimEnd(","c).Split(",")
                 
                 ' merkmalePairs: List of {Merkmalkey, MerkmalValue}
                 Dim merkmalePairs As List(Of String())

@@ -116,4 +116,21 @@ Public Class StoredValueTests
         Assert.Equal({"1", "00ZA03", "105", "P19"}, {values.Rows(0)(0), values.Rows(0)(1), values.Rows(0)("ZYL_4:10"), values.Rows(0)("KEY_5:Name")})
     End Sub
 
+    ' File > Export > Order export Excel writes an installation's special design, File > Import > Order import Excel
+    ' gives that text to the new order's installation (issue 76).
+    <Fact>
+    Public Sub TheSpecialDesignAnInstallationWritesIsReadBack()
+        Dim plan As DsAuftrag = _db.OrderManager.GetNewOrder()
+        plan.AuftragsKopf.AddNewAuftragsKopfRow(AuftragsArt.Schliessplan, plan.AuftragsStatus(0).ID)
+        Dim anlage = plan.AnlagenKopf.AddNewAnlagenKopfRow("H3760001")
+        anlage.IsSVA = True
+        anlage.SetAnlagenkopfdatenUnique("OF", "MP")
+        Dim order As DsAuftrag = _db.OrderManager.GetNewOrder()
+        order.AuftragsKopf.AddNewAuftragsKopfRow(AuftragsArt.Neuanlage, order.AuftragsStatus(0).ID)
+
+        order.AnlagenKopf.AddNewAnlagenKopfRow("H3760001").AnlagenkopfMerkmale = anlage.AnlagenkopfMerkmale
+
+        Assert.Equal("SVA=J,OF=MP,", order.AnlagenKopf(0).AnlagenkopfMerkmale)
+    End Sub
+
 End Class
