@@ -126,4 +126,18 @@ Public Class KwdImportTests
         Next
     End Sub
 
+    <Fact>
+    Public Sub TheKwdExportOfAServiceInstallationImportsAsAServiceInstallationOfItsType()
+        Assert.True(CyriVikContext.Current.LoginUser(LoggedInUserFixture.Login, LoggedInUserFixture.Password))
+        ' File > Export > KWD writes a service installation's type as "Service Anlage - H", which the import reads back (issue 76).
+        Dim plan As DsAuftrag = InfoManager.Current.OrderManager.GetOrderByAuftragsKopfIdWithoutLocking(_fixture.OrderId)
+        plan.AuftragsKopf(0).AuftragsArt = AuftragsArt.Spl
+        plan.AnlagenKopf(0).AnlagenNr = "H3760001"
+        plan.AnlagenKopf(0).AnlagenArt = "H"
+        plan.AnlagenKopf(0).IsSVA = True
+        Dim imported = KwdImportOfItsExport(plan)
+
+        Assert.Equal({"H", "True"}, {imported.AnlagenKopf(0).AnlagenArt, imported.AnlagenKopf(0).IsSVA.ToString()})
+    End Sub
+
 End Class

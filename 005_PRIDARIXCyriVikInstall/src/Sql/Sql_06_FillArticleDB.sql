@@ -278,6 +278,17 @@ INSERT INTO dbo.[Autokorrektur] ([Typ], [ZuErsetzen], [ErsetzenDurch]) VALUES (N
 INSERT INTO dbo.[Autokorrektur] ([Typ], [ZuErsetzen], [ErsetzenDurch]) VALUES (N'AA', N'SERIES', N'SER')
 INSERT INTO dbo.[Autokorrektur] ([Typ], [ZuErsetzen], [ErsetzenDurch]) VALUES (N'AA', N'SERIE', N'SER')
 INSERT INTO dbo.[Autokorrektur] ([Typ], [ZuErsetzen], [ErsetzenDurch]) VALUES (N'AA', N'SÉRIE', N'SER')
+-- The name the KWD export writes for a service installation ("Service Anlage - " and its type, KwdManager.MakeLSatz):
+-- that type, which the import marks as a service installation.
+INSERT INTO dbo.[Autokorrektur] ([Typ], [ZuErsetzen], [ErsetzenDurch]) VALUES (N'AA', N'SERVICEANLAGEH', N'H')
+INSERT INTO dbo.[Autokorrektur] ([Typ], [ZuErsetzen], [ErsetzenDurch]) VALUES (N'AA', N'SERVICEANLAGEGH', N'GH')
+INSERT INTO dbo.[Autokorrektur] ([Typ], [ZuErsetzen], [ErsetzenDurch]) VALUES (N'AA', N'SERVICEANLAGEZ', N'Z')
+INSERT INTO dbo.[Autokorrektur] ([Typ], [ZuErsetzen], [ErsetzenDurch]) VALUES (N'AA', N'SERVICEANLAGEZUE', N'ZUE')
+INSERT INTO dbo.[Autokorrektur] ([Typ], [ZuErsetzen], [ErsetzenDurch]) VALUES (N'AA', N'SERVICEANLAGEKHZ', N'KHZ')
+INSERT INTO dbo.[Autokorrektur] ([Typ], [ZuErsetzen], [ErsetzenDurch]) VALUES (N'AA', N'SERVICEANLAGENML', N'NML')
+INSERT INTO dbo.[Autokorrektur] ([Typ], [ZuErsetzen], [ErsetzenDurch]) VALUES (N'AA', N'SERVICEANLAGESP', N'SP')
+INSERT INTO dbo.[Autokorrektur] ([Typ], [ZuErsetzen], [ErsetzenDurch]) VALUES (N'AA', N'SERVICEANLAGESVA', N'SVA')
+INSERT INTO dbo.[Autokorrektur] ([Typ], [ZuErsetzen], [ErsetzenDurch]) VALUES (N'AA', N'SERVICEANLAGESER', N'SER')
 INSERT INTO dbo.[Autokorrektur] ([Typ], [ZuErsetzen], [ErsetzenDurch]) VALUES (N'PA', N'VECTOR1', N'15')
 INSERT INTO dbo.[Autokorrektur] ([Typ], [ZuErsetzen], [ErsetzenDurch]) VALUES (N'PA', N'VECTOR2', N'16')
 INSERT INTO dbo.[Autokorrektur] ([Typ], [ZuErsetzen], [ErsetzenDurch]) VALUES (N'PA', N'PROTEC', N'21')
