@@ -106,6 +106,9 @@ Partial Public Class MainView_OrderItems
                                 Row.Selected = True
                                 ' Cells(1) requires the grid to have at least two columns.
                                 dgvGroupKeys.CurrentCell = Row.Cells(1)
+                                ' Mono's grid, following the added key to its place, began the edit
+                                ' of its name before the key had one: the editor takes the name now.
+                                dgvGroupKeys.RefreshEdit()
                                 dgvGroupKeys.FirstDisplayedScrollingRowIndex = Row.Index
                                 _initializing = False
                                 OnDataGridSelectionChanged(Me, EventArgs.Empty)

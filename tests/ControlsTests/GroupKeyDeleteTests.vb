@@ -125,4 +125,23 @@ Partial Public Class OrderItemsViewTests
         End Using
     End Sub
 
+    ' Add group key a second time (issue 74): Mono's grid, following the new key to its place, began the
+    ' edit of its name before the key had one, and the empty editor was written over the name.
+    <Xunit.Fact>
+    Public Sub ASecondGroupKeyAddedKeepsItsNameWhenItsCellIsLeft()
+        Dim order = NewInstallationOrder()
+        Using form As New Form(), view = ShownView(order, form), answer As New Timer() With {.Interval = 100}
+            AddHandler answer.Tick, AddressOf AcceptDialogs
+            answer.Start()
+            Command(view, "tsbShowGroupKeys")
+            Dim grid = Part(Of DataGridView)(view, "dgvGroupKeys")
+            Command(view, "tmiAddGroupKey")
+            Command(view, "tmiAddGroupKey")
+
+            ClickCell(grid, Part(Of DataGridViewColumn)(view, "colGK_Bezeichnung").Index, 0)
+
+            Xunit.Assert.Equal({"Main MK", "Main MK"}, grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CType(CType(r.DataBoundItem, DataRowView).Row, PRIDARIX.CyriVik.DataAccessLayer.DsAuftrag.PositionenRow).SchliessungenRow.Bezeichnung))
+        End Using
+    End Sub
+
 End Class
