@@ -57,6 +57,10 @@ Partial Public Class MainView_OrderItems
             Exit Sub
         End If
 
+        ' The delivery items end their pending edit before another grid becomes the active one: Save
+        ' and Close order end only the active grid's, and a value typed there stayed unsaved.
+        If Me._activeGrid Is Me.dgvItems Then EndEdit()
+
         ' Copied positions are dropped on a real switch, so they cannot be pasted into a grid
         ' of another kind.
         CyriVikContext.CopiedPositions = Nothing

@@ -35,6 +35,24 @@ Partial Public Class OrderItemsViewTests
         End Using
     End Sub
 
+    ' A quantity typed and ended, then Show group keys (issue 74): the row's edit stayed open under the
+    ' group keys, and Save and Close order, which end the active grid's edit only, did not see it.
+    <Fact>
+    Public Sub AQuantityTypedBeforeShowGroupKeysIsThePositionsOwn()
+        Dim order = NewInstallationOrder()
+        Using form As New Form(), view = ShownView(order, form)
+            Dim grid = Part(Of DataGridView)(view, "dgvItems")
+            grid.CurrentCell = grid.Rows(0).Cells(Part(Of DataGridViewColumn)(view, "colDI_AnzZylinder").Index)
+            grid.BeginEdit(True)
+            grid.EditingControl.Text = "3"
+            grid.EndEdit()
+
+            Command(view, "tsbShowGroupKeys")
+
+            Assert.Equal(3, CInt(order.Positionen.Single()(order.Positionen.AnzahlZColumn, DataRowVersion.Current)))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub TheItemsGridTakesTheWidthTheConfiguratorLeaves()
         Using form As New Form(), view = ShownView(NewInstallationOrder(), form)
