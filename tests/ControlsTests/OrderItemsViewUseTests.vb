@@ -53,6 +53,35 @@ Partial Public Class OrderItemsViewTests
         End Using
     End Sub
 
+    ' Count forward on a blank SP pos cell (issue 74): the cell's editor, opened empty, was committed after
+    ' the count and refused with two message boxes.
+    <Fact>
+    Public Sub CountForwardOnABlankSPosCellGivesTheNextSPosWithoutAMessage()
+        Dim order = NewInstallationOrder()
+        Dim first = order.Positionen.Single()
+        PRIDARIX.CyriVik.InformationManager.InfoManager.Current.OrderManager.ChangeSPosToNextFree(order, first, Nothing)
+        Dim second = order.Positionen.AddNewPositionenRow(order.Kopf.ID, "N")
+        second.AnlagenKopfId = first.AnlagenKopfId
+        Dim messages = 0
+        Using form As New Form(), view = ShownView(order, form), answer As New Timer() With {.Interval = 100}
+            AddHandler answer.Tick, Sub()
+                                        For Each dialog In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal).ToList()
+                                            messages += 1
+                                            dialog.DialogResult = DialogResult.OK
+                                        Next
+                                    End Sub
+            answer.Start()
+            Dim grid = Part(Of DataGridView)(view, "dgvItems")
+            Dim sPos = Part(Of DataGridViewColumn)(view, "colDI_SPos").Index
+            ClickCell(grid, sPos, 1)
+            Command(view, "tmiCountForward")
+            ClickCell(grid, sPos, 0)
+
+            Assert.Equal(0, messages)
+            Assert.Equal(2, second.SchliessungenRow.SPos)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub TheItemsGridTakesTheWidthTheConfiguratorLeaves()
         Using form As New Form(), view = ShownView(NewInstallationOrder(), form)

@@ -1591,6 +1591,10 @@ Namespace Common
                                 Dim selectedRowIndex As Integer = _dgvItems.SelectedRows(0).Index
                                 Dim rowPos As DsAuftrag.PositionenRow = DirectCast(DirectCast(_dgvItems.Rows(selectedRowIndex).DataBoundItem, DataRowView).Row, DsAuftrag.PositionenRow)
                                 Dim dgvCol As CopyColumn = GetCopyColumn(columnIndex)
+                                ' The cell's open editor is let go first: Mono's grid committed it after
+                                ' the count, and its text (empty on a blank SP pos) was refused with two
+                                ' message boxes; the count writes the cell anyway.
+                                _dgvItems.CancelEdit()
 
                                 ' The first row has nothing above it, so only the cursor moves.
                                 If selectedRowIndex > 0 Then
