@@ -143,14 +143,9 @@ Public Class OrderItemsViewTests
                 key.Sobez = group & "EK" & i
             Next
         Next
-        CyriVikContext.Current.CurrentOrder = order
         ' A key filter of its own, as the program has one view: the key trees of the views other tests left listen to the context's.
         CyriVikContext.Current.CurrentKeyFilter = New PRIDARIX.CyriVik.InformationManager.KeyFilter()
-        Using form As New Form() With {.Size = New Drawing.Size(1400, 900)}, view As New MainView_OrderItems() With {.Dock = DockStyle.Fill, .ToolStripLabel = New ToolStripStatusLabel()}
-            view.LoadControl()
-            form.Controls.Add(view)
-            form.Show()
-            view.ActivateControl()
+        Using form As New Form(), view = ShownView(order, form)
             Command(view, "tsbShowElectronicKeys")
             Dim keys = Part(Of DataGridTreeView)(view, "dgvElectronicKeys")
             Dim shown = Function() keys.Rows.Cast(Of DataGridViewRow)().Where(Function(r) r.Visible).Select(Function(r) CType(keys.GetDataHandler(r.Index), PRIDARIX.CyriVik.InformationManager.ClosureAccess.ClosureAccessItemBase).Description).ToArray()

@@ -32,23 +32,9 @@ Partial Public Class OrderItemsViewTests
             grid.EditingControl.Text = "3"
             Assert.True(grid.EndEdit())
             Assert.Equal(3, order.Positionen.Single().AnzahlZ)
-        End Using
-    End Sub
 
-    ' A quantity typed and ended, then Show group keys (issue 74): the row's edit stayed open under the
-    ' group keys, and Save and Close order, which end the active grid's edit only, did not see it.
-    <Fact>
-    Public Sub AQuantityTypedBeforeShowGroupKeysIsThePositionsOwn()
-        Dim order = NewInstallationOrder()
-        Using form As New Form(), view = ShownView(order, form)
-            Dim grid = Part(Of DataGridView)(view, "dgvItems")
-            grid.CurrentCell = grid.Rows(0).Cells(Part(Of DataGridViewColumn)(view, "colDI_AnzZylinder").Index)
-            grid.BeginEdit(True)
-            grid.EditingControl.Text = "3"
-            grid.EndEdit()
-
+            ' Show group keys ends the row's edit too (issue 74): Save and Close order end only the active grid's.
             Command(view, "tsbShowGroupKeys")
-
             Assert.Equal(3, CInt(order.Positionen.Single()(order.Positionen.AnzahlZColumn, DataRowVersion.Current)))
         End Using
     End Sub
