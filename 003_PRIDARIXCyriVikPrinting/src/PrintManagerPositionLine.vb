@@ -61,8 +61,8 @@ Partial Public Class PrintManager
             If Not drPos.IsPRIDARIXAuftragsNrNull Then DrawString(doc, x + ColumnOfX, y1, drPos.PRIDARIXAuftragsNr.ToString, _fontNormal)
         Else
             DrawString(doc, x + ColumnOfX, y1, drPos.GetMerkmalsWertByMerkmal("OF"), _fontNormal)
-            DrawString(doc, x + ColumnLengthX, y1, drPos.GetMerkmalsWertByMerkmal("LA"), _fontNormal)
-            DrawString(doc, x + ColumnLengthX, y2, drPos.GetMerkmalsWertByMerkmal("LB"), _fontNormal)
+            DrawString(doc, x + ColumnLengthX, y1, drPos.L_A, _fontNormal)
+            DrawString(doc, x + ColumnLengthX, y2, drPos.L_B, _fontNormal)
         End If
 
         Dim drSchl As DsAuftrag.SchliessungenRow = drPos.SchliessungenRow

@@ -82,6 +82,19 @@ Public Class PrintManagerTests
     End Sub
 
     <Fact>
+    Public Sub ThePositionListPrintsTheLengthsOfEachPosition()
+        Dim ds = SmallOrder()
+        ds.Positionen(0).SetArtikelString("DZ,L=35/30")
+        ds.Positionen(1).SetArtikelString("HZ,L=35")
+        Dim printer As New PrintManager() With {.PdfSavePath = NewFolder()}
+
+        Assert.True(printer.PrintOrder(ds, PrintManager.PrintTasks.positionlist, PrintManager.PrintActions.Save), printer.Fehlertext)
+
+        Dim words = PdfText(printer.PdfFileInfo.FullName).Split(" "c)
+        Assert.Equal({"35", "30", "35"}, words.Where(Function(w) w = "35" OrElse w = "30"))
+    End Sub
+
+    <Fact>
     Public Sub AttachmentsAreMergedBehindThePrintedPages()
         Dim folder = NewFolder()
         Dim attachment As New PrintManager() With {.PdfSavePath = folder, .PdfFileName = "attachment.pdf"}
