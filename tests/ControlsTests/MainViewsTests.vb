@@ -161,6 +161,24 @@ Public Class OrderItemsViewTests
         End Using
     End Sub
 
+    ' Issue 80: the order search by closure number into the keys of an eCLIQ plan, whose keys all hold the master
+    ' key's number, puts the number into the key search once.
+    <Fact>
+    Public Sub TheOrderSearchByClosureNumberPutsTheNumberIntoTheKeySearchOnce()
+        Dim order = NewInstallationOrder()
+        order.AnlagenKopf(0).AnlagenSystem = "E"
+        Dim master = New PRIDARIX.CyriVik.InformationManager.ClosureAccess.ClosureAccessCollection(order, False, Nothing).AddNewMasterkey("Master A", 1, True).SchliessungenRow
+        master.SchliessungsNr = "00ZA02"
+        order.Kopf.AuftragsArt = AuftragsArt.Schliessplan
+        master.AddElectronicGroup("Staff").AddKey()
+        CyriVikContext.Current.CurrentKeyFilter = New PRIDARIX.CyriVik.InformationManager.KeyFilter()
+        Using form As New Form(), view = ShownView(order, form)
+            Command(view, "tsbShowElectronicKeys")
+            view.SetOrderFilter(New PRIDARIX.CyriVik.Common.TransferObjects.OrderFilter("00ZA02", PRIDARIX.CyriVik.Common.TransferObjects.OrderFilter.SearchContextItem.SchliessungsNr, Nothing, True))
+            Assert.Equal("'00ZA02'", Part(Of ToolStripItem)(view, "tstbSearchKeyText").Text)
+        End Using
+    End Sub
+
 End Class
 
 ' The functions view as the main window joins it (job 25): activated on the current order, it binds

@@ -130,7 +130,7 @@ Namespace Common
       If keys Is Nothing OrElse String.IsNullOrEmpty(dataPropertyName) OrElse String.IsNullOrEmpty(searchString) Then
         Return New List(Of String)
       End If
-      Return keys.FindValues(searchString, dataPropertyName, MatchValueMethod.Contains)
+      Return keys.FindValues(searchString, dataPropertyName, MatchValueMethod.Contains).Distinct().ToList()
     End Function
 
     Public Sub SetFilterValues(ByVal key As FindValueKey, ByVal values As List(Of String))
