@@ -790,11 +790,12 @@ Partial Public Class MainView_OrderItems
         End Try
     End Sub
 
-    ' The row whose cell the group-key grid's editor was opened on.
+    ' The row whose cell the group-key grid's editor was opened on; none for an editor opened while the view
+    ' had no order (another view shown, Save order reset the grid's list): it stood empty, no key's name.
     Private _groupKeyEditRow As DataRow
 
     Private Sub dgvGroupKeys_CellBeginEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellCancelEventArgs) Handles dgvGroupKeys.CellBeginEdit
-        _groupKeyEditRow = TryCast(dgvGroupKeys.Rows(e.RowIndex).DataBoundItem, DataRowView)?.Row
+        _groupKeyEditRow = If(_curOrder Is Nothing, Nothing, TryCast(dgvGroupKeys.Rows(e.RowIndex).DataBoundItem, DataRowView)?.Row)
     End Sub
 
     Private Sub dgvGroupKeys_CellValuePushed(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellValueEventArgs) Handles dgvGroupKeys.CellValuePushed

@@ -144,4 +144,28 @@ Partial Public Class OrderItemsViewTests
         End Using
     End Sub
 
+    ' Add group key in the Functions view after Order items was shown (issue 80): the save began the edit of
+    ' the new key's name in the Order items view behind, empty while that view had no order, and Order items
+    ' shown again wrote the empty editor over the name.
+    <Xunit.Fact>
+    Public Sub AGroupKeyAddedInTheFunctionsViewKeepsItsNameWhenOrderItemsIsShownAgain()
+        Dim order = NewInstallationOrder()
+        Using form As New Form(), view = ShownView(order, form), functions As New PRIDARIX.CyriVik.Controls.MainViewFunctions() With {.Dock = DockStyle.Fill, .ToolStripLabel = New ToolStripStatusLabel()}, answer As New Timer() With {.Interval = 100}
+            AddHandler answer.Tick, AddressOf AcceptDialogs
+            answer.Start()
+            view.DeactivateControl()
+            functions.LoadControl()
+            form.Controls.Add(functions)
+            functions.ActivateControl()
+            functions.BringToFront()
+            GetType(PRIDARIX.CyriVik.Controls.MainViewFunctions).GetMethod("HandleEvents", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(functions, {Part(Of ToolStripItem)(functions, "tsbAddGroupKey"), EventArgs.Empty})
+            PRIDARIX.CyriVik.InformationManager.InfoManager.Current.OrderManager.UpdateOrder(order, Nothing, False)
+            functions.DeactivateControl()
+
+            view.ActivateControl()
+
+            Xunit.Assert.Equal("Main MK", order.Schliessungen.Single().Bezeichnung)
+        End Using
+    End Sub
+
 End Class
