@@ -39,6 +39,23 @@ Partial Public Class OrderItemsViewTests
         End Using
     End Sub
 
+    ' A quantity typed + Return, then Add blank next SPos (issue 80): the row's edit stayed open under the
+    ' add, and the first Save of a new order wrote the old quantity.
+    <Fact>
+    Public Sub AQuantityTypedBeforeAddBlankNextSPosIsThePositionsOwn()
+        Dim order = NewInstallationOrder()
+        Using form As New Form(), view = ShownView(order, form)
+            Dim grid = Part(Of DataGridView)(view, "dgvItems")
+            ClickCell(grid, Part(Of DataGridViewColumn)(view, "colDI_AnzZylinder").Index, 0)
+            grid.EditingControl.Text = "3"
+            GetType(Control).GetMethod("ProcessDialogKey", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grid.EditingControl, {Keys.Enter})
+
+            Command(view, "tmiAddBlankNextSPos")
+
+            Assert.Equal(3, CInt(order.Positionen.First()(order.Positionen.AnzahlZColumn, DataRowVersion.Current)))
+        End Using
+    End Sub
+
     ' Count forward on a blank SP pos cell (issue 74): the cell's editor, opened empty, was committed after
     ' the count and refused with two message boxes.
     <Fact>

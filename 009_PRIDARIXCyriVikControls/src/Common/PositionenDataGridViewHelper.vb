@@ -1444,6 +1444,9 @@ Namespace Common
                             ' edit goes to its own position): Mono's grid checked it again against
                             ' the new row the add put at its place ("The installation is missing.")
                             ' and kept a cell of the old rows; the next click ended the program.
+                            ' The row's pending edit is ended first: on a new order Mono's binding kept
+                            ' one open on the first row past the add, and Save wrote its old value.
+                            _dgvItems.BindingContext(_dgvItems.DataSource, _dgvItems.DataMember).EndCurrentEdit()
                             _dgvItems.CurrentCell = Nothing
                             Dim newItem As DsAuftrag.PositionenRow = Nothing
                             Dim addPosition As ItemAddPosition = ItemAddPosition.Before
@@ -1479,7 +1482,9 @@ Namespace Common
                             If IsNothing(dsPos) Then addPos = ItemAddPosition.After
 
                             If WarnAddingToFilteredList() = DialogResult.OK Then
-                                ' As for Add blank, the grid lets go of its current cell first.
+                                ' As for Add blank, the row's pending edit is ended and the grid lets
+                                ' go of its current cell first.
+                                _dgvItems.BindingContext(_dgvItems.DataSource, _dgvItems.DataMember).EndCurrentEdit()
                                 _dgvItems.CurrentCell = Nothing
                                 Try
                                     newPosRow = _infoManager.OrderManager.AddDeliveryItem(DsOrder,
