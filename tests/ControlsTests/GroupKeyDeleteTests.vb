@@ -100,6 +100,11 @@ Partial Public Class OrderItemsViewTests
         End Using
     End Sub
 
+    ' The names of the keys the group-key grid lists, top down.
+    Private Shared Function KeyNames(grid As DataGridView) As IEnumerable(Of String)
+        Return grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CType(CType(r.DataBoundItem, DataRowView).Row, PRIDARIX.CyriVik.DataAccessLayer.DsAuftrag.PositionenRow).SchliessungenRow.Bezeichnung)
+    End Function
+
     ' The names of the group-key grid (issue 42): Mono's grid ended the edit of a Name cell under the row
     ' index it was opened on after Add multiple masterkeys or Delete item had put another key there, so a
     ' key's name was blanked or took the name of another key.
@@ -121,7 +126,7 @@ Partial Public Class OrderItemsViewTests
 
             Command(view, "tmiDeleteItem")
 
-            Xunit.Assert.Equal({"Main MK", "Desk MK"}, grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CType(CType(r.DataBoundItem, DataRowView).Row, PRIDARIX.CyriVik.DataAccessLayer.DsAuftrag.PositionenRow).SchliessungenRow.Bezeichnung))
+            Xunit.Assert.Equal({"Main MK", "Desk MK"}, KeyNames(grid))
         End Using
     End Sub
 
@@ -140,7 +145,7 @@ Partial Public Class OrderItemsViewTests
 
             ClickCell(grid, Part(Of DataGridViewColumn)(view, "colGK_Bezeichnung").Index, 0)
 
-            Xunit.Assert.Equal({"Main MK", "Main MK"}, grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CType(CType(r.DataBoundItem, DataRowView).Row, PRIDARIX.CyriVik.DataAccessLayer.DsAuftrag.PositionenRow).SchliessungenRow.Bezeichnung))
+            Xunit.Assert.Equal({"Main MK", "Main MK"}, KeyNames(grid))
         End Using
     End Sub
 

@@ -288,6 +288,19 @@ Public Class OrderHeadViewTests
         CyriVikContext.Current.CurrentUserDs = users
     End Sub
 
+    ' The head view activated on the order in a shown form, as the main window shows it.
+    Private Shared Function ShownView(order As DsAuftrag, form As Form) As MainView_OrderHead
+        CyriVikContext.Current.CurrentOrder = order
+        CyriVikContext.Current.IsCurrentOrderWriteable = True
+        Dim view As New MainView_OrderHead() With {.Dock = DockStyle.Fill, .ToolStripLabel = New ToolStripStatusLabel()}
+        view.LoadControl()
+        form.Size = New Drawing.Size(1400, 900)
+        form.Controls.Add(view)
+        form.Show()
+        view.ActivateControl()
+        Return view
+    End Function
+
     <Fact>
     Public Sub TheHeadShowsTheDeliveryAddressOfTheOrderAndAddsAnObjectAddress()
         Dim order As DsAuftrag = InfoManager.Current.OrderManager.GetNewOrder()
@@ -295,15 +308,8 @@ Public Class OrderHeadViewTests
         order.AnlagenKopf.AddNewAnlagenKopfRow("4711")
         Dim delivery = order.AuftragsAdressen.AddNewAuftragsAdressenRow(False)
         order.Kopf.ALAAdressenID = delivery.ID
-        CyriVikContext.Current.CurrentOrder = order
-        CyriVikContext.Current.IsCurrentOrderWriteable = True
 
-        Using form As New Form() With {.Size = New Drawing.Size(1400, 900)}, view As New MainView_OrderHead() With {.Dock = DockStyle.Fill, .ToolStripLabel = New ToolStripStatusLabel()}
-            view.LoadControl()
-            form.Controls.Add(view)
-            form.Show()
-            view.ActivateControl()
-
+        Using form As New Form(), view = ShownView(order, form)
             Dim deliveryAddress As Object = view.Controls.Find("adrDifferingDeliveryAddress", True).Single()
             Assert.Equal(New Guid?(delivery.ID), CType(deliveryAddress.Value, Guid?))
             ' "Add address" of the object address.
@@ -320,14 +326,8 @@ Public Class OrderHeadViewTests
         Dim order As DsAuftrag = InfoManager.Current.OrderManager.GetNewOrder()
         order.AuftragsKopf.AddNewAuftragsKopfRow(AuftragsArt.Neuanlage, "n")
         order.AnlagenKopf.AddNewAnlagenKopfRow("4711")
-        CyriVikContext.Current.CurrentOrder = order
-        CyriVikContext.Current.IsCurrentOrderWriteable = True
 
-        Using form As New Form() With {.Size = New Drawing.Size(1400, 900)}, view As New MainView_OrderHead() With {.Dock = DockStyle.Fill, .ToolStripLabel = New ToolStripStatusLabel()}
-            view.LoadControl()
-            form.Controls.Add(view)
-            form.Show()
-            view.ActivateControl()
+        Using form As New Form(), view = ShownView(order, form)
             Dim hbn = view.Controls.Find("tbHBN", True).Single()
             hbn.Focus()
             hbn.Text = "HBN-P5"
