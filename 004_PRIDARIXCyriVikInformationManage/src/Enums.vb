@@ -138,7 +138,7 @@ Public Enum ItemAddType As Integer
   Normal = Plain
   CopyNextSpos = CopyWithNewSPos
   CopySamePosition = CopyAll
-  Cloned = CopyAll
+  Cloned = PlainWithNewSPos
 End Enum
 
 Public Enum ItemDeleteResult As Integer

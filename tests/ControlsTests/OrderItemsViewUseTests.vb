@@ -56,6 +56,29 @@ Partial Public Class OrderItemsViewTests
         End Using
     End Sub
 
+    ' The same before Add blank next SPos copy functions (issue 83): its add ran under the row's open edit
+    ' ("Value cannot be null. Parameter name: key", a row without installation and closure), and where it
+    ' added, the row stood on the source's SP pos, not the next one.
+    <Fact>
+    Public Sub AQuantityTypedBeforeAddBlankNextSPosCopyFunctionsIsThePositionsOwnAndTheNewRowIsOnTheNextSPos()
+        Dim order = NewInstallationOrder()
+        Dim first = order.Positionen.Single()
+        PRIDARIX.CyriVik.InformationManager.InfoManager.Current.OrderManager.ChangeSPosToNextFree(order, first, Nothing)
+        Using form As New Form(), view = ShownView(order, form), answer As New Timer() With {.Interval = 100}
+            AddHandler answer.Tick, AddressOf AcceptDialogs
+            answer.Start()
+            Dim grid = Part(Of DataGridView)(view, "dgvItems")
+            ClickCell(grid, Part(Of DataGridViewColumn)(view, "colDI_AnzZylinder").Index, 0)
+            grid.EditingControl.Text = "3"
+            GetType(Control).GetMethod("ProcessDialogKey", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grid.EditingControl, {Keys.Enter})
+
+            Command(view, "tmiAddBlankNextSPosCopyFunctions")
+
+            Assert.Equal(3, CInt(first(order.Positionen.AnzahlZColumn, DataRowVersion.Current)))
+            Assert.Equal(2, order.Positionen.Single(Function(p) p IsNot first).SchliessungenRow.SPos)
+        End Using
+    End Sub
+
     ' Count forward on a blank SP pos cell (issue 74): the cell's editor, opened empty, was committed after
     ' the count and refused with two message boxes.
     <Fact>

@@ -1522,6 +1522,8 @@ Namespace Common
                             ' added.
                             If dRowView Is Nothing Then Return
 
+                            _dgvItems.BindingContext(_dgvItems.DataSource, _dgvItems.DataMember).EndCurrentEdit()
+                            _dgvItems.CurrentCell = Nothing
                             Try
                                 Dim newPosRow As DsAuftrag.PositionenRow = _infoManager.OrderManager.AddDeliveryItem(DsOrder,
                                     CurOrder,
