@@ -637,6 +637,9 @@ Partial Public Class MainView_OrderItems
                 Dim items As String = CurrentDataGrid.SelectedRows.Cast(Of DataGridViewRow)().Aggregate(String.Empty, Function(current, dgvr) current & DirectCast(DirectCast(dgvr.DataBoundItem, DataRowView).Row, DsAuftrag.PositionenRow).AuftragsPositionNr & ", ")
                 items = items.Trim().Trim(","c)
 
+                ' The cell's pending edit goes into its row first: the filter's rebind committed the
+                ' open editor against the rows being rebound, and the typed value was lost.
+                EndEdit()
                 CyriVikContext.CurrentPositionView.SetPositionNoFilter(items)
 
             Case tsbInsertBlank.Name, tmiAddBlank.Name, tmiAddBlankNonPridarix.Name, tsbAddSomeBlank.Name, tsbAddBlankEndOfList.Name

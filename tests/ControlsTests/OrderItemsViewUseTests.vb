@@ -56,6 +56,34 @@ Partial Public Class OrderItemsViewTests
         End Using
     End Sub
 
+    ' A quantity typed into the second row without Return, then Filter from selection (issue 83): the filter's
+    ' rebind committed the open editor against the rows being rebound, with two message boxes, and lost it.
+    <Fact>
+    Public Sub AQuantityTypedBeforeFilterFromSelectionIsThePositionsOwn()
+        Dim order = NewInstallationOrder()
+        Dim second = order.Positionen.AddNewPositionenRow(order.Kopf.ID, "N")
+        second.AnlagenKopfId = order.Positionen(0).AnlagenKopfId
+        Dim messages = 0
+        Using form As New Form(), view = ShownView(order, form), answer As New Timer() With {.Interval = 100}
+            AddHandler answer.Tick, Sub()
+                                        For Each dialog In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal).ToList()
+                                            messages += 1
+                                            dialog.DialogResult = DialogResult.OK
+                                        Next
+                                    End Sub
+            answer.Start()
+            Dim grid = Part(Of DataGridView)(view, "dgvItems")
+            ClickCell(grid, Part(Of DataGridViewColumn)(view, "colDI_AnzZylinder").Index, 1)
+            grid.EditingControl.Text = "7"
+
+            Command(view, "tmiFilterFromSelection")
+
+            Assert.Equal(0, messages)
+            Assert.Equal(1, grid.Rows.Count)
+            Assert.Equal(7, CInt(second(order.Positionen.AnzahlZColumn, DataRowVersion.Current)))
+        End Using
+    End Sub
+
     ' Count forward on a blank SP pos cell (issue 74): the cell's editor, opened empty, was committed after
     ' the count and refused with two message boxes.
     <Fact>
