@@ -425,6 +425,9 @@ Partial Public Class MainView_OrderHead
         ndtpOrderDate.DataBindings.Add("ControlValue", _bsCurOrder, "AuftragsDatum", True, DataSourceUpdateMode.OnPropertyChanged)
         tbForCustomer.DataBindings.Add("Text", _bsCurOrder, "AbweichendeKdNr", True, DataSourceUpdateMode.OnValidation, String.Empty)
         tbQuoteRef.Text = CurrentAuftrag.AngebotsNummer
+        cbReturnReason.DisplayMember = "Value"
+        cbReturnReason.DataSource = EnumHelper.GetBindableList(Of ReturnReason)()
+        cbReturnReason.SelectedIndex = CurrentAuftrag.ReturnReason
         ' Both address controls add to the order's addresses; the delivery address is the head's ALA address
         ' (EndEdit writes it back there).
         adrObject.DataSource = CurrentOrder.AuftragsAdressen

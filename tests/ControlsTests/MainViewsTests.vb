@@ -338,4 +338,31 @@ Public Class OrderHeadViewTests
         End Using
     End Sub
 
+    ' The Return reason of a return announcement's head (issue 84) lists the reasons and shows the order's own; the
+    ' one picked is the order's, and the head of another order then shows that order's own (none) and writes none.
+    <Fact>
+    Public Sub TheReturnReasonListsTheReasonsShowsTheOrdersOwnAndTakesThePickedOne()
+        Dim order As DsAuftrag = InfoManager.Current.OrderManager.GetNewOrder()
+        order.AuftragsKopf.AddNewAuftragsKopfRow(AuftragsArt.Reklamation, "n")
+        order.AnlagenKopf.AddNewAnlagenKopfRow("4711")
+        order.Kopf.ReturnReason = ReturnReason.WrongDelivery
+
+        Using form As New Form(), view = ShownView(order, form)
+            Dim reason As ComboBox = view.Controls.Find("cbReturnReason", True).Single()
+            Assert.Equal(6, reason.Items.Count)
+            Assert.Equal("Wrong delivery", reason.Text)
+            reason.SelectedIndex = ReturnReason.Faltyproduct
+            Assert.Equal(ReturnReason.Faltyproduct, order.Kopf.ReturnReason)
+
+            view.DeactivateControl()
+            Dim other As DsAuftrag = InfoManager.Current.OrderManager.GetNewOrder()
+            other.AuftragsKopf.AddNewAuftragsKopfRow(AuftragsArt.Neuanlage, "n")
+            other.AcceptChanges()
+            CyriVikContext.Current.CurrentOrder = other
+            view.ActivateControl()
+            Assert.Equal("Unknown", reason.Text)
+            Assert.Null(other.AuftragsDaten.GetChanges())
+        End Using
+    End Sub
+
 End Class
