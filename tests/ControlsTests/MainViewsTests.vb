@@ -193,33 +193,42 @@ Public Class FunctionsViewTests
         CyriVikContext.Current.CurrentUserDs = users
     End Sub
 
-    <Fact>
-    Public Sub TheActivatedViewShowsTheOrdersClosuresAndTogglesAFunctionOfTheOrder()
+    ' An order with a main key and a cylinder, of the installer's closure kinds, numbered 1 and 2.
+    Private Shared Function KeyAndCylinderOrder() As DsAuftrag
         Dim order As DsAuftrag = InfoManager.Current.OrderManager.GetNewOrder()
         order.AuftragsKopf.AddNewAuftragsKopfRow(AuftragsArt.Nachbestellung, "n")
         Dim anlage = order.AnlagenKopf.AddNewAnlagenKopfRow("4711")
         For spos = 1 To 2
-            ' A main key and a cylinder, of the installer's closure kinds, numbered 1 and 2.
             Dim closure = order.Schliessungen.AddNewSchliessungenRow(anlage.ID, spos, Nothing, Nothing, If(spos = 1, "HS", "Z"), "N")
             Dim pos = order.Positionen.AddNewPositionenRow(order.Kopf.ID, "N")
             closure.SPos = spos
             pos.AnlagenKopfId = anlage.ID
             pos.SchliessungenID = closure.ID
         Next
+        Return order
+    End Function
+
+    ' As in the main window: the new view goes behind the one shown (the orders list, a panel here), is
+    ' activated there on the current order, and comes to the front.
+    Private Shared Function ShownView(order As DsAuftrag, form As Form) As MainViewFunctions
         CyriVikContext.Current.CurrentOrder = order
         CyriVikContext.Current.IsCurrentOrderWriteable = True
+        Dim view As New MainViewFunctions() With {.Dock = DockStyle.Fill, .ToolStripLabel = New ToolStripStatusLabel()}
+        view.LoadControl()
+        form.Size = New Drawing.Size(1400, 900)
+        form.Controls.Add(New Panel() With {.Dock = DockStyle.Fill})
+        form.Controls.Add(view)
+        form.Show()
+        view.ActivateControl()
+        view.BringToFront()
+        Application.DoEvents()
+        Return view
+    End Function
 
-        Using form As New Form() With {.Size = New Drawing.Size(1400, 900)}, view As New MainViewFunctions() With {.Dock = DockStyle.Fill, .ToolStripLabel = New ToolStripStatusLabel()}
-            ' As in the main window: the new view goes behind the one shown (the orders list), is
-            ' activated there, and comes to the front.
-            view.LoadControl()
-            form.Controls.Add(New Panel() With {.Dock = DockStyle.Fill})
-            form.Controls.Add(view)
-            form.Show()
-            view.ActivateControl()
-            view.BringToFront()
-            Application.DoEvents()
-
+    <Fact>
+    Public Sub TheActivatedViewShowsTheOrdersClosuresAndTogglesAFunctionOfTheOrder()
+        Dim order = KeyAndCylinderOrder()
+        Using form As New Form(), view = ShownView(order, form)
             Dim grid = CType(view.Controls.Find("dgOrderPositions", True).Single(), DataGridView)
             Assert.Equal(2, grid.Rows.Count)
             Dim body = CType(view.Controls.Find("MatrixBodyFrame", True).Single(), MatrixBodyFrameControl)
@@ -240,6 +249,33 @@ Public Class FunctionsViewTests
             Application.DoEvents()
             Dim macro = CType(view.GetType().GetProperty("txtMacro", BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(view), ToolStripItem)
             Assert.Equal(ToolStripItemPlacement.Main, macro.Placement)
+        End Using
+    End Sub
+
+    ' Send order closes the order and saves it on its worker thread (issue 85): the view behind, still bound
+    ' to the order, rebinds its matrix on the worker as the save resets the order's lists, and under Mono the
+    ' body's repaint invalidated it there while the window's thread painted it (GDI+ InvalidParameter in
+    ' Region.Exclude ended the program). The body is invalidated on the window's own thread.
+    <Fact>
+    Public Sub AnOrderSavedOnAnotherThreadRepaintsTheMatrixOnTheWindowsThread()
+        Dim order = KeyAndCylinderOrder()
+        Using form As New Form(), view = ShownView(order, form)
+            Dim body = CType(view.Controls.Find("MatrixBodyFrame", True).Single(), MatrixBodyFrameControl)
+            view.DeactivateControl()
+            form.Controls.OfType(Of Panel)().Single().BringToFront()
+            CyriVikContext.Current.CurrentOrder = Nothing
+            Dim onWorker, onWindow As Boolean
+            AddHandler body.Invalidated, Sub() If body.InvokeRequired Then onWorker = True Else onWindow = True
+
+            Dim save = Threading.Tasks.Task.Run(Sub() InfoManager.Current.OrderManager.UpdateOrder(order, Nothing, False))
+            While Not save.IsCompleted
+                Application.DoEvents()
+            End While
+            save.Wait()
+            Application.DoEvents()
+
+            Assert.False(onWorker)
+            Assert.True(onWindow)
         End Using
     End Sub
 

@@ -131,7 +131,12 @@ Namespace FunctionsMatrix
             Try
                 NativeMethods.InvalidateRect(New HandleRef(Me, Me.Handle), nativeRect, False)
             Catch ex As Exception When NativeMethods.IsMissing(ex)
-                Me.Invalidate(rect)
+                ' InvalidateRect may be called from any thread, Mono's Invalidate only on the control's own.
+                If Me.InvokeRequired Then
+                    Me.BeginInvoke(New Action(Of Rectangle)(AddressOf Me.Invalidate), rect)
+                Else
+                    Me.Invalidate(rect)
+                End If
             End Try
         End Sub
 
