@@ -213,16 +213,8 @@ Public Class FunctionsViewTests
     Private Shared Function ShownView(order As DsAuftrag, form As Form) As MainViewFunctions
         CyriVikContext.Current.CurrentOrder = order
         CyriVikContext.Current.IsCurrentOrderWriteable = True
-        Dim view As New MainViewFunctions() With {.Dock = DockStyle.Fill, .ToolStripLabel = New ToolStripStatusLabel()}
-        view.LoadControl()
         form.Size = New Drawing.Size(1400, 900)
-        form.Controls.Add(New Panel() With {.Dock = DockStyle.Fill})
-        form.Controls.Add(view)
-        form.Show()
-        view.ActivateControl()
-        view.BringToFront()
-        Application.DoEvents()
-        Return view
+        Return SystemTypeTests.Shown(form, New MainViewFunctions())
     End Function
 
     <Fact>

@@ -21,6 +21,15 @@ Partial Public Class OrderItemsViewTests
         Return view
     End Function
 
+    ' Answers each message box with OK, as a user does, and counts it in _answered.
+    Private Shared _answered As Integer
+    Private Shared Sub AnswerAndCount(sender As Object, e As EventArgs)
+        For Each dialog In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal).ToList()
+            _answered += 1
+            dialog.DialogResult = DialogResult.OK
+        Next
+    End Sub
+
     <Fact>
     Public Sub AQuantityTypedIntoTheItemsGridIsTheQuantityOfThePosition()
         Dim order = NewInstallationOrder()
@@ -86,14 +95,9 @@ Partial Public Class OrderItemsViewTests
         Dim order = NewInstallationOrder()
         Dim second = order.Positionen.AddNewPositionenRow(order.Kopf.ID, "N")
         second.AnlagenKopfId = order.Positionen(0).AnlagenKopfId
-        Dim messages = 0
+        _answered = 0
         Using form As New Form(), view = ShownView(order, form), answer As New Timer() With {.Interval = 100}
-            AddHandler answer.Tick, Sub()
-                                        For Each dialog In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal).ToList()
-                                            messages += 1
-                                            dialog.DialogResult = DialogResult.OK
-                                        Next
-                                    End Sub
+            AddHandler answer.Tick, AddressOf AnswerAndCount
             answer.Start()
             Dim grid = Part(Of DataGridView)(view, "dgvItems")
             ClickCell(grid, Part(Of DataGridViewColumn)(view, "colDI_AnzZylinder").Index, 1)
@@ -101,7 +105,7 @@ Partial Public Class OrderItemsViewTests
 
             Command(view, "tmiFilterFromSelection")
 
-            Assert.Equal(0, messages)
+            Assert.Equal(0, _answered)
             Assert.Equal(1, grid.Rows.Count)
             Assert.Equal(7, CInt(second(order.Positionen.AnzahlZColumn, DataRowVersion.Current)))
         End Using
@@ -116,14 +120,9 @@ Partial Public Class OrderItemsViewTests
         PRIDARIX.CyriVik.InformationManager.InfoManager.Current.OrderManager.ChangeSPosToNextFree(order, first, Nothing)
         Dim second = order.Positionen.AddNewPositionenRow(order.Kopf.ID, "N")
         second.AnlagenKopfId = first.AnlagenKopfId
-        Dim messages = 0
+        _answered = 0
         Using form As New Form(), view = ShownView(order, form), answer As New Timer() With {.Interval = 100}
-            AddHandler answer.Tick, Sub()
-                                        For Each dialog In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal).ToList()
-                                            messages += 1
-                                            dialog.DialogResult = DialogResult.OK
-                                        Next
-                                    End Sub
+            AddHandler answer.Tick, AddressOf AnswerAndCount
             answer.Start()
             Dim grid = Part(Of DataGridView)(view, "dgvItems")
             Dim sPos = Part(Of DataGridViewColumn)(view, "colDI_SPos").Index
@@ -131,7 +130,7 @@ Partial Public Class OrderItemsViewTests
             Command(view, "tmiCountForward")
             ClickCell(grid, sPos, 0)
 
-            Assert.Equal(0, messages)
+            Assert.Equal(0, _answered)
             Assert.Equal(2, second.SchliessungenRow.SPos)
         End Using
     End Sub

@@ -38,7 +38,7 @@ Public Class SystemTypeTests
     End Function
 
     ' As in the main window: the view goes behind the one shown, is activated there and comes to the front.
-    Private Shared Function Shown(Of T As MainViewBase)(form As Form, view As T) As T
+    Friend Shared Function Shown(Of T As MainViewBase)(form As Form, view As T) As T
         view.Dock = DockStyle.Fill
         view.ToolStripLabel = New ToolStripStatusLabel()
         view.LoadControl()
