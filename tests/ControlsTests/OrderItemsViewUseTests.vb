@@ -200,6 +200,31 @@ Partial Public Class OrderItemsViewTests
         End Using
     End Sub
 
+    ' A row's SP pos cell clicked (its editor opens) and Escape, then Copy to memory and Paste items > Copy next
+    ' SPos, and so again with Copy same SPos (issue 88): the paste added while the grid held that cell, and Mono's
+    ' grid, building its rows anew, checked its text against the row then at its place, the new row without
+    ' installation ("The installation is missing.").
+    <Fact>
+    Public Sub RowsPastedAfterAnSPosCellsEditorWasOpenComeInWithoutAMessage()
+        Dim order = NewInstallationOrder()
+        PRIDARIX.CyriVik.InformationManager.InfoManager.Current.OrderManager.ChangeSPosToNextFree(order, order.Positionen.Single(), Nothing)
+        _answered = 0
+        Using form As New Form(), view = ShownView(order, form), answer As New Timer() With {.Interval = 100}
+            AddHandler answer.Tick, AddressOf AnswerAndCount
+            answer.Start()
+            Dim grid = Part(Of DataGridView)(view, "dgvItems")
+            For Each paste In {"tmiCopyNextSPos", "tmiCopySameSPos"}
+                ClickCell(grid, Part(Of DataGridViewColumn)(view, "colDI_SPos").Index, grid.Rows.Count - 1)
+                GetType(Control).GetMethod("ProcessDialogKey", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grid.EditingControl, {Keys.Escape})
+                Command(view, "tmiCopyToMemory")
+                Command(view, paste)
+                Assert.Equal(0, _answered)
+            Next
+
+            Assert.Equal({1, 2, 2}, order.Positionen.Select(Function(p) p.SchliessungenRow.SPos).OrderBy(Function(n) n).ToArray())
+        End Using
+    End Sub
+
     ' Issue 66: an eCLIQ installation is an electronic system, whose reorder shows the closure number a key
     ' number is typed into; a mechanical installation's reorder does not.
     <Fact>

@@ -1784,6 +1784,10 @@ Namespace Common
                             ' The copied rows' items, as copy to memory kept them with the rows:
                             ' Mono's grid rows no longer hold them after an insert.
                             Dim copiedItems = memoryItems.Cast(Of DataGridViewRow)().Select(Function(r) CType(r.Tag, DataRowView)).ToList()
+                            ' As for Add blank, the row's pending edit is ended and the grid lets
+                            ' go of its current cell first.
+                            _dgvItems.BindingContext(_dgvItems.DataSource, _dgvItems.DataMember).EndCurrentEdit()
+                            _dgvItems.CurrentCell = Nothing
                             Try
                                 ' Every copy is inserted before the same selected row. After the
                                 ' loop, pos holds the item made from memoryItems(0), and that item
@@ -1823,6 +1827,8 @@ Namespace Common
                             Dim pridarixDocuNumsByInstallation As New Dictionary(Of Integer, Integer)
                             ' As above, the copied rows' items as copy to memory kept them.
                             Dim copiedItems = memoryItems.Cast(Of DataGridViewRow)().Select(Function(r) CType(r.Tag, DataRowView)).ToList()
+                            _dgvItems.BindingContext(_dgvItems.DataSource, _dgvItems.DataMember).EndCurrentEdit()
+                            _dgvItems.CurrentCell = Nothing
                             Try
                                 For indx As Integer = memoryItems.Count - 1 To 0 Step -1
                                     pos = _infoManager.OrderManager.AddDeliveryItem(DsOrder, CurOrder, DirectCast(Nothing, DsAuftrag.AnlagenKopfRow), CType(_dgvItems.DataSource, DataView), copiedItems(indx), dRowView, ItemAddPosition.Before, ItemAddType.CopyNextSpos, pridarixDocuNumsByInstallation)
