@@ -358,6 +358,29 @@ Public Class MainViewFunctions
 
     End Sub
 
+    ''' <summary>
+    ''' Pending edits of the grid are ended before the base class closes the order (Send closes it without saving).
+    ''' </summary>
+    Public Overrides Function CloseCurrentOrder(ByVal allowCancel As Boolean, Optional ByVal save As Boolean = True) As Logging.Helper.FunctionResult
+        EndEdit()
+        Return MyBase.CloseCurrentOrder(allowCancel, save)
+    End Function
+
+    Public Overrides Function SaveCurrentOrder(ByVal force As Boolean, ByVal allowCancel As Boolean) As Logging.Helper.FunctionResult
+        EndEdit()
+        Return MyBase.SaveCurrentOrder(force, allowCancel)
+    End Function
+
+    ''' <summary>
+    ''' The grid's EndEdit commits the cell into its row; only then does EndCurrentEdit end the row's own edit, which
+    ''' under Mono the row the grid was bound on keeps: what is typed there stays its proposed value, and a save finds
+    ''' no change.
+    ''' </summary>
+    Private Sub EndEdit()
+        dgOrderPositions.EndEdit()
+        BindingContext(dgOrderPositions.DataSource, dgOrderPositions.DataMember).EndCurrentEdit()
+    End Sub
+
     Public Overrides Function DeactivateControl() As Boolean
         If Me.dgOrderPositions IsNot Nothing Then
             Me.dgOrderPositions.CancelEdit()

@@ -271,6 +271,27 @@ Public Class FunctionsViewTests
         End Using
     End Sub
 
+    ' A Description 1 typed + Return in the first row of a saved order, then Save order (issue 88): under Mono the row the
+    ' grid was bound on stays in its edit, the typed text was only its proposed value, the save found no change and the
+    ' database kept the old text.
+    <Fact>
+    Public Sub SaveOrderTakesADescriptionTypedIntoASavedOrder()
+        Dim order = KeyAndCylinderOrder()
+        order.AcceptChanges()
+        Using form As New Form(), view = ShownView(order, form)
+            Dim grid = CType(view.Controls.Find("dgOrderPositions", True).Single(), DataGridView)
+            grid.CurrentCell = grid.Rows(0).Cells("colDescription1")
+            grid.BeginEdit(True)
+            grid.EditingControl.Text = "Back door"
+            grid.EndEdit()
+
+            view.SaveCurrentOrder(True, False)
+
+            Assert.Equal("Back door", CType(grid.Rows(0).DataBoundItem, DataRowView).Row(order.Positionen.Bezeichnung1Column, DataRowVersion.Current).ToString())
+            Assert.True(order.HasChanges())
+        End Using
+    End Sub
+
     ' Hide electronic rebinds the view with the electronic columns hidden or shown, and its search strip follows
     ' once, without running its filter while it refreshes (the endless refresh ended the program).
     <Fact>
