@@ -21,6 +21,11 @@ Partial Public Class OrderItemsViewTests
         Return view
     End Function
 
+    ' A key pressed in the grid's open cell editor, as the user presses it (Return commits, Escape cancels).
+    Private Shared Sub PressKey(grid As DataGridView, key As Keys)
+        GetType(Control).GetMethod("ProcessDialogKey", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grid.EditingControl, {key})
+    End Sub
+
     ' Answers each message box with OK, as a user does, and counts it in _answered.
     Private Shared _answered As Integer
     Private Shared Sub AnswerAndCount(sender As Object, e As EventArgs)
@@ -57,7 +62,7 @@ Partial Public Class OrderItemsViewTests
             Dim grid = Part(Of DataGridView)(view, "dgvItems")
             ClickCell(grid, Part(Of DataGridViewColumn)(view, "colDI_AnzZylinder").Index, 0)
             grid.EditingControl.Text = "3"
-            GetType(Control).GetMethod("ProcessDialogKey", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grid.EditingControl, {Keys.Enter})
+            PressKey(grid, Keys.Enter)
 
             Command(view, "tmiAddBlankNextSPos")
 
@@ -79,7 +84,7 @@ Partial Public Class OrderItemsViewTests
             Dim grid = Part(Of DataGridView)(view, "dgvItems")
             ClickCell(grid, Part(Of DataGridViewColumn)(view, "colDI_AnzZylinder").Index, 0)
             grid.EditingControl.Text = "3"
-            GetType(Control).GetMethod("ProcessDialogKey", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grid.EditingControl, {Keys.Enter})
+            PressKey(grid, Keys.Enter)
 
             Command(view, "tmiAddBlankNextSPosCopyFunctions")
 
@@ -215,7 +220,7 @@ Partial Public Class OrderItemsViewTests
             Dim grid = Part(Of DataGridView)(view, "dgvItems")
             For Each paste In {"tmiCopyNextSPos", "tmiCopySameSPos"}
                 ClickCell(grid, Part(Of DataGridViewColumn)(view, "colDI_SPos").Index, grid.Rows.Count - 1)
-                GetType(Control).GetMethod("ProcessDialogKey", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grid.EditingControl, {Keys.Escape})
+                PressKey(grid, Keys.Escape)
                 Command(view, "tmiCopyToMemory")
                 Command(view, paste)
                 Assert.Equal(0, _answered)
@@ -315,7 +320,7 @@ Partial Public Class OrderItemsViewTests
             Dim sPos = Part(Of DataGridViewColumn)(view, "colDI_SPos").Index
             ClickCell(grid, sPos, 0)
             grid.EditingControl.Text = "3"
-            GetType(Control).GetMethod("ProcessDialogKey", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grid.EditingControl, {Keys.Enter})
+            PressKey(grid, Keys.Enter)
 
             Command(view, "tmiAddBlank")
             Command(view, "tmiAddBlankNextSPos")

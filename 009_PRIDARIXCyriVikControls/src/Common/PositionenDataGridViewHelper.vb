@@ -1440,14 +1440,7 @@ Namespace Common
 
                             If WarnAddingToFilteredList() <> DialogResult.OK Then Return
 
-                            ' The grid lets go of its current cell while the rows still stand (its
-                            ' edit goes to its own position): Mono's grid checked it again against
-                            ' the new row the add put at its place ("The installation is missing.")
-                            ' and kept a cell of the old rows; the next click ended the program.
-                            ' The row's pending edit is ended first: on a new order Mono's binding kept
-                            ' one open on the first row past the add, and Save wrote its old value.
-                            _dgvItems.BindingContext(_dgvItems.DataSource, _dgvItems.DataMember).EndCurrentEdit()
-                            _dgvItems.CurrentCell = Nothing
+                            EndEditAndLetGoOfCurrentCell()
                             Dim newItem As DsAuftrag.PositionenRow = Nothing
                             Dim addPosition As ItemAddPosition = ItemAddPosition.Before
                             ' Only these four actions insert before the selected row. The others,
@@ -1482,10 +1475,7 @@ Namespace Common
                             If IsNothing(dsPos) Then addPos = ItemAddPosition.After
 
                             If WarnAddingToFilteredList() = DialogResult.OK Then
-                                ' As for Add blank, the row's pending edit is ended and the grid lets
-                                ' go of its current cell first.
-                                _dgvItems.BindingContext(_dgvItems.DataSource, _dgvItems.DataMember).EndCurrentEdit()
-                                _dgvItems.CurrentCell = Nothing
+                                EndEditAndLetGoOfCurrentCell()
                                 Try
                                     newPosRow = _infoManager.OrderManager.AddDeliveryItem(DsOrder,
                                         CurOrder,
@@ -1522,8 +1512,7 @@ Namespace Common
                             ' added.
                             If dRowView Is Nothing Then Return
 
-                            _dgvItems.BindingContext(_dgvItems.DataSource, _dgvItems.DataMember).EndCurrentEdit()
-                            _dgvItems.CurrentCell = Nothing
+                            EndEditAndLetGoOfCurrentCell()
                             Try
                                 Dim newPosRow As DsAuftrag.PositionenRow = _infoManager.OrderManager.AddDeliveryItem(DsOrder,
                                     CurOrder,
@@ -1784,10 +1773,7 @@ Namespace Common
                             ' The copied rows' items, as copy to memory kept them with the rows:
                             ' Mono's grid rows no longer hold them after an insert.
                             Dim copiedItems = memoryItems.Cast(Of DataGridViewRow)().Select(Function(r) CType(r.Tag, DataRowView)).ToList()
-                            ' As for Add blank, the row's pending edit is ended and the grid lets
-                            ' go of its current cell first.
-                            _dgvItems.BindingContext(_dgvItems.DataSource, _dgvItems.DataMember).EndCurrentEdit()
-                            _dgvItems.CurrentCell = Nothing
+                            EndEditAndLetGoOfCurrentCell()
                             Try
                                 ' Every copy is inserted before the same selected row. After the
                                 ' loop, pos holds the item made from memoryItems(0), and that item
@@ -1827,8 +1813,7 @@ Namespace Common
                             Dim pridarixDocuNumsByInstallation As New Dictionary(Of Integer, Integer)
                             ' As above, the copied rows' items as copy to memory kept them.
                             Dim copiedItems = memoryItems.Cast(Of DataGridViewRow)().Select(Function(r) CType(r.Tag, DataRowView)).ToList()
-                            _dgvItems.BindingContext(_dgvItems.DataSource, _dgvItems.DataMember).EndCurrentEdit()
-                            _dgvItems.CurrentCell = Nothing
+                            EndEditAndLetGoOfCurrentCell()
                             Try
                                 For indx As Integer = memoryItems.Count - 1 To 0 Step -1
                                     pos = _infoManager.OrderManager.AddDeliveryItem(DsOrder, CurOrder, DirectCast(Nothing, DsAuftrag.AnlagenKopfRow), CType(_dgvItems.DataSource, DataView), copiedItems(indx), dRowView, ItemAddPosition.Before, ItemAddType.CopyNextSpos, pridarixDocuNumsByInstallation)
@@ -2257,6 +2242,18 @@ Namespace Common
 #End Region
 
 #Region "Helper"
+
+        ''' <summary>
+        ''' Before an add the row's pending edit is ended (on a new order Mono's binding kept one open on the
+        ''' first row past the add, and Save wrote its old value), and the grid lets go of its current cell while
+        ''' the rows still stand (its edit goes to its own position): Mono's grid checked it again against the new
+        ''' row the add put at its place ("The installation is missing.") and kept a cell of the old rows; the next
+        ''' click ended the program.
+        ''' </summary>
+        Private Sub EndEditAndLetGoOfCurrentCell()
+            _dgvItems.BindingContext(_dgvItems.DataSource, _dgvItems.DataMember).EndCurrentEdit()
+            _dgvItems.CurrentCell = Nothing
+        End Sub
 
         Private Shared Function WarnAddingToFilteredList() As DialogResult
             ' Returns OK directly when no filter is active; otherwise the user confirms.
