@@ -36,11 +36,13 @@ Public Enum ECylinderType
     Electronic_E1
     Electronic_E2
     PlusCliq
-    AZ2
-    Einder
+    ' The mechanical types SetElektronicType (004) tells from the electronic ones: M and MM, as the
+    ' positions give them. The members after them keep their values.
+    AZ2 = M
+    Einder = D
     HhsGKD
-    ODZ
-    ProfilNrZHED
+    ODZ = MM
+    ProfilNrZHED = Internal
     SLKZylinder
     Sperrzylinder
     Stanzzylinder

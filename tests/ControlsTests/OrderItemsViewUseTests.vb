@@ -230,6 +230,33 @@ Partial Public Class OrderItemsViewTests
         End Using
     End Sub
 
+    ' A mechanical row's article copied onto a blank row on the next SP pos, by Copy above article and by Copy above
+    ' row (issue 92): the copy hands on the source's cylinder type (M or MM), which the order logic took for an
+    ' electronic one and gave the row E closures.
+    <Fact>
+    Public Sub CopyAboveArticleAndCopyAboveRowLeaveAMechanicalPositionMechanical()
+        Dim order = NewInstallationOrder()
+        order.Positionen.Single().ArtikelNr = "DZ"
+        PRIDARIX.CyriVik.InformationManager.InfoManager.Current.OrderManager.ChangeSPosToNextFree(order, order.Positionen.Single(), Nothing)
+        Using form As New Form(), view = ShownView(order, form)
+            Dim grid = Part(Of DataGridView)(view, "dgvItems")
+            For Each copy In {"tmiCopyAboveArticle", "tmiCopyAboveRow"}
+                grid.ClearSelection()
+                grid.Rows(0).Selected = True
+                Command(view, "tmiAddBlankNextSPos")
+                Dim added = order.Positionen.OrderBy(Function(p) p.AuftragsPositionNr).Last()
+                grid.ClearSelection()
+                grid.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CType(r.DataBoundItem, DataRowView).Row Is added).Selected = True
+
+                Command(view, copy)
+
+                Assert.Equal("DZ", added.ArtikelNr)
+            Next
+
+            Assert.Equal(0, order.ESchliessungen.Count)
+        End Using
+    End Sub
+
     ' Issue 66: an eCLIQ installation is an electronic system, whose reorder shows the closure number a key
     ' number is typed into; a mechanical installation's reorder does not.
     <Fact>
