@@ -875,8 +875,15 @@ Public Class MainViewFunctions
 
     ''' <summary>
     ''' An inactive view only records that it must rebind on its next activation.
+    ''' The view lets go of a closed order's lists (a new order binds them again): Send order saves
+    ''' the closed order on its worker thread, whose list resets rebound the view there, off the
+    ''' window's thread, and Mono's drawing did not survive it.
     ''' </summary>
     Private Sub OnOrderChanged(ByVal sender As Object, ByVal e As EventArgs)
+        If CyriVikContext.CurrentOrder Is Nothing Then
+            dgOrderPositions.DataSource = Nothing
+            CleanUp()
+        End If
         If Me.IsActive Then
             DataBind()
             InvalidateMatrix()

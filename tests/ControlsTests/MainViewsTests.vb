@@ -244,20 +244,24 @@ Public Class FunctionsViewTests
         End Using
     End Sub
 
-    ' Send order closes the order and saves it on its worker thread (issue 85): the view behind, still bound
-    ' to the order, rebinds its matrix on the worker as the save resets the order's lists, and under Mono the
-    ' body's repaint invalidated it there while the window's thread painted it (GDI+ InvalidParameter in
-    ' Region.Exclude ended the program). The body is invalidated on the window's own thread.
+    ' Send order closes the order and saves it on its worker thread (issues 85, 91): the view behind, still bound
+    ' to the closed order, rebound its matrix, grid, status text and search strip on the worker as the save reset
+    ' the order's lists, and under Mono that window work off the window's thread ended the program while the
+    ' window's thread painted (GDI+ InvalidParameter in Region.Exclude, or a native crash). The view lets go of the
+    ' closed order, and nothing of it is touched on the worker.
     <Fact>
-    Public Sub AnOrderSavedOnAnotherThreadRepaintsTheMatrixOnTheWindowsThread()
+    Public Sub AnOrderClosedAndSavedOnAnotherThreadAsSendDoesTouchesNothingOfTheViewThere()
         Dim order = KeyAndCylinderOrder()
         Using form As New Form(), view = ShownView(order, form)
             Dim body = CType(view.Controls.Find("MatrixBodyFrame", True).Single(), MatrixBodyFrameControl)
+            Dim grid = CType(view.Controls.Find("dgOrderPositions", True).Single(), DataGridView)
             view.DeactivateControl()
             form.Controls.OfType(Of Panel)().Single().BringToFront()
             CyriVikContext.Current.CurrentOrder = Nothing
-            Dim onWorker, onWindow As Boolean
-            AddHandler body.Invalidated, Sub() If body.InvokeRequired Then onWorker = True Else onWindow = True
+            Dim onWorker As New Concurrent.ConcurrentBag(Of String)
+            AddHandler body.Invalidated, Sub() If body.InvokeRequired Then onWorker.Add("matrix")
+            AddHandler grid.Invalidated, Sub() If grid.InvokeRequired Then onWorker.Add("grid")
+            AddHandler view.ToolStripLabel.TextChanged, Sub() If view.InvokeRequired Then onWorker.Add("status text")
 
             Dim save = Threading.Tasks.Task.Run(Sub() InfoManager.Current.OrderManager.UpdateOrder(order, Nothing, False))
             While Not save.IsCompleted
@@ -266,8 +270,7 @@ Public Class FunctionsViewTests
             save.Wait()
             Application.DoEvents()
 
-            Assert.False(onWorker)
-            Assert.True(onWindow)
+            Assert.Empty(onWorker)
         End Using
     End Sub
 
