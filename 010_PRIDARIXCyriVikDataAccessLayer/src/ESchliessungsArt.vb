@@ -13,8 +13,10 @@ Public Enum ESchliessungsArt
     ' Names the order logic (004) uses.
     Einzelschlüssel
     Sperrfunktion
-    ZylinderAenderung
-    Engineering
+    ' The electronic closure SetElektronicType (004) gives a position's cylinder, which the order reads as
+    ' a Cylinder (3) and gives its cylinder type. Engineering keeps its value.
+    ZylinderAenderung = Cylinder
+    Engineering = 9
     ' Names the Taldetra export (007) uses: the keys of an electronic group, which it writes as key codings
     ' (its import reads one back as a key, 2), and the electronic cylinders.
     ElektronikGruppe = Key

@@ -230,30 +230,39 @@ Partial Public Class OrderItemsViewTests
         End Using
     End Sub
 
-    ' A mechanical row's article copied onto a blank row on the next SP pos, by Copy above article and by Copy above
-    ' row (issue 92): the copy hands on the source's cylinder type (M or MM), which the order logic took for an
-    ' electronic one and gave the row E closures.
+    ' A row's article copied onto a blank row on the next SP pos, by Copy above article and by Copy above row (issue
+    ' 92): the copy hands on the source's cylinder type. A mechanical one (M or MM) the order logic took for an
+    ' electronic one and gave the row E closures; an electronic one (E/M, as the configurator sets it) came as an E
+    ' closure without a type.
     <Fact>
-    Public Sub CopyAboveArticleAndCopyAboveRowLeaveAMechanicalPositionMechanical()
+    Public Sub CopyAboveArticleAndCopyAboveRowGiveTheRowTheSourcesCylinderType()
         Dim order = NewInstallationOrder()
-        order.Positionen.Single().ArtikelNr = "DZ"
-        PRIDARIX.CyriVik.InformationManager.InfoManager.Current.OrderManager.ChangeSPosToNextFree(order, order.Positionen.Single(), Nothing)
+        Dim source = order.Positionen.Single()
+        source.ArtikelNr = "DZ"
+        Dim orders = PRIDARIX.CyriVik.InformationManager.InfoManager.Current.OrderManager
+        orders.ChangeSPosToNextFree(order, source, Nothing)
         Using form As New Form(), view = ShownView(order, form)
             Dim grid = Part(Of DataGridView)(view, "dgvItems")
-            For Each copy In {"tmiCopyAboveArticle", "tmiCopyAboveRow"}
-                grid.ClearSelection()
-                grid.Rows(0).Selected = True
-                Command(view, "tmiAddBlankNextSPos")
-                Dim added = order.Positionen.OrderBy(Function(p) p.AuftragsPositionNr).Last()
-                grid.ClearSelection()
-                grid.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CType(r.DataBoundItem, DataRowView).Row Is added).Selected = True
+            Dim copied = Function(copy As String)
+                             Dim before = order.Positionen.ToList()
+                             grid.ClearSelection()
+                             grid.Rows(0).Selected = True
+                             Command(view, "tmiAddBlankNextSPos")
+                             Dim added = order.Positionen.Except(before).Single()
+                             grid.ClearSelection()
+                             grid.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CType(r.DataBoundItem, DataRowView).Row Is added).Selected = True
+                             Command(view, copy)
+                             Assert.Equal("DZ", added.ArtikelNr)
+                             Return added
+                         End Function
 
-                Command(view, copy)
-
-                Assert.Equal("DZ", added.ArtikelNr)
-            Next
-
+            copied("tmiCopyAboveArticle")
+            Dim last = copied("tmiCopyAboveRow")
             Assert.Equal(0, order.ESchliessungen.Count)
+
+            ' The last row, above the next one added, made E/M.
+            orders.SetElektronicType(last, ECylinderType.EM, Nothing)
+            Assert.Equal(ECylinderType.EM, copied("tmiCopyAboveArticle").ECylinderType)
         End Using
     End Sub
 
