@@ -87,11 +87,13 @@ Public Class MainViewBase
     ''' (the default 100 without one). .NET is left as it is.
     ''' Mono also gives a view that the main window adds at its panel's size no scroll bars until
     ''' it is resized (the order head's lower part could not be reached), so it is laid out once.
+    ''' Its grids' CellParsing handlers run for a committed edit there too (MonoCellParsing).
     ''' </summary>
     Protected Overrides Sub OnLoad(ByVal e As EventArgs)
         If Type.GetType("Mono.Runtime") IsNot Nothing Then
             KeepToolStripTextBoxWidths(Me, New System.ComponentModel.ComponentResourceManager(Me.GetType()))
             PerformLayout()
+            MonoCellParsing.Attach(Me)
         End If
         MyBase.OnLoad(e)
     End Sub

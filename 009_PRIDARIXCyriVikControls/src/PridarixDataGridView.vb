@@ -12,4 +12,12 @@ Public Class PridarixDataGridView
         content.SetData(DataFormats.Text, True, activeStr)
         Return content
     End Function
+
+    ''' <summary>
+    ''' Under Mono a committed text the cell's own conversion refuses is first validated and parsed by the grid's
+    ''' handlers, as on .NET (MonoCellParsing); only a text they leave is a data error.
+    ''' </summary>
+    Protected Overrides Sub OnDataError(ByVal displayErrorDialogIfNoHandler As Boolean, ByVal e As DataGridViewDataErrorEventArgs)
+        If Not MonoCellParsing.ParseRefusedText(Me, e) Then MyBase.OnDataError(displayErrorDialogIfNoHandler, e)
+    End Sub
 End Class

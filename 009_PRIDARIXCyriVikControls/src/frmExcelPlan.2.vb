@@ -56,6 +56,8 @@ Partial Public Class frmExcelPlan
 
 
     Private Sub frmExcelPlan_Load(sender As Object, e As EventArgs) Handles Me.Load
+        ' Under Mono the grids' CellParsing (setAenderung) runs for a committed edit through MonoCellParsing.
+        MonoCellParsing.Attach(Me)
 
         RefreshView()
 

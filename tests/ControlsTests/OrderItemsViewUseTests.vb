@@ -366,6 +366,32 @@ Partial Public Class OrderItemsViewTests
         End Using
     End Sub
 
+    ' Article no., Length a, Length b and Surface typed + Return, then the Qty key emptied + Return (issue 95): the
+    ' grid writes these cells in its CellParsing handler, which Mono's grid never raised, so the typed text was lost
+    ' and an empty quantity was "not valid" instead of 0.
+    <Fact>
+    Public Sub ArticleLengthsSurfaceAndAnEmptyQuantityTypedIntoTheItemsGridAreThePositionsOwn()
+        Dim order = NewInstallationOrder()
+        Dim position = order.Positionen.Single()
+        position.AnzahlS = 2
+        _answered = 0
+        Using form As New Form(), view = ShownView(order, form), answer As New Timer() With {.Interval = 100}
+            AddHandler answer.Tick, AddressOf AnswerAndCount
+            answer.Start()
+            Dim grid = Part(Of DataGridView)(view, "dgvItems")
+            For Each typed In {({"colDI_ArtikelNr", "DZ,L=35/30,OF=MS"}), ({"colDI_LaengeA", "40"}), ({"colDI_LaengeB", "15"}), ({"colDI_Oberflaeche", "NI"}), ({"colDI_AnzSchluessel", ""})}
+                ClickCell(grid, Part(Of DataGridViewColumn)(view, typed(0)).Index, 0)
+                grid.EditingControl.Text = typed(1)
+                PressKey(grid, Keys.Enter)
+            Next
+
+            Assert.Equal("DZ", position.ArtikelNr)
+            Assert.Equal({"40/15", "NI"}, {position.GetMerkmalsWertByMerkmal("L"), position.GetMerkmalsWertByMerkmal("OF")})
+            Assert.Equal(0, position.AnzahlS)
+            Assert.Equal(0, _answered)
+        End Using
+    End Sub
+
     ' The E closure cell's editor draws its closure kinds on the surface it is handed, which Mono's combo
     ' box hands it again for the next item (disposed after the first one, a click on the cell ended the
     ' program).

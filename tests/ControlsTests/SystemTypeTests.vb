@@ -98,4 +98,24 @@ Public Class SystemTypeTests
         End Using
     End Sub
 
+    ' A colour and features typed into the master key's row + Return (issue 95): the view writes both in its
+    ' CellParsing handler, which Mono's grid never raised, so the cells went empty again and nothing was stored.
+    <Fact>
+    Public Sub AColourAndFeaturesTypedIntoTheClosuresViewAreTheClosuresOwn()
+        Dim order = MechanicalOrder()
+        Using form As New Form() With {.Size = New Drawing.Size(1400, 900)}, view = Shown(form, New MainView_Closures())
+            Dim grid = view.Controls.Find("dgClosures", True).OfType(Of DataGridView).Single()
+            Dim row = grid.Rows.Cast(Of DataGridViewRow).Single(Function(r) CType(CType(r.DataBoundItem, DataRowView).Row, DsAuftrag.SchliessungenRow).FullSPos = "A1")
+            For Each typed In {({"colRD", "blau"}), ({"colMerkmale", "A=1"})}
+                grid.CurrentCell = row.Cells(Part(Of DataGridViewColumn)(view, typed(0)).Index)
+                grid.BeginEdit(True)
+                grid.EditingControl.Text = typed(1)
+                Assert.True(grid.EndEdit())
+            Next
+
+            Dim masterKey = order.Schliessungen.GetSchliessungBySPos("A1")
+            Assert.Equal({"BLAU", "A=1"}, {masterKey.Reidenfarbe, masterKey.GetMerkmaleWithoutReidenfarbe()})
+        End Using
+    End Sub
+
 End Class
