@@ -384,6 +384,9 @@ Public Class MainViewFunctions
     Public Overrides Function DeactivateControl() As Boolean
         If Me.dgOrderPositions IsNot Nothing Then
             Me.dgOrderPositions.CancelEdit()
+            ' Text still in the cell's editor is dropped; the row's own edit is ended, or a save from another view finds
+            ' no change. A closed order's grid has no data source.
+            If Me.dgOrderPositions.DataSource IsNot Nothing Then EndEdit()
         End If
 
         '16385

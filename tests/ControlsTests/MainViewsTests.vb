@@ -295,6 +295,35 @@ Public Class FunctionsViewTests
         End Using
     End Sub
 
+    ' After Hide electronic (on, off) a Description 1 typed + Return, then another view (issue 97): the view was left with
+    ' the row's edit open, the typed text only its proposed value, and a save from there found no change. Text still in
+    ' an open editor when the view is left is dropped.
+    <Fact>
+    Public Sub ADescriptionTypedAfterHideElectronicIsTheOrdersWhenTheViewIsLeft()
+        Dim order = KeyAndCylinderOrder()
+        order.AcceptChanges()
+        Using form As New Form(), view = ShownView(order, form)
+            Dim hide = CType(view.GetType().GetProperty("tsbHideElecronic", BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(view), ToolStripButton)
+            hide.PerformClick()
+            hide.PerformClick()
+            Dim grid = CType(view.Controls.Find("dgOrderPositions", True).Single(), DataGridView)
+            grid.CurrentCell = grid.Rows(0).Cells("colDescription1")
+            grid.BeginEdit(True)
+            grid.EditingControl.Text = "Attic door"
+            grid.EndEdit()
+            grid.CurrentCell = grid.Rows(0).Cells("colDescription2")
+            grid.BeginEdit(True)
+            grid.EditingControl.Text = "Not taken"
+
+            view.DeactivateControl()
+
+            Dim row = CType(grid.Rows(0).DataBoundItem, DataRowView).Row
+            Assert.Equal("Attic door", row(order.Positionen.Bezeichnung1Column, DataRowVersion.Current).ToString())
+            Assert.Equal("", row(order.Positionen.Bezeichnung2Column, DataRowVersion.Current).ToString())
+            Assert.True(order.HasChanges())
+        End Using
+    End Sub
+
     ' Hide electronic rebinds the view with the electronic columns hidden or shown, and its search strip follows
     ' once, without running its filter while it refreshes (the endless refresh ended the program).
     <Fact>
