@@ -411,7 +411,12 @@ Public Class ctlExcelImportWizard_01_CollectData
     ''' </summary>
     Sub StartExcel()
         Dim _excelman As New ExcelManager()
-        _excelman.OpenFileAndMarkRange(txtPath.Text, _fehlerliste)
+        Try
+            _excelman.OpenFileAndMarkRange(txtPath.Text, _fehlerliste)
+        Catch ex As Exception
+            ' A file Excel cannot open has no cells to mark; the error list, shown meanwhile, tells why.
+            ' Left to this thread, the exception would end the program.
+        End Try
     End Sub
 
 

@@ -94,7 +94,8 @@ Public Class ctlExcelImportWizard_02_ImportProcess : Inherits AdvancedControls.W
 
                 Dim planFrm As New frmExcelPlan(ds, infoContext.Order, infoContext.KundenNr)
                 If infoContext.DictSchlNr IsNot Nothing Then
-                    planFrm.BestSchlNrSPos = infoContext.DictSchlNr.ToDictionary(Function(kvp) kvp.Key, Function(kvp) CStr(kvp.Value.SPos))
+                    ' The editor reads a group key's SPos with its mark ("A1"), as the plan's FullSPos gives it.
+                    planFrm.BestSchlNrSPos = infoContext.DictSchlNr.ToDictionary(Function(kvp) kvp.Key, Function(kvp) kvp.Value.FullSPos)
                     planFrm.BestSchlArt = infoContext.DictSchlNr.ToDictionary(Function(kvp) kvp.Key, Function(kvp) kvp.Value.SchliessungsArtID)
                 End If
                 planFrm.IsErweiterung = infoContext.OrderType = Enums.AuftragsArt.Erweiterung

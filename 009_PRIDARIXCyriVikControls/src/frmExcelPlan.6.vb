@@ -78,9 +78,10 @@ Partial Public Class frmExcelPlan
       Else
         schlnr = CType(BestSchlNrSPos(schlKey), Int32)
       End If
+      ' The plan's closure keeps its own kind, which the wizard gives by closure number (BestSchlArt).
       Dim schl As DsAuftrag.SchliessungenRow = _auftrag.Schliessungen.AddSchliessungenRow(Guid.NewGuid, _
                                                                           _auftrag.AnlagenKopf(0), _
-                                                                          _auftrag.SchliessungsArt.First(Function(s) s.ID = "A"), _
+                                                                          _auftrag.SchliessungsArt.First(Function(s) s.ID = BestSchlArt(schlKey)), _
                                                                           schlnr, _
                                                                           mz,
                                                                           schlKey, "", "", _

@@ -74,9 +74,12 @@
         Unbekannt
         ' Kinds the DTS imports and exports tell apart by name.
         SVA
-        Auftragskopf
-        Spezifikation
-        Kontrollstation
+        ' The Excel import with a customer template (ExcelManager.ImportOrderMitVorlage) takes the two kinds its wizard
+        ' gives: a new order's head is the new installation's, an extension's specification the stored extension's; the
+        ' kinds after them keep their values.
+        Auftragskopf = Neuanlage
+        Spezifikation = Erweiterung
+        Kontrollstation = 50
         Schliessungsaenderung
         SicherungsKarte
         Orders
