@@ -120,7 +120,7 @@ Partial Public Class MainView_OrderItems
         colDI_OrderNo.Visible = If(aOrderIsReadOnlySPL OrElse (aOrderIsComplaint), True, If(Not aOrderIsOrder AndAlso DsOrder.Kopf.DocumentationOnlyBool, cmsColumnDeliveryDateOrder.Checked, False))
         colDI_OrderNo.ReadOnly = aOrderIsOrder OrElse Not DsOrder.Kopf.DocumentationOnlyBool
         colDI_ComplaintReason.Visible = aOrderIsComplaint
-        colDI_LieferKlammer.Visible = (CyriVikContext.CurrentAuftragsKopfRow.ContainsLieferklammern)
+        colDI_LieferKlammer.Visible = Me.ShowLieferKlammer OrElse CyriVikContext.CurrentAuftragsKopfRow.ContainsLieferklammern
 
         ' Column Origin does exist in documentation only orders only and when any current order item itself was created by customer metadata service
         colDI_Origin.Visible = aOrderIsReadOnlySPL AndAlso CyriVikContext.CurrentOrder.Positionen.Any(Function(p) p.IsKundenLieferDoku)

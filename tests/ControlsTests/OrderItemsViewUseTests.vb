@@ -410,4 +410,25 @@ Partial Public Class OrderItemsViewTests
         End Using
     End Sub
 
+    ' Issue 102: View > Columns > Column delivery brackets showed no column on an order without brackets, so none
+    ' could be typed; ticked, the column shows and takes a bracket, ticked off on an order without brackets it goes.
+    <Fact>
+    Public Sub ColumnDeliveryBracketsShowsTheColumnABracketIsTypedInto()
+        Dim order = NewInstallationOrder()
+        Using form As New Form(), view = ShownView(order, form)
+            Dim grid = Part(Of DataGridView)(view, "dgvItems")
+            Dim bracket = Part(Of DataGridViewColumn)(view, "colDI_LieferKlammer")
+            Command(view, "cmsColumn_Lieferklammern")
+            Assert.True(bracket.Visible)
+            Command(view, "cmsColumn_Lieferklammern")
+            Assert.False(bracket.Visible)
+            Command(view, "cmsColumn_Lieferklammern")
+            grid.CurrentCell = grid.Rows(0).Cells(bracket.Index)
+            grid.BeginEdit(True)
+            grid.EditingControl.Text = "2"
+            PressKey(grid, Keys.Enter)
+            Assert.Equal(2, order.Positionen.Single().LieferKlammer)
+        End Using
+    End Sub
+
 End Class
