@@ -130,8 +130,10 @@ Partial Public Class frmExcelPlan
     For Each exRow As DataRow In _excel.GSen.Rows
       Dim sSPos As String = exRow("SSPos").ToString
 
-      ' Only group positions that pass IsSPos and are not yet known get a key.
-      If Not allreadyExistingSPos.Contains(sSPos) AndAlso IsSPos(sSPos, True) Then
+      ' Only group positions that pass IsSPos and are not yet known get a key. A group key of the plan
+      ' has its closure (the plan's, made above) and gets its order line there.
+      Dim ausPlan As Boolean = BestSchlNrSPos.ContainsValue(sSPos)
+      If (ausPlan OrElse Not allreadyExistingSPos.Contains(sSPos)) AndAlso IsSPos(sSPos, True) Then
         Dim bez As String = exRow("SBez").ToString.Trim
         If bez.Length > 18 Then bez = bez.Substring(0, 18)
         Dim sPos As String = exRow("Sobez").ToString.Trim
@@ -139,14 +141,14 @@ Partial Public Class frmExcelPlan
         Dim anz As Int32 = 0
         ' An empty count becomes 0. A non-numeric count throws.
         If exRow("Anz").ToString <> "" Then anz = CInt(exRow("Anz"))
-        Dim schl As DsAuftrag.SchliessungenRow = _auftrag.Schliessungen.AddSchliessungenRow(Guid.NewGuid, _
+        Dim schl As DsAuftrag.SchliessungenRow = If(ausPlan, _auftrag.Schliessungen.First(Function(s) s.FullSPos = sSPos), _auftrag.Schliessungen.AddSchliessungenRow(Guid.NewGuid, _
                                                                               _auftrag.AnlagenKopf(0), _
                                                                               _auftrag.SchliessungsArt.First(Function(s) s.ID = "GS"), _
                                                                               CType(sSPos.Substring(1), Int32), _
                                                                               "A", _
                                                                               "", bez, sPos, _
                                                                               _auftrag.Auftragskennzeichen.First(Function(k) k.ID = "N"), _
-                                                                              anz, Nothing, Nothing)
+                                                                              anz, Nothing, Nothing))
         allreadyExistingSPos.Add(sSPos)
 
         ' A group key with count 0 is still created, but it gets no order line.

@@ -87,10 +87,10 @@ Public Class ExcelImportWizardTests
             IO.File.Delete(templateFile)
         End Try
 
-        ' An extension of the plan's installation: each door on its closure of the plan, the master key opening both.
+        ' An extension of the plan's installation: each door and the master key's line (the file's count, issue 101) on its closure of the plan, the master key opening both.
         Assert.True(created)
         Assert.Equal(AuftragsArt.Erweiterung, order.Kopf.AuftragsArt)
-        Assert.Equal({"Front door 00ZA01", "Cellar 00ZA02"}, order.Positionen.OrderBy(Function(p) p.AuftragsPositionNr).Select(Function(p) p.Bezeichnung1 & " " & p.SchliessungenRow.SchliessungsNr).ToArray())
+        Assert.Equal({"Master 00ZA03", "Front door 00ZA01", "Cellar 00ZA02"}, order.Positionen.OrderBy(Function(p) p.AuftragsPositionNr).Select(Function(p) p.Bezeichnung1 & " " & p.SchliessungenRow.SchliessungsNr).ToArray())
         Dim master = order.Schliessungen.Single(Function(s) s.SchliessungsNr = "00ZA03")
         Assert.Equal({"A1", "HS"}, {master.FullSPos, master.SchliessungsArtID})
         Assert.Equal({"00ZA01", "00ZA02"}, order.Funktionen.Where(Function(f) f.XSchlID = master.ID AndAlso f.SchliessungsArtID = "X").Select(Function(f) order.Schliessungen.FindByID(f.YSchlID).SchliessungsNr).OrderBy(Function(n) n).ToArray())
