@@ -50,8 +50,8 @@ Partial Public Class DsAuftrag
 
 
         'Aufträge mit gelöschten Schließungen löschen (werden in der ERW automatisch gelöscht)
-        For Each lPosition In Me.Positionen.Where(Function(x) x.IsValid)
-            lPosition.ESchliessungenRow.Delete()
+        For Each lPosition In Me.Positionen.Where(Function(x) x.IsValid AndAlso Not x.IsSchliessungenIDNull() AndAlso Not x.SchliessungenRow.IsValid())
+            lPosition.ESchliessungenRow.SaveDelete()
             lPosition.DeleteAlleMerkmale()
             lPosition.Delete()
         Next

@@ -46,4 +46,51 @@ Partial Public Class MainWindowTests
         Assert.Equal("2", received.Tables("Positionen").Rows(0)("AnzahlZ").ToString())
     End Sub
 
+    ''' <summary>
+    ''' Send order with Compress on send (issue 100): an order whose first row is a cylinder with an E closure, then a row
+    ''' without an E closure. The compress step took every position for one whose closure was deleted: it deleted
+    ''' the cylinder, and the row without an E closure ended the step, so the rest was saved and sent.
+    ''' </summary>
+    <Fact>
+    Public Sub SendOrderWithCompressOnSendKeepsTheOrdersElectronicCylinder()
+        Assert.True(CyriVikContext.Current.LoginUser(LoggedInUserFixture.Login, LoggedInUserFixture.Password))
+        CyriVikContext.Current.CurrentOrder = Nothing
+        Dim order As DsAuftrag = LoggedInUserFixture.SaveNewOrder(AuftragsArt.Neuanlage, "0")
+        Dim installation As Guid = order.AnlagenKopf(0).ID
+        Dim cylinder = order.Positionen.AddNewPositionenRow(order.Kopf.ID, "N")
+        cylinder.AnlagenKopfId = installation
+        cylinder.ArtikelNr = "DZ"
+        cylinder.SchliessungenID = order.Schliessungen.AddNewSchliessungenRow(installation, 1, Nothing, Nothing, "E", "N").ID
+        InfoManager.Current.OrderManager.SetElektronicType(cylinder, ECylinderType.E, Nothing)
+        order.Positionen.AddNewPositionenRow(order.Kopf.ID, "N").AnlagenKopfId = installation
+        InfoManager.Current.OrderManager.UpdateOrder(order, CyriVikContext.Current.CurrentUser)
+        Dim folder As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Dim sent As String = String.Format(PRIDARIX.CyriVik.Localisation.Properties.Resources.SendOrder_Success, 1)
+        Dim messages As New List(Of String)
+        Dim compress As Boolean = CyriVikConfig.Current.UserConfiguration.CompressOnSend
+        CyriVikConfig.Current.UserConfiguration.CompressOnSend = True
+        Try
+            WithOrderPortal(folder,
+                Sub()
+                    Using main As New frmMain(), answer As New Timer() With {.Interval = 100}
+                        main.Show()
+                        Application.DoEvents()
+                        Find(Of MainView_Orders)(main).LoadOrder(order.Kopf.ID)
+                        NoteAndAnswerInformationDialogs(answer, messages)
+                        answer.Start()
+                        DirectCast(main.Controls.Find("tsMainMenu", True)(0), ToolStrip).Items("tsbSendOrder").PerformClick()
+                        WaitUntil(Function() messages.Contains(sent))
+                        answer.Stop()
+                    End Using
+                End Sub)
+        Finally
+            CyriVikConfig.Current.UserConfiguration.CompressOnSend = compress
+        End Try
+        Assert.Contains(sent, messages)
+        Dim received As New DataSet()
+        received.ReadXml(Path.Combine(folder, "orders", order.Kopf.ID.ToString() & ".xml"))
+        Assert.Contains(received.Tables("Positionen").Rows.Cast(Of DataRow), Function(r) r("ID").ToString() = cylinder.ID.ToString() AndAlso r("ArtikelNr").ToString() = "DZ")
+        Assert.Contains(InfoManager.Current.OrderManager.GetOrderByAuftragsKopfIdWithoutLocking(order.Kopf.ID).Positionen, Function(p) p.ID = cylinder.ID)
+    End Sub
+
 End Class
