@@ -14,32 +14,20 @@ Partial Public Class MainWindowTests
         order.Positionen.AddNewPositionenRow(order.Kopf.ID, "N").AnlagenKopfId = order.AnlagenKopf(0).ID
         InfoManager.Current.OrderManager.UpdateOrder(order, CyriVikContext.Current.CurrentUser)
         Dim folder As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
-        Dim sent As String = String.Format(PRIDARIX.CyriVik.Localisation.Properties.Resources.SendOrder_Success, 1)
-        Dim messages As New List(Of String)
         Dim movedOnTheWorker As Boolean
-        WithOrderPortal(folder,
-            Sub()
-                Using main As New frmMain(), answer As New Timer() With {.Interval = 100}
-                    main.Show()
-                    Application.DoEvents()
-                    Find(Of MainView_Orders)(main).LoadOrder(order.Kopf.ID)
-                    MenuItem(main.MainMenuStrip.Items, "tmiOrderItems").PerformClick()
-                    ' The quantity of the item typed in and taken with Return, not saved.
-                    Dim grid As DataGridView = DirectCast(main.Controls.Find("dgvItems", True)(0), DataGridView)
-                    grid.CurrentCell = grid.Rows(0).Cells("colDI_AnzZylinder")
-                    grid.BeginEdit(True)
-                    grid.EditingControl.Text = "2"
-                    Assert.True(grid.EndEdit())
-                    ' A move of the grid's current cell off the window's thread (Mono's X11 scrolls the grid) froze the program.
-                    AddHandler grid.CurrentCellChanged, Sub() movedOnTheWorker = movedOnTheWorker OrElse grid.InvokeRequired
-                    NoteAndAnswerInformationDialogs(answer, messages)
-                    answer.Start()
-                    DirectCast(main.Controls.Find("tsMainMenu", True)(0), ToolStrip).Items("tsbSendOrder").PerformClick()
-                    WaitUntil(Function() messages.Contains(sent))
-                    answer.Stop()
-                End Using
+        Dim messages = SendOnTheToolBar(order, folder,
+            Sub(main)
+                MenuItem(main.MainMenuStrip.Items, "tmiOrderItems").PerformClick()
+                ' The quantity of the item typed in and taken with Return, not saved.
+                Dim grid As DataGridView = DirectCast(main.Controls.Find("dgvItems", True)(0), DataGridView)
+                grid.CurrentCell = grid.Rows(0).Cells("colDI_AnzZylinder")
+                grid.BeginEdit(True)
+                grid.EditingControl.Text = "2"
+                Assert.True(grid.EndEdit())
+                ' A move of the grid's current cell off the window's thread (Mono's X11 scrolls the grid) froze the program.
+                AddHandler grid.CurrentCellChanged, Sub() movedOnTheWorker = movedOnTheWorker OrElse grid.InvokeRequired
             End Sub)
-        Assert.Contains(sent, messages)
+        Assert.Contains(SentOne, messages)
         Assert.False(movedOnTheWorker)
         Dim received As New DataSet()
         received.ReadXml(Path.Combine(folder, "orders", order.Kopf.ID.ToString() & ".xml"))
@@ -65,32 +53,45 @@ Partial Public Class MainWindowTests
         order.Positionen.AddNewPositionenRow(order.Kopf.ID, "N").AnlagenKopfId = installation
         InfoManager.Current.OrderManager.UpdateOrder(order, CyriVikContext.Current.CurrentUser)
         Dim folder As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
-        Dim sent As String = String.Format(PRIDARIX.CyriVik.Localisation.Properties.Resources.SendOrder_Success, 1)
-        Dim messages As New List(Of String)
+        Dim messages As List(Of String)
         Dim compress As Boolean = CyriVikConfig.Current.UserConfiguration.CompressOnSend
         CyriVikConfig.Current.UserConfiguration.CompressOnSend = True
         Try
-            WithOrderPortal(folder,
-                Sub()
-                    Using main As New frmMain(), answer As New Timer() With {.Interval = 100}
-                        main.Show()
-                        Application.DoEvents()
-                        Find(Of MainView_Orders)(main).LoadOrder(order.Kopf.ID)
-                        NoteAndAnswerInformationDialogs(answer, messages)
-                        answer.Start()
-                        DirectCast(main.Controls.Find("tsMainMenu", True)(0), ToolStrip).Items("tsbSendOrder").PerformClick()
-                        WaitUntil(Function() messages.Contains(sent))
-                        answer.Stop()
-                    End Using
-                End Sub)
+            messages = SendOnTheToolBar(order, folder, Nothing)
         Finally
             CyriVikConfig.Current.UserConfiguration.CompressOnSend = compress
         End Try
-        Assert.Contains(sent, messages)
+        Assert.Contains(SentOne, messages)
         Dim received As New DataSet()
         received.ReadXml(Path.Combine(folder, "orders", order.Kopf.ID.ToString() & ".xml"))
         Assert.Contains(received.Tables("Positionen").Rows.Cast(Of DataRow), Function(r) r("ID").ToString() = cylinder.ID.ToString() AndAlso r("ArtikelNr").ToString() = "DZ")
         Assert.Contains(InfoManager.Current.OrderManager.GetOrderByAuftragsKopfIdWithoutLocking(order.Kopf.ID).Positionen, Function(p) p.ID = cylinder.ID)
     End Sub
+
+    Private Shared ReadOnly Property SentOne As String = String.Format(PRIDARIX.CyriVik.Localisation.Properties.Resources.SendOrder_Success, 1)
+
+    ''' <summary>
+    ''' Opens the order in the main window, hands the window to <paramref name="prepare"/> (if any), clicks the tool bar's Send order
+    ''' with the order portal stand-in writing to <paramref name="folder"/> and waits for the success message; returns the
+    ''' messages of the information dialogs, answered OK.
+    ''' </summary>
+    Private Shared Function SendOnTheToolBar(order As DsAuftrag, folder As String, prepare As Action(Of frmMain)) As List(Of String)
+        Dim messages As New List(Of String)
+        WithOrderPortal(folder,
+            Sub()
+                Using main As New frmMain(), answer As New Timer() With {.Interval = 100}
+                    main.Show()
+                    Application.DoEvents()
+                    Find(Of MainView_Orders)(main).LoadOrder(order.Kopf.ID)
+                    prepare?.Invoke(main)
+                    NoteAndAnswerInformationDialogs(answer, messages)
+                    answer.Start()
+                    DirectCast(main.Controls.Find("tsMainMenu", True)(0), ToolStrip).Items("tsbSendOrder").PerformClick()
+                    WaitUntil(Function() messages.Contains(SentOne))
+                    answer.Stop()
+                End Using
+            End Sub)
+        Return messages
+    End Function
 
 End Class
