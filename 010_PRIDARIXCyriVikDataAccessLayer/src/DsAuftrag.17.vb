@@ -106,9 +106,9 @@ Partial Class DsAuftrag
         End Function
 
         Public Function GetEGroupPositions(eGroupId As Guid) As IEnumerable(Of DsAuftrag.PositionenRow)
-            ' Unlike the other queries, rows are not passed through IsValid here. The result is
+            ' As in the other queries, deleted and invalid rows are left out (IsValid). The result is
             ' evaluated anew on each enumeration.
-            Return Me.Where(Function(p As PositionenRow) Not p.IsESchliessungenIDNull AndAlso Not p.ESchliessungenRow.IsEGruppenIDNull AndAlso p.ESchliessungenRow.EGruppenID = eGroupId)
+            Return Me.Where(Function(p As PositionenRow) IsValid(p) AndAlso Not p.IsESchliessungenIDNull AndAlso Not p.ESchliessungenRow.IsEGruppenIDNull AndAlso p.ESchliessungenRow.EGruppenID = eGroupId)
         End Function
 
         Public Function GetAnzahlWebHostingPositionen() As Integer

@@ -100,6 +100,41 @@ Partial Public Class OrderItemsViewTests
         End Using
     End Sub
 
+    ' Delete key on a saved key, then Add multiple new keys on its group (issue 106): the group's positions were read
+    ' with the deleted key's position, which a saved order keeps in its table as Deleted, and reading its values ended
+    ' the program (DeletedRowInaccessibleException). The new key takes the article of the group's other key (issue 44).
+    <Xunit.Fact>
+    Public Sub AddMultipleNewKeysAfterASavedKeyOfTheGroupWasDeletedGivesTheNewKeyTheGroupsArticle()
+        Dim order = NewInstallationOrder()
+        order.AnlagenKopf.Single().Elektronik = True
+        Call New PRIDARIX.CyriVik.InformationManager.ClosureAccess.ClosureAccessCollection(order, False, Nothing).AddNewMasterkey("Master A", 1, True)
+        Using form As New Form(), view = ShownView(order, form), answer As New Timer() With {.Interval = 100}
+            AddHandler answer.Tick, AddressOf AcceptDialogs
+            answer.Start()
+            Command(view, "tsbShowElectronicKeys")
+            Dim eKeys = Part(Of DataGridView)(view, "dgvElectronicKeys")
+            Dim description = Part(Of DataGridViewColumn)(view, "colEK_Description").Index
+            ClickCell(eKeys, description, eKeys.Rows.Count - 2)
+            Command(view, "tmiAddNewGroup")
+            Dim group = eKeys.Rows.Count - 1
+            For Each key In {1, 2}
+                ClickCell(eKeys, description, group)
+                Command(view, "tmiAddMultipleNewKeys")
+            Next
+            Dim keyPositions = Function() order.Positionen.Where(Function(p) p.RowState <> DataRowState.Deleted AndAlso Not p.IsESchliessungenIDNull).ToList()
+            keyPositions().ForEach(Sub(p) p.ArtikelNr = "N109")
+            ' Saved: the rows stand unchanged, as Save order leaves them; the last key is deleted.
+            order.AcceptChanges()
+            ClickCell(eKeys, description, eKeys.Rows.Count - 1)
+            Command(view, "tmiDeleteKey")
+
+            ClickCell(eKeys, description, group)
+            Command(view, "tmiAddMultipleNewKeys")
+
+            Xunit.Assert.Equal({"N109", "N109"}, keyPositions().Select(Function(p) p.ArtikelNr))
+        End Using
+    End Sub
+
     ' The names of the keys the group-key grid lists, top down.
     Private Shared Function KeyNames(grid As DataGridView) As IEnumerable(Of String)
         Return grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CType(CType(r.DataBoundItem, DataRowView).Row, PRIDARIX.CyriVik.DataAccessLayer.DsAuftrag.PositionenRow).SchliessungenRow.Bezeichnung)
