@@ -470,15 +470,16 @@ Public Class MainView_Closures
 
     Private Sub tsbDelete_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tsbDelete.Click
         ' Walk the selection backwards, since a deleted row leaves the view and can shift the grid
-        ' rows behind it. The row itself decides whether it is removed. Gaps are closed once,
-        ' after all deletions.
+        ' rows behind it. The row itself decides whether it is removed. The group keys' gaps are
+        ' closed once, after all deletions, and only for the kinds that may get new closures (new
+        ' installation, extension): CloseGSGaps throws for every other kind.
         For i As Integer = dgClosures.SelectedRows.Count - 1 To 0 Step -1
             Dim dvRow As DataRowView = DirectCast(dgClosures.SelectedRows(i).DataBoundItem, DataRowView)
             Dim schlRow As DsAuftrag.SchliessungenRow = DirectCast(dvRow.Row, DsAuftrag.SchliessungenRow)
             schlRow.DeleteIfNotInUse()
         Next
 
-        CyriVikContext.CurrentOrder.Schliessungen.CloseGSGaps()
+        If CyriVikContext.CurrentOrder.Kopf.AuftragsArt.IsNewObjectLockingsAllowed Then CyriVikContext.CurrentOrder.Schliessungen.CloseGSGaps()
     End Sub
 
 #End Region

@@ -118,4 +118,30 @@ Public Class SystemTypeTests
         End Using
     End Sub
 
+    ' Delete of the non-group-key closures of a reorder, as a user who may see PRIDARIX internals has it
+    ' (issue 105): after the deletion the view closed the group keys' gaps, which CloseGSGaps refuses with a
+    ' CyriVikException for every kind that may get no new closures, and the program ended.
+    <Fact>
+    Public Sub DeleteInTheClosuresViewOfAReorderTakesTheUnusedClosureAndKeepsTheUsedOnes()
+        Dim order = MechanicalOrder()
+        order.Kopf.AuftragsArt = AuftragsArt.Nachbestellung
+        Dim unused = order.Schliessungen.AddNewSchliessungenRow(order.AnlagenKopf.Single().ID, 4, Nothing, Nothing, "X", "N")
+        Dim principal = Threading.Thread.CurrentPrincipal
+        Threading.Thread.CurrentPrincipal = New Security.Principal.GenericPrincipal(New Security.Principal.GenericIdentity("Tester"), {PRIDARIX.CyriVik.Common.UserRights.AUFRUF_PRIDARIX_INTERN})
+        Try
+            Using form As New Form() With {.Size = New Drawing.Size(1400, 900)}, view = Shown(form, New MainView_Closures())
+                Part(Of ToolStripItem)(view, "tsbFilterNonGSClosures").PerformClick()
+                Dim grid = view.Controls.Find("dgClosures", True).OfType(Of DataGridView).Single()
+                grid.SelectAll()
+
+                Part(Of ToolStripItem)(view, "tsbDelete").PerformClick()
+
+                Assert.Equal(DataRowState.Detached, unused.RowState)
+                Assert.Equal({"2", "3"}, grid.Rows.Cast(Of DataGridViewRow).Select(Function(r) CType(CType(r.DataBoundItem, DataRowView).Row, DsAuftrag.SchliessungenRow).FullSPos))
+            End Using
+        Finally
+            Threading.Thread.CurrentPrincipal = principal
+        End Try
+    End Sub
+
 End Class
