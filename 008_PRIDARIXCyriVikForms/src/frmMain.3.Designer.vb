@@ -33,6 +33,7 @@ Partial Class frmMain
     Friend WithEvents tmiImdExport As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tmiOrderExportExcel As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tmiOrderImportExcel As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tmiOrderImportExcelTemplates As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tmiOrderImportKwd As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tmiViewMenuSeparator As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents tmiViewMenu As System.Windows.Forms.ToolStripMenuItem

@@ -195,6 +195,11 @@ Partial Public Class frmMain
                 ' The Excel import wizard receives the current user's customer number.
                 Controller.ShowExcelImportWizard(CyriVikContext.Articles, CyriVikContext.CurrentUser.KundenNr, Nothing)
 
+            Case tmiOrderImportExcelTemplates.Name
+                Using frm As New frmExcelVorlagen
+                    frm.ShowDialog(Me)
+                End Using
+
             Case tmiOrderImportKwd.Name
                 Controller.ShowKwdImportWizard(CyriVikContext.Articles, Nothing)
 

@@ -81,6 +81,7 @@ Partial Class frmMain
         Me.tmiImport = New System.Windows.Forms.ToolStripMenuItem()
         Me.tmiImdImport = New System.Windows.Forms.ToolStripMenuItem()
         Me.tmiOrderImportExcel = New System.Windows.Forms.ToolStripMenuItem()
+        Me.tmiOrderImportExcelTemplates = New System.Windows.Forms.ToolStripMenuItem()
         Me.tmiOrderImportKwd = New System.Windows.Forms.ToolStripMenuItem()
         Me.TmiImportDatabase = New System.Windows.Forms.ToolStripMenuItem()
         Me.tmiExport = New System.Windows.Forms.ToolStripMenuItem()
@@ -566,7 +567,7 @@ Partial Class frmMain
         '
         'tmiImport
         '
-        Me.tmiImport.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tmiImdImport, Me.tmiOrderImportExcel, Me.tmiOrderImportKwd, Me.TmiImportDatabase})
+        Me.tmiImport.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tmiImdImport, Me.tmiOrderImportExcel, Me.tmiOrderImportExcelTemplates, Me.tmiOrderImportKwd, Me.TmiImportDatabase})
         Me.tmiImport.Name = "tmiImport"
         resources.ApplyResources(Me.tmiImport, "tmiImport")
         '
@@ -580,6 +581,11 @@ Partial Class frmMain
         Me.tmiOrderImportExcel.Image = My.Resources.Resources.FromExcel
         Me.tmiOrderImportExcel.Name = "tmiOrderImportExcel"
         resources.ApplyResources(Me.tmiOrderImportExcel, "tmiOrderImportExcel")
+        '
+        'tmiOrderImportExcelTemplates
+        '
+        Me.tmiOrderImportExcelTemplates.Name = "tmiOrderImportExcelTemplates"
+        resources.ApplyResources(Me.tmiOrderImportExcelTemplates, "tmiOrderImportExcelTemplates")
         '
         'tmiOrderImportKwd
         '
