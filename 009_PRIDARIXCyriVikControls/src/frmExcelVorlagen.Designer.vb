@@ -474,7 +474,7 @@ Partial Class frmExcelVorlagen
         'txtSSchlNr
         '
         Me.txtSSchlNr.Location = New System.Drawing.Point(97, 171)
-        Me.txtSSchlNr.Name = "txtSSchlNr"
+        Me.txtSSchlNr.Name = "txtSchlNr"
         Me.txtSSchlNr.Size = New System.Drawing.Size(69, 20)
         Me.txtSSchlNr.TabIndex = 28
         '

@@ -24,6 +24,10 @@ Partial Public Class MainWindowTests
                                 For Each field In {("txtErsteZeile", "10"), ("txtSPos", "E"), ("txtBez1", "B"), ("txtErsteSpalte", "P"), ("txtSSPos", "8"), ("txtAnlNr", "B2")}
                                     f.Controls.Find(field.Item1, True)(0).Text = field.Item2
                                 Next
+                                ' The key rows' closure-number row, in the box beside the key group's label "SchlNr".
+                                Dim keys = f.Controls.Find("gbxSchluessel", True)(0)
+                                Dim label = keys.Controls.OfType(Of Label).Single(Function(l) l.Text = "SchlNr")
+                                keys.Controls.OfType(Of TextBox).Single(Function(t) Math.Abs(t.Top - label.Top) < 5).Text = "7"
                                 f.BeginInvoke(Sub() DirectCast(f.Controls.Find("btnSpeichernUnter", True)(0), Button).PerformClick())
                             ElseIf f.Text = "Vorlagennamen" Then
                                 Find(Of TextBox)(f).Text = template
@@ -46,6 +50,8 @@ Partial Public Class MainWindowTests
                 Assert.Same(main, editorOwner)
             End Using
             Assert.Contains(template, listed)
+            ' The import reads the key rows' closure-number row of the saved template under its own name.
+            Assert.Equal("7", New Klassen.ExcelvorlagenInfo(template).VorlagenWert(Klassen.ExcelvorlagenInfo.ZeileSchlNr))
         Finally
             File.Delete(IoHelper.FullExcelVorlagenFileName(template).FullName)
         End Try
