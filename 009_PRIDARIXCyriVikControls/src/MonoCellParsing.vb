@@ -5,7 +5,9 @@
 ''' (the views', MainViewBase, and the Excel plan editor's) are handed to Attach: for a committed edit the grid's
 ''' CellParsing handlers get the edited text and the cell's row and column after CellValidating, and what they set
 ''' (e.Value, ParsingApplied) is what the cell gets, as on .NET. A text the conversion refuses is validated and
-''' parsed the same way before it counts as an error (PridarixDataGridView.OnDataError). .NET is left as it is.
+''' parsed the same way before it counts as an error (PridarixDataGridView.OnDataError). A handler's exception in
+''' CommitEdit is a data error, as on .NET: Mono's grid hands it to OnDataError, where the handlers' refusal by
+''' their exception counts as a refused text for the grid's DataError handling. .NET is left as it is.
 ''' </summary>
 Friend NotInheritable Class MonoCellParsing
 
@@ -32,7 +34,8 @@ Friend NotInheritable Class MonoCellParsing
     ''' <summary>
     ''' A committed text the cell's own conversion refused: CellValidating gets the text, then the CellParsing
     ''' handlers; when they parse it the cell takes their value and the edit ends (True, no error). A refused
-    ''' CellValidating keeps the edit open, as it does for a text that converts (True). Otherwise the error stands.
+    ''' CellValidating keeps the edit open, as it does for a text that converts (True). Otherwise the error stands
+    ''' (False), also when a handler refuses the text by its exception (the items grid's E closure left blank).
     ''' </summary>
     Friend Shared Function ParseRefusedText(ByVal grid As DataGridView, ByVal e As DataGridViewDataErrorEventArgs) As Boolean
         If Not IsMono OrElse Not grid.IsCurrentCellInEditMode OrElse (e.Context And DataGridViewDataErrorContexts.Commit) = 0 Then Return False
@@ -40,7 +43,11 @@ Friend NotInheritable Class MonoCellParsing
         Dim validating As DataGridViewCellValidatingEventArgs = CType(Activator.CreateInstance(GetType(DataGridViewCellValidatingEventArgs), System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic, Nothing, New Object() {cell.ColumnIndex, cell.RowIndex, cell.EditedFormattedValue}, Nothing), DataGridViewCellValidatingEventArgs)
         RaiseCellValidating.Invoke(grid, New Object() {validating})
         If validating.Cancel Then Return True
-        If Not Parse(grid) Then Return False
+        Try
+            If Not Parse(grid) Then Return False
+        Catch ex As System.Reflection.TargetInvocationException
+            Return False
+        End Try
         _parsedCell = Nothing
         cell.Value = _parsedValue
         grid.CancelEdit()

@@ -392,6 +392,44 @@ Partial Public Class OrderItemsViewTests
         End Using
     End Sub
 
+    ' The E closure cell of the second of three DZ rows without SP pos left by Return with no closure kind picked, and
+    ' the third's by a click into another row (issue 107): Mono's grid commits the blank text, the items grid's
+    ' CellParsing handler refuses it by an exception, and handed on from the grid's DataError it ended the program.
+    ' It is the grid's data error, as on .NET: its two dialogs each time, the edit ends, the rows keep their kind.
+    <Fact>
+    Public Sub AnEClosureLeftWithoutAPickIsTheItemsGridsDataError()
+        Dim order = NewInstallationOrder()
+        order.AnlagenKopf(0).AnlagenSystem = "E"
+        order.AnlagenKopf(0).Elektronik = True
+        Dim first = order.Positionen.Single()
+        first.ArtikelNr = "DZ"
+        For Each copy In {2, 3}
+            Dim row = order.Positionen.AddNewPositionenRow(order.Kopf.ID, "N")
+            row.AnlagenKopfId = first.AnlagenKopfId
+            row.ArtikelNr = "DZ"
+        Next
+        Dim dialogs As New List(Of Form)
+        Using form As New Form(), view = ShownView(order, form), answer As New Timer() With {.Interval = 100}
+            AddHandler answer.Tick, Sub() Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal AndAlso Not dialogs.Contains(f)).ToList().ForEach(
+                Sub(f)
+                    dialogs.Add(f)
+                    f.DialogResult = DialogResult.OK
+                End Sub)
+            answer.Start()
+            Dim grid = Part(Of DataGridView)(view, "dgvItems")
+            Dim eClosure = Part(Of DataGridViewColumn)(view, "colDI_ESchliessung").Index
+            ClickCell(grid, eClosure, 1)
+            PressKey(grid, Keys.Enter)
+            Assert.False(grid.IsCurrentCellInEditMode)
+            ClickCell(grid, eClosure, 2)
+            ClickCell(grid, Part(Of DataGridViewColumn)(view, "colDI_ArtikelNr").Index, 0)
+
+            Assert.False(grid.IsCurrentCellInEditMode)
+            Assert.Equal({"frmInformationDialog", "frmErrorDialog", "frmInformationDialog", "frmErrorDialog"}, dialogs.Select(Function(f) f.GetType().Name))
+            Assert.All(order.Positionen, Sub(p) Assert.Equal(ECylinderType.None, p.ECylinderType))
+        End Using
+    End Sub
+
     ' The E closure cell's editor draws its closure kinds on the surface it is handed, which Mono's combo
     ' box hands it again for the next item (disposed after the first one, a click on the cell ended the
     ' program).
