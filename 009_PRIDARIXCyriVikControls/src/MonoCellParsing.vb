@@ -45,7 +45,7 @@ Friend NotInheritable Class MonoCellParsing
         If validating.Cancel Then Return True
         Try
             If Not Parse(grid) Then Return False
-        Catch ex As System.Reflection.TargetInvocationException
+        Catch ex As Exception
             Return False
         End Try
         _parsedCell = Nothing
@@ -74,7 +74,12 @@ Friend NotInheritable Class MonoCellParsing
         Dim cell As DataGridViewCell = grid.CurrentCell
         Dim args As New DataGridViewCellParsingEventArgs(cell.RowIndex, cell.ColumnIndex, cell.EditedFormattedValue, cell.ValueType, cell.InheritedStyle)
         _parsedCell = Nothing
-        RaiseCellParsing.Invoke(grid, New Object() {args})
+        Try
+            RaiseCellParsing.Invoke(grid, New Object() {args})
+        Catch ex As System.Reflection.TargetInvocationException
+            ' The handler's own exception, not the wrapper of the call by reflection, as .NET's grid hands it on.
+            System.Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(ex.InnerException).Throw()
+        End Try
         If Not args.ParsingApplied Then Return False
         _parsedCell = cell
         _parsedValue = args.Value

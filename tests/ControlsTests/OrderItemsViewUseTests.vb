@@ -395,7 +395,8 @@ Partial Public Class OrderItemsViewTests
     ' The E closure cell of the second of three DZ rows without SP pos left by Return with no closure kind picked, and
     ' the third's by a click into another row (issue 107): Mono's grid commits the blank text, the items grid's
     ' CellParsing handler refuses it by an exception, and handed on from the grid's DataError it ended the program.
-    ' It is the grid's data error, as on .NET: its two dialogs each time, the edit ends, the rows keep their kind.
+    ' It is the grid's data error, as on .NET: its two dialogs each time, the error dialog with the handler's own message,
+    ' the edit ends, the rows keep their kind.
     <Fact>
     Public Sub AnEClosureLeftWithoutAPickIsTheItemsGridsDataError()
         Dim order = NewInstallationOrder()
@@ -409,10 +410,12 @@ Partial Public Class OrderItemsViewTests
             row.ArtikelNr = "DZ"
         Next
         Dim dialogs As New List(Of Form)
+        Dim messages As New List(Of String)
         Using form As New Form(), view = ShownView(order, form), answer As New Timer() With {.Interval = 100}
             AddHandler answer.Tick, Sub() Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal AndAlso Not dialogs.Contains(f)).ToList().ForEach(
                 Sub(f)
                     dialogs.Add(f)
+                    If f.GetType().Name = "frmErrorDialog" Then messages.Add(f.Controls.Find("txtMessage", True)(0).Text)
                     f.DialogResult = DialogResult.OK
                 End Sub)
             answer.Start()
@@ -426,6 +429,7 @@ Partial Public Class OrderItemsViewTests
 
             Assert.False(grid.IsCurrentCellInEditMode)
             Assert.Equal({"frmInformationDialog", "frmErrorDialog", "frmInformationDialog", "frmErrorDialog"}, dialogs.Select(Function(f) f.GetType().Name))
+            Assert.Equal({"Invalid value of ECylinder: ", "Invalid value of ECylinder: "}, messages)
             Assert.All(order.Positionen, Sub(p) Assert.Equal(ECylinderType.None, p.ECylinderType))
         End Using
     End Sub
