@@ -131,7 +131,7 @@ Partial Public Class frmExcelPlan
       Dim sSPos As String = exRow("SSPos").ToString
 
       ' Only group positions that pass IsSPos and are not yet known get a key. A group key of the plan
-      ' has its closure (the plan's, made above) and gets its order line there.
+      ' has its closure (the plan's, made above) and gets its count (SLA) and its order line there.
       Dim ausPlan As Boolean = BestSchlNrSPos.ContainsValue(sSPos)
       If (ausPlan OrElse Not allreadyExistingSPos.Contains(sSPos)) AndAlso IsSPos(sSPos, True) Then
         Dim bez As String = exRow("SBez").ToString.Trim
@@ -150,6 +150,7 @@ Partial Public Class frmExcelPlan
                                                                               _auftrag.Auftragskennzeichen.First(Function(k) k.ID = "N"), _
                                                                               anz, Nothing, Nothing))
         allreadyExistingSPos.Add(sSPos)
+        schl.SLA = anz
 
         ' A group key with count 0 is still created, but it gets no order line.
         If anz = 0 Then Continue For

@@ -93,6 +93,8 @@ Public Class ExcelImportWizardTests
         Assert.Equal({"Master 00ZA03", "Front door 00ZA01", "Cellar 00ZA02"}, order.Positionen.OrderBy(Function(p) p.AuftragsPositionNr).Select(Function(p) p.Bezeichnung1 & " " & p.SchliessungenRow.SchliessungsNr).ToArray())
         Dim master = order.Schliessungen.Single(Function(s) s.SchliessungsNr = "00ZA03")
         Assert.Equal({"A1", "HS"}, {master.FullSPos, master.SchliessungsArtID})
+        ' The plan's master key takes the file's count as its key count (issue 112).
+        Assert.Equal(1, master.SLA)
         Assert.Equal({"00ZA01", "00ZA02"}, order.Funktionen.Where(Function(f) f.XSchlID = master.ID AndAlso f.SchliessungsArtID = "X").Select(Function(f) order.Schliessungen.FindByID(f.YSchlID).SchliessungsNr).OrderBy(Function(n) n).ToArray())
     End Sub
 
