@@ -2,12 +2,15 @@
 ''' Mono (6.8) never raises DataGridView.CellParsing: its CommitEdit converts the edited text with the cell's own
 ''' conversion, raises CellValidating with the converted value and CellValidated, and then sets the cell to it; a
 ''' text the conversion refuses goes to DataError. The grids that write typed cells in their CellParsing handlers
-''' (the views', MainViewBase, and the Excel plan editor's) are handed to Attach: for a committed edit the grid's
-''' CellParsing handlers get the edited text and the cell's row and column after CellValidating, and what they set
-''' (e.Value, ParsingApplied) is what the cell gets, as on .NET. A text the conversion refuses is validated and
-''' parsed the same way before it counts as an error (PridarixDataGridView.OnDataError). A handler's exception in
-''' CommitEdit is a data error, as on .NET: Mono's grid hands it to OnDataError, where the handlers' refusal by
-''' their exception counts as a refused text for the grid's DataError handling. .NET is left as it is.
+''' (the views', MainViewBase, and the Excel plan editor's) are handed to Attach: for a committed edit of a changed
+''' cell the grid's CellParsing handlers get the edited text and the cell's row and column after CellValidating, and
+''' what they set (e.Value, ParsingApplied) is what the cell gets, as on .NET, where only a changed (dirty) cell is
+''' parsed. Mono's grid keeps no dirty state: a text box's edit counts as changed when its editor says so
+''' (EditingControlValueChanged), a combo box's always (Mono's combo box editor never says so). A text the
+''' conversion refuses is validated and parsed the same way before it counts as an error
+''' (PridarixDataGridView.OnDataError). A handler's exception in CommitEdit is a data error, as on .NET: Mono's grid
+''' hands it to OnDataError, where the handlers' refusal by their exception counts as a refused text for the grid's
+''' DataError handling. .NET is left as it is.
 ''' </summary>
 Friend NotInheritable Class MonoCellParsing
 
@@ -55,7 +58,8 @@ Friend NotInheritable Class MonoCellParsing
     End Function
 
     Private Shared Sub OnCellValidated(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
-        If CType(sender, DataGridView).IsCurrentCellInEditMode Then Parse(CType(sender, DataGridView))
+        Dim textBox As DataGridViewTextBoxEditingControl = TryCast(CType(sender, DataGridView).EditingControl, DataGridViewTextBoxEditingControl)
+        If CType(sender, DataGridView).IsCurrentCellInEditMode AndAlso (textBox Is Nothing OrElse textBox.EditingControlValueChanged) Then Parse(CType(sender, DataGridView))
     End Sub
 
     Private Shared Sub OnCellEndEdit(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)

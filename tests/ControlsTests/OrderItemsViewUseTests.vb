@@ -392,6 +392,29 @@ Partial Public Class OrderItemsViewTests
         End Using
     End Sub
 
+    ' A row's Article no. cell entered and left without typing, by a click into another cell and by Tab (issue 111):
+    ' Mono's grid commits every edit that ends, and its unchanged text "DZ" went to the CellParsing handler, which set
+    ' the bare article and dropped the position's lengths and surface.
+    <Fact>
+    Public Sub AnArticleCellEnteredAndLeftUnchangedKeepsThePositionsLengthsAndSurface()
+        Dim order = NewInstallationOrder()
+        Dim position = order.Positionen.Single()
+        Using form As New Form(), view = ShownView(order, form)
+            Dim grid = Part(Of DataGridView)(view, "dgvItems")
+            Dim article = Part(Of DataGridViewColumn)(view, "colDI_ArtikelNr").Index
+            ClickCell(grid, article, 0)
+            grid.EditingControl.Text = "DZ,L=35/30,OF=MS"
+            PressKey(grid, Keys.Enter)
+            ClickCell(grid, article, 0)
+            ClickCell(grid, Part(Of DataGridViewColumn)(view, "colDI_AnzZylinder").Index, 0)
+            ClickCell(grid, article, 0)
+            PressKey(grid, Keys.Tab)
+
+            Assert.Equal("DZ", position.ArtikelNr)
+            Assert.Equal({"35/30", "MS"}, {position.GetMerkmalsWertByMerkmal("L"), position.GetMerkmalsWertByMerkmal("OF")})
+        End Using
+    End Sub
+
     ' The E closure cell of the second of three DZ rows without SP pos left by Return with no closure kind picked, and
     ' the third's by a click into another row (issue 107): Mono's grid commits the blank text, the items grid's
     ' CellParsing handler refuses it by an exception, and handed on from the grid's DataError it ended the program.
