@@ -58,8 +58,9 @@ Friend NotInheritable Class MonoCellParsing
     End Function
 
     Private Shared Sub OnCellValidated(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
-        Dim textBox As DataGridViewTextBoxEditingControl = TryCast(CType(sender, DataGridView).EditingControl, DataGridViewTextBoxEditingControl)
-        If CType(sender, DataGridView).IsCurrentCellInEditMode AndAlso (textBox Is Nothing OrElse textBox.EditingControlValueChanged) Then Parse(CType(sender, DataGridView))
+        Dim grid As DataGridView = CType(sender, DataGridView)
+        Dim textBox As DataGridViewTextBoxEditingControl = TryCast(grid.EditingControl, DataGridViewTextBoxEditingControl)
+        If grid.IsCurrentCellInEditMode AndAlso (textBox Is Nothing OrElse textBox.EditingControlValueChanged) Then Parse(grid)
     End Sub
 
     Private Shared Sub OnCellEndEdit(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
