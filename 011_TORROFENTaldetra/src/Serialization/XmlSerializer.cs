@@ -188,9 +188,9 @@ namespace TORROFEN.Taldetra.Serialization
         }
 
         var importedObjects = new List<ITaldetraObject>();
-        // Cast requires every child node of the root to be an element; comments or text at root
-        // level throw InvalidCastException, which the catch wraps.
-        var entityElements = document.Root.Nodes().Cast<XElement>().ToList();
+        // Only element nodes under the root are read; comments, text and processing instructions
+        // at root level are skipped.
+        var entityElements = document.Root.Nodes().OfType<XElement>().ToList();
 
         if (progressProvider != null)
         {
@@ -303,7 +303,7 @@ namespace TORROFEN.Taldetra.Serialization
         }
 
         // Add and check, Tier 3
-        if (!AddReferenceCheckedObjects<IMKS_Levels>(importedObjects, importedObjects, targetCollection, progressProvider, progressArgs))
+        if (!AddReferenceCheckedObjects<IMKS_Levels>(importedObjects, importedObjects.Concat(targetCollection.GetAll()).Distinct().ToList(), targetCollection, progressProvider, progressArgs))
         {
           return;
         }
