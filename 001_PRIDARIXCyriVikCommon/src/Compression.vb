@@ -107,10 +107,15 @@ Public Module Compression
                 ' Entries whose combined path resolves outside destDir, such as "..\x", are
                 ' skipped and left out of the returned list.
                 If Not destFile.FullName.StartsWith(destRoot, StringComparison.OrdinalIgnoreCase) Then Continue For
+                If String.IsNullOrEmpty(entry.Name) Then
+                    IO.Directory.CreateDirectory(destFile.FullName)
+                    Continue For
+                End If
                 list.Add(destFile)
 
                 ' ExtractToFile without an overwrite argument throws an IOException if the
                 ' file already exists.
+                destFile.Directory.Create()
                 entry.ExtractToFile(destFile.FullName)
             Next
         End Using
@@ -130,7 +135,9 @@ Public Module Compression
         Using zip As ZipArchive = ZipFile.OpenRead(location)
             For Each entry As ZipArchiveEntry In zip.Entries
                 ' Every entry is read into the same target DataSet in turn.
-                target.ReadXml(entry.Open)
+                Using entryStream As IO.Stream = entry.Open()
+                    target.ReadXml(entryStream)
+                End Using
             Next
         End Using
     End Sub
