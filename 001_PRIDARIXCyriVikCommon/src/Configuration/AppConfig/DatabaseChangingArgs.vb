@@ -227,11 +227,10 @@ Public Class DatabaseChangingArgs
             _disposed = True
 
             Try
-                ' Disposing an unfinished, uncancelled switch, for example after Prepare without
-                ' Commit, rolls it back. A cancelled switch is not rolled back here.
+                ' Disposing an unfinished switch, for example after Prepare without Commit or after
+                ' StopProcess(True), rolls it back, as StopProcess promises.
                 If _databaseChangingState <> DatabaseChangingState.Commited AndAlso
-                   _databaseChangingState <> DatabaseChangingState.Rollback AndAlso
-                   Not _cancel Then
+                   _databaseChangingState <> DatabaseChangingState.Rollback Then
                     Rollback()
                 End If
             Catch
