@@ -171,7 +171,7 @@ Namespace Configuration
                 SetAttribute("ID", value)
 
                 ' Update ID in partent list
-                If Not String.IsNullOrEmpty(oldID) Then
+                If Not String.IsNullOrEmpty(oldID) AndAlso Not String.Equals(oldID, value) Then
                     ' Moves the parent's entry to the new key so the dictionary key keeps
                     ' following the ID attribute.
                     Parent._childList(value) = Parent._childList(oldID)
