@@ -49,6 +49,27 @@ Public Class CyriVikConfigTests
     End Sub
 
     <Fact>
+    Public Sub MoveConfigsTakesTheLastUsedConnectionOfTheUserWhoStartsNotOfAnotherUser()
+        ' The old machine-wide runtime file holds every user's connections, another user's first.
+        Directory.CreateDirectory(Path.GetDirectoryName(CyriVikPath.UserConfigurationFile))
+        Call New XDocument(New XElement("UserConfiguration", New XElement("UserLoginName", New XAttribute("value", "anna")))).Save(CyriVikPath.UserConfigurationFile)
+        If File.Exists(CyriVikPath.AppConfigFile) Then File.Delete(CyriVikPath.AppConfigFile)
+        Dim connection = Function(name As String, catalog As String) New XElement("ConnectionString", New XAttribute("ID", name), New XAttribute("State", "Active"),
+                                                                               New XAttribute("ConnectionString", "Data Source=srv;Initial Catalog=" & catalog & ";User ID=u;Password=p"))
+        Directory.CreateDirectory(Path.GetDirectoryName(CyriVikPath.RuntimeConfigurationFile))
+        Call New XDocument(New XElement("RuntimeConfiguration", New XElement("ConnectionStrings"),
+                                        New XElement("User", New XAttribute("ID", "bob"), New XElement("ConnectionStrings", connection("Bob's", "B"))),
+                                        New XElement("User", New XAttribute("ID", "anna"), New XElement("ConnectionStrings", connection("Anna's", "A"))))).Save(CyriVikPath.RuntimeConfigurationFile)
+        Try
+            CyriVikConfig.MoveConfigs()
+
+            Assert.Equal("Anna's", CyriVikConfig.Current.UserConfiguration.LastUsedConnection)
+        Finally
+            File.Delete(CyriVikPath.RuntimeConfigurationFile)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub AClonedConfigurationChangesNothingInTheLiveOneUntilSaved()
         Dim live As CyriVikConfig = CyriVikConfig.Current
         Assert.False(live.UserConfiguration.CompressOnSend)

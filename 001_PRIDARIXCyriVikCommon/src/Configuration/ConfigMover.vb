@@ -121,7 +121,7 @@ Namespace Configuration
                 Next
                 For Each usrEl In RuntimeConfig.Root.Elements("User")
                     For Each conEl In usrEl.Element("ConnectionStrings").Elements()
-                        MayAddConnectionString(conEl, True)
+                        MayAddConnectionString(conEl, usrEl Is ourUserEl)
                     Next
                 Next
             End If
@@ -139,7 +139,7 @@ Namespace Configuration
 
         ''' <summary>
         ''' Parsing the text builds a new element that is detached from the runtime document. The
-        ''' first active user entry in document order sets LastUsedConnection, and only while it is
+        ''' first active entry of the current user sets LastUsedConnection, and only while it is
         ''' still empty.
         ''' </summary>
         Private Sub MayAddConnectionString(rtcConEl As XElement, isUserNode As Boolean)
