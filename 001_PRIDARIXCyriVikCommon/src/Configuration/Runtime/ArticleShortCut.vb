@@ -87,7 +87,7 @@ Namespace Configuration.Runtime
             Select Case attributeName
                 Case KEY_STORED_ARTICLE_STRING
                     tempobj = attribute
-                    Return True
+                    Return tempobj
                 Case Else
                     Return tempobj
             End Select
