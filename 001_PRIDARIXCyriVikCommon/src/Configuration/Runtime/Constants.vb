@@ -14,6 +14,7 @@ Namespace Configuration.Runtime
         Friend Shared ReadOnly FormatProvider As IFormatProvider = New System.Globalization.CultureInfo("en-US")
 
         Private Shared _nodeNameDictionary As Dictionary(Of String, Type)
+        Private Shared ReadOnly _nodeNameLock As New Object
         ''' <summary>
         ''' Maps the NodeName of every concrete BaseRuntimeConfiguration subclass in this assembly
         ''' to its type, built on first access. Each such type needs a parameterless constructor,
@@ -23,18 +24,19 @@ Namespace Configuration.Runtime
         Friend Shared ReadOnly Property NodeNameDictionary() As Dictionary(Of String, Type)
             Get
                 If _nodeNameDictionary Is Nothing Then
-                    SyncLock New Object
+                    SyncLock _nodeNameLock
                         If _nodeNameDictionary Is Nothing Then
-                            _nodeNameDictionary = New Dictionary(Of String, Type)
+                            Dim map As New Dictionary(Of String, Type)
 
                             Dim basetype As Type = GetType(BaseRuntimeConfiguration)
                             Dim types() As Type = [Assembly].GetAssembly(GetType(Constants)).GetTypes
                             For Each childType As Type In types
                                 If childType.IsSubclassOf(basetype) AndAlso Not (childType.IsAbstract) Then
                                     Dim elem As BaseRuntimeConfiguration = CType(Activator.CreateInstance(childType), BaseRuntimeConfiguration)
-                                    _nodeNameDictionary(elem.NodeName) = childType
+                                    map(elem.NodeName) = childType
                                 End If
                             Next
+                            System.Threading.Thread.VolatileWrite(_nodeNameDictionary, map)
                         End If
                     End SyncLock
                 End If
