@@ -72,6 +72,7 @@ Namespace Configuration.Runtime
                 Dim value As New ConnectionStringCollection(Me)
                 value.InitDefaultConnection()
                 Children("ConnectionStrings") = value
+                AcceptChild("ConnectionStrings")
 
                 Return value
             End Get
@@ -196,8 +197,9 @@ Namespace Configuration.Runtime
                 ' Changes are accepted only after the file is written, so HasModifications stays
                 ' set if WriteXml or doc.Save does not complete.
                 AcceptChanges()
+                Return True
             End If
-            Return True
+            Return False
         End Function
 
         ''' <summary>
