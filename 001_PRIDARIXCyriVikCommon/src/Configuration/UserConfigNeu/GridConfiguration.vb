@@ -40,13 +40,19 @@ Namespace Configuration.UserConfigNeu
         Friend Sub InitGrid(ByVal grid As DataGridView)
             ' Unsubscribing first stops repeated InitGrid calls from attaching the handler twice.
             ' It also keeps the widths set in the loop from being written back as user changes.
-            RemoveHandler grid.ColumnWidthChanged, AddressOf DataGridView_ColumnWidthChanged
+            Dim previousHandler As DataGridViewColumnEventHandler = Nothing
+            If _gridHandlers.TryGetValue(grid, previousHandler) Then
+                RemoveHandler grid.ColumnWidthChanged, previousHandler
+                _gridHandlers.Remove(grid)
+            End If
 
             For Each column As DataGridViewColumn In grid.Columns
                 Me.Columns(column.Name).InitColumn(column)
             Next
 
-            AddHandler grid.ColumnWidthChanged, AddressOf DataGridView_ColumnWidthChanged
+            Dim handler As New DataGridViewColumnEventHandler(AddressOf DataGridView_ColumnWidthChanged)
+            AddHandler grid.ColumnWidthChanged, handler
+            _gridHandlers.Add(grid, handler)
         End Sub
 
         Private Sub DataGridView_ColumnWidthChanged(ByVal sender As Object, ByVal e As DataGridViewColumnEventArgs)
@@ -60,6 +66,8 @@ Namespace Configuration.UserConfigNeu
 #Region "Private members"
 
         Private _columnCollectionField As GridColumnCollection
+
+        Private Shared ReadOnly _gridHandlers As New System.Runtime.CompilerServices.ConditionalWeakTable(Of DataGridView, DataGridViewColumnEventHandler)()
 
 #End Region
 
