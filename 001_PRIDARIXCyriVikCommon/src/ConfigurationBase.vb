@@ -146,7 +146,9 @@ Public MustInherit Class ConfigurationBase
 			Try
 				' The root element's name must equal the class name. Any other root throws here
 				' and the load returns False.
-				Call reader.ReadStartElement(_className) ' set to Root
+				If Not reader.IsStartElement(_className) Then ' set to Root
+					Throw New System.Xml.XmlException()
+				End If
 			Catch ex As Exception
 				If Me.IsWarnEnabled Then
 					Me.Log.WarnFormat("Unknown format of the {0}. Check the file '{1}'.", _className, configFileName)
@@ -263,7 +265,12 @@ Public MustInherit Class ConfigurationBase
 					collection(n) = reader.Item("value")
 				ElseIf Not reader.IsEmptyElement Then
 					'the item must be in there as IDictionary
-					Call ReadXmlRecursive(reader, Me.GetNestedDictionary(n))
+					Dim nested As System.Collections.IDictionary = TryCast(collection(n), System.Collections.IDictionary)
+					If nested Is Nothing Then
+						nested = Me.GetNewNestedCollection
+						collection(n) = nested
+					End If
+					Call ReadXmlRecursive(reader, nested)
 				End If
 			ElseIf reader.NodeType = XmlNodeType.EndElement Then
 				Exit While
