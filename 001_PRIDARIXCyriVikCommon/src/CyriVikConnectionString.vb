@@ -122,8 +122,10 @@ Public Class CyriVikConnectionString : Implements IComparable(Of CyriVikConnecti
 
   Public Property IntegratedSecurity() As Boolean
     Get
-      ' Only the value "SSPI", in any case, counts. "Integrated Security=true" reads as False.
-      Return ValidationHelper.StringsAreEqual(GetStringSecure(INTEGRATED_SECURITY), "SSPI")
+      ' The value "SSPI", in any case, counts, and so does a Boolean true value such as "true".
+      Dim value As String = GetStringSecure(INTEGRATED_SECURITY)
+      Dim b As Boolean = False
+      Return ValidationHelper.StringsAreEqual(value, "SSPI") OrElse (Boolean.TryParse(value, b) AndAlso b)
     End Get
     Set(ByVal newValue As Boolean)
       If newValue Then
@@ -419,9 +421,9 @@ Public Class CyriVikConnectionString : Implements IComparable(Of CyriVikConnecti
     result = String.Compare(InitialCatalog, other.InitialCatalog, StringComparison.Ordinal)
     If result <> 0 Then Return result
 
-    ' A mismatch returns 1 whichever side uses integrated security, so a.CompareTo(b) and
-    ' b.CompareTo(a) can both be 1.
-    result = If(IntegratedSecurity = other.IntegratedSecurity, 0, 1)
+    ' On a mismatch the side without integrated security orders first, so a.CompareTo(b) and
+    ' b.CompareTo(a) have opposite signs.
+    result = IntegratedSecurity.CompareTo(other.IntegratedSecurity)
     If result <> 0 Then Return result
 
     ' Credentials matter only for SQL logins. With integrated security they are ignored.

@@ -29,6 +29,11 @@ Public Class ConnectionStringTests
         Assert.DoesNotContain("Provider", own.ConnectionString)
         Assert.True(own.IntegratedSecurity)
         Assert.DoesNotContain("User ID", own.ConnectionString)
+
+        ' The ordinary Boolean form is a Windows login too and gets no built-in SQL login.
+        Dim windows = CyriVikConnectionString.GetCustomConnection("Data Source=srv;Initial Catalog=Orders;Integrated Security=True", True)
+        Assert.True(windows.IntegratedSecurity)
+        Assert.DoesNotContain("User ID", windows.ConnectionString)
     End Sub
 
     <Fact>
