@@ -38,8 +38,9 @@ Public Class CyriVikVersion : Inherits ConfigurationBase
           ' that another thread instanciated
           ' a new object in the meantime ...
           If _current Is Nothing Then
-            _current = New CyriVikVersion()
-            _current.Load(CyriVikPath.VersionFile)
+            Dim instance As New CyriVikVersion()
+            instance.Load(CyriVikPath.VersionFile)
+            _current = instance
           End If
         End SyncLock
       End If
