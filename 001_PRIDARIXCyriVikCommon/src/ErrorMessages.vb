@@ -52,7 +52,7 @@ Public Class ErrorMessages
 
     Public Shared ReadOnly Property FunktionWasSkipped(ByVal strValue As String) As ErrorMessage
         Get
-            Return New ErrorMessage(5, String.Format(Properties.Resources.FunktionWasSkipped, strValue))
+            Return New ErrorMessage(6, String.Format(Properties.Resources.FunktionWasSkipped, strValue))
         End Get
     End Property
 
