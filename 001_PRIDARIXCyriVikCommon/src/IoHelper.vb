@@ -210,7 +210,7 @@ Public Module IoHelper
                     If fileSystemAccessRule.AccessControlType.Equals(AccessControlType.Deny) Then
 
                         'The user is denied access to some or all of the folder's contents.
-                        If (fileSystemAccessRule.FileSystemRights And right) = right Then
+                        If (fileSystemAccessRule.FileSystemRights And right) <> 0 Then
                             If fileSystemAccessRule.IsInherited Then
                                 inheritedDeny = True
                             Else
