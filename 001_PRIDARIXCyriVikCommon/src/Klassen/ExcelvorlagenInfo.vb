@@ -92,6 +92,7 @@ Namespace Klassen
                     VorlagenName = fileInfo.FullName
                     _ds.ReadXml(fileInfo.FullName)
                 Catch ex As Exception
+                    Throw
                 End Try
 
             End If
