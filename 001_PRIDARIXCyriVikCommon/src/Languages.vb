@@ -26,7 +26,7 @@ Public Class Languages
 
   Default Public ReadOnly Property Item(ByVal id As Integer, ByVal returnDefaultLanguage As Boolean) As Language
     Get
-      ' List must not be Nothing. After Clear every lookup fails until List is assigned again.
+      ' List must not be Nothing. After Clear the list is empty.
       For Each iL As Language In List
         If iL.Id = id Then
           Return iL
@@ -106,8 +106,8 @@ Public Class Languages
 #Region "Methods"
 
   Public Sub Clear()
-    ' Sets Nothing rather than emptying the list.
-    List = Nothing
+    ' Replaces the list with a new empty one.
+    List = New List(Of Language)()
   End Sub
 
 #End Region
