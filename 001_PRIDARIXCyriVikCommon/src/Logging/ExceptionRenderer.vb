@@ -56,9 +56,9 @@ Public Class ExceptionRenderer : Implements IObjectRenderer
       bld.Append(vbTab)
       bld.Append(ex.GetType().Name)
       bld.Append(": ")
-      ' Exception.ToString already includes the inner exceptions, so each inner exception's text
-      ' appears again at its own level.
-      Dim exceptionMessage As String = ex.ToString()
+      ' Only this level's message and stack trace; inner exceptions are rendered at their own level.
+      Dim exceptionMessage As String = ex.Message
+      If ex.StackTrace IsNot Nothing Then exceptionMessage &= Environment.NewLine & ex.StackTrace
       bld.Append(exceptionMessage)
       bld.AppendLine()
       ' Touch the inner exception
