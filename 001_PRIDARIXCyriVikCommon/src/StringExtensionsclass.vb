@@ -52,7 +52,7 @@ Public Module StringExtensionsclass
             Case GetType(DBNull)
                 Return "Null"
             Case GetType(Decimal)
-                Return wert.ToString
+                Return DirectCast(wert, Decimal).ToString(System.Globalization.CultureInfo.InvariantCulture)
             Case Else
                 Throw New ArgumentOutOfRangeException("wert", String.Format("Unbekannter Datentyp im Dataset: {0}", wert.GetType))
         End Select
