@@ -98,6 +98,9 @@ Public Class StringFilter
     If String.IsNullOrEmpty(value) Then
       Return False
     End If
+    If Not IsActive Then
+      Return True
+    End If
     Dim pattern As String = _originalExpression.ToLower
     value = value.ToLower
     ' Only the Contains bit is tested, so Unsharp behaves the same and any other value compares
