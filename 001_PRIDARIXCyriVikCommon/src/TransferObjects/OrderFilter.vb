@@ -314,9 +314,9 @@ Namespace TransferObjects
       If Not Me.Technology = orderfilterObj.Technology Then
         Return False
       End If
-      ' The lists are compared by reference, not content. A clone gets its own list and so is not
-      ' equal to its source here.
-      If Not Me.CustomerStatus Is orderfilterObj.CustomerStatus Then
+      ' The lists are compared by content, in order, so a clone with its own list is equal to its
+      ' source here.
+      If Not (Me.CustomerStatus Is orderfilterObj.CustomerStatus OrElse (Me.CustomerStatus IsNot Nothing AndAlso orderfilterObj.CustomerStatus IsNot Nothing AndAlso Me.CustomerStatus.SequenceEqual(orderfilterObj.CustomerStatus))) Then
         Return False
       End If
 
@@ -325,11 +325,11 @@ Namespace TransferObjects
     End Function
 
     Public Shared Operator =(ByVal lhs As OrderFilter, ByVal rhs As OrderFilter) As Boolean
-      Return lhs.Equals(rhs)
+      Return If(lhs Is Nothing, rhs Is Nothing, lhs.Equals(rhs))
     End Operator
 
     Public Shared Operator <>(ByVal lhs As OrderFilter, ByVal rhs As OrderFilter) As Boolean
-      Return Not lhs.Equals(rhs)
+      Return If(lhs Is Nothing, rhs IsNot Nothing, Not lhs.Equals(rhs))
     End Operator
 
     Public Function Clone() As Object Implements ICloneable.Clone
