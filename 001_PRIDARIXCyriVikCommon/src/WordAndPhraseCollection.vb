@@ -71,7 +71,7 @@ Public Class WordAndPhraseCollection
         For Each strItem As String In Me
             Dim lowerItem As String = strItem.ToLower()
 
-            If strItem.StartsWith("'") AndAlso strItem.EndsWith("'") Then
+            If strItem.Length > 1 AndAlso strItem.StartsWith("'") AndAlso strItem.EndsWith("'") Then
                 ' The quotes are stripped, and a quoted entry only ever matches the whole
                 ' value.
                 phraseList.Add(lowerItem.Substring(1, strItem.Length - 2))
@@ -114,20 +114,20 @@ Public Class WordAndPhraseCollection
 
         Dim phrasePrefix As String = String.Empty
         For Each stopword As String In Me
-            If stopword.StartsWith("'") AndAlso stopword.EndsWith("'") Then
+            If stopword.Length > 1 AndAlso stopword.StartsWith("'") AndAlso stopword.EndsWith("'") Then
                 ' for words and phrases in quotes:
                 ' we only do exact checks and no contains check for quoted values
                 ' and we check "IN" only of all entries
                 sInOperatorBuilder.AppendFormat(
-                    "', '{0}", stopword.Substring(1, stopword.Length - 2).Replace("'", "''"))
+                    "', '{0}", stopword.Substring(1, stopword.Length - 2).Replace("'", "''").Replace("{", "{{").Replace("}", "}}"))
             ElseIf bContains Then
                 ' search for each expression when using contains method
                 sPartBuilder.AppendFormat(
-                    "{0}{{0}} LIKE '%{1}%' OR {{0}} = '{1}'", phrasePrefix, stopword.Replace("'", "''"))
+                    "{0}{{0}} LIKE '%{1}%' OR {{0}} = '{1}'", phrasePrefix, stopword.Replace("'", "''").Replace("{", "{{").Replace("}", "}}"))
                 phrasePrefix = " OR "
             Else
                 ' for words without phrases
-                sInOperatorBuilder.AppendFormat("', '{0}", stopword.Replace("'", "''"))
+                sInOperatorBuilder.AppendFormat("', '{0}", stopword.Replace("'", "''").Replace("{", "{{").Replace("}", "}}"))
             End If
         Next
 

@@ -43,6 +43,12 @@ Public Class FilterCollectionTests
         Assert.Equal("(c LIKE '%front%' OR c = 'front' OR c LIKE '%side%' OR c = 'side' OR c IN('back door'))",
                      words.GetSqlCondition({"c"}))
 
+        ' A lone quote between spaces is a word of its own, not an empty phrase.
+        words.Parse("front ' side")
+        Assert.True(words.MatchValue("it's"))
+        Assert.Equal("(c LIKE '%front%' OR c = 'front' OR c LIKE '%''%' OR c = '''' OR c LIKE '%side%' OR c = 'side')",
+                     words.GetSqlCondition({"c"}))
+
         Dim exact As New WordAndPhraseCollection(MatchValueMethod.Exact)
         exact.Parse("front")
         Assert.False(exact.MatchValue("frontdoor"))
