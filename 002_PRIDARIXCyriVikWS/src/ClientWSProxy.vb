@@ -335,10 +335,11 @@ Public Class ClientWSProxy
     <System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://www.pridarix.example/CyriVik/CyriVikClientWS/ClientWS/LogClientException", RequestNamespace:="http://www.pridarix.example/CyriVik/CyriVikClientWS/ClientWS", ResponseNamespace:="http://www.pridarix.example/CyriVik/CyriVikClientWS/ClientWS", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped),  _
      PRIDARIX.CyriVik.WS.Compression.CompressionExtension(True)>  _
     Public Function LogClientException(ByRef a As PRIDARIX.CyriVik.Common.AuthInfo, ByRef osfullname As String, ByRef message As String, ByRef source As String, ByRef stacktrace As String) As Boolean
-        ' The response is not read. The method returns True whenever Invoke returns normally,
-        ' and a server fault surfaces as an exception from Invoke instead of as False.
-        Me.Invoke("LogClientException", New Object() {a, osfullname, message, source, stacktrace})
-        Return true
+        ' The server's Boolean at index 0 is returned and AuthInfo at index 1 replaces the
+        ' caller's instance. A server fault surfaces as an exception from Invoke.
+        Dim results() As Object = Me.Invoke("LogClientException", New Object() {a, osfullname, message, source, stacktrace})
+        a = CType(results(1),PRIDARIX.CyriVik.Common.AuthInfo)
+        Return CType(results(0),Boolean)
     End Function
     
     ''' <summary>
