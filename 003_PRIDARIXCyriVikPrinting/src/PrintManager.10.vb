@@ -10,6 +10,8 @@ Partial Public Class PrintManager
 
 #Region "Declarations"
 
+    Private _fontBarcode As PdfFont
+
 #End Region
 
 #Region "Kopfdaten"
@@ -87,7 +89,8 @@ Partial Public Class PrintManager
 
         If printtsk = PrintTasks.orderhead And Not IsNothing(Barcodenummer) Then
             Dim barcodtext As PdfFont
-            barcodtext = New PdfTrueTypeFont(New Font("MRV ITF25MA", 16, GraphicsUnit.Point))
+            If _fontBarcode Is Nothing Then _fontBarcode = New PdfTrueTypeFont(New Font("MRV ITF25MA", 16, GraphicsUnit.Point))
+            barcodtext = _fontBarcode
             ' The barcode is text set in a barcode font at (411, 0). It is drawn only on the
             ' orderhead page and only when Barcodenummer is set.
             GetLastPage(doc).Graphics.DrawString(Barcodenummer, barcodtext, PdfBrushes.Black, 411, 0)
