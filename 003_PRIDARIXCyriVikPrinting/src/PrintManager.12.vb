@@ -384,6 +384,7 @@ Partial Public Class PrintManager
         ' The system number is added only for the function summary, and only when the first
         ' AnlagenKopf row has one.
         If printtsk = PrintTasks.functionsummary AndAlso
+                   Order.AnlagenKopf.Rows.Count > 0 AndAlso
                    Not IsNothing(Order.AnlagenKopf(0)) AndAlso
                    Not Order.AnlagenKopf(0).IsAnlagenNrNull Then
             headerText = headerText & String.Format("   {0}: {1}",
