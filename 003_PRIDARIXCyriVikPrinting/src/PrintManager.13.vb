@@ -23,6 +23,7 @@ Partial Public Class PrintManager
     Public Sub PrintRueckfrage(ruedat As RueckfragenDaten, ByVal storagelocation As String, ByVal opendoc As Boolean, ByRef errorText As String)
 
         Dim pdfDoc As PdfDocument = New Syncfusion.Pdf.PdfDocument()
+        Try
         InitialisePDF(pdfDoc)
 
         ' Logo
@@ -133,6 +134,8 @@ Partial Public Class PrintManager
                 Me.DrawString(pdfDoc, _currentPoint.X + 90, _currentPoint.Y, mailstr, _stdBolFont)
                 _currentPoint.Y += LineHeight
             Next
+        Else
+            _currentPoint.Y += LineHeight
         End If
 
         Me.DrawString(pdfDoc, _currentPoint.X, _currentPoint.Y, Localisation.Properties.Resources.Rueckfragen_PDF_Kommission, _stdRegFont)
@@ -174,11 +177,14 @@ Partial Public Class PrintManager
             ' failure to open the saved file is also reported as a save error.
             pdfDoc.Save(storagelocation.Trim)
             If (opendoc) Then
-                System.Diagnostics.Process.Start(storagelocation)
+                System.Diagnostics.Process.Start(storagelocation.Trim)
             End If
         Catch ex As System.Exception
             ' Appends after a line break, so earlier text from the caller is kept.
             errorText &= Constants.vbCrLf & "Fehler beim Speichern: " & ex.Message
+        End Try
+        Finally
+            pdfDoc.Close(True)
         End Try
 
     End Sub

@@ -84,6 +84,12 @@ namespace Syncfusion.Pdf
         internal virtual void Flush()
         {
         }
+
+        /// <summary>Releases the document; it is not used after that.</summary>
+        public void Close(bool completely)
+        {
+            Inner.Dispose();
+        }
     }
 
     public class PdfDocument : PdfDocumentBase
