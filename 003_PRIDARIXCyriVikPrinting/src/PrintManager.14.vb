@@ -55,12 +55,12 @@ Partial Public Class PrintManager
                     End If
                 ElseIf function1.SchliessungsArtID = "I" Then
                     If criteria AndAlso Not sPosRange.Contains(function1.SchliessungenRowByFK_Schliessungen_FunktionenXSchlId.SPos.ToString()) Then Continue For
-                    If Not criteria OrElse dic.ContainsKey(function1.YSchlID) Then
+                    If dic.ContainsKey(function1.YSchlID) Then
                         dic(function1.YSchlID).Add(function1.XSchlID, "I")
                     End If
                 ElseIf function1.SchliessungsArtID = "Z" Or function1.SchliessungsArtID = "M" Then
                     If criteria AndAlso Not sPosRange.Contains(function1.SchliessungenRowByFK_Schliessungen_FunktionenYSchlId.SPos.ToString()) Then Continue For
-                    If Not criteria OrElse dic.ContainsKey(function1.YSchlID) Then
+                    If dic.ContainsKey(function1.YSchlID) Then
                         ' The closure is its own row key here, so its type appears in its own
                         ' column.
                         dic(function1.YSchlID).Add(function1.YSchlID, function1.SchliessungsArtID)

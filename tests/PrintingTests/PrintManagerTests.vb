@@ -113,6 +113,45 @@ Public Class PrintManagerTests
     End Sub
 
     <Fact>
+    Public Sub TheLockChartKeepsItsFunctionsWhenALockHasNoPositionNumberYet()
+        ' A key locking two cylinders; the second cylinder has no SPos, so it gets no column.
+        Dim ds As DsAuftrag = InfoManager.Current.OrderManager.GetNewOrder()
+        Dim kopf = ds.AuftragsKopf.AddNewAuftragsKopfRow(Enums.AuftragsArt.Neuanlage, ds.AuftragsStatus(0).ID)
+        kopf.PRIDARIXAuftragsNr = 4711
+        kopf.AuftragsDatum = New Date(2026, 3, 1)
+        Dim anlage = ds.AnlagenKopf.AddNewAnlagenKopfRow("A100")
+        Dim kennz = ds.Auftragskennzeichen(0).ID
+        Dim key = ds.Schliessungen.AddNewSchliessungenRow(anlage.ID, kennz)
+        key.SchliessungsArtID = "E"
+        key.SchliessungsNr = "KEY1"
+        Dim lock1 = ds.Schliessungen.AddNewSchliessungenRow(anlage.ID, kennz)
+        lock1.SchliessungsArtID = "Z"
+        lock1.SPos = 1
+        lock1.SchliessungsNr = "LOCK1"
+        Dim lock2 = ds.Schliessungen.AddNewSchliessungenRow(anlage.ID, kennz)
+        lock2.SchliessungsArtID = "Z"
+        lock2.SchliessungsNr = "LOCK2"
+        For Each cylinder In {lock1, lock2}
+            ds.Funktionen.AddNewFunktionenRow(key.ID, cylinder.ID, "I")
+            ds.Funktionen.AddNewFunktionenRow(cylinder.ID, cylinder.ID, "Z")
+        Next
+        For Each closure In {key, lock1, lock2}
+            Dim pos = ds.Positionen.AddNewPositionenRow(kopf.ID, kennz)
+            pos.SchliessungenID = closure.ID
+            pos.ArtikelNr = "S1"
+            pos.Bezeichnung1 = "Door " & closure.SchliessungsNr
+            pos.AnzahlZ = 1
+        Next
+        Dim printer As New PrintManager() With {.PdfSavePath = NewFolder()}
+
+        Assert.True(printer.PrintOrder(ds, PrintManager.PrintTasks.mchart, PrintManager.PrintActions.Save), printer.Fehlertext)
+
+        ' The key's row marks LOCK1 with I, and LOCK1's own row with Z.
+        Dim words = PdfText(printer.PdfFileInfo.FullName).Split(" "c)
+        Assert.Equal({"I", "Z"}, words.Where(Function(w) w = "I" OrElse w = "Z"))
+    End Sub
+
+    <Fact>
     Public Sub NothingToPrintWritesNoFileAndSaysSo()
         Dim folder = NewFolder()
         Dim printer As New PrintManager() With {.PdfSavePath = folder}
