@@ -210,7 +210,7 @@ Partial Public Class PrintManager
 
   Public Property PageBackColor As Color
     Set(ByVal value As Color)
-      If IsNothing(value) Then
+      If value.IsEmpty Then
         value = Color.White
       End If
       _pageBackColor = value
@@ -330,10 +330,20 @@ Partial Public Class PrintManager
     Try
       ' With the two-argument overload the destination is the source itself, so the source file is
       ' replaced by the merged result.
-      PdfDocumentBase.Merge(sourcePdf, filesToMerge.ToArray()).Save(destinationFileName)
+      Dim mergedPdf As PdfDocumentBase = Nothing
+      Try
+        mergedPdf = PdfDocumentBase.Merge(sourcePdf, filesToMerge.ToArray())
+        mergedPdf.Save(destinationFileName)
+      Finally
+        If mergedPdf IsNot Nothing AndAlso mergedPdf IsNot sourcePdf Then mergedPdf.Close(True)
+        sourcePdf.Close(True)
+      End Try
       sourcePdfBackupInfo.Delete()
 
     Catch ex As Exception
+
+      sourcePdfInfo.Refresh()
+      sourcePdfBackupInfo.Refresh()
 
       ' The backup is copied back only when the source is gone and a backup exists. The exception
       ' is rethrown in every case.
@@ -432,6 +442,7 @@ Partial Public Class PrintManager
 
     ' If no reader is registered, or its registered path does not exist, the file is opened
     ' through the shell's default association instead of being printed directly.
+    Try
     If IsNothing(key) OrElse Not System.IO.File.Exists(key.GetValue(String.Empty)) Then
       Process.Start(fileName)
       Exit Sub
@@ -449,6 +460,9 @@ Partial Public Class PrintManager
     myPrinter.UseShellExecute = False
     myPrinter.Arguments = command
     Process.Start(myPrinter)
+    Finally
+      If key IsNot Nothing Then key.Close()
+    End Try
 
   End Sub
 #End Region
