@@ -485,6 +485,8 @@ Partial Public Class PrintManager
             End If
 
         Catch ex As Exception
+            _fehlertext &= ex.Message
+            _exception = ex
         End Try
 
         Return doc
