@@ -373,7 +373,7 @@ Partial Public Class PrintManager
                 End If
             Next
 
-            WritePageNumber(doc, view, _aktYPage + 1, _aktXPage + 1)
+            WritePageNumber(doc, view, _aktXPage + 1, _aktYPage + 1)
 
             If _aktXPos <= lCount - 1 Then
 
