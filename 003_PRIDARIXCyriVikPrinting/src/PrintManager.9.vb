@@ -187,7 +187,7 @@ Partial Public Class PrintManager
         WritePageNumber(doc, PrintTasks.productionpapers, _aktXPage + 1, 0)
 
         'nächste Seite drucken
-        If _aktXPos <= anzPositionen - 1 Then
+        If anzPositionen >= (_aktXPage + 1) * 20 Then
             _aktXPage += 1
 
             PrintProdList(doc)
@@ -205,8 +205,8 @@ Partial Public Class PrintManager
         AddNewPage(doc, PdfPageOrientation.Portrait)
 
         'write Header Line and Title
-        Dim color As RectangleF = New RectangleF(_currentPoint.X, _currentPoint.Y, 550, 30)
-        ' The band sits at wherever _currentPoint was left and is only then reset to 0,0 for the
+        Dim color As RectangleF = New RectangleF(0, 0, 550, 30)
+        ' The band sits at the top of the page, and _currentPoint is then reset to 0,0 for the
         ' title.
         DrawRectangle(doc, color, _brushBgColor)
 
@@ -259,7 +259,11 @@ Partial Public Class PrintManager
                 doc = PrintRtf(doc, t, headLine)
             Next
 
-            doc.Save(dateiName)
+            Try
+                doc.Save(dateiName)
+            Finally
+                If doc IsNot Nothing Then doc.Close(True)
+            End Try
 
             Return File.Exists(dateiName)
         Catch ex As Exception
@@ -282,7 +286,11 @@ Partial Public Class PrintManager
         Try
             Dim doc As PdfDocument = PrintRtf(Nothing, text, headLine)
 
-            doc.Save(dateiName)
+            Try
+                doc.Save(dateiName)
+            Finally
+                doc.Close(True)
+            End Try
 
             Return File.Exists(dateiName)
         Catch ex As Exception

@@ -35,14 +35,14 @@ Public Class PrintManagerTests
         Return folder
     End Function
 
-    Private Shared Function SmallOrder(Optional commission As String = "Town hall east wing") As DsAuftrag
+    Private Shared Function SmallOrder(Optional commission As String = "Town hall east wing", Optional positions As Integer = 3) As DsAuftrag
         Dim ds As DsAuftrag = InfoManager.Current.OrderManager.GetNewOrder()
         Dim kopf = ds.AuftragsKopf.AddNewAuftragsKopfRow(Enums.AuftragsArt.Nachbestellung, ds.AuftragsStatus(0).ID)
         kopf.PRIDARIXAuftragsNr = 4711
         kopf.Kommission = commission
         kopf.AuftragsDatum = New Date(2026, 3, 1)
         ds.AnlagenKopf.AddNewAnlagenKopfRow("A100")
-        For nr As Integer = 1 To 3
+        For nr As Integer = 1 To positions
             Dim pos = ds.Positionen.AddNewPositionenRow(kopf.ID, ds.Auftragskennzeichen(0).ID)
             pos.ArtikelNr = "S10" & nr
             pos.Bezeichnung1 = "Door " & nr
@@ -110,6 +110,18 @@ Public Class PrintManagerTests
             Assert.Contains("Town hall east wing", pages(0).Text)
             Assert.Contains("Attached commission", pages(1).Text)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub AProductionListOfExactlyOneFullPageStillEndsWithItsTotal()
+        ' 20 positions fill the first page; the total goes on the next one.
+        Dim printer As New PrintManager() With {.PdfSavePath = NewFolder()}
+
+        Assert.True(printer.PrintOrder(SmallOrder(positions:=20), PrintManager.PrintTasks.productionpapers, PrintManager.PrintActions.Save), printer.Fehlertext)
+
+        Dim text = PdfText(printer.PdfFileInfo.FullName)
+        Assert.Contains("Door 20", text)
+        Assert.Contains(PRIDARIX.CyriVik.Localisation.Properties.Resources.Drucken_Total, text)
     End Sub
 
     <Fact>
