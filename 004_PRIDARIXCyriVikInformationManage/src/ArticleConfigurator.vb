@@ -301,7 +301,7 @@ Public Class ArticleConfigurator
             electronicPositions.Add(pos)
             If cylinderType = ECylinderType.Electronic_E1 OrElse
                cylinderType = ECylinderType.Electronic_E2 Then
-              containsElectronicFunction = (pos.ESchliessungenRow IsNot Nothing AndAlso pos.ESchliessungenRow.IsPositionElectronic)
+              containsElectronicFunction = containsElectronicFunction OrElse (pos.ESchliessungenRow IsNot Nothing AndAlso pos.ESchliessungenRow.IsPositionElectronic)
             End If
           End If
         Next
@@ -444,12 +444,10 @@ Public Class ArticleConfigurator
     End If
 
     ' With force, a non-empty value unknown to the catalogue is first added to the possible
-    ' values. A value that is already known returns False and leaves the attribute unchanged. An
+    ' values. A value that is already known is stored without changing the possible values. An
     ' unknown attribute name makes PossibleAttributes throw a KeyNotFoundException here.
     If force AndAlso value <> String.Empty Then
-      If PossibleAttributes(attribute).HasValue(value) Then
-        Return False
-      Else
+      If Not PossibleAttributes(attribute).HasValue(value) Then
         PossibleAttributes(attribute).AddValue(value, False)
       End If
     End If
@@ -739,7 +737,7 @@ Public Class ArticleConfigurator
 
           ' On profiles 40 and 41, when V offers programming values, keys lose those values and
           ' cylinders and programming devices keep only those values.
-          If {"40", "41"}.Contains(Me.Platform.ProfilAusfuehrung) AndAlso ContainsProgramming(info) Then
+          If Me.Platform IsNot Nothing AndAlso {"40", "41"}.Contains(Me.Platform.ProfilAusfuehrung) AndAlso ContainsProgramming(info) Then
 
             If artType.HasFlag(ItemType.Key) Then
               If TableValues.Merkmale.ProgrammingKeyValues.Contains(info.Value) Then

@@ -39,4 +39,23 @@ Public Class ArticleConfiguratorTests
         Assert.Throws(Of ArgumentNullException)(Function() configurator.IsValidAttributeValue("L", Nothing))
     End Sub
 
+    ' The configurator's line for attribute V (ConfiguratorObject) lists its values: an MLE article has no
+    ' catalogue platform, and the list of V read the platform's profile all the same (NullReferenceException).
+    <Fact>
+    Public Sub TheValueListOfVForAnArticleWithoutPlatformListsItsValues()
+        Dim articles As New DsArtikel() With {.EnforceConstraints = False}
+        AddValue(articles, "V", "E1", False)
+        AddValue(articles, "V", "E2", False)
+
+        Dim ds As New DsAuftrag() With {.EnforceConstraints = False}
+        ds.AuftragsKopf.AddNewAuftragsKopfRow(AuftragsArt.Nachbestellung, "n")
+        Dim pos = ds.Positionen.AddNewPositionenRow(ds.Kopf.ID, "N")
+        pos.ArtikelNr = "ABC"
+
+        Dim configurator As New ArticleConfigurator(pos, ArtikelBu.MLE, articles)
+
+        Dim values = configurator.GetAttributeValueList("V", PRIDARIX.CyriVik.InformationManager.Taldetra.Catalog.ItemType.Cylinder)
+        Assert.Equal({"", "E1", "E2"}, values.Select(Function(v) v.Value))
+    End Sub
+
 End Class
