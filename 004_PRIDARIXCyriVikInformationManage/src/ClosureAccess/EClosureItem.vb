@@ -63,7 +63,7 @@ Namespace ClosureAccess
         Public Overrides Property AltMarking As String
             Get
                 If Coll.ClosureType = Common.AnlagenTyp.Plombe OrElse Coll.ClosureType = Common.AnlagenTyp.PlombeZp Then
-                    Return If(Not PositionRow.IsSobezSNull, PositionRow.SobezS, Nothing)
+                    Return If(HasPositionRow() AndAlso Not PositionRow.IsSobezSNull, PositionRow.SobezS, Nothing)
                 End If
                 Return Nothing
             End Get
@@ -189,7 +189,7 @@ Namespace ClosureAccess
                 ' Only when bit 16 of the closure type is set. The result is the group position
                 ' and the key position joined by a dot, for example group 3, key 2 gives "3.2".
                 If (Coll.ClosureType And 16) = 16 Then
-                    Return IIf(HasEGroupRow(), EGroupRow.PositionNr, String.Empty).ToString & "." & EClosureRow.ESPos
+                    Return If(HasEGroupRow(), EGroupRow.PositionNr.ToString, String.Empty) & "." & EClosureRow.ESPos
                 End If
                 Return Nothing
             End Get
