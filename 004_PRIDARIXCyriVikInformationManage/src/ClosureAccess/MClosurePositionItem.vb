@@ -145,9 +145,12 @@ Namespace ClosureAccess
           Value = "1"
         End If
 
-        ' Integer.TryParse writes its result back into AnzahlS even when parsing fails, so text
-        ' like "abc" or "" stores 0. The parent's totals are then refreshed in every case.
-        Integer.TryParse(Value, PositionRow.AnzahlS)
+        ' AnzahlS is only written when the text parses, so text like "abc" or "" keeps the
+        ' previous quantity. The parent's totals are then refreshed in every case.
+        Dim anzahl As Integer
+        If Integer.TryParse(Value, anzahl) Then
+          PositionRow.AnzahlS = anzahl
+        End If
         ' SLA muss neu kalkuliert werden
         _parentMClosureItem.RefreshSLA()
       End Set
