@@ -131,7 +131,7 @@ Namespace FunctionsMatrix
         End Sub
 
         Public Overrides Function GetCurrentMatrxFunction(ByVal cellIndex As Integer) As MatrixFunction
-            If cellIndex < 0 OrElse cellIndex > EFunctions.Length Then Return MatrixFunction.None
+            If cellIndex < 0 OrElse cellIndex >= EFunctions.Length Then Return MatrixFunction.None
 
             ' When the converted value has no Mechanical bit, it is taken from the root column: a
             ' non-null char at this index marks the cell as mechanical.
@@ -363,7 +363,7 @@ Namespace FunctionsMatrix
 
             'make sure there is a mech function set
             Dim chars() As Char = GetMechanicalFunctions()
-            If cellIndex < 0 OrElse cellIndex > chars.Length OrElse cellIndex > EFunctions.Length Then
+            If cellIndex < 0 OrElse cellIndex >= chars.Length OrElse cellIndex >= EFunctions.Length Then
 
                 Return False
             ElseIf chars(cellIndex) = vbNullChar Then
