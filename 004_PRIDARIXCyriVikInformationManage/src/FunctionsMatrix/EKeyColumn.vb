@@ -340,7 +340,7 @@ Namespace FunctionsMatrix
 
             Dim mechFunc() As Char = Me.GetMechanicalFunctions
 
-            If cellIndex < 0 OrElse cellIndex > mechFunc.Length OrElse cellIndex > Me.EFunctions.Length Then Return False
+            If cellIndex < 0 OrElse cellIndex >= mechFunc.Length OrElse cellIndex >= Me.EFunctions.Length Then Return False
             If mechFunc(cellIndex) = vbNullChar Then
                 If Not quiet Then Me.Header.OnNotification(Me, New NotificationEventArgs(Resources.Matrix_NoMechanicalFunctionSet))
                 Return False
