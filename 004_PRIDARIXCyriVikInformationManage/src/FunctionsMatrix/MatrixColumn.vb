@@ -228,10 +228,10 @@ Public MustInherit Class MatrixColumn
     ''' </summary>
     ''' <remarks>After calling this method, the objects is in unbound state.</remarks>
     Public Overridable Sub Dispose()
-        _isExpanded = False
         Me.ColumnDataRow = Nothing
         Me.SchliessungenRow = Nothing
         Clear()
+        _isExpanded = False
         ChildColumns = New List(Of MatrixColumn)
     End Sub
 
@@ -699,6 +699,7 @@ Public MustInherit Class MatrixColumn
             ' of x. Its height is one raster extended by correctionBottom, and its top is moved up
             ' by correctionTop.
             g.FillRectangle(elSpecialBrush, x - 13 - MatrixView.ESlaHeaderHeight, y1 - correctionTop, MatrixView.ESlaHeaderHeight, MatrixView.CurrentRasterSize + correctionBottom)
+            elSpecialBrush.Dispose()
         End With
     End Sub
 
