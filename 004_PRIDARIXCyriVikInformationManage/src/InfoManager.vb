@@ -188,11 +188,11 @@ Public Class InfoManager
     ''' </summary>
     ''' <remarks>The data version number is incremented if update scripts have been applied to the database.</remarks>
     Public Function GetDataVersion() As Integer
-        ' Any error yields 0, which is indistinguishable from a stored version of 0.
+        ' Any error is passed on to the caller, so it is not mistaken for a stored version of 0.
         Try
             Return _dbManager.GetDataVersion
         Catch
-            Return 0
+            Throw
         End Try
     End Function
 
