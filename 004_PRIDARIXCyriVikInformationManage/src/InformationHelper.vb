@@ -110,7 +110,7 @@ Public Class InformationHelper
     Private Shared Function GetDotNetVersion45OrLater(releaseKey As Integer) As String
         ' Thresholds are tested from highest to lowest, so a key lying between two thresholds maps
         ' to the lower version, and any key at or above the top threshold reports "4.8 or later".
-        If releaseKey >= 528049 Then
+        If releaseKey >= 528040 Then
             Return "4.8 or later"
         ElseIf releaseKey >= 461808 Then
             Return "4.7.2"
@@ -157,7 +157,7 @@ Public Class InformationHelper
 
                 If versionKeyName.StartsWith("v") Then
 
-                    Dim versionKey = ndpKey.OpenSubKey(versionKeyName)
+                    Using versionKey = ndpKey.OpenSubKey(versionKeyName)
                     ' Get the .NET Framework version value
                     Dim name = CType(versionKey.GetValue("Version", ""), String)
                     ' Get the service pack (SP) number.
@@ -180,7 +180,7 @@ Public Class InformationHelper
 
                         For Each subKeyName As String In versionKey.GetSubKeyNames
 
-                            Dim subKey = versionKey.OpenSubKey(subKeyName)
+                            Using subKey = versionKey.OpenSubKey(subKeyName)
                             name = CType(subKey.GetValue("Version", ""), String)
 
                             ' sp is only refreshed when the subkey has a version. Otherwise the
@@ -204,14 +204,18 @@ Public Class InformationHelper
                                 End If
                             End If
 
+                            End Using
                         Next
                     End If
+                    End Using
 
                 End If
             Next
         End Using
 
-        sb.Append("Did not found a Version 4.0 or earlier")
+        If sb.Length = 0 Then
+            sb.Append("Did not found a Version 4.0 or earlier")
+        End If
 
         Return sb.ToString
     End Function
