@@ -128,13 +128,11 @@ Public Class InstallationAttributesConfigurator
             Return False
         End If
         ' With force, a non-empty value is first added to the allowed list. The attribute must
-        ' already be known, otherwise the indexer throws. A value that is already allowed makes
-        ' the call return False without storing anything.
+        ' already be known, otherwise the indexer throws. A value that is already allowed is
+        ' stored without changing the allowed list.
         If force Then
             If String.Equals(value, String.Empty) = False Then
-                If _possibleAttributes(attribute).ContainsKey(value) Then
-                    Return False
-                Else
+                If _possibleAttributes(attribute).ContainsKey(value) = False Then
                     _possibleAttributes(attribute).Add(value, Nothing)
                 End If
             End If
@@ -431,10 +429,9 @@ Public Class InstallationAttributesConfigurator
 
         For Each row As DsArtikel.AnlagenMerkmaleRow In _articles.AnlagenMerkmale.Select(whereCondition)
 
-            ' The same value listed twice for one attribute makes SortedDictionary.Add throw
-            ' ArgumentException.
+            ' The same value listed twice for one attribute is kept only once.
             If toReturn.ContainsKey(row.Merkmal) Then
-                toReturn.Item(row.Merkmal).Add(row.Wert, Nothing) ' not really used other than checking the wert/auspraegung
+                toReturn.Item(row.Merkmal)(row.Wert) = Nothing ' not really used other than checking the wert/auspraegung
             Else
                 toReturn.Add(row.Merkmal, New SortedDictionary(Of String, String)())
                 toReturn.Item(row.Merkmal).Add(row.Wert, Nothing) ' not really used other than checking the wert/auspraegung
