@@ -223,8 +223,8 @@ Partial Public Class OrderManager
 
 
                 End If
-                ' This runs once per key. A position with two features therefore adds its AnzahlS
-                ' and one position count to its article entry three times.
+                ' This runs once per key. The article entry is only updated for the article key,
+                ' so each position adds its AnzahlS and one position count to it once.
                 If details <> 0 Then
 
                     Dim anlage As DsAuftrag.AnlagenKopfRow = row.AnlagenKopfRow
@@ -256,7 +256,7 @@ Partial Public Class OrderManager
                         End If
                     End If
 
-                    If (details And DetailLevel.Article) = DetailLevel.Article Then
+                    If (details And DetailLevel.Article) = DetailLevel.Article AndAlso (row.IsSchluessel OrElse key = artnr) Then
 
                         Dim row2 As dsInternalData.ArticleRow
                         If anlage Is Nothing Then
