@@ -379,7 +379,7 @@ Partial Public Class OrderManager : Inherits ManagerBase
                 Else
                     If (anlagenType = AnlagenTyp.IF20_Zusatzschloss) Then
                         Dim referenceString = String.Empty
-                        If (Not referenceRow.IsSchliessungenIDNull) Then
+                        If (Not referenceRow.IsSchliessungenIDNull) AndAlso (Not referenceRow.SchliessungenRow.IsSchliessungsNrNull) Then
                             referenceString = referenceRow.SchliessungenRow.SchliessungsNr
                         End If
                         SetUniqueVersoMarking(currentRow, referenceString.CountForward)
