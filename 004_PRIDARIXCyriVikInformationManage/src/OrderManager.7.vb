@@ -408,7 +408,7 @@ Partial Public Class OrderManager
                     End If
                     Me.DeletePosition(posRow)
                 Else
-                    Me.ChangeSchliessungForPosition(posRow, Nothing, conformation)
+                    If Not Me.ChangeSchliessungForPosition(posRow, Nothing, conformation) Then Return HandleEditOfSchliessungsInfoResult.UserAbort
                 End If
             End If
             'Wir wechseln nur zu unelektronisch
