@@ -32,7 +32,7 @@ Partial Public Class OrderManager
         ' Even if there is no functionExternD record to differentiate between removing a ZM function or one D
         ' to E3 function, here all function tests have to be made, because it's up to the caller to decide
         ' this kind of behaviour
-        If [lock].MyDataSet.AnlagenKopf(0).IsVerso AndAlso [lock].GetPositionenRows().Length <> 0 AndAlso [lock].GetPositionenRows()(0).IsInCylinderGroup AndAlso [lock].AuftragskennzeichenID <> "CG" Then
+        If [lock].MyDataSet.AnlagenKopf(0).IsVerso AndAlso [lock].GetPositionenRows().Length <> 0 AndAlso [lock].GetPositionenRows()(0).IsInCylinderGroup AndAlso ([lock].IsAuftragskennzeichenIDNull OrElse [lock].AuftragskennzeichenID <> "CG") Then
             ' do nothing for verso locks used in cylindergroup
             ' this case is handled by removing crosslinking functions
             Return False
@@ -113,7 +113,7 @@ Partial Public Class OrderManager
             If Not .AnlagenKopf(0).IsVerso Then
                 Return False
             End If
-            Dim cg = .Schliessungen.FindByID([lock].ID).GetEGruppenRows().First
+            Dim cg = .Schliessungen.FindByID([lock].ID).GetEGruppenRows().FirstOrDefault
             If cg Is Nothing Then
                 Return False
             End If
