@@ -339,7 +339,8 @@ Partial Public Class OrderManager
 
         '----- Adding all electronical Netzwesen anzahl s as SobezCount
         anzSobezS += (From posi In ds.Positionen
-                      Where posi.IsValid AndAlso posi.PositionenArt = 2 AndAlso Not posi.IsSobezSNull).Count
+                      Where posi.IsValid AndAlso posi.PositionenArt = 2 AndAlso Not posi.IsSobezSNull
+                      Select posi.AnzahlS).Sum()
 
     End Sub
     ''' <summary>
