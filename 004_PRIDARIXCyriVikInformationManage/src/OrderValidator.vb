@@ -557,7 +557,7 @@ Partial Public Class OrderValidator
 				If Not (row.IsESchliessungenIDNull) Then
 					' In a Cliq order, a row with an electronic closure must use the PlusCliq
 					' closure.
-					If Not (row.SchliessungenRow.ID = order.Schliessungen.GetPlusCliqSchliessung.ID) Then
+					If row.SchliessungenRow IsNot Nothing AndAlso Not (row.SchliessungenRow.ID = order.Schliessungen.GetPlusCliqSchliessung.ID) Then
 						retval.Add(Properties.Resources.CheckOrder_PlusCliqPosition_NotKeyAlike, row.AuftragsPositionNr.ToString, CheckResult.ErrorType.Fehler, CheckResult.ErrorLocation.LieferPositionen)
 					End If
 				End If
