@@ -56,6 +56,8 @@ Public Class OrdersCompare
         Next
 
         'Anlagenkopf 
+        AkRow1 = Nothing
+        AkRow2 = Nothing
         Try
             AkRow1 = ds1.AnlagenKopf(0)
             AkRow2 = ds2.AnlagenKopf(0)
@@ -99,6 +101,9 @@ Public Class OrdersCompare
             ' one error.
             createListeMerkmale(ds1.Merkmale, List1, ds1.AnlagenKopf(0).IsSVA)
             createListeMerkmale(ds2.Merkmale, List2, ds2.AnlagenKopf(0).IsSVA)
+            If List1.Count <> List2.Count Then
+                fehlertext.Add("MerkmaleAnzahl ist unterschiedlich")
+            End If
 
             CompareListen("Merkmale", List1, List2, fehlertext)
         Catch ex As Exception
@@ -109,7 +114,7 @@ Public Class OrdersCompare
         List1.Clear()
         List2.Clear()
         Try
-            If ds1.Schliessungen.Select().Count <> ds2.Schliessungen.Count Then
+            If ds1.Schliessungen.Select().Count <> ds2.Schliessungen.Select().Count Then
                 fehlertext.Add("SchließungenAnzahl ist unterschiedlich")
             End If
             CreateListSchließungen(ds1.Schliessungen, List1)
@@ -123,7 +128,7 @@ Public Class OrdersCompare
         List1.Clear()
         List2.Clear()
         Try
-            If ds1.Funktionen.Select().Count <> ds2.Funktionen.Count Then
+            If ds1.Funktionen.Select().Count <> ds2.Funktionen.Select().Count Then
                 fehlertext.Add("FunktionenAnzahl ist unterschiedlich")
             End If
 
@@ -154,7 +159,7 @@ Public Class OrdersCompare
         List1.Clear()
         List2.Clear()
         Try
-            If ds1.Positionen.Select().Count <> ds2.Positionen.Count Then
+            If ds1.Positionen.Select().Count <> ds2.Positionen.Select().Count Then
                 fehlertext.Add("PositionenAnzahl ist unterschiedlich")
             End If
 
@@ -192,7 +197,7 @@ Public Class OrdersCompare
         List1.Clear()
         List2.Clear()
         Try
-            If ds1.EGruppen.Select().Count <> ds2.EGruppen.Count Then
+            If ds1.EGruppen.Select().Count <> ds2.EGruppen.Select().Count Then
                 fehlertext.Add("EGruppenAnz ist unterschiedlich")
             End If
 
