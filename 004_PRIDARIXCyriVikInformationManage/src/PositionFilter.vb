@@ -68,7 +68,7 @@ Public Class PositionFilter
 
     Public ReadOnly Property IsFilterActive() As Boolean
         Get
-            Return SPos.Any OrElse Description.Any OrElse ClosureNr.Any OrElse EClosureNr.Any OrElse ZmClousersOnly OrElse ECylindersOnly OrElse PositionNr.Any OrElse Marking.Any OrElse MarkingPridarix.Any OrElse Org.Any
+            Return SPos.Any OrElse Description.Any OrElse ClosureNr.Any OrElse EClosureNr.Any OrElse ZmClousersOnly OrElse ECylindersOnly OrElse CylinderGroupsOnly OrElse PositionNr.Any OrElse Marking.Any OrElse MarkingPridarix.Any OrElse Org.Any
         End Get
     End Property
 
