@@ -158,7 +158,7 @@ Public Class ItemCatalog
         End While
 
         SyncLock LockObj
-            Dim results = From r In Me._readResults Where r.Exception IsNot Nothing Select r.Exception
+            Dim results = (From r In Me._readResults Where r.Exception IsNot Nothing Select r.Exception).ToList()
 
             If clearResults Then Me._readResults.Clear()
             Return New List(Of Exception)(results)
@@ -239,13 +239,13 @@ Public Class ItemCatalog
 
         ' While readers are pending, applying to the whole list is deferred until the last reader
         ' completes. Manufacturers loaded in the meantime get the data on completion anyway.
-        If Me._readers.Count > 0 Then 'Wait with mks system initialization until article reading is finished
-            SyncLock LockObj
+        SyncLock LockObj
+            If Me._readers.Count > 0 Then 'Wait with mks system initialization until article reading is finished
                 Me._postLoadingActions.Add(AddressOf Me.ApplyMKSSystemDataSources)
-            End SyncLock
-        Else
-            ApplyMKSSystemDataSources()
-        End If
+                Return
+            End If
+        End SyncLock
+        ApplyMKSSystemDataSources()
     End Sub
 
 
