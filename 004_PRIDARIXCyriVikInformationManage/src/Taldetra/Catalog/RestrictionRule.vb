@@ -94,10 +94,10 @@ Namespace Taldetra.Catalog
         Private Function MatchSQLLike(value As String) As Boolean
             If _regex Is Nothing Then
                 ' Built once and cached, which stays valid because _value is read-only. Escape
-                ' runs first and leaves % and _ intact for conversion. The leading and trailing
-                ' .*? make this a contains-match: pattern "A_C" gives "^.*?A.C.*?$", which matches
+                ' runs first and leaves % and _ intact for conversion. The anchors require the
+                ' whole value to match: pattern "A_C" gives "^A.C$", which matches "ABC" but not
                 ' "xxABCyy".
-                _regex = New Regex("^.*?" & Regex.Escape(_value).Replace("%", ".*?").Replace("_", ".") & ".*?$")
+                _regex = New Regex("^" & Regex.Escape(_value).Replace("%", ".*?").Replace("_", ".") & "$")
             End If
             Return _regex.IsMatch(value)
         End Function
