@@ -262,10 +262,22 @@ Public Class DataBaseInstaller
 
   Private Sub OnNotification(ByVal msg As String, ByVal percent As Integer)
     If NotificationEvent IsNot Nothing Then
-      ' BeginInvoke runs handlers on a thread pool thread. They may arrive out of order or after
+      ' BeginInvoke runs each handler on a thread pool thread. They may arrive out of order or after
       ' Install has returned.
-      NotificationEvent.BeginInvoke(Me, New NotificationEventArgs(msg, percent), Nothing, Nothing)
+      Dim args As New NotificationEventArgs(msg, percent)
+      For Each handler As NotificationEventHandler In NotificationEvent.GetInvocationList()
+        handler.BeginInvoke(Me, args, AddressOf EndNotification, handler)
+      Next
     End If
+  End Sub
+
+  Private Sub EndNotification(ByVal ar As IAsyncResult)
+    Dim handler As NotificationEventHandler = DirectCast(ar.AsyncState, NotificationEventHandler)
+    Try
+      handler.EndInvoke(ar)
+    Catch ex As Exception
+      Log.Error("Notification handler failed.", ex)
+    End Try
   End Sub
 
 End Class
