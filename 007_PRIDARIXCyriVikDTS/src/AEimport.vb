@@ -242,7 +242,7 @@ Public Class AEimport
                 End If
 
                 ' Runs last, so for prototypes the marking overrides any Sobez set above.
-                If isPrototyp Then positionsRow.ESchliessungenRow.Sobez = AeLine.Marking
+                If isPrototyp AndAlso positionsRow.ESchliessungenRow IsNot Nothing Then positionsRow.ESchliessungenRow.Sobez = AeLine.Marking
 
                 AEZeileCounter += 1
             End If
