@@ -221,8 +221,8 @@ Public Class AXexport
             Dim control As String = Char.ConvertFromUtf32(i)
             Dim go As Boolean = True
             While go
-                If work.IndexOf(control) > -1 Then
-                    work = work.Remove(work.IndexOf(control), 1)
+                If work.IndexOf(control, StringComparison.Ordinal) > -1 Then
+                    work = work.Remove(work.IndexOf(control, StringComparison.Ordinal), 1)
                 Else
                     go = False
                 End If
