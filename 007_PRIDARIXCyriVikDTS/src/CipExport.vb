@@ -42,7 +42,7 @@ Public Class CipExport
         cipOrder.Add("<?xml version=""1.0"" encoding=""UTF-8""?>")
         cipOrder.Add("<CIPOutgoing>")
         'Kopfdaten
-        cipOrder.Add(MakeCiPHeaderCOI(auftrag, user))
+        cipOrder.Add(MakeCiPHeaderCOI(auftrag, CiPOrderNr, user))
         Dim posnr = 1
         ' Only valid lines with an order code other than "B", a closure set and some quantity are
         ' exported, sorted by position number.
@@ -62,7 +62,7 @@ Public Class CipExport
         cipOrder.Add("<?xml version=""1.0"" encoding=""UTF-8""?>")
         cipOrder.Add("<CIPOutgoing>")
         'Kopfdaten
-        cipOrder.Add(MakeCiPHeaderCOI(auftrag, user))
+        cipOrder.Add(MakeCiPHeaderCOI(auftrag, CipOrderNr, user))
         'Positionen
         Dim posnr = 1
         ' The rows the mass determination adds as totals (its sum rows, named by these texts in the
@@ -83,10 +83,10 @@ Public Class CipExport
         Return cipOrder
     End Function
 
-    Private Shared Function MakeCiPHeaderCOI(auftrag As DsAuftrag, user As DsBenutzer.BenutzerRow) As String
+    Private Shared Function MakeCiPHeaderCOI(auftrag As DsAuftrag, CiPOrderNr As String, user As DsBenutzer.BenutzerRow) As String
         Dim header As String = "  <OrderHead " & MakeCiPElement("CIPFactory_SalesNumber", auftrag.AuftragsKopf(0).KundenNr) &
-                               MakeCiPElement("orderId", auftrag.AuftragsKopf(0).HBN)
-        Dim po As String = auftrag.AuftragsKopf(0).HBN
+                               MakeCiPElement("orderId", CiPOrderNr)
+        Dim po As String = CiPOrderNr
         If Not auftrag.AuftragsKopf(0).IsHBNNull AndAlso auftrag.AuftragsKopf(0).HBN <> "" Then po = auftrag.AuftragsKopf(0).HBN
         Return header & MakeCiPElement("purchase_order_number", po) &
                 MakeCiPElement("status", "COM") &
