@@ -13,7 +13,7 @@ Public Class BaseMapping
     ''' Only the runtime type names are written. No property values are added to info.
     ''' </summary>
     Public Sub GetObjectData(ByVal info As SerializationInfo, ByVal context As StreamingContext) Implements ISerializable.GetObjectData
-        info.AssemblyName = [GetType]().AssemblyQualifiedName
+        info.AssemblyName = [GetType]().Assembly.FullName
         info.FullTypeName = [GetType]().FullName
     End Sub
 
