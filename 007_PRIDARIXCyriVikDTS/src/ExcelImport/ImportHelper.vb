@@ -71,7 +71,7 @@ Public Class ImportHelper
                 If ascii(digit) < 65 OrElse ascii(digit) > 90 Then Exit For
                 lastUsedLetter += 1
             Next
-            columnIdx = GetColumnIndex(cellName.Substring(0, lastUsedLetter))
+            columnIdx = GetColumnIndex(cellName.ToUpper.Substring(0, lastUsedLetter))
             rowIdx = GetRowIndex(cellName.Substring(lastUsedLetter))
         Catch
             'Do nothing, belasse Werte auf -1
