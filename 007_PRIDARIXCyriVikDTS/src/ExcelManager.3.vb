@@ -182,6 +182,9 @@ Partial Public Class ExcelManager
         matrixView.DataBind(closingsDV, posView.CurrentView, False)
 
         Dim columnCount = matrixView.Columns.Count
+        ' Columns beyond the sheet's last one are left out, and False raises TooMuchClosures.
+        Dim allColumnsFit As Boolean = MatrixStartColumnIndex + columnCount <= MAX_COLUMNS_COUNT
+        If Not allColumnsFit Then columnCount = Math.Max(0, MAX_COLUMNS_COUNT - MatrixStartColumnIndex)
 
         For i As Integer = 0 To columnCount - 1
             Dim column As FunctionsMatrix.MechanicalColumn = matrixView.Columns(i)
@@ -204,7 +207,7 @@ Partial Public Class ExcelManager
             ' Same integer progress as the positions. With no columns the loop does not run.
             OnStatusChanged(((i + 1) * 100) \ columnCount, actualStep, numberOfSteps)
         Next
-        Return True
+        Return allColumnsFit
     End Function
 
     Private Sub ExportMassenermittlung(ByVal posView As PositionView, ByVal worksheet As Object, ByVal massenermittlungsTyp As Integer)
@@ -418,6 +421,8 @@ Partial Public Class ExcelManager
         Finally
             ReleaseComObject(worksheet)
             ReleaseComObject(massenermittlungsSheet)
+            ReleaseComObject(techWerteWorksheet)
+            ReleaseComObject(gsListeWorksheet)
             ReleaseComObject(excelFileObj)
             CloseExcel(app)
             Thread.CurrentThread.CurrentCulture = ci
@@ -431,6 +436,7 @@ Partial Public Class ExcelManager
     Public Function ExportExcelDsToExcel(ds As dsExcelImport, filename As FileInfo, kdSposInSobez As Boolean) As String
         Dim app As Object = Nothing
         Dim excelFileObj As Object = Nothing
+        Dim worksheet As Object = Nothing
         Dim retError As String = ""
         Dim ExcelExportExt = "xlsx"
         Dim TemplateDataExcelExport = CyriVikPath.CyriVikExcelExportTemplate
@@ -453,7 +459,7 @@ Partial Public Class ExcelManager
         Try
             app = CreateNewApplication(False)
             excelFileObj = CreateNewFile(app, TemplateDataExcelExport)
-            Dim worksheet As Object = GetWorksheet(excelFileObj, 0)
+            worksheet = GetWorksheet(excelFileObj, 0)
             ExportKopf(ds, worksheet)
             ExportGS(ds, worksheet)
             ExportLPos(ds, worksheet, kdSposInSobez)
@@ -468,6 +474,7 @@ Partial Public Class ExcelManager
         Catch ex As Exception
             retError = "Fehler: " & ex.Message
         Finally
+            ReleaseComObject(worksheet)
             ReleaseComObject(excelFileObj)
             CloseExcel(app)
         End Try
