@@ -28,7 +28,7 @@ Partial Public Class ExcelManager
 
         ' Read in all cells with spos or Closuredefinition
         Dim matrixColumns As New Dictionary(Of String, MatrixColumn)(number)
-        Dim columnIds(number) As Guid
+        Dim columnIds(number - 1) As Guid
         For index As Integer = MatrixStartColumnIndex To lastCell.X
 
 
