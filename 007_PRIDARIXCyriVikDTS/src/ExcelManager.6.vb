@@ -315,7 +315,7 @@ Partial Public Class ExcelManager
                        Not BasicHelper.CheckForKeyWords(strSchlNrKeyWord) Then
                         continueSosollposMerkmal = "B"
                     Else
-                        If currentRow.SPos.MainPart <= 0 Then
+                        If currentRow.SPos IsNot Nothing AndAlso currentRow.SPos.MainPart <= 0 Then
                             continueSosollposMerkmal = "N"
                         End If
                     End If
@@ -363,7 +363,7 @@ Partial Public Class ExcelManager
 
                     If New String() {"E"} _
                         .Contains(ds.Anlage.AnlagenSystem) _
-                            AndAlso newRow.ESchliessungenRow IsNot Nothing Then _
+                            AndAlso newRow.ESchliessungenRow IsNot Nothing AndAlso currentRow.SPos IsNot Nothing Then _
                         newRow.ESchliessungenRow.Sobez = currentRow.SPos.ToString
 
                 End If
