@@ -491,11 +491,11 @@ Partial Public Class ExcelManager
             If colName.ToUpper().Contains("BEZ") Then
                 trennzeichen = "-"c
             End If
-            ' A failing read leaves the field at its default, which counts as empty below.
+            ' A failing read is passed on to the caller.
             Try
                 drNew(c) = GetZeilenZelleWert(worksheet, vorlageninfo.VorlagenWert(colName), colIndex, trennzeichen)
             Catch ex As Exception
-
+                Throw
             End Try
 
             ' Spaces are removed from SSPos before the emptiness test, so a cell of only
