@@ -458,7 +458,7 @@ Public Class ExcelProxy
         ByVal filename As String)
         If Not String.IsNullOrEmpty(filename) Then
             Dim logoPath As String = CyriVikConfig.Current.UserConfiguration.CompanyLogoFullPath
-            If Not IO.File.Exists(logoPath) Then
+            If IO.File.Exists(logoPath) Then
                 CheckObjectIsNotNull(worksheet, "worksheet")
 
                 Try
@@ -470,10 +470,12 @@ Public Class ExcelProxy
                     Dim p As Object = worksheet.Pictures.Insert(filename)
 
                     'Size
-                    Dim bmp As Bitmap = Bitmap.FromFile(logoPath)
-                    ' The picture is scaled with BasicHelper.ReSize against a 280 by 200
-                    ' bound, using the size of the file at logoPath.
-                    Dim newSize As Size = BasicHelper.ReSize(New Size(bmp.Width, bmp.Height), New Size(280, 200))
+                    Dim newSize As Size
+                    Using bmp As Bitmap = Bitmap.FromFile(logoPath)
+                        ' The picture is scaled with BasicHelper.ReSize against a 280 by 200
+                        ' bound, using the size of the file at logoPath.
+                        newSize = BasicHelper.ReSize(New Size(bmp.Width, bmp.Height), New Size(280, 200))
+                    End Using
 
                     With p
                         .Width = newSize.Width
@@ -699,10 +701,13 @@ Public Class ExcelProxy
                 Return Point.Empty
             End If
 
+            ReleaseComObject(cell1)
+            ReleaseComObject(cell2)
             cell1 = cells.Item(1, 1)
             cell2 = cells.Item(b.Row, last.Column)
 
             If last.Column < 36 Then
+                ReleaseComObject(cell2)
                 cell2 = cells.Item(b.Row, 36)
             End If
 
