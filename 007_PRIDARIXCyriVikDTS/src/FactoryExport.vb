@@ -91,6 +91,19 @@ Public Class FactoryExport
 
         _version = version
         dsOrder = order
+        dicMecKey.Clear()
+        dicMecCyl.Clear()
+        dicKeyGroups.Clear()
+        dicGroupsNo.Clear()
+        dicElecKey.Clear()
+        dicXMech.Clear()
+        MechQty = 0
+        CylQty = 0
+        ElecQty = 0
+        GroupQty = 0
+        DoorQty = 0
+        CKeyQty = 0
+        CylGroupQty = 0
 
         If fileName.Length = 0 Then
             ' The default name is "<Kommission>_<order ID>.ikn" in Exportpath.
@@ -329,7 +342,7 @@ Public Class FactoryExport
         sSection &= "ADMIN          "
         sSection &= vbCrLf
         '' Kommission
-        sSection &= GetFixedLenghtString(_anlagenKopfZeile.AnlagenNr, " "c, 15, FillOrientation.Left)
+        sSection &= GetFixedLenghtString(If(IsNothing(_anlagenKopfZeile), Nothing, _anlagenKopfZeile.AnlagenNr), " "c, 15, FillOrientation.Left)
         sSection &= vbCrLf
         '' Kundentyp
         sSection &= GetFixedLenghtString(Nothing, " "c, 10, FillOrientation.Right)
@@ -787,8 +800,8 @@ Public Class FactoryExport
 
     Private _technologie As Common.AnlagenTyp
     ''' <summary>
-    ''' These maps and the counters are filled while the sections are built. Neither dsOrder nor
-    ''' WriteMLKfile clears them, so their contents carry over to later calls on the same instance.
+    ''' These maps and the counters are filled while the sections are built. WriteMLKfile clears
+    ''' them before each export, so nothing carries over to later calls on the same instance.
     ''' </summary>
     Private dicMecKey As New Dictionary(Of Guid, Integer)
     Private dicMecCyl As New Dictionary(Of Guid, Integer)
@@ -1105,7 +1118,7 @@ Public Class FactoryExport
                     sSection &= GetFixedLenghtString("", " "c, 10, FillOrientation.Left)
 
                     '' Camequiv1
-                    sSection &= GetFixedLenghtString(GetArtikelString(drEKey.GetPositionenRows(0)), " "c, 30, FillOrientation.Left)
+                    sSection &= GetFixedLenghtString(GetArtikelString(drEKey.GetPositionenRows.FirstOrDefault()), " "c, 30, FillOrientation.Left)
                     '' MaxLA
                     sSection &= GetFixedLenghtString("", "0"c, 6, FillOrientation.Left)
                     '' KeycodeCust
@@ -1202,10 +1215,10 @@ Public Class FactoryExport
             Else
 
                 For Each drZyl In dsOrder.Positionen.Where(Function(p) p.IsValid)
-                    ' Only positions whose ID appears in both dicMecCyl and dicMecKey produce a
+                    ' Only positions in dicMecCyl whose own key appears in dicMecKey produce a
                     ' record here.
-                    If dicMecCyl.ContainsKey(drZyl.ID) AndAlso dicMecKey.ContainsKey(drZyl.ID) Then
-                        Dim MecKeyNo As String = GetFixedLenghtString(dicMecKey(drZyl.ID).ToString, "0"c, 6, FillOrientation.Right)
+                    If dicMecCyl.ContainsKey(drZyl.ID) AndAlso Not IsNothing(drZyl.SchliessungenRow) AndAlso dicMecKey.ContainsKey(drZyl.SchliessungenRow.ID) Then
+                        Dim MecKeyNo As String = GetFixedLenghtString(dicMecKey(drZyl.SchliessungenRow.ID).ToString, "0"c, 6, FillOrientation.Right)
                         Dim MecCylNo As String = GetFixedLenghtString(dicMecCyl(drZyl.ID).ToString, "0"c, 6, FillOrientation.Right)
 
                         Dim idCombination As String = String.Format("{0}({1})", MecKeyNo, MecCylNo)
@@ -1275,7 +1288,7 @@ Public Class FactoryExport
             '' Cylinder bekommen elecnummern
             For Each drEschl In drGrp.GetESchliessungenRows
                 For Each drEF In drEschl.GetEFunktionenRowsByFK_ESchliessungen_XESchliessungenID
-                    For Each drZyl In drEF.ESchliessungenRowByFK_ESchliessungen_YESchliessungenID.GetPositionenRows.Where(Function(p) p.IsValid AndAlso Not p.IsCylinderGroupPseudoposition AndAlso Not p.IsProgrammierSchluessel)
+                    For Each drZyl In drEF.ESchliessungenRowByFK_ESchliessungen_YESchliessungenID.GetPositionenRows.Where(Function(p) p.IsValid AndAlso Not p.IsCylinderGroupPseudoposition AndAlso Not p.IsProgrammierSchluessel AndAlso dicMecCyl.ContainsKey(p.ID))
                         ' Record layout as in XGROUP, but with the 6-digit e-key number from
                         ' dicElecKey in front.
                         If dicElecKey.ContainsKey(drEF.XESchlissungenID) Then
@@ -1506,9 +1519,9 @@ Public Class FactoryExport
             Next
 
 
-            For Each drElecF In _dsOrder.EFunktionen.Where(Function(e) e.IsValid AndAlso e.YESchliessungenID = drGrp.PseudoPostionForCylinderGroup.ESchliessungenID AndAlso Not e.IsXESchlissungenIDNull)
-                ' Tag 000001 refers to an e-key through dicElecKey. The referenced e-key must have
-                ' been written in KEYELEC, or the lookup raises KeyNotFoundException.
+            For Each drElecF In _dsOrder.EFunktionen.Where(Function(e) e.IsValid AndAlso e.YESchliessungenID = drGrp.PseudoPostionForCylinderGroup.ESchliessungenID AndAlso Not e.IsXESchlissungenIDNull AndAlso dicElecKey.ContainsKey(e.XESchlissungenID))
+                ' Tag 000001 refers to an e-key through dicElecKey. E-keys that were not written in
+                ' KEYELEC are skipped.
                 Dim keyNum As String = GetFixedLenghtString(dicElecKey(drElecF.XESchlissungenID).ToString, "0"c, 6, FillOrientation.Right)
                 Dim groupNum As String = GetFixedLenghtString(drGrp.Index.ToString, "0"c, 6, FillOrientation.Right)
                 Dim status As String = "004"
