@@ -23,8 +23,10 @@ Public Class GenericFile
                 Dim line As String = sr.ReadLine()
                 Do While line IsNot Nothing
                     ' Only zero-length lines are skipped; whitespace-only lines are kept. Each
-                    ' line is split on the default ";", with one trailing ";" removed.
+                    ' line is split on the default ";", with one trailing ";" removed; when
+                    ' removeLastSeparator is False a trailing ";" is doubled first so it is kept.
                     If line.Length > 0 Then
+                        If Not removeLastSeparator AndAlso line.EndsWith(";") Then line &= ";"
                         l.Add(New GenericFileLine(line))
                     End If
                     line = sr.ReadLine()
