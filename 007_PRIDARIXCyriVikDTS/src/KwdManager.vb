@@ -187,6 +187,7 @@ Public Class KwdManager
         ValidationHelper.CheckObjectIsNotNull(Me.Order, "ds")
 
         Me._postProcessClosures = New List(Of DsAuftrag.SchliessungenRow)
+        Me._dicImportedKeylines.Clear()
 
         ' All later stages use AuftragsKopf(0) as the order head. The file's locking plan (the data
         ' of its security card) is the stored locking-plan kind, as ExportKWD reads it back.
@@ -656,8 +657,8 @@ Public Class KwdManager
                 Dim schliessungsKennzeichen As String = Nothing
                 Dim posTyp As String = l(15)
                 Dim elPos As Integer? = Nothing
-                Dim sobezS As String = l(21)
-                Dim elAnzPos As String = l(19)
+                Dim sobezS As String = l(19)
+                Dim elAnzPos As String = l(21)
                 Dim posNrFld As String = l(20)
                 Dim posNr As Integer
 
@@ -682,7 +683,7 @@ Public Class KwdManager
                 If Not String.IsNullOrEmpty(elAnzPos) Then
                     Dim myElAnzahlPos As Integer
                     If Not Integer.TryParse(elAnzPos, myElAnzahlPos) Then
-                        ThrowUnknownFieldException(l, 19)
+                        ThrowUnknownFieldException(l, 21)
                     End If
                     elPos = myElAnzahlPos
                 End If
@@ -1089,7 +1090,7 @@ Public Class KwdManager
             Case "23"
                 strSchliessungKennzeichen = "P"
             Case Else
-                ThrowUnknownFieldException(keyLine, 15)
+                ThrowUnknownFieldException(keyLine, 14)
         End Select
 
         Dim posArt As PositionenArt
@@ -1166,7 +1167,7 @@ Public Class KwdManager
                                 Else
                                     Dim parValue As String = GetLength(value)
 
-                                    If String.IsNullOrEmpty(value) Then
+                                    If String.IsNullOrEmpty(parValue) Then
                                         Throw New UserErrorException(Resources.Validation_ArticleStringWrongSyntax & " " & line.OriginalLine)
                                     End If
 
@@ -1438,7 +1439,7 @@ Public Class KwdManager
     Private Shared Function MakeDSaetze(auftrag As DsAuftrag, forIkonizer As Boolean) As IEnumerable(Of String)
         Dim retval As IEnumerable(Of String)
         If forIkonizer Then
-            retval = auftrag.Positionen.Where(Function(p) p.IsValid AndAlso p.PositionenArt = PositionenArt.Lieferposition AndAlso p.SeiteZeile.StartsWith("Z")).Select(Function(pos) MakeDSatzLp(pos, auftrag.AnlagenKopf(0).AnlagenNr, forIkonizer)).ToList
+            retval = auftrag.Positionen.Where(Function(p) p.IsValid AndAlso p.PositionenArt = PositionenArt.Lieferposition AndAlso Not p.IsSeiteZeileNull AndAlso p.SeiteZeile.StartsWith("Z")).Select(Function(pos) MakeDSatzLp(pos, auftrag.AnlagenKopf(0).AnlagenNr, forIkonizer)).ToList
         Else
             retval = auftrag.Positionen.Where(Function(p) p.IsValid AndAlso p.PositionenArt = PositionenArt.Lieferposition).Select(Function(pos) MakeDSatzLp(pos, auftrag.AnlagenKopf(0).AnlagenNr, forIkonizer)).ToList
         End If
@@ -1449,7 +1450,7 @@ Public Class KwdManager
         ' The forIkonizer output is ordered by position number, and the other output follows
         ' table order.
         If forIkonizer Then
-            retval = auftrag.Positionen.Where(Function(p) p.IsValid AndAlso p.AnzahlS > 0 OrElse p.SeiteZeile.StartsWith("S")).OrderBy(Function(p) p.AuftragsPositionNr).Select(
+            retval = auftrag.Positionen.Where(Function(p) p.IsValid AndAlso (p.AnzahlS > 0 OrElse (Not p.IsSeiteZeileNull AndAlso p.SeiteZeile.StartsWith("S")))).OrderBy(Function(p) p.AuftragsPositionNr).Select(
                Function(pos) MakeKSatzLp(pos, auftrag.AnlagenKopf(0).AnlagenNr, forIkonizer)).ToList
         Else
             retval = auftrag.Positionen.Where(Function(p) p.IsValid AndAlso p.AnzahlS > 0).Select(Function(pos) MakeKSatzLp(pos, auftrag.AnlagenKopf(0).AnlagenNr, forIkonizer)).ToList

@@ -85,6 +85,20 @@ Public Class KwdImportTests
     End Sub
 
     <Fact>
+    Public Sub AnElectronicCylinderOfAKwdFileImportsWithItsElectronicPositionAndMarking()
+        Assert.True(CyriVikContext.Current.LoginUser(LoggedInUserFixture.Login, LoggedInUserFixture.Password))
+        ' An electronic cylinder (V=E) on position 2, as File > Export > KWD writes its D line: the marking
+        ' in field 19, the position number in field 20, the electronic position in field 21.
+        Dim imported = KwdImport({"O;KWD;1;2;20240301;pridarix-Matrix;1;1;1;1;701;103;601;512;403;;;",
+                                  "L;PRIDARIX;P5;4712;H;14;ohne Zertifikat;01.03.2024;SobezKz Zylinder: (00) SobezKz Schluessel: (00);0;0;1;1;1;+CLIQ-nein",
+                                  "C;1;Front door;Z1;;Z;;;1;4712;",
+                                  "D;Front door;;;;A1/2;Z200,V=E;;;;;0000070002/02.03.2024;1;0;;0;4712;1;;E-Door;2;5;"})
+
+        Dim cylinder = imported.Positionen.Single()
+        Assert.Equal({"2", "5", "E-Door"}, {CStr(cylinder.AuftragsPositionNr), CStr(cylinder.ESchliessungenRow.ESPos), cylinder.ESchliessungenRow.Sobez})
+    End Sub
+
+    <Fact>
     Public Sub AKwdFileWithTwoGroupKeysImportsWithTheFilesPositionNumbers()
         Assert.True(CyriVikContext.Current.LoginUser(LoggedInUserFixture.Login, LoggedInUserFixture.Password))
         ' A grand master key A1 (position 1) and a group key A2 (position 2), as every GH plan with GS keys has,
