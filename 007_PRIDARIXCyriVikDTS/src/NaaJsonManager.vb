@@ -17,7 +17,7 @@ Public Class NaaJsonManager
     Public Shared Function ImportJsonFile(dateiname As String) As DsAuftrag
 
 
-        If String.IsNullOrEmpty(dateiname) Then dateiname = "C:\Users\jdoe\Desktop\project-4ce978f2-5f73-4122-b7aa-f975f8ef93c1.json"
+        If String.IsNullOrEmpty(dateiname) Then Throw New ArgumentException("No file name given.", NameOf(dateiname))
 
         Dim soutchanertObj As String = String.Empty
 
@@ -143,10 +143,12 @@ Public Class NaaJsonManager
                         rowAA.BenutzerOrt = CStr(customer("address")).Split(","c)(1).Trim()
                         rowAA.BenutzerLand = CStr(customer("address")).Split(","c)(2).Trim()
 
-                        ' The first space splits postcode from town, so the middle part must
-                        ' contain a space.
-                        rowAA.BenutzerPLZ = rowAA.BenutzerOrt.Substring(0, rowAA.BenutzerOrt.IndexOf(" "c)).Trim()
-                        rowAA.BenutzerOrt = rowAA.BenutzerOrt.Substring(rowAA.BenutzerOrt.IndexOf(" "c)).Trim()
+                        ' The first space splits postcode from town. Without a space the
+                        ' middle part stays in Ort.
+                        If rowAA.BenutzerOrt.Contains(" ") Then
+                            rowAA.BenutzerPLZ = rowAA.BenutzerOrt.Substring(0, rowAA.BenutzerOrt.IndexOf(" "c)).Trim()
+                            rowAA.BenutzerOrt = rowAA.BenutzerOrt.Substring(rowAA.BenutzerOrt.IndexOf(" "c)).Trim()
+                        End If
 
                     End If
 
