@@ -58,7 +58,12 @@ Public Class SettingsImport
             _SettingsGefunden = False
         End If
 
-        ' Once any table was read, a table named "SetTab" must exist, or this line throws.
+        ' Once any table was read, a table named "SetTab" must exist, or no settings are found.
+        If (IsNothing(Me.dsOldSettings.Tables("SetTab"))) Then
+            _SettingsGefunden = False
+            Return
+        End If
+
         If (Me.dsOldSettings.Tables("SetTab").Rows.Count > 0) Then
             _SettingsGefunden = True
         End If
