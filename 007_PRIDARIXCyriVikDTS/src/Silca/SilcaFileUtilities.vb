@@ -78,7 +78,7 @@ Public Module SilcaFileUtilities
 
             ' Add all key data
             filecontent.AddRange((From p As DsAuftrag.PositionenRow In auftrag.Positionen _
-                     Where Not p.IsSchliessungenIDNull AndAlso auftrag.TechnischenWerte.GetProfil(p.SchliessungenID).Equals(profil, StringComparison.OrdinalIgnoreCase) AndAlso (p.AnzahlS > 0 OrElse p.IsSchluessel) _
+                     Where Not p.IsSchliessungenIDNull AndAlso auftrag.TechnischenWerte.GetProfil(p.SchliessungenID).Equals(profil, StringComparison.OrdinalIgnoreCase) AndAlso (p.AnzahlS > 0 OrElse p.IsSchluessel) AndAlso Not p.SchliessungenRow.IsSchliessungsNrNull _
                      Select Line = New KeyData(auftrag, p).ToString))
 
             File.WriteAllLines(profileFilename(profil).FullName, filecontent)
