@@ -584,7 +584,7 @@ Public Class TaldetraManager
                 cme.InstallationID = installHeader.InstallationID
                 cme.InstallationHeader = installHeader
                 cme.Description = bez
-                cme.CylinderCodeType = eGroup.SchliessungenRow.SchliessungsArtID.ToVAL_KeyCodeType_ME
+                cme.CylinderCodeType = eGroup.SchliessungenRow.SchliessungsArtID.ToVAL_CylinderCodeType_ME
                 cme.CylinderCodeNumber = eGroup.ESPos
                 If Not eGroup.IsSobezNull Then
                     cme.CylinderCodeName = eGroup.Sobez
