@@ -16,7 +16,7 @@ Public Class XMLHelper
     Public Const GenericXMLStartTagForPutMKS As String = "<mks xmlns=""http://cliq.shared.lockvendor.example/factory/mks-data"" schemaVersion=""1"">"
 
     Public Shared Function GetXMLEntry(ByVal name As String, ByVal value As String, ByVal indentation As Integer) As String
-        Return GetIndentation(indentation) & String.Format("<{0}>{1}</{0}>", name, value) & vbCrLf
+        Return GetIndentation(indentation) & String.Format("<{0}>{1}</{0}>", name, System.Security.SecurityElement.Escape(value)) & vbCrLf
     End Function
 
     Public Shared Function GetXMLStartTag(ByVal name As String, ByVal indentation As Integer) As String
@@ -65,7 +65,7 @@ Public Class XMLHelper
     End Function
 
     Private Shared Function InAnfuehrungsstriche(ByVal value As String) As String
-        Return """" & value & """"
+        Return """" & System.Security.SecurityElement.Escape(value) & """"
     End Function
 
     ''' <summary>
