@@ -21,10 +21,9 @@ Friend Class FrmTipps
 
                 Try
                     With reader
-                        Do While (.Read())
+                        Do While .ReadToFollowing("item")
                             ' Each pass moves to the next item and reads the text of its link
                             ' element.
-                            .ReadToFollowing("item")
                             .ReadToFollowing("link")
                             If .NodeType = XmlNodeType.Element Then
                                 _files.Add(.ReadElementString())
@@ -33,6 +32,8 @@ Friend Class FrmTipps
                     End With
                 Catch ex As Exception
                     ' ignore
+                Finally
+                    reader.Close()
                 End Try
             End If
 
