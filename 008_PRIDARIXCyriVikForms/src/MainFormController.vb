@@ -50,7 +50,7 @@ Partial Friend NotInheritable Class MainFormController
 
         _log = LoggingManager.GetLogger(MyBase.GetType())
 
-        ' These subscriptions are made once per instance and are never removed in this class.
+        ' These subscriptions are made once per instance and are removed in GetInstance when the instance is replaced.
         AddHandler Context.SwitchToViewEvent, AddressOf OnSwitchToView
         AddHandler Context.StartEditKeyEvent, AddressOf OnStartEditKey
         AddHandler Context.AfterSaveCurrentOrder, AddressOf OnAfterSaveCurrentOrder
@@ -83,6 +83,11 @@ Partial Friend NotInheritable Class MainFormController
             _singleton = New MainFormController(mainForm)
         ElseIf Not ReferenceEquals(_singleton._mainForm, mainForm) Then
             'Als Hauptfenster wurde anderes Formular übergeben --> neue Instanz erzeugen
+            RemoveHandler Context.SwitchToViewEvent, AddressOf _singleton.OnSwitchToView
+            RemoveHandler Context.StartEditKeyEvent, AddressOf _singleton.OnStartEditKey
+            RemoveHandler Context.AfterSaveCurrentOrder, AddressOf OnAfterSaveCurrentOrder
+            RemoveHandler InfoManager.OrderManager.ConfirmCertificateEvent, AddressOf OnConfirmCertificate
+            RemoveHandler InfoManager.OrderManager.UpdateErrorEvent, AddressOf _singleton.OnUpdateError
             _singleton = New MainFormController(mainForm)
         End If
 
@@ -158,11 +163,9 @@ Partial Friend NotInheritable Class MainFormController
     End Sub
 
     Private Sub OnStartEditKey(keyId As Guid)
-        If _currentView Is Nothing OrElse TypeOf _currentView IsNot MainView_Orders Then
-            ' Unless the current view is the order list, this switches to sub view 2 of order
-            ' items. The cast below needs the current view to be a MainView_OrderItems.
-            SwitchToView(MainViewBase.View.OrderItems, 2)
-        End If
+        ' This switches to sub view 2 of order items, also from the order list; on order items
+        ' itself it only changes the sub view. The cast below needs a MainView_OrderItems.
+        SwitchToView(MainViewBase.View.OrderItems, 2)
 
         CType(_currentView, MainView_OrderItems).StartEditKey(keyId)
     End Sub
@@ -1359,6 +1362,7 @@ Partial Friend NotInheritable Class MainFormController
         Dim count As Integer = InfoManager.OrderManager.SaveNewSikaString(sika)
 
         ExceptionHandler.ShowInformation(String.Format(Localisation.Properties.Resources.SikaImport_XentriesSaved, count.ToString) & vbNewLine & sika.SikaString, "")
+        Return True
     End Function
 
     Private Sub SendRequestForLockingPlan(Optional anlagenNummer As String = "", Optional sicherungskarte As Sika = Nothing)
@@ -2724,6 +2728,7 @@ Partial Friend NotInheritable Class MainFormController
                                                          .RootFolder = Environment.SpecialFolder.Desktop}
                 If fbd.ShowDialog <> Windows.Forms.DialogResult.OK Then Exit Sub
                 Config.UserConfiguration.LastSilcaExportDir = fbd.SelectedPath
+                names = Silca.SilcaFileUtilities.GetFileNameProposals(copy, New IO.DirectoryInfo(fbd.SelectedPath), splitFiles)
                 Silca.SilcaFileUtilities.Export(copy, names)
             Else
                 ' Without a split, the proposal is stored under the empty key.
