@@ -87,7 +87,11 @@ Partial Friend Class MyApplication
             If _log.IsErrorEnabled Then _log.Error("Cannot find found languge " & lang.IsoName & " on this plattform.", ex)
         End Try
         ' the application-wide culture info is set via change-methods
-        My.Application.ChangeUICulture(lang.IsoName)
+        Try
+            My.Application.ChangeUICulture(lang.IsoName)
+        Catch ex As Exception
+            If _log.IsErrorEnabled Then _log.Error("Cannot set UI culture " & lang.IsoName & " on this plattform.", ex)
+        End Try
         ' The UI culture is changed even when no specific culture could be created; the formatting
         ' culture is changed only when one was.
         If culture IsNot Nothing Then
@@ -154,6 +158,7 @@ Partial Friend Class MyApplication
 
         Catch ex As Exception
             ' Any exception during login counts as a cancelled login, so startup terminates.
+            If _log.IsErrorEnabled Then _log.Error("Error during login.", ex)
             Return False
         End Try
     End Function
