@@ -30,7 +30,7 @@ Public Class frmCheckOrder   '2015-04-17 Klasse für Fenster in öffentlich geä
                 ' in SetCheckStatus.
                 If (CallBack IsNot Nothing) Then CallBack.BeginInvoke(Me, New NotificationEventArgs(Nothing, -1, result), Nothing, Nothing)
             Catch e As ThreadAbortException
-                ' Reached when Cancel or OK aborts the worker while the check is still running.
+                ' Reached when Cancel, OK or closing the dialog aborts the worker while the check is still running.
                 Exit Sub
             End Try
         End Sub
@@ -112,6 +112,10 @@ Public Class frmCheckOrder   '2015-04-17 Klasse für Fenster in öffentlich geä
     End Sub
 
     Private Shared Sub frmCheckOrder_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        Dim frm = TryCast(sender, frmCheckOrder)
+        If frm IsNot Nothing AndAlso frm._worker IsNot Nothing AndAlso frm._worker.IsAlive Then
+            frm._worker.Abort(False)
+        End If
         ' After closing, Instance returns Nothing until the next CreateNewInstance.
         _singleton = Nothing
     End Sub
