@@ -215,7 +215,7 @@ Partial Public Class frmMain
         tmiPreviewElectronicInstallationChart.Enabled = myValue
 
         'Filter by Template and Kundenauftragsstatus
-        myValue = orderIsLoaded AndAlso Me.CyriVikContext.CurrentAuftragsKopfRow.IsReadOnlySpl AndAlso Me.CyriVikContext.CurrentOrder.Anlage.IsSVA AndAlso Me.CyriVikContext.CurrentOrder.Kopf.ContainsTechVals
+        myValue = orderIsLoaded AndAlso Me.CyriVikContext.CurrentAuftragsKopfRow.IsReadOnlySpl AndAlso Me.CyriVikContext.CurrentOrder.Anlage IsNot Nothing AndAlso Me.CyriVikContext.CurrentOrder.Anlage.IsSVA AndAlso Me.CyriVikContext.CurrentOrder.Kopf.ContainsTechVals
         ' This value also drives the function chart items below. It requires a loaded, read-only
         ' SVA order that contains technical values.
         Me.tmiPreviewTechValues.Visible = ContextSecurityHelper.MayCreateSVAInstallations()

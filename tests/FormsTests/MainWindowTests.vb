@@ -277,6 +277,25 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub OpeningALockingPlanWithoutAnInstallationRefreshesTheMenus()
+        Assert.True(CyriVikContext.Current.LoginUser(LoggedInUserFixture.Login, LoggedInUserFixture.Password))
+        CyriVikContext.Current.CurrentOrder = Nothing
+        ' A locking plan (read-only) that has no installation record.
+        Dim plan As DsAuftrag = InfoManager.Current.OrderManager.GetNewOrder(AuftragsArt.Schliessplan, CyriVikContext.Current.CurrentUser,
+                                                                             New UserConfig(Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".config")))
+        Assert.Equal(0, plan.AnlagenKopf.Count)
+        Using main As New frmMain()
+            main.Show()
+            Application.DoEvents()
+            CyriVikContext.Current.CurrentOrder = plan
+            ' The menus follow the open plan: it can be closed, its technical values can't be previewed.
+            Assert.True(MenuItem(main.MainMenuStrip.Items, "tmiCloseOrder").Enabled)
+            Assert.False(MenuItem(main.MainMenuStrip.Items, "tmiPreviewTechValues").Enabled)
+            CyriVikContext.Current.CurrentOrder = Nothing
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub DeleteOrderOnTheOrdersToolbarDeletesTheSelectedOrder()
         Assert.True(CyriVikContext.Current.LoginUser(LoggedInUserFixture.Login, LoggedInUserFixture.Password))
         CyriVikContext.Current.CurrentOrder = Nothing
