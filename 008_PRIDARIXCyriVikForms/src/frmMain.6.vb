@@ -112,7 +112,7 @@ Partial Public Class frmMain
                 ' DateDiff counts calendar-day boundaries, not elapsed hours. A folder created on
                 ' day 1 at 23:59 counts as 10 days old on day 11.
                 If DateDiff(DateInterval.Day, IO.Directory.GetCreationTime(directory), Date.Today) >= 10 Then
-                    IO.Directory.Delete(directory)
+                    IO.Directory.Delete(directory, True)
                 End If
             Next
         Catch
@@ -296,23 +296,25 @@ Partial Public Class frmMain
         ' Same throttle as the order state refresh, but with a 3 minute window, also measured from
         ' the end of the last completed run.
         If _lastRunCheckForNewFromExtern.AddMinutes(3D) > Date.Now Then Exit Sub
-        bgwCheckForNewFromExtern.RunWorkerAsync()
+        bgwCheckForNewFromExtern.RunWorkerAsync(Controller IsNot Nothing AndAlso Controller.CurrentView IsNot Nothing AndAlso
+            Controller.CurrentView.ViewType = MainViewBase.View.Orders)
     End Sub
 
     Private Sub bgwCheckForNewFromExtern_DoWork(sender As System.Object, e As System.ComponentModel.DoWorkEventArgs) Handles bgwCheckForNewFromExtern.DoWork
-        ' Reset first so the highlight clears when a later check finds nothing new.
-        tmiPRIDARIX.BackColor = SystemColors.Control
-        tmiShowNewFromExtern.BackColor = SystemColors.Control
-        If ContextSecurityHelper.MaySeePridarixIntern AndAlso
-            Controller.CurrentView.ViewType = MainViewBase.View.Orders AndAlso
-            MainFormController.CheckForNewFromExtern Then
-            tmiPRIDARIX.BackColor = Color.PaleGoldenrod
-            tmiShowNewFromExtern.BackColor = Color.PaleGoldenrod
-        End If
+        e.Result = ContextSecurityHelper.MaySeePridarixIntern AndAlso
+            CBool(e.Argument) AndAlso
+            MainFormController.CheckForNewFromExtern
     End Sub
 
     Private Sub bgwCheckForNewFromExtern_RunWorkerCompleted(sender As System.Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgwCheckForNewFromExtern.RunWorkerCompleted
         _lastRunCheckForNewFromExtern = Date.Now
+        ' Reset first so the highlight clears when a later check finds nothing new.
+        tmiPRIDARIX.BackColor = SystemColors.Control
+        tmiShowNewFromExtern.BackColor = SystemColors.Control
+        If e.Error Is Nothing AndAlso CBool(e.Result) Then
+            tmiPRIDARIX.BackColor = Color.PaleGoldenrod
+            tmiShowNewFromExtern.BackColor = Color.PaleGoldenrod
+        End If
     End Sub
 
 #End Region
