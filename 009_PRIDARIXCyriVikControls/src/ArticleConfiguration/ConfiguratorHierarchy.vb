@@ -263,7 +263,7 @@ Partial Public Class ConfiguratorHierarchy
         cbSubChapter.DataSource = InfoManager.ArticleManager.GetFilteredSubChapterList(Me.ArticleDs, _configurator.ArticleBU, chapter, False)
         _initializing = False
         If _initializeFromCatalog Then
-            If cbSubChapter.SelectedValue.ToString().Equals(_configurator.CatalogHierarchy.Value.SubChapter.ToString()) Then
+            If cbSubChapter.SelectedValue IsNot Nothing AndAlso cbSubChapter.SelectedValue.ToString().Equals(_configurator.CatalogHierarchy.Value.SubChapter.ToString()) Then
                 cbSubChapter.SelectedValue = _configurator.CatalogHierarchy.Value.SubChapter.ToString()
                 Me.cbSubChapter_SelectedIndexChanged(Me, System.EventArgs.Empty)
             Else
@@ -278,7 +278,7 @@ Partial Public Class ConfiguratorHierarchy
     Private Sub cbSubChapter_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbSubChapter.SelectedIndexChanged
         Dim chapter, subchapter As Integer
 
-        If _initializing OrElse Not Integer.TryParse(cbChapter.SelectedValue.ToString(), chapter) OrElse Not Integer.TryParse(cbSubChapter.SelectedValue.ToString(), subchapter) Then
+        If _initializing OrElse Not Integer.TryParse(cbChapter.SelectedValue.ToString(), chapter) OrElse cbSubChapter.SelectedValue Is Nothing OrElse Not Integer.TryParse(cbSubChapter.SelectedValue.ToString(), subchapter) Then
             Return
         End If
 
