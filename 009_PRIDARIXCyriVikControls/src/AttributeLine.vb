@@ -28,7 +28,7 @@ Public Class AttributeLine
     End Property
     Public Property AttributeValue() As String
         Get
-            Return Me.cbValue.SelectedValue.ToString()
+            Return If(Me.cbValue.SelectedValue Is Nothing, String.Empty, Me.cbValue.SelectedValue.ToString())
         End Get
         Set(ByVal value As String)
             ' The flag keeps this selection from reaching the configurator, so the font is
@@ -66,7 +66,7 @@ Public Class AttributeLine
                     Exit Property
                 Else
                     Dim oldEntries As List(Of KeyValuePair(Of String, String)) = CType(Me.cbValue.DataSource, List(Of KeyValuePair(Of String, String)))
-                    If oldEntries.Count = value.Count Then
+                    If value IsNot Nothing AndAlso oldEntries.Count = value.Count Then
                         For i As Integer = 0 To oldEntries.Count - 1
                             If oldEntries(i).Key <> Properties.Resources.ComboBoxNullText Then
                                 If oldEntries(i).Key = value(i).Key Then
@@ -115,7 +115,7 @@ Public Class AttributeLine
     Private Sub SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cbValue.SelectedIndexChanged
         If Not _initializing AndAlso Not Configurator Is Nothing Then
             ' Tag must hold the attribute key sent to the configurator.
-            Configurator.AddAttribute(Me.Tag.ToString(), Me.cbValue.SelectedValue.ToString)
+            Configurator.AddAttribute(Me.Tag.ToString(), Me.AttributeValue)
             SwitchFont()
         End If
     End Sub
