@@ -49,7 +49,7 @@ Namespace Common
             ' Error dialogs are serialized across threads. The lock is held while the modal dialog
             ' is open; the same thread may enter again because Monitor locks are reentrant.
             SyncLock GetType(PRIDARIX.CyriVik.Forms.frmErrorDialog)
-                Dim _frmError As New frmErrorDialog()
+                Using _frmError As New frmErrorDialog()
                 _frmError.Init(message, ex)
 
                 Dim _InfoHelper As New PRIDARIX.CyriVik.InformationManager.InformationHelper()
@@ -70,6 +70,7 @@ Namespace Common
                 End Try
 
                 Return _frmError.ShowDialog()
+                End Using
             End SyncLock
         End Function
 
@@ -78,7 +79,7 @@ Namespace Common
                         Optional helpKeyword As String = "") As DialogResult
             ' Shares its lock with ShowQuestion because both use the same form type.
             SyncLock GetType(PRIDARIX.CyriVik.Forms.frmInformationDialog)
-                Dim _frmInformation As New frmInformationDialog()
+                Using _frmInformation As New frmInformationDialog()
                 ' A blank or whitespace-only caption falls back to the localized Information text.
                 If String.IsNullOrWhiteSpace(caption) Then
                     caption = PRIDARIX.CyriVik.Localisation.Properties.Resources.Information
@@ -89,6 +90,7 @@ Namespace Common
                     _frmInformation.Icon = captionIcon
                 End If
                 Return _frmInformation.ShowDialog()
+                End Using
             End SyncLock
         End Function
 
@@ -97,7 +99,7 @@ Namespace Common
                                            Optional captionIcon As Icon = Nothing,
                                             Optional helpKeyword As String = "") As DialogResult
             SyncLock GetType(PRIDARIX.CyriVik.Forms.frmInformationDialog)
-                Dim _frmQuestion As New frmInformationDialog()
+                Using _frmQuestion As New frmInformationDialog()
                 If String.IsNullOrWhiteSpace(caption) Then
                     caption = PRIDARIX.CyriVik.Localisation.Properties.Resources.Question
                 End If
@@ -107,6 +109,7 @@ Namespace Common
                 _frmQuestion.ShowQuestionIcon()
                 _frmQuestion.Init(message, caption, buttons, helpKeyword)
                 Return _frmQuestion.ShowDialog
+                End Using
             End SyncLock
         End Function
 
@@ -195,18 +198,6 @@ Namespace Common
                     If IsErrorEnabled Then Log.Error("Unknown exception in ExceptionHandler.", ex)
                     ShowError(PRIDARIX.CyriVik.Localisation.Properties.Resources.UnknownException, ex)
                 End If
-
-                Try
-                    If CyriVikConfig.Current.UserConfiguration.AutoErrorReports Then
-                        InfoManager.Current.OrderManager _
-                                   .LogClientException(CyriVikContext.Current.CurrentUserDs,
-                                                       CyriVikConfig.Current _
-                                                                       .UserConfiguration _
-                                                                       .ClientWebServiceUrl,
-                                                       ex)
-                    End If
-                Catch
-                End Try
 
                 Return False
             Catch exEx As Exception
@@ -314,9 +305,10 @@ Namespace Common
 
         Public Shared Function ShowCertificateQuestion(message As String, title As String) As DialogResult
             SyncLock GetType(PRIDARIX.CyriVik.Forms.frmShowCertificateQuestion)
-                Dim _frmCertificateQuestion As New frmShowCertificateQuestion
+                Using _frmCertificateQuestion As New frmShowCertificateQuestion
                 _frmCertificateQuestion.Init(message, title)
                 Return _frmCertificateQuestion.ShowDialog
+                End Using
             End SyncLock
         End Function
 
