@@ -172,8 +172,8 @@ Namespace Common
         End Sub
 
         Public Sub ShowSearchBar(ByVal enabled As Boolean)
-            If EnableItemNames IsNot Nothing Then
-                For Each search In EnableItemNames
+            If ShowHideItemNames IsNot Nothing Then
+                For Each search In ShowHideItemNames
                     Dim item As ToolStripItem = GetItem(search)
                     If item IsNot Nothing Then item.Visible = enabled
                 Next
