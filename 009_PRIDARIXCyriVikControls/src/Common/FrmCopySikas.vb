@@ -65,6 +65,7 @@ Public Class FrmCopySikas : Inherits CyriVikFormBase
             If Not tsbLogin.Checked Then
                 ' Each login makes a new client on the port chosen now; the COM3 client from the
                 ' field applies only until then.
+                If _client.IsConnected Then _client.Disconnect()
                 _client = New Gnet.SerialClient(tscComPort.Text)
                 _client.Connect()
                 _client.Login(tstbLogin.Text)
@@ -118,9 +119,13 @@ Public Class FrmCopySikas : Inherits CyriVikFormBase
 
     Private Sub TsbDelete_Click(sender As System.Object, e As System.EventArgs) Handles tsbDelete.Click
         If ExceptionHandler.ShowQuestion("Sicher? Alles wird gelöscht!", "", System.Windows.Forms.MessageBoxButtons.YesNo, Nothing, "") = System.Windows.Forms.DialogResult.No Then Exit Sub
-        _client.DeleteAllRecords()
-        ' Reading again after clearing makes the grid show the emptied reader.
-        tsbGetEntrys.PerformClick()
+        Try
+            _client.DeleteAllRecords()
+            ' Reading again after clearing makes the grid show the emptied reader.
+            tsbGetEntrys.PerformClick()
+        Catch ex As Exception
+            ExceptionHandler.ShowError(ex.Message, ex)
+        End Try
     End Sub
     Private Sub TsbSave_Click(sender As System.Object, e As System.EventArgs) Handles tsbSave.Click
         ExceptionHandler.ShowInformation(String.Format(Resources.SikaImport_XentriesSaved, SaveEntries.ToString), "", Nothing, System.Windows.Forms.MessageBoxButtons.OK, "")
