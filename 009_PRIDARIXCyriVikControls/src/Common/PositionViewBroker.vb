@@ -271,7 +271,7 @@ Namespace Common
 
         If Not _initInProcess Then
           cb.SelectedIndex = selectedIndex
-        ElseIf selectedIndex > -1 AndAlso selectedIndex < cb.Items.Count - 1 Then
+        ElseIf selectedIndex > -1 AndAlso selectedIndex < cb.Items.Count Then
           cb.SelectedIndex = selectedIndex
         ElseIf cb.SelectedIndex = -1 AndAlso cb.Items.Count > 0 Then
           cb.SelectedIndex = 0
