@@ -574,8 +574,10 @@ Public Class frmAddressBook
         'Update der Bindings
         Adressbuch = InfoManager.OrderManager.GetAddressBook
         ' Reloads whether or not the import succeeded.
-        _dvAddresses = GetAddressBookDataView(Adressbuch, _dvAddresses, tstbSearchText.Text)
+        _dvAddresses = GetAddressBookDataView(Adressbuch, Nothing, tstbSearchText.Text)
         _bs = New BindingSource(_dvAddresses, String.Empty)
+        adrDetails.DataSource = Adressbuch
+        dgvAddressBook.DataSource = _bs
 
     End Sub
 
@@ -612,7 +614,7 @@ Public Class frmAddressBook
         Dim newView As DataView
         newView = dv
         If newView Is Nothing Then
-            ' Created only once and sorted by last name. CurrentRows hides rows marked as deleted.
+            ' Created when no view is passed in and sorted by last name. CurrentRows hides rows marked as deleted.
             newView = New System.Data.DataView(CType(dt, DataTable), Nothing, dt.BenutzerNachnameColumn.ColumnName, DataViewRowState.CurrentRows)
         End If
 
