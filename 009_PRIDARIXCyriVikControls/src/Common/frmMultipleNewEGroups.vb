@@ -1,3 +1,4 @@
+Imports System.Collections.Generic
 Imports PRIDARIX.CyriVik.Common
 Imports PRIDARIX.CyriVik.Common.Exceptions
 Imports PRIDARIX.CyriVik.DataAccessLayer
@@ -74,9 +75,13 @@ Public Class frmMultipleNewEGroups
   End Sub
 
   Private Sub SetPreviewText()
+    ' InitializeComponent raises the text events before the constructor sets the key row; the
+    ' constructor's own text assignments rebuild the preview afterwards.
+    If _drSchl Is Nothing Then Return
     Dim descriptionPreview As String = String.Empty
     Dim markingPreview As String = String.Empty
     Dim markingerrorstring As String = String.Empty
+    Dim batchMarkings As New HashSet(Of String)
     ' Colours and submit are reset on every pass, so each rebuild judges the current input from
     ' scratch.
     Me.txtMarkingPatternKeys.BackColor = SystemColors.Window
@@ -93,16 +98,16 @@ Public Class frmMultipleNewEGroups
       If Not String.IsNullOrEmpty(Me.txtSuffixGroup.Text) AndAlso IsNumeric(Me.txtSuffixGroup.Text) Then
         suffix &= (CInt(Me.txtSuffixGroup.Text) + i).ToString()
         descriptionPreview &= suffix
-        ' The group name (pattern plus suffix) must fit the Bezeichnung column of EGruppen. For
-        ' example, with MaxLength 20, an 18-character pattern and suffix "100" give 1, so one
-        ' character is cut from the end of the pattern. The preview is then rebuilt with the
-        ' shorter text, and Return drops this stale pass.
-        Dim errorindex As Int32 = Me.txtDescriptionPatternGroups.Text.Length + suffix.Length - _drSchl.MyDataSet.EGruppen.BezeichnungColumn.MaxLength
-        If errorindex > 0 Then
-          Me.txtDescriptionPatternGroups.Text = Me.txtDescriptionPatternGroups.Text.Substring(0, Me.txtDescriptionPatternGroups.Text.Length - errorindex)
-          Me.SetPreviewText()
-          Return
-        End If
+      End If
+      ' The group name (pattern plus suffix) must fit the Bezeichnung column of EGruppen. For
+      ' example, with MaxLength 20, an 18-character pattern and suffix "100" give 1, so one
+      ' character is cut from the end of the pattern. The preview is then rebuilt with the
+      ' shorter text, and Return drops this stale pass.
+      Dim errorindex As Int32 = Me.txtDescriptionPatternGroups.Text.Length + suffix.Length - _drSchl.MyDataSet.EGruppen.BezeichnungColumn.MaxLength
+      If errorindex > 0 Then
+        Me.txtDescriptionPatternGroups.Text = Me.txtDescriptionPatternGroups.Text.Substring(0, Me.txtDescriptionPatternGroups.Text.Length - errorindex)
+        Me.SetPreviewText()
+        Return
       End If
       descriptionPreview &= $"{vbCrLf}"
       markingPreview &= $"{vbCrLf}"
@@ -135,7 +140,8 @@ Public Class frmMultipleNewEGroups
             Return
           End If
           ' Each generated marking that is not unique is listed. Any hit disables submit below.
-          If Not _drSchl.MyDataSet.ESchliessungen.CheckECliqMarkingIsUnique($"{Me.txtMarkingPatternKeys.Text}{suffix2}", Nothing, True) Then
+          Dim marking As String = $"{Me.txtMarkingPatternKeys.Text}{suffix2}"
+          If Not _drSchl.MyDataSet.ESchliessungen.CheckECliqMarkingIsUnique(marking, Nothing, True) OrElse (marking.Trim().Length > 0 AndAlso Not batchMarkings.Add(marking.Trim())) Then
             markingerrorstring &= $"{String.Format(Resources.CheckOrder_MarkingAllreadyExists, $"{Me.txtMarkingPatternKeys.Text}{suffix2}")}{vbCrLf}"
           End If
         End If
