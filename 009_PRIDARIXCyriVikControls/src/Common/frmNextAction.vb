@@ -34,6 +34,7 @@ Public Class frmNextAction
 
     Private _spl As DsAuftrag
     Private _SplRequested As Boolean = False
+    Private _pollStopped As Boolean = False
     Private _Sika As InformationManager.Sika
 
     ' By name, so that a machine without Verdana (Mono here) gets the default family instead of an error.
@@ -112,7 +113,7 @@ Public Class frmNextAction
         Me.BringToFront()
 
         'Drop any other function when working on a E9 installation.
-        If anlagenNr.StartsWith("E9") Then
+        If Anlagennummer.StartsWith("E9") Then
             btnOpenLockchart.Enabled = False
             btnCreateExtension.Enabled = False
             btnDocuOnlyOrder.Enabled = False
@@ -135,7 +136,14 @@ Public Class frmNextAction
         If Not IsNothing(sicherungskarte) AndAlso sicherungskarte.SikaOk AndAlso sicherungskarte.BU = ArtikelBu.PRIDARIX AndAlso
            Not OpenSpl AndAlso splRequestStarted Then
             btnOpenLockchart.Enabled = False
+            lblWaitingForLockchart.Visible = True
+            prbWaitingForLockchart.Visible = True
+            prbWaitingForLockchart.Minimum = 0
+            ' The polling loop runs for just under two minutes with a one-second sleep per pass, so about 120
+            ' steps. A maximum of 125 leaves a little room over that count.
+            prbWaitingForLockchart.Maximum = 125
             Dim waitingThread As New Thread(AddressOf LoadSplsSilent)
+            waitingThread.IsBackground = True
             waitingThread.Start()
         End If
     End Sub
@@ -313,22 +321,13 @@ Public Class frmNextAction
     End Sub
 
     Private Sub LoadSplsSilent()
-        CheckForIllegalCrossThreadCalls = False
         Dim startCheck As DateTime = DateTime.Now
 
-        lblWaitingForLockchart.Visible = True
-        prbWaitingForLockchart.Visible = True
-        prbWaitingForLockchart.Minimum = 0
-        ' The loop runs for just under two minutes with a one-second sleep per pass, so about 120
-        ' steps. A maximum of 125 leaves a little room over that count.
-        prbWaitingForLockchart.Maximum = 125
-
         Dim cyc As Integer = 0
-        While (DateDiff(DateInterval.Minute, startCheck, DateTime.Now) < 2)
-            prbWaitingForLockchart.Value += 1
+        While (DateDiff(DateInterval.Minute, startCheck, DateTime.Now) < 2) AndAlso Not _pollStopped AndAlso Not IsDisposed
+            RunOnUi(Sub() prbWaitingForLockchart.Value += 1)
             cyc += 1
             Thread.Sleep(1000)
-            Application.DoEvents()
             ' The installation's plans are fetched every 10 passes, which is about every ten
             ' seconds and roughly twelve times before the timeout.
             If cyc >= 10 Then
@@ -336,7 +335,6 @@ Public Class frmNextAction
                 Dim auftraege() As DsAuftrag = Nothing
                 InfoManager.OrderManager.GetLockingPlans(Nothing, Nothing, Nothing, CyriVikContext.CurrentUserDs,
                                                          CyriVikConfig.UserConfiguration.ClientWebServiceUrl, False, auftraege)
-                Application.DoEvents()
 
                 If auftraege IsNot Nothing AndAlso auftraege.Length > 0 Then
                     'Load the schliessplan of the current Anlagennummer
@@ -345,27 +343,49 @@ Public Class frmNextAction
                                 Function(a) String.IsNullOrEmpty(a.AuftragsKopf(0).Hinweis) AndAlso
                                             a.Anlage IsNot Nothing AndAlso a.Anlage.AnlagenNr = Anlagennummer)
 
-                    If (foundSpl IsNot Nothing) Then
-                        'Load succeeded, Schliessungsplan is loaded now, start handling of the case's current step
-                        Me.Spl = foundSpl
-                        btnOpenLockchart.Text = Localisation.Properties.Resources.ResultAction_OpenLockchart
-                        lblWaitingForLockchart.Text = Localisation.Properties.Resources.ResultAction_LockchartFound
-                        ' The bar is filled completely so that the end of the wait is visible
-                        ' whether the plan was found or not.
-                        prbWaitingForLockchart.Value = prbWaitingForLockchart.Maximum
-                        btnCreateExtension.Enabled = True
-                        btnOpenLockchart.Enabled = True
-                        btnDocuOnlyOrder.Enabled = True
-                        Application.DoEvents()
+                    If (foundSpl IsNot Nothing) AndAlso Not _pollStopped AndAlso RunOnUi(
+                        Sub()
+                            'Load succeeded, Schliessungsplan is loaded now, start handling of the case's current step
+                            Me.Spl = foundSpl
+                            btnOpenLockchart.Text = Localisation.Properties.Resources.ResultAction_OpenLockchart
+                            lblWaitingForLockchart.Text = Localisation.Properties.Resources.ResultAction_LockchartFound
+                            ' The bar is filled completely so that the end of the wait is visible
+                            ' whether the plan was found or not.
+                            prbWaitingForLockchart.Value = prbWaitingForLockchart.Maximum
+                            btnCreateExtension.Enabled = True
+                            btnOpenLockchart.Enabled = True
+                            btnDocuOnlyOrder.Enabled = True
+                            btnCliqCloneOrder.Enabled = foundSpl.AnlagenTyp.HasFlag(AnlagenTyp.CLIQ)
+                            btnCliqReturnAnnonuncement.Enabled = foundSpl.AnlagenTyp.HasFlag(AnlagenTyp.CLIQ)
+                        End Sub) Then
                         Return
                     End If
                 End If
             End If
         End While
         'Load failed or timed out
-        lblWaitingForLockchart.Text = Localisation.Properties.Resources.ResultAction_LockchartNotFound
-        prbWaitingForLockchart.Value = prbWaitingForLockchart.Maximum
-        btnOpenLockchart.Enabled = False
+        RunOnUi(
+            Sub()
+                lblWaitingForLockchart.Text = Localisation.Properties.Resources.ResultAction_LockchartNotFound
+                prbWaitingForLockchart.Value = prbWaitingForLockchart.Maximum
+                btnOpenLockchart.Enabled = False
+            End Sub)
+    End Sub
+
+    Private Function RunOnUi(action As Action) As Boolean
+        If IsDisposed OrElse Not IsHandleCreated Then Return False
+        Try
+            Invoke(action)
+            Return True
+        Catch ex As ObjectDisposedException
+            Return False
+        Catch ex As InvalidOperationException
+            Return False
+        End Try
+    End Function
+
+    Private Sub frmNextAction_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        _pollStopped = True
     End Sub
 
     'show sika/spl information
