@@ -459,6 +459,7 @@ Public Class ConfiguratorObject
             Dim SaveString As String = ArticleConfigurator.TranslateArticle(_configurator.ConfigStringForCodingSystem(Taldetra.Catalog.CodingSystemType.Article), ArticleConfigurator.GetPlatformByAnlagenKopf(_installation))
             ' Names are stored in upper case, so "ab" and "AB" refer to the same shortcut.
             Dim ConfigName As String = InputBox(PRIDARIX.CyriVik.Localisation.Properties.Resources.ArticleConfiguration_Enter_ShortCut, PRIDARIX.CyriVik.Localisation.Properties.Resources.ArticleConfiguration_Enter_ShortCut).ToUpper
+            If String.IsNullOrEmpty(ConfigName) Then Exit Sub
 
             'Save to user config
             CyriVikConfig.Current.UserConfiguration.ArticleShortCutSection.Item(ConfigName).StoredArticleString = SaveString
