@@ -99,7 +99,9 @@ Public Class CyriVikControlBase : Inherits UserControl
             If _uiScaling = 0 Then
                 ' Example: 144 DPI gives 1.5. CreateGraphics needs the control's handle,
                 ' creating it if necessary.
-                _uiScaling = Me.CreateGraphics().DpiY / 96.0F 'generells gehen wir von 96 Dpi als 100% Skalierung aus.
+                Using g As System.Drawing.Graphics = Me.CreateGraphics()
+                    _uiScaling = g.DpiY / 96.0F 'generells gehen wir von 96 Dpi als 100% Skalierung aus.
+                End Using
             End If
 
             Return _uiScaling
