@@ -105,6 +105,7 @@ Public Class DBInstall_02_InstallType
         Dim s As CyriVikConnectionString = CyriVikConnectionString.DefaultConnection
 
         If rbCreateNewServer.Checked Then
+            InstallContext.AddToExisting = False
             If chkDatabaseServerName.Checked = False Then s.InstanceName = tbDatabaseServerName.Text
             ' Nothing means the default SA user is kept.
             InstallContext.SaUserPwd = If(chkSAUser.Checked, Nothing, tbSAUser.Text)
@@ -117,8 +118,9 @@ Public Class DBInstall_02_InstallType
 
             ' The local machine name is replaced with ".", so "MYPC\SQLEXPRESS" becomes
             ' ".\SQLEXPRESS".
-            If CbxAvailableServers.Text.Contains(System.Environment.MachineName) Then
-                s.DataSource = CbxAvailableServers.Text.Replace(System.Environment.MachineName, ".")
+            If CbxAvailableServers.Text.Equals(System.Environment.MachineName, StringComparison.OrdinalIgnoreCase) OrElse _
+                CbxAvailableServers.Text.StartsWith(System.Environment.MachineName & "\", StringComparison.OrdinalIgnoreCase) Then
+                s.DataSource = "." & CbxAvailableServers.Text.Substring(System.Environment.MachineName.Length)
             Else
                 s.DataSource = CbxAvailableServers.Text
             End If
@@ -253,6 +255,7 @@ Public Class DBInstall_02_InstallType
 
     Private Sub BtnRefreshServerList_Click(sender As Object, e As EventArgs) Handles BtnRefreshServerList.Click
         RefreshServerLIst()
+        CbxAvailableServers.DataSource = _serverList
     End Sub
 #End Region
 

@@ -69,6 +69,25 @@ Public Class DatabaseWizardTests
     End Sub
 
     <Fact>
+    Public Sub InstallTypeStepSwitchedBackToANewServerNoLongerAddsToAnExistingOne()
+        ' A user who tried to add the database to an existing server and then picks a new server:
+        ' the check and the install step must treat it as a new server (whose login they create).
+        Dim context = Activator.CreateInstance(GetType(DBInstall_05_Install).Assembly.GetType("PRIDARIX.CyriVik.Controls.InstallContext", True), True)
+        Dim getConnection = GetType(DBInstall_02_InstallType).GetMethod("GetConnectionString", BindingFlags.Instance Or BindingFlags.NonPublic)
+        Using wizard As New WizardForm(), page As New DBInstall_02_InstallType()
+            wizard.SharedObject("InstallContext") = context
+            page.LoadControl(wizard)
+            GetMember(Of RadioButton)(page, "rbAddToExisting").Checked = True
+            getConnection.Invoke(page, Nothing)
+            Assert.True(CBool(context.GetType().GetField("AddToExisting").GetValue(context)))
+
+            GetMember(Of RadioButton)(page, "rbCreateNewServer").Checked = True
+            getConnection.Invoke(page, Nothing)
+            Assert.False(CBool(context.GetType().GetField("AddToExisting").GetValue(context)))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ExistingServerCheckOfTheInstallWizardTakesTheSqlLoginTheUserGives()
         ' DBInstall_02 checks a chosen existing server with the login typed in when Windows
         ' credentials are not used.
