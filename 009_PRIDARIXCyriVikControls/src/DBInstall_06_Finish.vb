@@ -134,20 +134,23 @@ Public Class DBInstall_06_Finish
                     ' The handler is registered only around this activation, so QuietShutdown is
                     ' set only by this call.
                     CurrentConfig.ConnectionStringManager.AddDatabaseChangingHandler(New AppConfig.DatabaseChangingDelegate(AddressOf HandleDatabaseChange))
+                    Try
                     If Not CurrentConfig.ConnectionStringManager.ActivateConnectionString(newConString) Then
                         Common.ExceptionHandler.ShowInformation(Localisation.Properties.Resources.Install_CouldNotActivateConnection, String.Empty, Nothing, MessageBoxButtons.OK, String.Empty)
                         ' A failed activation is not fatal; the saved connection remains and
                         ' unloading continues.
                         chkActivateConnection.Checked = False
                     End If
+                    Finally
                     CurrentConfig.ConnectionStringManager.RemoveDatabaseChangingHandler(New AppConfig.DatabaseChangingDelegate(AddressOf HandleDatabaseChange))
+                    End Try
                 End If
 
             Catch
                 Common.ExceptionHandler.ShowInformation(Localisation.Properties.Resources.Install_AddActivateConnectionError, String.Empty, Nothing, MessageBoxButtons.OK, String.Empty)
                 Return False
             End Try
-        ElseIf String.IsNullOrEmpty(ApplicationContext.CyriVikConfig.Current.ApplicationConfiguration.OnlineConnectionString) Then
+        ElseIf InstallContext.IsUserAdmin AndAlso InstallContext.LastException Is Nothing AndAlso String.IsNullOrEmpty(ApplicationContext.CyriVikConfig.Current.ApplicationConfiguration.OnlineConnectionString) Then
             ' Ticket #2990: If not only the db but also the user was created (e.g. in the case of local computer)
             ' then make sure the connection string from the new database is saved as OnlineConnectionString
             ' Otherwise, the Online Synchronization will get lost. In other words the empty OnlineConnectionString 
