@@ -103,6 +103,21 @@ Public Class DataGridDynDataSourceCell
         SetControlPositionAndSize()
     End Sub
 
+    Protected Overrides Sub OnDataGridViewChanged()
+        MyBase.OnDataGridViewChanged()
+        ' When the cell leaves its grid, the owned control is removed and released.
+        If DataGridView Is Nothing Then
+            ReleaseControl()
+        End If
+    End Sub
+
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            ReleaseControl()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
 
 #End Region
 
@@ -177,6 +192,16 @@ Public Class DataGridDynDataSourceCell
             ' size.
             _ctrl.Location = DataGridView.GetCellDisplayRectangle(ColumnIndex, RowIndex, True).Location
             _ctrl.Size = Size
+        End If
+    End Sub
+
+    Private Sub ReleaseControl()
+        If _ctrl IsNot Nothing Then
+            If _ctrl.Parent IsNot Nothing Then
+                _ctrl.Parent.Controls.Remove(_ctrl)
+            End If
+            _ctrl.Dispose()
+            _ctrl = Nothing
         End If
     End Sub
 
