@@ -20,6 +20,7 @@ Public Class DataGridDynDataSourceColumn
     Private _controlType As Type = GetType(ComboBox)
     Private _displayMember As String
     Private _valueMember As String
+    Private _grid As DataGridView
 
 #End Region
 
@@ -70,9 +71,15 @@ Public Class DataGridDynDataSourceColumn
     Protected Overrides Sub OnDataGridViewChanged()
         MyBase.OnDataGridViewChanged()
 
+        If _grid IsNot Nothing Then
+            RemoveHandler _grid.CellBeginEdit, AddressOf CellBeginEdit
+            RemoveHandler _grid.CellEndEdit, AddressOf CellEndEdit
+        End If
+        _grid = DataGridView
+
         If DataGridView IsNot Nothing Then
-            ' Handlers are added each time the column is attached to a grid. They are removed only
-            ' in Dispose, and only from the grid current at that time.
+            ' Handlers are added each time the column is attached to a grid, after being removed
+            ' from the grid the column was previously attached to.
             AddHandler DataGridView.CellBeginEdit, AddressOf CellBeginEdit
             AddHandler DataGridView.CellEndEdit, AddressOf CellEndEdit
         End If
