@@ -56,7 +56,7 @@ Public Class DataGridTreeView
             If value IsNot Nothing AndAlso TypeOf value Is ITreeViewHandlerCollection Then
                 DataBind(DirectCast(value, ITreeViewHandlerCollection))
             Else
-                    Me._treeHandler = Nothing
+                    SetTreeHandler(Nothing)
                     MyBase.DataSource = value
                 End If
 
@@ -238,10 +238,10 @@ Public Class DataGridTreeView
 
                         ' parent node
                         If treeColumn.HasRowParentTreeNodeCell(Me.Rows(rowIdx)) Then
-                            InitUndefinedCell(treeCell, treeNodeCells, colIdx)
                             If treeNodeCells(colIdx) IsNot Nothing AndAlso treeNodeCells(colIdx).RowIndex = rowIdx - 1 Then
                                 treeNodeCells(colIdx).Init(TreeState.Undefined, Nothing)
                             End If
+                            InitUndefinedCell(treeCell, treeNodeCells, colIdx)
                             ' Clearing the last value stops a row after a break in the parent
                             ' column from joining the group above the break.
                             lastColumnValue(colIdx) = Nothing
@@ -254,7 +254,7 @@ Public Class DataGridTreeView
                                 If rowIdx > 0 Then lastValue = lastColumnValue(colIdx)
 
                                 ' gleichen Wert wie Vorgänger (ist subNode)
-                                If columnValue = lastValue Then
+                                If String.Equals(columnValue, lastValue) Then
                                     ' The header is never Nothing here, because an equal value in
                                     ' the previous row means that row opened or continued a group.
                                     InitCildNodeCell(treeCell, treeNodeCells(colIdx), False)
@@ -264,7 +264,7 @@ Public Class DataGridTreeView
                                         Dim lastValue2 As String = Nothing
                                         GetRowCellAndValueAsString(rowIdx + 1, colIdx, lastValue2)
 
-                                        If columnValue = lastValue2 Then
+                                        If String.Equals(columnValue, lastValue2) Then
                                             ' Zeilen Header
                                             InitTreeNodeCell(treeCell, treeNodeCells, colIdx, False)
                                         Else
