@@ -108,8 +108,9 @@ Public Class DatabaseConnections
 
     Private Sub btnActivate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnActivate.Click
         If _currentConfig.ConnectionStringManager.ActivateConnectionString(_currentEntry) Then
+            Dim activatedEntry As ConnectionString = _currentEntry
             RefreshAll()
-            ActivateGridRow(_currentEntry)
+            ActivateGridRow(activatedEntry)
         End If
     End Sub
 
