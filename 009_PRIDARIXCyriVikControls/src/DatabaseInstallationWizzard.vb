@@ -30,9 +30,13 @@ Public NotInheritable Class DatabaseInstallationWizzard
                 si.Verb = "runas"
                 si.UseShellExecute = True
                 si.Arguments = "cd"
-                ' If the elevation prompt is declined, Process.Start throws and Application.Exit
-                ' is not reached.
-                Process.Start(si)
+                ' If the elevation prompt is declined, Process.Start throws and this instance
+                ' returns without exiting.
+                Try
+                    Process.Start(si)
+                Catch ex As System.ComponentModel.Win32Exception
+                    Return
+                End Try
                 Application.Exit()
                 Return
             End If
@@ -64,6 +68,7 @@ Public NotInheritable Class DatabaseInstallationWizzard
             ' config is still Nothing here when there is no main form and the caller passed none.
             wizzard.ControlsCollection.Add(New DBInstall_06_Finish(config))
             wizzard.ShowDialog()
+            wizzard.Dispose()
             If Not String.IsNullOrEmpty(connectionstring) Then
                 InfoManager.Configure(connectionstring, CyriVikContext.Current.CurrentLanguage.Id)
 
