@@ -18,8 +18,9 @@ Public Class FilterStrip
             Dim btn As ToolStripButton = DirectCast(e.Item, ToolStripButton)
             If btn IsNot Nothing AndAlso btn.CheckOnClick AndAlso btn.Checked Then
                 Dim bounds As New Rectangle(Point.Empty, e.Item.[Size])
-                Dim brush As New SolidBrush(PRIDARIX.CyriVik.Common.PositionLineColors.FilterSetBackgroundColor)
-                e.Graphics.FillRectangle(brush, bounds)
+                Using brush As New SolidBrush(PRIDARIX.CyriVik.Common.PositionLineColors.FilterSetBackgroundColor)
+                    e.Graphics.FillRectangle(brush, bounds)
+                End Using
             Else
                 MyBase.OnRenderButtonBackground(e)
             End If
