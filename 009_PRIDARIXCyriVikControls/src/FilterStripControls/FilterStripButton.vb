@@ -39,6 +39,8 @@ Public Class FilterStripButton
 
 #Region "Methods"
 
+    Private _generatedImage As Bitmap
+
     ''' <summary>
     ''' The image is swapped only when the display style shows an image and both icons are set.
     ''' Otherwise Image stays as it was.
@@ -52,7 +54,10 @@ Public Class FilterStripButton
                 Me.ImageChecked IsNot Nothing AndAlso Me.ImageUnchecked IsNot Nothing Then
 
             ' ToBitmap creates a new Bitmap on every toggle.
-            Me.Image = (If(Me.Checked, Me.ImageChecked, Me.ImageUnchecked)).ToBitmap()
+            Dim oldImage As Bitmap = _generatedImage
+            _generatedImage = (If(Me.Checked, Me.ImageChecked, Me.ImageUnchecked)).ToBitmap()
+            Me.Image = _generatedImage
+            If oldImage IsNot Nothing Then oldImage.Dispose()
         End If
     End Sub 'Button_CheckedChanged
 #End Region
