@@ -685,7 +685,7 @@ Namespace FunctionsMatrix
 
                     ' Repaint current changed column's content
                     Dim currrect2 As Rectangle = fromMatrixRectangle(p.ChangedColumns(ix).ColumnExpandedRectangle)
-                    If Not currrect.IsEmpty Then Repaint(currrect2)
+                    If Not currrect2.IsEmpty Then Repaint(currrect2)
                 Next
             End If
         End Sub
@@ -896,7 +896,7 @@ Namespace FunctionsMatrix
                 If y <> oldPos.Y Then
                     Me.AutoScrollPosition = New Point(-oldPos.X, -y)
 
-                    Dim evType As ScrollEventType = IIf(oldPos.Y > y, ScrollEventType.SmallDecrement, ScrollEventType.SmallIncrement)
+                    Dim evType As ScrollEventType = IIf(y > oldPos.Y, ScrollEventType.SmallDecrement, ScrollEventType.SmallIncrement)
                     OnScroll(New ScrollEventArgs(evType, -oldPos.Y, -y, ScrollOrientation.VerticalScroll))
                 End If
 
@@ -919,7 +919,7 @@ Namespace FunctionsMatrix
                 If x <> oldPos.X Then
                     Me.AutoScrollPosition = New Point(-x, -oldPos.Y)
 
-                    Dim evType As ScrollEventType = IIf(oldPos.X > x, ScrollEventType.SmallDecrement, ScrollEventType.SmallIncrement)
+                    Dim evType As ScrollEventType = IIf(x > oldPos.X, ScrollEventType.SmallDecrement, ScrollEventType.SmallIncrement)
                     OnScroll(New ScrollEventArgs(evType, -oldPos.X, -x, ScrollOrientation.HorizontalScroll))
                 End If
             End If
