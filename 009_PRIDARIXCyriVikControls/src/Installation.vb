@@ -162,7 +162,7 @@ Public Class Installation
     ''' </summary>
     <ComponentModel.Category("Behavior"), _
         ComponentModel.Description("Determines wether to check system changes. Set to false for new orders"), _
-        ComponentModel.DefaultValue(True), _
+        ComponentModel.DefaultValue(False), _
         ComponentModel.Localizable(False), _
         ComponentModel.Browsable(True)> _
     Public Property CheckSystemType() As Boolean
@@ -311,8 +311,8 @@ Public Class Installation
             Me.tbSpecialDesign.Text = _configurator.ConfigString
             ' The special design button is enabled only in edit mode, so this call takes the
             ' transfer branch: it validates, persists and leaves edit mode.
-            Me.btnEditOrTransfer_Click(Me.btnEditOrTransfer, System.EventArgs.Empty)
             chbxSVA.Checked = _configurator.ConfigString.Contains("SVA=J")
+            Me.btnEditOrTransfer_Click(Me.btnEditOrTransfer, System.EventArgs.Empty)
         End If
         sonderdesign.Dispose()
     End Sub
@@ -330,6 +330,7 @@ Public Class Installation
             Dim dialog As New frmEntriesFromStoredSikas(tbInstallationNumber.Text)
             dialog.ShowDialog()
             If dialog.DialogResult = DialogResult.OK Then CheckAndPersistSika(dialog.Sicherungskarte)
+            dialog.Dispose()
         End If
     End Sub
     Private Sub chbSVA_Click(ByVal sender As Object, ByVal e As EventArgs) Handles chbxSVA.Click
@@ -346,13 +347,13 @@ Public Class Installation
         Me.RefreshMksInfo()
     End Sub
     Protected Overrides Function ProcessCmdKey(ByRef msg As System.Windows.Forms.Message, ByVal keyData As System.Windows.Forms.Keys) As Boolean
-        ' Return is consumed here to refresh the lookup. Other keys are reported as not handled.
-        If keyData = Keys.[Return] Then
+        ' Return is consumed here in edit mode to refresh the lookup. Other keys go to the base handling.
+        If keyData = Keys.[Return] AndAlso _inEdit Then
             Me.RefreshMksInfo()
             Return True
         End If
 
-        Return False
+        Return MyBase.ProcessCmdKey(msg, keyData)
     End Function
 
 
@@ -783,7 +784,7 @@ Public Class Installation
         Else
             ' Parts without "=" are skipped. Only the text before the first "=" and between the
             ' first and second "=" is used.
-            For Each keyValuePair As String In CyriVikConfig.UserConfiguration.LastNewInstallationConfig.Split(","c).Where(Function(s) s.Contains("="))
+            For Each keyValuePair As String In presetString.Split(","c).Where(Function(s) s.Contains("="))
                 Select Case keyValuePair.Split("="c)(0)
                     Case "Supplier"
                         cbSupplier.SelectedValue = keyValuePair.Split("="c)(1)
@@ -805,6 +806,7 @@ Public Class Installation
             Me.chbxSVA.Checked = presetString.Contains("SVA=J")
             ' Writes the preset to the row only if the control is in edit mode.
             Me.PersistChanges()
+            Return True
         End If
     End Function
 #End Region
@@ -950,6 +952,7 @@ Public Class Installation
                         RaiseEvent SikaAdded(Me, sika)
                     Else
                         ExceptionHandler.ShowInformation(validationResult, Properties.Resources.InstallationValidation_ValidationFailed)
+                        Me._sikaExists = False
                         Dim allowCliqGo As Boolean = Not Me.SuitableOrder Is Nothing AndAlso Not Me.SuitableOrder.Kopf Is Nothing AndAlso Me.SuitableOrder.Kopf.CliqGo
                         Me.Initialize(allowCliqGo)
                     End If
