@@ -72,27 +72,29 @@ Public Class KartenLeser
 #Region "Methods"
 
     Public Shared Function GetSikaString() As String
-        Dim live As New KartenLeser
-        live.ShowDialog()
-        If live.OK Then
-            Return live.SikaString
-        Else
-            ' Nothing means the dialog closed without passing the timing checks.
-            Return Nothing
-        End If
+        Using live As New KartenLeser
+            live.ShowDialog()
+            If live.OK Then
+                Return live.SikaString
+            Else
+                ' Nothing means the dialog closed without passing the timing checks.
+                Return Nothing
+            End If
+        End Using
     End Function
 
 
     Public Shared Function AddSikaToOrder(ByVal sikaRow As DataAccessLayer.DsAuftrag.SikaStringsRow) As Boolean
-        Dim live As New KartenLeser
-        live.ShowDialog()
-        If live.OK Then
-            ' The row is written only on success and left unchanged otherwise.
-            sikaRow.SiKaString = live.SikaString
-            Return True
-        Else
-            Return False
-        End If
+        Using live As New KartenLeser
+            live.ShowDialog()
+            If live.OK Then
+                ' The row is written only on success and left unchanged otherwise.
+                sikaRow.SiKaString = live.SikaString
+                Return True
+            Else
+                Return False
+            End If
+        End Using
     End Function
 
 #End Region
