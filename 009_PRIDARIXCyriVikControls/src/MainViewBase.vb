@@ -456,9 +456,10 @@ Public Class MainViewBase
                     .ShippingAdress = order.Kopf.AuftragsAdressenRowByFK_ALAAdresse
                 ElseIf order.AnlagenKopf.Any AndAlso order.AnlagenKopf(0).AuftragsAdressenRow Is Nothing Then
                     'AUS PERFORMANCE GRÜNDEN IMMER DEN ERSTEN ABFRAGEN, RAUS GILT NUR FÜR MATRIX online, BARCODE UND DIALOG!!!!
-                    Dim f As New frmAddressBook(Nothing, frmAddressBook.OpenMode.AddressPicker)
-                    f.ShowDialog()
-                    .ShippingAdress = f.SelectedContact
+                    Using f As New frmAddressBook(Nothing, frmAddressBook.OpenMode.AddressPicker)
+                        f.ShowDialog()
+                        .ShippingAdress = f.SelectedContact
+                    End Using
                 End If
             End If
             Dim printingOrder As DsAuftrag = order
@@ -619,7 +620,10 @@ Public Class MainViewBase
         SetNotificationText(notificationText, 5000, True)
     End Sub
     Public Sub SetNotificationText(ByVal notificationText As String, ByVal interval As Integer, Optional ByVal disableWithAnimation As Boolean = True)
-        Dim size = CreateGraphics.MeasureString(LblViewTitle.Text + notificationText, Me.LblViewTitle.Font)
+        Dim size As System.Drawing.SizeF
+        Using g As System.Drawing.Graphics = CreateGraphics()
+            size = g.MeasureString(LblViewTitle.Text + notificationText, Me.LblViewTitle.Font)
+        End Using
         ' Text that contains a line break, or that would not fit beside the title (title plus
         ' text measured wider than the label), goes to a message box instead of the label.
         If notificationText.Contains(System.Environment.NewLine) OrElse size.Width > Me.LblViewTitle.Size.Width Then
