@@ -280,6 +280,8 @@ Public Class MainViewFunctions
         RemoveHandler CyriVikContext.BeginClosingCurrentOrder, AddressOf OnBeginClosingCurrentOrder
         RemoveHandler CyriVikContext.BeforeSaveCurrentOrder, AddressOf OnBeforeSaveCurrentOrder
         RemoveHandler CyriVikContext.AfterSaveCurrentOrder, AddressOf OnAfterSaveCurrentOrder
+        RemoveHandler CyriVikContext.SuspendOrderChangeTrackingEvent, AddressOf OnSuspendOrderChangeTracking
+        RemoveHandler CyriVikContext.ResumeOrderChangeTrackingEvent, AddressOf OnResumeOrderChangeTracking
 
         RemoveHandler UserPreferenceChanged, AddressOf VisualStyleChanged
 
