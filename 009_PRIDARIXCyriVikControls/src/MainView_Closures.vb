@@ -487,8 +487,8 @@ Public Class MainView_Closures
 #Region " Helper "
 
     ''' <summary>
-    ''' Later assignments win: AllowUserToDeleteRows always ends as Not _readOnlyOrderIndex,
-    ''' whatever the two blocks above set. Only tsbDelete.Enabled keeps their result.
+    ''' Later assignments win: AllowUserToDeleteRows keeps the result of the two blocks above,
+    ''' but always ends False for a read-only order. tsbDelete.Enabled keeps their result.
     ''' </summary>
     Private Sub configureControlsEnableState()
         If tsbFilterGSClosures.Checked AndAlso Not _readOnlyOrderIndex Then
@@ -505,7 +505,7 @@ Public Class MainView_Closures
         End If
 
         dgClosures.ReadOnly = _readOnlyOrderIndex
-        dgClosures.AllowUserToDeleteRows = Not _readOnlyOrderIndex
+        dgClosures.AllowUserToDeleteRows = dgClosures.AllowUserToDeleteRows AndAlso Not _readOnlyOrderIndex
 
         colSPos.ReadOnly = True
 
