@@ -302,6 +302,7 @@ Public Class MainView_MassDetermination
             ShowStatusBarText()
             ' 02.12.2010 BugTracker 1508
             Call PositionFilterBroker.RefreshFilterAppearance(CyriVikContext.CurrentAuftragsKopfRow, True)
+            SetToolTipTexts()
         End If
     End Sub
 
