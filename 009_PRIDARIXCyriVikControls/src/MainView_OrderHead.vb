@@ -587,7 +587,9 @@ Partial Public Class MainView_OrderHead
         If CyriVikContext.CurrentOrder.AnlagenKopf.DeleteAnlagenKopf(_curInstallation.AnlagenNr) Then
             Dim bindingList As List(Of KeyValuePair(Of String, Guid)) = BindingHelper.CreateBindableInstallationList(CurrentHeader.GetAuftragsKopf_AnlagenKopfRows, False)
             lbInstallations.DataSource = bindingList
-            lbInstallations.SelectedIndex = 0
+            If lbInstallations.Items.Count > 0 Then
+                lbInstallations.SelectedIndex = 0
+            End If
             OnSelectedInstallationChanged(Nothing, Nothing)
         End If
     End Sub
@@ -739,7 +741,7 @@ Partial Public Class MainView_OrderHead
     ''' when the order type allows it, then locks that box.
     ''' </summary>
     Private Sub cbxDocuOnly_CheckStateChanged(sender As Object, e As EventArgs) Handles cbxDocuOnly.CheckStateChanged
-        If Not _initializing Then
+        If Not _initializing AndAlso Not IsNothing(CurrentAuftrag) Then
             Select Case cbxDocuOnly.CheckState
                 Case CheckState.Indeterminate
                     cbxDocuOnly.BackColor = _cbxBackColorError
