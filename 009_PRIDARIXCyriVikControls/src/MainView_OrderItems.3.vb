@@ -144,6 +144,7 @@ Partial Public Class MainView_OrderItems
         RemoveHandler CyriVikContext.CurrentPositionView.OnFilterChanged, AddressOf FilterChanged
         RemoveHandler tsbShowDeliveryItems.Click, AddressOf HandleEvents
         RemoveHandler tsbShowGroupKeys.Click, AddressOf HandleEvents
+        RemoveHandler tsbShowElectronicKeys.Click, AddressOf HandleEvents
         RemoveHandler tsbSearchReplace.Click, AddressOf HandleEvents
         RemoveHandler ctlConfiguratorObject.DataPersistet, AddressOf InvalidateActiveGrid
         RemoveHandler ctlConfiguratorHierarchy.DataPersistet, AddressOf InvalidateActiveGrid
