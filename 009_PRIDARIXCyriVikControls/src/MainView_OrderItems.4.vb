@@ -271,7 +271,7 @@ Partial Public Class MainView_OrderItems
 
         ' Must stay in sync with tsbDeleteItem and tmiDeleteItem, which both take this one
         ' value.
-        Dim aTmiDeleteItemEnabled As Boolean = WriteMode OrElse OrderType = Enums.AuftragsArt.[ReadOnly] AndAlso
+        Dim aTmiDeleteItemEnabled As Boolean = (WriteMode OrElse OrderType = Enums.AuftragsArt.[ReadOnly]) AndAlso
              aCurrentSelectedRows.AnyRowSelected AndAlso
              Not (aCurrentSelectedRows.AnyRowsCylinderGroups OrElse
                   (SelectedElementIsMClosure AndAlso SystemType = AnlagenTyp.EC_Y))
