@@ -88,7 +88,7 @@ Partial Public Class MainView_OrderItems
 
                     ' Prüfen, ob die Kopfnummer korrekt geschrieben wurde
                     For Each aktAnlagenKopf As AuftragsKopf_AnlagenKopfRow In _curOrder.GetAuftragsKopf_AnlagenKopfRows()
-                        If aktAnlagenKopf.AnlagenKopfRow.AnlagenNr = value Then
+                        If aktAnlagenKopf.AnlagenKopfRow.AnlagenNr.ToUpper() = value Then
                             e.Value = aktAnlagenKopf.AnlagenKopfId
                             ' Artikelbu updaten.
                             If aktAnlagenKopf.AnlagenKopfRow IsNot Nothing AndAlso Not aktAnlagenKopf.AnlagenKopfRow.IsProfilAusfuehrungNull Then
@@ -284,7 +284,7 @@ Partial Public Class MainView_OrderItems
                         End If
                     Else
                         'check if user tryes to change closure type on an engraved closure or if closure type is already set
-                        If (currentPosition.SchliessungenRow.IsSchliessungsArtIDNull() AndAlso Not String.IsNullOrEmpty(entry)) OrElse Not currentPosition.SchliessungenRow.SchliessungsArtID.Equals(entry) Then
+                        If (currentPosition.SchliessungenRow.IsSchliessungsArtIDNull() AndAlso Not String.IsNullOrEmpty(entry)) OrElse (Not currentPosition.SchliessungenRow.IsSchliessungsArtIDNull() AndAlso Not currentPosition.SchliessungenRow.SchliessungsArtID.Equals(entry)) Then
                             ' Closures marked "B" may not change their type, the same rule as for
                             ' the designation.
                             If Not currentPosition.SchliessungenRow.IsAuftragskennzeichenIDNull AndAlso currentPosition.SchliessungenRow.AuftragskennzeichenID = "B" Then
