@@ -167,7 +167,7 @@ Partial Public Class MainView_OrderItems
             Loop While (Not selectedItem.IsValueValid(propertyName, valueToCopy)) AndAlso counter < 100
 
             'if all else fails, inform user
-            If counter >= 100 Then
+            If Not selectedItem.IsValueValid(propertyName, valueToCopy) Then
                 OnMatrixNotification(Me, New NotificationEventArgs(Resources.Marking_CountForwarfFailed))
                 Return
             End If
