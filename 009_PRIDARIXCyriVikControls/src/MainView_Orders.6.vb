@@ -24,6 +24,7 @@ Partial Public Class MainView_Orders
     Private Sub RefreshFilterAppearance()
         _initializing = True
         SuspendLayout()
+        Try
 
         tsbFilterOwn.Checked = Not String.IsNullOrEmpty(_currentOrderFilter.Owner)
         tsbFilterDone.Checked = If(_currentOrderFilter.HideDone.HasValue, _currentOrderFilter.HideDone.Value, False)
@@ -89,8 +90,10 @@ Partial Public Class MainView_Orders
             TddDocOnly.RefreshView()
         End If
 
-        ResumeLayout()
-        _initializing = False
+        Finally
+            ResumeLayout()
+            _initializing = False
+        End Try
     End Sub
 
     ''' <summary>
@@ -300,20 +303,23 @@ Partial Public Class MainView_Orders
     Private Sub ValidateAllRows(cancelToken As CancellationToken)
         ' The upper bound is fixed when the loop starts, while rows can change during the pass,
         ' hence the count check inside.
-        For i As Int32 = 0 To dgvOrders.Rows.Count - 1
+        ' The count is read on the UI thread; if the grid can no longer be reached, no row is checked.
+        Dim rowCount As Int32 = 0
+        Try
+            rowCount = CInt(dgvOrders.Invoke(New Func(Of Int32)(Function() dgvOrders.Rows.Count)))
+        Catch exception As Exception
+        End Try
+        For i As Int32 = 0 To rowCount - 1
             Try
                 If cancelToken.IsCancellationRequested Then
                     Exit For
                 End If
-                If dgvOrders.Rows.Count < i Then
+                Dim rowIndex As Int32 = i
+                If CInt(dgvOrders.Invoke(New Func(Of Int32)(Function() dgvOrders.Rows.Count))) <= rowIndex Then
                     Exit For
                 End If
                 ' nur sichtbare kontrollieren
-                If Not dgvOrders.Rows(i).State.HasFlag(DataGridViewElementStates.Displayed) Then
-                    Continue For
-                End If
-
-                Dim curRow As DsAuftrag.AuftragsKopfRow = GetCurrentRow(i)
+                Dim curRow As DsAuftrag.AuftragsKopfRow = DirectCast(dgvOrders.Invoke(New Func(Of DsAuftrag.AuftragsKopfRow)(Function() GetDisplayedRow(rowIndex))), DsAuftrag.AuftragsKopfRow)
                 If curRow Is Nothing Then
                     Continue For
                 End If
@@ -404,6 +410,10 @@ Partial Public Class MainView_Orders
     Private Sub HandleChangeCellColor(e As ChangeCellColorEventArgs)
         Try
             If dgvOrders Is Nothing Then Exit Sub
+            If dgvOrders.InvokeRequired Then
+                dgvOrders.Invoke(New Action(Of ChangeCellColorEventArgs)(AddressOf HandleChangeCellColor), e)
+                Exit Sub
+            End If
             ' The row or column may no longer exist when the colour is applied; a negative column
             ' index is ignored.
             If dgvOrders.Rows.Count - 1 < e.RowIndex Then Exit Sub
@@ -426,6 +436,13 @@ Partial Public Class MainView_Orders
 
     Private Function GetCurrentRow(rowIndex As Integer) As DsAuftrag.AuftragsKopfRow
         Return dgvOrders.Rows(rowIndex).GetCurrentRow(Of DsAuftrag.AuftragsKopfRow)()
+    End Function
+
+    Private Function GetDisplayedRow(rowIndex As Integer) As DsAuftrag.AuftragsKopfRow
+        If rowIndex >= dgvOrders.Rows.Count OrElse Not dgvOrders.Rows(rowIndex).State.HasFlag(DataGridViewElementStates.Displayed) Then
+            Return Nothing
+        End If
+        Return GetCurrentRow(rowIndex)
     End Function
 
     Private Function GetCurrentSelectedRow(rowIndex As Integer) As DsAuftrag.AuftragsKopfRow
