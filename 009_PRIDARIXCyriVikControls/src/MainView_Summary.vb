@@ -215,7 +215,9 @@ Public Class MainView_Summary
                     _columnFlter.Add(dgSummary.Columns(cIDX).Name)
                 End If
             Next
-            Me.tstbxHideColumnsText.Text &= BasicHelper.SPosBereichAufloesen(_columnFlter.ToString)
+            Dim columnNames(_columnFlter.Count - 1) As String
+            _columnFlter.CopyTo(columnNames, 0)
+            Me.tstbxHideColumnsText.Text &= BasicHelper.SPosBereichAufloesen(String.Join(",", columnNames))
             Me.tstbxHideColumnsText.Text = BasicHelper.RemoveDoubleEntrysFromString(Me.tstbxHideColumnsText.Text)
             _columnFlter = New StringCollection
             ' The text box holds the full hide list. The collection is rebuilt from its comma
