@@ -102,8 +102,8 @@ Namespace ProgressBarDlg
                     _infoManager.OrderManager.UpdateStoredSikas(_infoManager.OrderManager.GetStoredSikas(False))
                 End If
 
-                ' The temporary part files are deleted only after the archive is created. If
-                ' compression throws, the Catch skips the deletion.
+                ' The temporary part files are deleted after the archive is created. If
+                ' compression throws, the Catch deletes them and passes the error on.
                 Try
                     Compression.ExportFilesZipFile(_destFile, allFiles.ToArray())
 
@@ -111,6 +111,10 @@ Namespace ProgressBarDlg
                         f.Delete()
                     Next
                 Catch
+                    For Each f In allFiles
+                        f.Delete()
+                    Next
+                    Throw
                 End Try
             End If
         End Sub
