@@ -33,8 +33,8 @@ Namespace ProgressBarDlg
             MyBase.New(dialog)
             Me._infoManager = infoManager
             ' The archive is extracted when the worker is constructed, so InitControl can already
-            ' count the .im2 files. The folder is removed only in the Finally of DoWork, which
-            ' runs only for admins.
+            ' count the .im2 files. The folder is removed at the end of DoWork, for admins and
+            ' for other users.
             Compression.ExtractZipFile(sourceFile, Directory.CreateDirectory(_tmpPath))
         End Sub
 
@@ -158,6 +158,8 @@ Namespace ProgressBarDlg
                     ' Deletes the folder recursively, even when a step above throws.
                     Directory.Delete(_tmpPath, True)
                 End Try
+            Else
+                Directory.Delete(_tmpPath, True)
             End If
         End Sub
 
