@@ -280,12 +280,9 @@ Namespace ProgressBarDlg
 
             If Me.Dialog.InvokeRequired Then
                 Dim del As New UiThreadSyncFunctionDelegate(AddressOf ShowModalDialogExec)
-                ' EndInvoke blocks the worker thread until the modal form closes, but this branch
-                ' always returns OK, whatever the user chose; a caller on a worker thread must
-                ' read the real result through endDelegate.
-                Me.Dialog.EndInvoke(Me.Dialog.BeginInvoke(del, New Object() {parameter}))
-
-                Return DialogResult.OK
+                ' EndInvoke blocks the worker thread until the modal form closes and gives back
+                ' the result the user chose.
+                Return CType(Me.Dialog.EndInvoke(Me.Dialog.BeginInvoke(del, New Object() {parameter})), DialogResult)
             Else
                 Return ShowModalDialogExec(parameter)
             End If
@@ -311,6 +308,7 @@ Namespace ProgressBarDlg
                 CType(parameters(3), EndModalDialogDelegate).Invoke(dlg, res, params)
             End If
 
+            dlg.Dispose()
             Return res
         End Function
 
@@ -323,7 +321,7 @@ Namespace ProgressBarDlg
                 ' Invoke waits until the delegate has run on the UI thread.
                 Me.Dialog.Invoke(subDelegate, params)
             Else
-                subDelegate(params)
+                subDelegate(parameters)
             End If
         End Sub
 
@@ -334,7 +332,7 @@ Namespace ProgressBarDlg
                 Me.Dialog.EndInvoke(Me.Dialog.BeginInvoke(subDelegate, params))
                 Application.DoEvents()
             Else
-                subDelegate(params)
+                subDelegate(parameters)
             End If
         End Sub
 
@@ -346,7 +344,7 @@ Namespace ProgressBarDlg
                 Application.DoEvents()
                 Return result
             Else
-                Return functionDelegate(params)
+                Return functionDelegate(parameters)
             End If
         End Function
 
