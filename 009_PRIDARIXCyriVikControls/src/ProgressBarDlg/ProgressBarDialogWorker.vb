@@ -49,6 +49,8 @@ Namespace ProgressBarDlg
         Private _lockedTargetOrderIDs As List(Of Guid)
         ''' <summary>User used to lock orders in the target system. </summary>
         Private _targetUserId As Guid
+        ''' <summary>Orders copied to the target system. </summary>
+        Private _copiedOrderIDs As List(Of Guid)
 
         ''' <summary>
         ''' Initializes a new <see cref="MoveOrdersWorker"/> based on the given dialog and parameters. 
@@ -218,6 +220,7 @@ Namespace ProgressBarDlg
 
                 ' Use DbOrderManger of the targetDatabase directly. 
                 ' Create new orders in target database.
+                _copiedOrderIDs = lockedSrcOrderIdsDel
                 _targetDatabase.DbManager.OrderManager.UpdateOrderNeu(_auftragDs, CyriVikContext.Current.CurrentUser.AnmeldeName, New List(Of String), New Exception())
                 ' we have to remember to remove the copied orders if the process aborts
                 actionsToRevert = actionsToRevert Or RevertAction.RemoveTargetOrders
@@ -232,7 +235,7 @@ Namespace ProgressBarDlg
                 If lockedSrcOrderIdsDel.Count <> _lockedTargetOrderIDs.Count Then
 
                     ' undo partial changes 
-                    If Not Rollback(actionsToRevert) Then result = MoveOrdersWorkerResult.IncompleteRollback
+                    If Not Rollback(actionsToRevert) Then result = result Or MoveOrdersWorkerResult.IncompleteRollback
                     ' Abort on failure
                     Failure = True
                     e.Result = result Or MoveOrdersWorkerResult.TargetOrderUnlocked
@@ -261,19 +264,26 @@ Namespace ProgressBarDlg
                 If readOnlyOrdersLockedSrc.Count > 0 Then _sourceDatabase.DbManager.OrderManager.UnlockOrders(readOnlyOrdersLockedSrc)
 
                 'Delete non readonly order 
-                If ordersToDelete.Count > 0 AndAlso Not CheckDeleteResult(_sourceDatabase.DbManager.OrderManager.DeleteLockedOrders(_sourceUser.ID, ordersToDelete), ordersToDelete) Then
+                Dim deleteResult As Dictionary(Of Guid, Integer) = If(ordersToDelete.Count > 0, _sourceDatabase.DbManager.OrderManager.DeleteLockedOrders(_sourceUser.ID, ordersToDelete), Nothing)
+                If deleteResult IsNot Nothing AndAlso Not CheckDeleteResult(deleteResult, ordersToDelete) Then
+                    ' Copies whose source order was deleted stay in the target and are unlocked;
+                    ' the other copies are removed again.
+                    Dim movedIds As List(Of Guid) = ordersToDelete.FindAll(Function(id) deleteResult.ContainsKey(id) AndAlso deleteResult(id) = 0)
+                    _lockedTargetOrderIDs.RemoveAll(Function(id) movedIds.Contains(id))
+                    _copiedOrderIDs.RemoveAll(Function(id) movedIds.Contains(id))
+                    If movedIds.Count > 0 Then _targetDatabase.DbManager.OrderManager.UnlockOrders(movedIds)
                     Failure = True
-                    e.Result = MoveOrdersWorkerResult.SourceOrderNotRemoved
+                    e.Result = If(Rollback(actionsToRevert), MoveOrdersWorkerResult.SourceOrderNotRemoved, MoveOrdersWorkerResult.SourceOrderNotRemoved Or MoveOrdersWorkerResult.IncompleteRollback)
                     Return
                 End If
 
                 ' now that the source orders have been deleted, we do not need to unlock them any more 
                 _lockedSrcOrderIDs = Nothing
+                actionsToRevert = RevertAction.None                    ' no need to rollback any more
 
                 ' unlock the destination orders
                 _targetDatabase.DbManager.OrderManager.UnlockOrders(_lockedTargetOrderIDs)
 
-                actionsToRevert = RevertAction.None                    ' no need to rollback any more
                 ' Success
                 Failure = (result And MoveOrdersWorkerResult.Failure) = MoveOrdersWorkerResult.Failure
                 e.Result = result
@@ -331,9 +341,9 @@ Namespace ProgressBarDlg
 
             If (revertActions And RevertAction.RemoveTargetOrders) = RevertAction.RemoveTargetOrders Then
                 Try
-                    For Each id As Guid In _lockedSrcOrderIDs
+                    For Each id As Guid In _copiedOrderIDs
                         ' Orders locked in the target were already deleted above. This deletes the
-                        ' remaining source-locked ids that hold no target lock, for example when
+                        ' remaining copied ids that hold no target lock, for example when
                         ' LockOrders threw and _lockedTargetOrderIDs is still Nothing.
                         If _lockedTargetOrderIDs Is Nothing OrElse Not _lockedTargetOrderIDs.Contains(id) Then
                             _targetDatabase.DbManager.OrderManager.DeleteOrder(id)
