@@ -64,15 +64,15 @@ Public Class UserDataControl
             GetValue(txtMobile, _ds.Benutzer.MobilColumn.Ordinal)
             GetValue(txtMail, _ds.Benutzer.MailColumn.Ordinal)
             GetValue(txtLoginname, _ds.Benutzer.AnmeldeNameColumn.Ordinal)
-            'set lengths
-            txtSurname.MaxLength = _ds.Benutzer.NachnameColumn.MaxLength
-            txtName.MaxLength = _ds.Benutzer.VornameColumn.MaxLength
-            txtPhone.MaxLength = _ds.Benutzer.TelColumn.MaxLength
-            txtFax.MaxLength = _ds.Benutzer.FaxColumn.MaxLength
-            txtMobile.MaxLength = _ds.Benutzer.MobilColumn.MaxLength
-            txtMail.MaxLength = _ds.Benutzer.MailColumn.MaxLength
-            txtLoginname.MaxLength = _ds.Benutzer.AnmeldeNameColumn.MaxLength
         End If
+        'set lengths
+        txtSurname.MaxLength = _ds.Benutzer.NachnameColumn.MaxLength
+        txtName.MaxLength = _ds.Benutzer.VornameColumn.MaxLength
+        txtPhone.MaxLength = _ds.Benutzer.TelColumn.MaxLength
+        txtFax.MaxLength = _ds.Benutzer.FaxColumn.MaxLength
+        txtMobile.MaxLength = _ds.Benutzer.MobilColumn.MaxLength
+        txtMail.MaxLength = _ds.Benutzer.MailColumn.MaxLength
+        txtLoginname.MaxLength = _ds.Benutzer.AnmeldeNameColumn.MaxLength
     End Sub
 
     Public Function PersistChanges() As Boolean
