@@ -68,6 +68,7 @@ Public Class WindowsClipboard
         ' The worker receives a copy of the rows. ShowDialog blocks until the dialog closes.
         proBar.AddWorker(New Controls.ProgressBarDlg.PasteFromClipboardWorker(proBar, grid, columnIndex, startRowIndex, rows.ToArray(), specification))
         proBar.ShowDialog()
+        proBar.Dispose()
 
     End Sub
 
@@ -93,7 +94,7 @@ Public Class WindowsClipboard
             If String.IsNullOrEmpty(input) Then
                 Return True
             End If
-            Return input.ContainsTabs OrElse input.ContainsReturns
+            Return Not (input.ContainsTabs OrElse input.ContainsReturns)
         End Function
 
     End Class
