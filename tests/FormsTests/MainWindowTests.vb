@@ -252,6 +252,29 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub CliqCloneWizardKeepsOnlyTheInstallationOfTheNumberTypedLast()
+        Assert.True(CyriVikContext.Current.LoginUser(LoggedInUserFixture.Login, LoggedInUserFixture.Password))
+        For Each number As String In {"E7000011", "E7000012"}
+            LoggedInUserFixture.SaveNewOrder(AuftragsArt.Schliessplan, number)
+        Next
+        ' The wizard loads the plan of E7000011; the user then types E7000012 instead.
+        Dim context As New Wizards.Cliq.CliqWizardContext() With {.SuggestedAnlNr = "E7000011", .OrderType = AuftragsArt.Zusatzbestellung}
+        Using wizard As New PRIDARIX.CyriVik.AdvancedControls.WizardForm() With {.QuietShutdown = True}, answer As New Timer() With {.Interval = 100}
+            Dim firstStep As New Wizards.Cliq.CliqWizard01CollectData(context)
+            wizard.ControlsCollection.Add(firstStep)
+            AddHandler answer.Tick, AddressOf AnswerInformationDialogsOk
+            answer.Start()
+            wizard.Show()
+            WaitUntil(Function() firstStep.ButtonNextEnabled)
+            firstStep.Controls.Find("txtAnlNr", True).Single().Text = "E7000012"
+            WaitUntil(Function() context.Lockchart IsNot Nothing AndAlso context.Lockchart.Kopf.Anlage.AnlagenNr = "E7000012" AndAlso firstStep.ButtonNextEnabled)
+            answer.Stop()
+
+            Assert.Equal({"E7000012"}, context.Order.AnlagenKopf.Select(Function(a) a.AnlagenNr))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub DuplicateOrderOpensACopyOfTheOpenOrder()
         ' As the administrator (the user management test logs another user in).
         Assert.True(CyriVikContext.Current.LoginUser(LoggedInUserFixture.Login, LoggedInUserFixture.Password))

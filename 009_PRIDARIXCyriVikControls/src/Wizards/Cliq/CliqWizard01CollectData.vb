@@ -120,12 +120,13 @@ Public Class CliqWizard01CollectData
             If Not ContextSecurityHelper.MayUseSavedSikas Then
                 Exit Sub
             End If
-            Dim frm As New frmEntriesFromStoredSikas(txtAnlNr.Text)
-            frm.ShowDialog()
-            If frm.DialogResult <> DialogResult.OK Then
-                Exit Sub
-            End If
-            sika = frm.Sicherungskarte
+            Using frm As New frmEntriesFromStoredSikas(txtAnlNr.Text)
+                frm.ShowDialog()
+                If frm.DialogResult <> DialogResult.OK Then
+                    Exit Sub
+                End If
+                sika = frm.Sicherungskarte
+            End Using
         End If
 
         If sika Is Nothing Then
@@ -200,21 +201,33 @@ Public Class CliqWizard01CollectData
             If CliqWizardContext.AnlagenNr.Equals(txtAnlNr.Text.Trim, StringComparison.OrdinalIgnoreCase) Then
                 Exit Sub
             End If
-            Context("CliqWizardContext") = _cont
+            If Context IsNot Nothing Then
+                Context("CliqWizardContext") = _cont
+            End If
+            ' Delete, not Clear: Clear throws while the order's link rows reference the header;
+            ' Delete removes them with it (cascade).
+            For Each oldHeader As DsAuftrag.AnlagenKopfRow In CliqWizardContext.Order.AnlagenKopf.ToList()
+                oldHeader.Delete()
+            Next
         End If
-        _bgGetSpl.RunWorkerAsync()
+        lblInfo.Text = Localisation.Properties.Resources.Info_LoadingLockchart
+        _bgGetSpl.RunWorkerAsync(txtAnlNr.Text.Trim)
     End Sub
 
 #Region "BackgroundWorker"
     Private WithEvents _bgGetSpl As New BackgroundWorker
 
     Private Sub GetInstallHeader(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles _bgGetSpl.DoWork
-        lblInfo.Text = Localisation.Properties.Resources.Info_LoadingLockchart
-        CliqWizardContext.Lockchart = InfoManager.Current.OrderManager.GetLatestLockchart(txtAnlNr.Text.Trim)
-        lblInfo.Text = String.Empty
+        CliqWizardContext.Lockchart = InfoManager.Current.OrderManager.GetLatestLockchart(CStr(e.Argument))
     End Sub
 
     Private Sub GetInstallHeaderCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles _bgGetSpl.RunWorkerCompleted
+        lblInfo.Text = String.Empty
+        If e.Error IsNot Nothing Then
+            CliqWizardContext.Lockchart = Nothing
+            Common.ExceptionHandler.ShowInformation(e.Error.Message, "", Nothing, MessageBoxButtons.OK, "")
+            Exit Sub
+        End If
         ' On these exits no installation row is added, so Next stays disabled.
         If CliqWizardContext.Lockchart Is Nothing OrElse Not CliqWizardContext.Lockchart.AuftragsKopf.Any Then
             Common.ExceptionHandler.ShowInformation(Localisation.Properties.Resources.ErrorMessage_NoLockchartFound, "", Nothing, MessageBoxButtons.OK, "")
