@@ -103,9 +103,9 @@ Public Class CliqWizard02Markings
         Get
             Dim itm As ComboBoxItem
             If cbMarkingKeys.Visible Then
-                itm = DirectCast(cbMarkingKeys.SelectedItem, ComboBoxItem)
+                itm = CType(cbMarkingKeys.SelectedItem, ComboBoxItem)
             Else
-                itm = DirectCast(cbMarkingCyls.SelectedItem, ComboBoxItem)
+                itm = CType(cbMarkingCyls.SelectedItem, ComboBoxItem)
             End If
             Return itm.Text
         End Get
