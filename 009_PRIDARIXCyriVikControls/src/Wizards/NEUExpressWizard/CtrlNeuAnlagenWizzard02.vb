@@ -59,6 +59,7 @@ Public Class CtrlNeuAnlagenWizzard02
                 ' checked state is still saved to ZZperGroup on unload.
                 cbxCCperGroup.Checked = True
                 grbxCCperGroup.Visible = False
+                If ctxt.AnlagenArt = "KHZ" Then rbAllCylinders.Checked = True Else rbOnlyCC.Checked = True
                 grbxZUE.Visible = True
                 grbxZUE.Location = New Point(370, 40)
 
@@ -107,10 +108,10 @@ Public Class CtrlNeuAnlagenWizzard02
         ctxt.AnzZylProGruppe = nbxNoOfCyl.Value
         ctxt.ZZforAll = cbxCommonCC.Checked
         ctxt.ZZperGroup = cbxCCperGroup.Checked
-        ' Only the all-cylinders choice rewrites the type. Otherwise AnlagenArt keeps its current
-        ' value.
-        If rbAllCylinders.Checked Then
-            ctxt.AnlagenArt = "KHZ"
+        ' Only the "KHZ" and "ZUE" types are rewritten from the all-cylinders choice. Otherwise
+        ' AnlagenArt keeps its current value.
+        If ctxt.AnlagenArt = "KHZ" OrElse ctxt.AnlagenArt = "ZUE" Then
+            ctxt.AnlagenArt = If(rbAllCylinders.Checked, "KHZ", "ZUE")
         End If
         Return MyBase.UnloadControl
     End Function
@@ -157,8 +158,12 @@ Public Class CtrlNeuAnlagenWizzard02
         cbxCCperGroup.Checked = Not cbxCCperGroup.Checked
     End Sub
 
-    Private Sub lblCommonCC_Click(sender As Object, e As EventArgs) Handles lblCommonCC.Click, lblDescrCommonCC.Click, lblZUE.Click
+    Private Sub lblCommonCC_Click(sender As Object, e As EventArgs) Handles lblCommonCC.Click, lblDescrCommonCC.Click
         cbxCommonCC.Checked = Not cbxCommonCC.Checked
+    End Sub
+
+    Private Sub lblZUE_Click(sender As Object, e As EventArgs) Handles lblZUE.Click
+        If rbAllCylinders.Checked Then rbOnlyCC.Checked = True Else rbAllCylinders.Checked = True
     End Sub
 End Class
 End Namespace
