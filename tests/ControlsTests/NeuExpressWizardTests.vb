@@ -39,4 +39,26 @@ Public Class NeuExpressWizardTests
         Assert.Equal(6 + 6, order.Funktionen.Count)
     End Sub
 
+    <Fact>
+    Public Sub PlatformStepGoesOnOnlyOnceAPlatformIsChosen()
+        Dim order As DsAuftrag = PRIDARIX.CyriVik.InformationManager.InfoManager.Current.OrderManager.GetNewOrder()
+        order.AuftragsKopf.AddNewAuftragsKopfRow(Enums.AuftragsArt.Neuanlage, "n")
+        Dim context As New CtrlNeuAnlagenWizzard01.NeuExpressContext() With {.Order = order, .AnlagenArt = "GH"}
+
+        Using wizard As New WizardForm(), platform As New CtrlNeuAnlagenWizzard03()
+            wizard.SharedObject("NEUExpressContext") = context
+            wizard.ControlsCollection.Add(platform)
+            wizard.Show()
+            Dim nextButton = wizard.Controls.Find("btnNext", True).Single()
+            ' A fresh order has no platform, so the header would get no system.
+            Assert.False(nextButton.Enabled)
+
+            CType(platform.GetType().GetProperty("rbD11Protec2", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(platform), RadioButton).Checked = True
+            Assert.True(nextButton.Enabled)
+            Assert.True(platform.UnloadControl())
+        End Using
+
+        Assert.Equal("D11", order.AnlagenKopf(0).AnlagenSystem)
+    End Sub
+
 End Class

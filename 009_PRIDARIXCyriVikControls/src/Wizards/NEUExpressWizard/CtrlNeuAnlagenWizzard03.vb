@@ -56,8 +56,8 @@ Namespace Wizards.NEUExpressWizard
         ''' </summary>
         Public Overrides ReadOnly Property ButtonNextEnabled() As Boolean
             Get
-                ' Next is always enabled, even before a platform is chosen.
-                Return True
+                ' Next is enabled once a platform is chosen.
+                Return Me.rbD11Protec2.Checked OrElse Me.rbSK6SW.Checked OrElse Me.rbSK6VectorRib.Checked OrElse Me.rbSK6VectorRibExtra.Checked OrElse Me.rbRW6.Checked OrElse Me.rbRadienProfile.Checked OrElse Me.rbRadienProfileExtra.Checked OrElse Me.rbRadienProfileSW.Checked
             End Get
         End Property
 
@@ -93,6 +93,7 @@ Namespace Wizards.NEUExpressWizard
             ElseIf Me.rbRadienProfileSW.Checked Then
                 Me.picbxPlatform.Image = My.Resources.SK6_RadienProfilSperrwelle
             End If
+            OnStatusChanged(EventArgs.Empty)
         End Sub
 
         Public Overrides Function UnloadControl() As Boolean
@@ -130,9 +131,6 @@ Namespace Wizards.NEUExpressWizard
                     If nec.SVA Then
                         .IsSVA = True
                     End If
-                    ' This needs at least one AuftragsKopf row. CalculationOnly is copied only for
-                    ' this choice.
-                    ds.AuftragsKopf(0).CalculationOnly = nec.CalculationOnly
                 ElseIf Me.rbSK6VectorRibExtra.Checked Then
                     .AnlagenSystem = "SK6"
                     .ProfilAusfuehrung = "26"
@@ -150,6 +148,10 @@ Namespace Wizards.NEUExpressWizard
                     .ProfilAusfuehrung = "29"
                 End If
             End With
+            ' CalculationOnly is written for every choice; it holds only for an SVA header.
+            If ds.AuftragsKopf.Rows.Count > 0 Then
+                ds.AuftragsKopf(0).CalculationOnly = nec.CalculationOnly AndAlso ankr.IsSVA
+            End If
             Return MyBase.UnloadControl
         End Function
 
