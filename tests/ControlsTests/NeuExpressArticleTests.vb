@@ -57,8 +57,11 @@ Public Class NeuExpressArticleTests
                 Next
             Next
         End Using
-        ' Three finishes of the double and the half cylinder, and of the knob cylinder with each of its eight knobs.
-        Assert.Equal(3 + 3 + 3 * 8, written.Distinct().Count())
+        ' Each finish of the double and the half cylinder, and of the knob cylinder with each of its eight knobs:
+        ' SK6 offers MV, MG, MP; D11 MP and CS (MV is disabled there, so the wizard sets MP).
+        Dim finishCount = If(system = "D11", 2, 3)
+        Assert.Equal(finishCount + finishCount + finishCount * 8, written.Distinct().Count())
+        If system = "D11" Then Assert.DoesNotContain(written, Function(a) a.Contains("OF=MV"))
 
         For Each article In written
             ' A cylinder of the plan, as the wizard's last step makes it.

@@ -123,13 +123,13 @@ Namespace Wizards.NEUExpressWizard
                 grbxOF.Enabled = False
                 grbxL.Enabled = False
             ElseIf rbDZ.Checked Then
-                rbMV.Checked = True
+                CheckDefaultVariant()
                 txtbxLA.Text = defaultLValue.ToString()
                 txtbxLB.Text = defaultLValue.ToString()
             ElseIf rbKNF.Checked Then
                 grbxKNF.Visible = True
                 lblKNF.Visible = True
-                rbMV.Checked = True
+                CheckDefaultVariant()
                 txtbxLA.Text = defaultLValue.ToString()
                 txtbxLB.Text = defaultLValue.ToString()
                 ' The default must be an item loaded in LoadControl: "95" for RW6, "2MV"
@@ -140,8 +140,16 @@ Namespace Wizards.NEUExpressWizard
                 ' "30".
                 txtbxLB.Enabled = False
                 txtbxLB.Text = ""
-                rbMV.Checked = True
+                CheckDefaultVariant()
                 txtbxLA.Text = defaultLValue.ToString()
+            End If
+        End Sub
+
+        Private Sub CheckDefaultVariant()
+            If rbMV.Enabled Then
+                rbMV.Checked = True
+            ElseIf rbMP.Enabled Then
+                rbMP.Checked = True
             End If
         End Sub
 
