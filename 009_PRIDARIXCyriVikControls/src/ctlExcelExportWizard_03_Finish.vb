@@ -132,7 +132,8 @@ Public Class ctlExcelExportWizard_03_Finish
         ' The preference is saved in every case, even when the box was hidden after an error.
         APPCTX.CyriVikConfig.Current.UserConfiguration.ExcelExportDefaultOpenNewFile = chkOpenFile.Checked
 
-        If Me.InstallContext.LastException Is Nothing AndAlso chkOpenFile.Checked Then
+        If Me.InstallContext.LastException Is Nothing AndAlso String.IsNullOrEmpty(Me._errorMsg) _
+           AndAlso chkOpenFile.Checked Then
             Dim proc As System.Diagnostics.Process = Nothing
             ' The export folder is remembered only when the file is also opened. For example,
             ' D:\Export\A17.xlsx stores D:\Export.
