@@ -112,7 +112,7 @@ Public Class ctlExcelImportWizard_01_CollectData
             'Loading starten
             If _order.Kopf.AuftragsArt = AuftragsArt.Neuanlage Then
                 rdbNewOrder.Checked = True
-                txtAnlNr.Text = (_order.Anlage.AnlagenNr)
+                If Not _order.Anlage Is Nothing Then txtAnlNr.Text = (_order.Anlage.AnlagenNr)
             ElseIf _order.Kopf.AuftragsArt = AuftragsArt.Erweiterung Then
                 rdbExtension.Checked = True
                 If Not _order.Anlage Is Nothing Then
@@ -327,8 +327,8 @@ Public Class ctlExcelImportWizard_01_CollectData
         If e.KeyCode = Keys.Enter Then
             txtAnlNr.Text = txtAnlNr.Text.ToUpper
             CheckAnlagendaten(txtAnlNr.Text.Trim)
+            e.Handled = True
         End If
-        e.Handled = True
     End Sub
 
     ''' <summary>
@@ -393,7 +393,7 @@ Public Class ctlExcelImportWizard_01_CollectData
 
     Private Function CheckLockchart() As Boolean
 
-        _fehlerliste.Clear()
+        _fehlerliste = New List(Of Exceptions.ImportException)
         Dim _excelman As New ExcelManager()
 
         ' This replaces the list instance rather than filling it. StartExcel reads this field, so
