@@ -87,6 +87,7 @@ Public Class ctlExcelImportWizard_02_ImportProcess : Inherits AdvancedControls.W
                         infoContext.Order.MarkAsSystemBasedExtension()
                     End If
                 Catch ex As Exception
+                    Me.InstallContext.LastException = ex
                 End Try
             Else
                 ' Import ist von ICWeb erstellt worden (via xls Vorlagen).
@@ -117,6 +118,7 @@ Public Class ctlExcelImportWizard_02_ImportProcess : Inherits AdvancedControls.W
                     ' back and closes instead of advancing.
                     cancelWizard = planFrm.Result <> ""
                 End While
+                planFrm.Dispose()
                 Try
                     infoContext.Order.Kopf.ImportSource = DataAccessLayer.DsAuftrag.ImportSources.ExcelImport
                 Catch ex As Exception
