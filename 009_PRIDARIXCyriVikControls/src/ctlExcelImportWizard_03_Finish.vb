@@ -149,8 +149,12 @@ Public Class ctlExcelImportWizard_03_Finish : Inherits AdvancedControls.WizardCo
     ''' Runs on the worker thread. Exceptions here are not caught by the Try in UnloadControl.
     ''' </summary>
     Sub StartExcel()
-        Dim excelMgr As New ExcelManager
-        excelMgr.OpenFileAndMarkRange(InstallContext.FileName, _fehlerliste)
+        Try
+            Dim excelMgr As New ExcelManager
+            excelMgr.OpenFileAndMarkRange(InstallContext.FileName, _fehlerliste)
+        Catch ex As Exception
+            Common.ExceptionHandler.ShowError(Resources.UnknownException, ex)
+        End Try
 
 
     End Sub
