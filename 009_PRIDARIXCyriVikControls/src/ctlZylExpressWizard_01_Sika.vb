@@ -102,10 +102,11 @@ Public Class ctlZylExpressWizard_01_Sika
         ElseIf CType(sender, Button).Name = btnImportSika.Name Then
             ' Permission is checked again at click time, not only when the button state was set.
             If Not ContextSecurityHelper.MayUseSavedSikas Then Exit Sub
-            Dim frmEntriesFromStoredSikas As New frmEntriesFromStoredSikas(LastFoundAnlNr)
-            frmEntriesFromStoredSikas.ShowDialog()
-            If Not frmEntriesFromStoredSikas.DialogResult = DialogResult.OK Then Exit Sub
-            sicherungsKarte = frmEntriesFromStoredSikas.Sicherungskarte
+            Using frmEntriesFromStoredSikas As New frmEntriesFromStoredSikas(LastFoundAnlNr)
+                frmEntriesFromStoredSikas.ShowDialog()
+                If Not frmEntriesFromStoredSikas.DialogResult = DialogResult.OK Then Exit Sub
+                sicherungsKarte = frmEntriesFromStoredSikas.Sicherungskarte
+            End Using
         End If
 
         If Not IsNothing(sicherungsKarte) Then
@@ -194,8 +195,9 @@ Public Class ctlZylExpressWizard_01_Sika
                 ' Without permission the label is already updated and the import button keeps its
                 ' previous state. A failed count disables import.
                 If Not ContextSecurityHelper.MayUseSavedSikas Then Exit Property
-                Dim frmEntriesFromStoredSikas As New frmEntriesFromStoredSikas(anr)
-                btnImportSika.Enabled = frmEntriesFromStoredSikas.AnzahlEintraege > 0
+                Using frmEntriesFromStoredSikas As New frmEntriesFromStoredSikas(anr)
+                    btnImportSika.Enabled = frmEntriesFromStoredSikas.AnzahlEintraege > 0
+                End Using
             Catch ex As Exception
                 btnImportSika.Enabled = False
             End Try
@@ -327,6 +329,7 @@ Public Class ctlZylExpressWizard_01_Sika
 
                 txtAnlNr.Enabled = False
             Else
+                _lastfoundAnl = Nothing
                 LastFoundAnlNr = String.Empty
                 Dim substrSchl As String() = InfoManager.Current.OrderManager.GetAnlagennummerBySchlNr(txtSchlNr.Text, CyriVikContext.Current.CurrentUserDs, CyriVikConfig.Current.UserConfiguration.ClientWebServiceUrl, False)
                 If Not IsNothing(substrSchl) AndAlso Not IsNothing(substrSchl(0)) Then
