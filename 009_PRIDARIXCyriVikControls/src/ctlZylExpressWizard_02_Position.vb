@@ -98,7 +98,9 @@ Public Class ctlZylExpressWizard_02_Position
             Case ArtikelBu.KSA '(alle Fehlernummern-Schlösser)
                 Me.txtProfile.Text = String.Empty
                 Me.txtSchlNr.Text = _searchedSchlNr
-                Me.lblInstNo.Text = String.Format(Localisation.Properties.Resources.Wizard_Anlage, _lastInstallation.AnlagenNr)
+                If Not IsNothing(_lastInstallation) Then
+                    Me.lblInstNo.Text = String.Format(Localisation.Properties.Resources.Wizard_Anlage, _lastInstallation.AnlagenNr)
+                End If
                 Me.cbxFunktionWie.Visible = Not _nurSchl
                 HandleUrSprung()
 
@@ -108,8 +110,10 @@ Public Class ctlZylExpressWizard_02_Position
                     Me.txtSchlNr.Enabled = False
                 End If
                 ' For series cylinders the installation number is used as the key number.
-                Me.txtSchlNr.Text = _lastInstallation.AnlagenNr
-                Me.lblInstNo.Text = String.Format(Localisation.Properties.Resources.Wizard_Serie, _lastInstallation.AnlagenNr)
+                If Not IsNothing(_lastInstallation) Then
+                    Me.txtSchlNr.Text = _lastInstallation.AnlagenNr
+                    Me.lblInstNo.Text = String.Format(Localisation.Properties.Resources.Wizard_Serie, _lastInstallation.AnlagenNr)
+                End If
                 '(Serienzylinder werden immer mit FunktionWie bestellt.)
                 Me.cbxFunktionWie.Visible = False
                 CbxOriginArticles.Visible = False
@@ -403,8 +407,11 @@ Public Class ctlZylExpressWizard_02_Position
             bPlus = bPlus AndAlso txtProfile.Text.Length > 0
         End If
 
-        ' Exits before the button state and FunktionWie visibility are updated.
-        If Not bPlus Then Exit Sub
+        ' Disables the add button and exits before the FunktionWie visibility is updated.
+        If Not bPlus Then
+            btnPlus.Enabled = False
+            Exit Sub
+        End If
 
         ' Artikeldaten
         Dim t As TextBox = CType(sender, TextBox)
@@ -456,7 +463,10 @@ Public Class ctlZylExpressWizard_02_Position
 
         btnPlus.Enabled = bPlus
         ' FunktionWie setzen
-        Me.cbxFunktionWie.Visible = (bPlus And _bu <> ArtikelBu.SiZy And Not _nurSchl)
+        Dim snr As DsAuftrag.SchliessungenRow = Nothing
+        Dim snrOk As Boolean = _spl Is Nothing OrElse _
+            (_snrSchl.TryGetValue(txtSchlNr.Text, snr) AndAlso snr IsNot Nothing AndAlso snr.SchliessungsArtVerwendung <> 2)
+        Me.cbxFunktionWie.Visible = (bPlus And _bu <> ArtikelBu.SiZy And Not _nurSchl And snrOk)
         If bPlus And t.Name = txtArticle.Name And _nurSchl Then btnPlus.Focus()
     End Sub
 
