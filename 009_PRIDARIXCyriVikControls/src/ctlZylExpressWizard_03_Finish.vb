@@ -119,7 +119,9 @@ Partial Public Class ctlZylExpressWizard_03_Finish
             If frmSicherungsDaten.DialogResult = DialogResult.OK Then
                 'Uebernimm Daten aus vorhandener Sicherung
                 newSika = frmSicherungsDaten.Sicherungskarte
+                frmSicherungsDaten.Dispose()
             Else
+                frmSicherungsDaten.Dispose()
                 GoTo Leave_From_Method
             End If
 
@@ -133,7 +135,9 @@ Partial Public Class ctlZylExpressWizard_03_Finish
                 'Set values to Install Context
                 With Me.InstallContext
                     .LastSika = newSika
+                    .LastInstallation = _lastInstallation
                     .BU = newSika.BU
+                    lblInstNo.Text = String.Format(Global.PRIDARIX.CyriVik.Localisation.Properties.Resources.Wizard_Anlage, _lastInstallation.AnlagenNr)
 
                     pbSika.Image = My.Resources.Sika_ok.ToBitmap
                     btnImportSika.Visible = False
