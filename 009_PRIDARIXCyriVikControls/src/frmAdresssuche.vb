@@ -196,6 +196,10 @@ Public Class frmAdresssuche
         btnReorderCylinder.Enabled = Anlage.Length > 0
         btnReorderKeys.Enabled = Anlage.Length > 0
         btnShowLastOrders.Enabled = Anlage.Length > 0
+        btnCliqCloneOrder.Enabled = Anlage.Length > 0
+        btnCliqReturnAnnouncement.Enabled = Anlage.Length > 0
+        _schliessplanvorhanden = False
+        _schliessplanauftragskopf = Nothing
 
         If Anlage.Length <> 0 Then
             ' Assigning the uppercase value goes back through the setter. If the case changed,
@@ -222,8 +226,8 @@ Public Class frmAdresssuche
 
             If _schliessplanvorhanden Then
                 btnOpenLockchart.Text = Resources.ResultAction_OpenLockchart
-                ' This takes the first header row, even if only a later row is non-empty.
-                _schliessplanauftragskopf = plan.AuftragsKopf(0)
+                ' This takes the first header row that is not an empty lock chart.
+                _schliessplanauftragskopf = plan.AuftragsKopf.First(Function(a) Not a.IsEmptyLockchart)
             Else
                 btnOpenLockchart.Text = Resources.ResultAction_RequestLockchart
                 _schliessplanauftragskopf = Nothing
