@@ -131,6 +131,10 @@ Public Class frmAutoFill
     Private Sub CheckCapabilityAndExecPreview_EventHandler(sender As Object, e As System.EventArgs) Handles cbInsertIncrement.CheckedChanged, nudIncrementStep.ValueChanged
         If _initDone Then
             CheckCapability()
+            ' A zero step only shows a message; it does not block OK or the preview.
+            If cbInsertIncrement.Checked AndAlso nudIncrementStep.Value = 0 AndAlso GetSelectedColumn() IsNot Nothing Then
+                Common.ExceptionHandler.ShowInformation("Zero incremet step value is not allowed!", Me.Text, Nothing, MessageBoxButtons.OK, String.Empty)
+            End If
             ExecPreview()
         End If
     End Sub
@@ -192,6 +196,7 @@ Public Class frmAutoFill
                 End While
                 incText = incText.Replace("{0}", incTextComplete)
             End If
+            incText = incText.Replace("{", "{{").Replace("}", "}}")
 
             If rbIncAfterText.Checked Then
                 incText &= "{0}"
@@ -200,7 +205,7 @@ Public Class frmAutoFill
             Else
                 ' Custom position works from the unpadded text and puts the number in place of
                 ' every "$".
-                incText = baseIncText.Replace("$", "{0}")
+                incText = baseIncText.Replace("{", "{{").Replace("}", "}}").Replace("{{0}}", "{0}").Replace("$", "{0}")
             End If
         End If
 
@@ -264,8 +269,9 @@ Public Class frmAutoFill
                     If Not sourceColumn.SetCellValueDelegate.Invoke(destinationCell, baseIncText) Then
                         If cbInsertIncrement.Checked Then step_back = True
                     End If
-                Catch
+                Catch ex As Exception
                     ' Any exception stops the fill. Rows written so far keep their new values.
+                    MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit For
                 End Try
             Else
@@ -280,7 +286,7 @@ Public Class frmAutoFill
 
                     If destinationCell.IsInEditMode Then
                         Dim currentValue As String = String.Empty
-                        If Not g2CurrentCell.Value Is Nothing Then currentValue = g2CurrentCell.Value.ToString
+                        If Not destinationCell.Value Is Nothing Then currentValue = destinationCell.Value.ToString
                         ' A validation callback that returns True leaves the cell unchanged.
                         If sourceColumn.AutoFillCellValueValidation Is Nothing OrElse Not sourceColumn.AutoFillCellValueValidation.Invoke(destinationCell, baseIncText, currentValue) Then
                             destinationCell.Value = baseIncText
@@ -290,6 +296,7 @@ Public Class frmAutoFill
                         step_back = True
                     End If
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit For
                 End Try
             End If
@@ -362,11 +369,6 @@ Public Class frmAutoFill
             rbFillSelectedLines.Enabled = CheckRbFillSelectedLines()
 
             lblHint.Text = String.Empty
-
-            ' A zero step only shows a message; it does not block OK or the preview.
-            If cbInsertIncrement.Checked AndAlso nudIncrementStep.Value = 0 Then
-                Common.ExceptionHandler.ShowInformation("Zero incremet step value is not allowed!", Me.Text, Nothing, MessageBoxButtons.OK, String.Empty)
-            End If
 
             ' OK stays disabled only when there is neither fill text nor an increment.
             If String.IsNullOrEmpty(cbxFillValue.Text) AndAlso Not cbInsertIncrement.Checked Then

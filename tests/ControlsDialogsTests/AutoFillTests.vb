@@ -62,6 +62,18 @@ Public Class AutoFillTests
     End Sub
 
     <Fact>
+    Public Sub ATextWithBracesIsNumberedAsItStands()
+        Using grid As New PositionsGrid("a", "b"), dialog = Open(grid, -1)
+            Mode(dialog, "rbFillAllLines")
+            Increment(dialog, "rbIncAfterText", 1, 1)
+            PositionsGrid.Part(Of ComboBox)(dialog, "cbxFillValue").Text = "Room {A} "
+            PositionsGrid.Click(dialog, "btnOK_Click")
+
+            Assert.Equal({"Room {A} 1", "Room {A} 2"}, grid.Designations())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub WithoutANumberOnlyTheSelectedLinesGetTheText()
         Using grid As New PositionsGrid("a", "b", "c", "d")
             grid.Select(0, 2)
