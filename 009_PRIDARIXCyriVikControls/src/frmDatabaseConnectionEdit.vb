@@ -205,6 +205,7 @@ Public Class frmDatabaseConnectionEdit
     End Sub
 
     Private Sub lnkCheckConnection_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lnkCheckConnection.LinkClicked
+        If ConStrMode = ConnectionStringMode.None Then Return
         Common.ExceptionHandler.ShowInformation(If(ProgressBarDialog.CheckConnectionString(GetConStr.ConnectionString) = ConnectionStringWorkerResult.Success, _
                                             PRIDARIX.CyriVik.Localisation.Properties.Resources.ConnectionOK, _
                                             PRIDARIX.CyriVik.Localisation.Properties.Resources.ConnectionFailed), "", Nothing, MessageBoxButtons.OK, "")
