@@ -126,6 +126,7 @@ Partial Public Class frmExcelPlan
                     e.Graphics.DrawString(e.Value.ToString(), Me.Font, Brushes.Blue, New PointF(rect.Y, rect.X), setFor)
                     dgvLPos.Columns(e.ColumnIndex).ToolTipText = ""
                 End If
+                setFor.Dispose()
 
                 ' Undoes the transforms in reverse order so later cells paint unrotated. Handled
                 ' stops the grid from drawing the header again over this one.
@@ -175,6 +176,7 @@ Partial Public Class frmExcelPlan
         If e.RowIndex > -1 And e.ColumnIndex > 0 Then
             Dim SpaltenID As String = e.ColumnIndex.ToString()
             Dim GSID As String = dgvGS.Rows(e.RowIndex).Cells("ID").Value.ToString()
+            Dim alterWert As String = _alterWertEdit
             If _dictGSFehler.ContainsKey(GSID) AndAlso dgvGS.Columns(e.ColumnIndex).Name = "SSPos" Then
                 dgvGS.Rows(e.RowIndex).Cells(e.ColumnIndex).Style.BackColor = _dictGSFehler(GSID)
                 dgvGS.Rows(e.RowIndex).Cells(e.ColumnIndex).ToolTipText = _dictGSTooltipText(GSID)
@@ -188,6 +190,7 @@ Partial Public Class frmExcelPlan
                 dgvGS.Rows(e.RowIndex).Cells(e.ColumnIndex).Style.BackColor = Drawing.Color.White
                 dgvGS.Rows(e.RowIndex).Cells(e.ColumnIndex).ToolTipText = ""
             End If
+            _alterWertEdit = alterWert
         End If
 
     End Sub
@@ -505,7 +508,7 @@ Partial Public Class frmExcelPlan
     End Function
 
     Private Function setAenderung(ByVal cell As DataGridViewCell, ByRef Wert As String) As Boolean
-        Dim Row As DataRow = CType(dgvLPos.DataSource, DataView)(cell.RowIndex).Row
+        Dim Row As DataRow = CType(Me.SelectedView.DataSource, DataView)(cell.RowIndex).Row
         Dim Colindex As Integer = cell.ColumnIndex
         Return setAenderung(Row, Colindex, Wert)
     End Function
@@ -633,9 +636,11 @@ Partial Public Class frmExcelPlan
             If frm.abbruch = False Then
                 ' Columns that cannot be replaced: SPosPridarix and SPos on the position tab,
                 ' SSPos on the key group tab. This is only checked when a single cell is selected.
-                Dim ausgelassen As New List(Of Integer) From {dgv.Columns("SPosPridarix").Index, dgv.Columns("SPos").Index}
+                Dim ausgelassen As List(Of Integer)
                 If tabAlles.SelectedIndex = 1 Then
                     ausgelassen = New List(Of Integer) From {dgv.Columns("SSPos").Index}
+                Else
+                    ausgelassen = New List(Of Integer) From {dgv.Columns("SPosPridarix").Index, dgv.Columns("SPos").Index}
                 End If
 
                 Dim ClColInd As Dictionary(Of String, Integer)
