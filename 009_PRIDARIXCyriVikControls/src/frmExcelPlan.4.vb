@@ -184,7 +184,7 @@ Partial Public Class frmExcelPlan
             Dim inhaltLA As String = row("LA").ToString
             Dim inhaltLB As String = row("LB").ToString
             If inhaltLA = "10" Then
-                row("LA") = inhaltLB
+                row("LA") = If(inhaltLB = "10", "", inhaltLB)
                 row("LB") = ""
                 ii += 0
             End If
