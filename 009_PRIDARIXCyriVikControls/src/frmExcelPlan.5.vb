@@ -300,7 +300,7 @@ Partial Public Class frmExcelPlan
         Next
 
         'Fehlerliste-Meldung: bestandsteilschließung, die nur neu zugeordnet werden kann.
-        If bestandsteilschließung <> "" Then fehlerListe.Add("Bestehende SPos ohne SchlNr (neu) (PosNr): " & OrdneundZusammenfassenSPos(bestandsteilschließung), ColorHinweis)
+        If bestandsteilschließung <> "" Then fehlerListe.Add("Bestehende SPos ohne SchlNr (neu) (PosNr): " & OrdneundZusammenfassenSPos(bestandsteilschließung), ColorFehler)
         'Fehlerliste-Meldung: bestandteilschließung, die wieder einer SPos zugeordnet wird aber an diejenige, die vorher schon zugeordnet wurde.
         If falscheZuordnung <> "" Then fehlerListe.Add("Falsche Zuordnung SPos<-->SchlNr (PosNr): " & OrdneundZusammenfassenSPos(falscheZuordnung), ColorFehler)
 
