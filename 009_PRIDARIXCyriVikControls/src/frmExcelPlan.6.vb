@@ -280,7 +280,7 @@ Partial Public Class frmExcelPlan
         '--- cast if tuple ----
         If feature.Split(CType("=", Char)).Length = 2 Then
           ' Pairs for which CheckIllegalFeatures returns True are not added.
-          If Not BasicHelper.CheckIllegalFeatures(CType(feature(0), String), feature.Split(CType("=", Char))(1)) Then
+          If Not BasicHelper.CheckIllegalFeatures(feature.Split(CType("=", Char))(0), feature.Split(CType("=", Char))(1)) Then
             _auftrag.Merkmale.AddMerkmal(newPos, feature.Split(CType("=", Char))(0), feature.Split(CType("=", Char))(1))
           End If
           ' --- cast as normal feature ---
