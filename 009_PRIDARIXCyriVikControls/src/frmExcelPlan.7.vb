@@ -53,7 +53,9 @@ Partial Public Class frmExcelPlan
                         intSPosen.Add(CInt(str))
                     End If
                 Else
-                    sPosen_rest.Add((str))
+                    If Not sPosen_rest.Contains(str) Then
+                        sPosen_rest.Add((str))
+                    End If
                 End If
             End If
 
