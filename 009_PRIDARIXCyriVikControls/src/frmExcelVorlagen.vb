@@ -94,11 +94,11 @@ Public Class frmExcelVorlagen
     End Sub
     ''' <summary>
     ''' These fields are also handled by UpdateZeile, and both handlers set BackColor on the same
-    ''' event. Empty input is rejected here but accepted there.
+    ''' event. Both apply the same row rule.
     ''' </summary>
     Private Sub UpdateIntegerFeld(sender As Object, e As EventArgs) Handles txtErsteZeile.TextChanged, txtSArtikel.TextChanged, txtSBez.TextChanged, txtSSPos.TextChanged, txtSobez.TextChanged, txtAnz.TextChanged
         Dim ctr As Control = sender
-        If CheckIntegerfeld(ctr.Text) Then
+        If CheckZeile(ctr.Text) AndAlso CheckLeer(ctr) Then
             ctr.BackColor = Color.White
         Else
             ctr.BackColor = Color.OrangeRed
@@ -127,12 +127,12 @@ Public Class frmExcelVorlagen
             End If
         Next
         cbxVorlagenName.DataSource = lst
-        _refresh = False
-        ' Selecting the previous name again after the flag is cleared lets the change handler
-        ' reload that template.
+        ' Selecting the previous name again while the flag is still set keeps the change handler
+        ' from reloading that template over the current entries.
         If lst.Contains(_VorlagenName) Then
             cbxVorlagenName.SelectedIndex = lst.IndexOf(_VorlagenName)
         End If
+        _refresh = False
     End Sub
 
     Private Sub RefreshData()
@@ -274,7 +274,7 @@ Public Class frmExcelVorlagen
                         ctr.BackColor = Color.White
                     End If
                 Else
-                    If Not CheckZeile(ctr.Text) OrElse (ctr.Name = txtSPos.Name AndAlso ctr.Text = "") Then
+                    If Not CheckZeile(ctr.Text) OrElse (ctr.Name = txtSSPos.Name AndAlso ctr.Text = "") Then
                         bResult = False
                         ctr.BackColor = Color.OrangeRed
                     Else
