@@ -377,13 +377,21 @@ Public Class frmNewOrder
     Private Sub LoadSplsSilent()
         Control.CheckForIllegalCrossThreadCalls = False
         Dim dtStart As DateTime = DateTime.Now
-        lblWaitingForLockchart.Visible = True
-        prbWaitingForLockchart.Visible = True
-        prbWaitingForLockchart.Minimum = 0
-        prbWaitingForLockchart.Maximum = 125
+        If Not InvokeOnUi(Sub()
+                              lblWaitingForLockchart.Visible = True
+                              prbWaitingForLockchart.Visible = True
+                              prbWaitingForLockchart.Minimum = 0
+                              prbWaitingForLockchart.Maximum = 125
+                          End Sub) Then
+            Return
+        End If
         Dim lwRequestCycle As Integer = 0
         While DateDiff(DateInterval.Minute, dtStart, DateTime.Now) < 2
-            prbWaitingForLockchart.Value += 1
+            If Not InvokeOnUi(Sub()
+                                  prbWaitingForLockchart.Value = Math.Min(prbWaitingForLockchart.Value + 1, prbWaitingForLockchart.Maximum)
+                              End Sub) Then
+                Return
+            End If
             lwRequestCycle += 1
             Thread.Sleep(1000)
             Application.DoEvents()
@@ -401,9 +409,16 @@ Public Class frmNewOrder
                 If lwSpls IsNot Nothing AndAlso lwSpls.Length > 0 Then
                     ' Only a plan for _anlnr ends the wait. Other returned plans are ignored.
                     If lwSpls.Any(Function(spl) spl = _anlnr) Then
-                        lblWaitingForLockchart.Text = Properties.Resources.ResultAction_LockchartFound
-                        prbWaitingForLockchart.Value = prbWaitingForLockchart.Maximum
-                        cbxDocuOnly.Enabled = (lwAnlagen.FirstOrDefault IsNot Nothing AndAlso lwAnlagen.First.Anlage IsNot Nothing AndAlso lwAnlagen.First.Anlage.IsSVA)
+                        Dim lwAnlnr As String = _anlnr
+                        Dim lwAnlage As DsAuftrag = Nothing
+                        If lwAnlagen IsNot Nothing Then
+                            lwAnlage = lwAnlagen.FirstOrDefault(Function(a) a IsNot Nothing AndAlso a.Anlage IsNot Nothing AndAlso a.Anlage.AnlagenNr = lwAnlnr)
+                        End If
+                        InvokeOnUi(Sub()
+                                       lblWaitingForLockchart.Text = Properties.Resources.ResultAction_LockchartFound
+                                       prbWaitingForLockchart.Value = prbWaitingForLockchart.Maximum
+                                       cbxDocuOnly.Enabled = (lwAnlage IsNot Nothing AndAlso lwAnlage.Anlage.IsSVA)
+                                   End Sub)
                         Return
                     End If
                 End If
@@ -412,10 +427,24 @@ Public Class frmNewOrder
 
         End While
         ' Reached on timeout. The bar is filled whether or not a plan was found.
-        lblWaitingForLockchart.Text = Properties.Resources.ResultAction_LockchartNotFound
-        prbWaitingForLockchart.Value = prbWaitingForLockchart.Maximum
+        InvokeOnUi(Sub()
+                       lblWaitingForLockchart.Text = Properties.Resources.ResultAction_LockchartNotFound
+                       prbWaitingForLockchart.Value = prbWaitingForLockchart.Maximum
+                   End Sub)
 
     End Sub
+
+    Private Function InvokeOnUi(action As Action) As Boolean
+        If IsDisposed OrElse Disposing Then Return False
+        Try
+            Invoke(action)
+            Return True
+        Catch ex As ObjectDisposedException
+            Return False
+        Catch ex As InvalidOperationException
+            Return False
+        End Try
+    End Function
 
     Private Sub SetHelpContext()
         HelpProvider1.HelpNamespace = CyriVikPath.CyriVikHelpFile
