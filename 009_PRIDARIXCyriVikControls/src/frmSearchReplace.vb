@@ -240,7 +240,7 @@ Public Class frmSearchReplace
                 ' Order numbers match both ways and ignore case. For example, text "X-1001" finds
                 ' a cell "1001". Continue For keeps the generic test below from counting the row
                 ' twice.
-                If rbOrderNr.Checked AndAlso (Not String.IsNullOrEmpty(tbSearchString.Text)) AndAlso Not IsNothing(row.Cells(coloumnIndex).Value) Then
+                If rbOrderNr.Checked AndAlso (Not String.IsNullOrEmpty(tbSearchString.Text)) AndAlso Not IsNothing(row.Cells(coloumnIndex).Value) AndAlso Not String.IsNullOrEmpty(row.Cells(coloumnIndex).Value.ToString()) Then
                     If row.Cells(coloumnIndex).Value.ToString().ToLower().Contains(tbSearchString.Text.ToLower()) OrElse tbSearchString.Text.ToLower().Contains(row.Cells(coloumnIndex).Value.ToString().ToLower()) Then
                         foundCount += 1
                         foundEntries += String.Format(", {0}", row.Cells(1).Value.ToString())
