@@ -64,8 +64,9 @@ Public Class frmSendSikaCopy
       ' Import is enabled only while no card is set and stored cards exist for this installation
       ' number.
       If IsNothing(Me.Sicherungskarte) AndAlso ContextSecurityHelper.MayUseSavedSikas() Then
-            Dim StoredSikas As New frmEntriesFromStoredSikas(Me.Anlagennummer)
-            Me.btnImportSika.Enabled = StoredSikas.AnzahlEintraege > 0
+            Using StoredSikas As New frmEntriesFromStoredSikas(Me.Anlagennummer)
+              Me.btnImportSika.Enabled = StoredSikas.AnzahlEintraege > 0
+            End Using
       End If
     End Set
   End Property
@@ -118,12 +119,13 @@ Public Class frmSendSikaCopy
         ElseIf btn.Name = Me.btnImportSika.Name Then
 
             If ContextSecurityHelper.MayUseSavedSikas Then
-                Dim SelectSikaDialog As New frmEntriesFromStoredSikas(Me._anlagennummer)
+                Using SelectSikaDialog As New frmEntriesFromStoredSikas(Me._anlagennummer)
                 SelectSikaDialog.ShowDialog()
                 If SelectSikaDialog.DialogResult <> DialogResult.OK Then
             Return
           End If
           _sk = SelectSikaDialog.Sicherungskarte
+                End Using
             Else
                 Return
         End If

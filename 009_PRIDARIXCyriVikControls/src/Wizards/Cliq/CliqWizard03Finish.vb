@@ -141,10 +141,12 @@ Partial Public Class CliqWizard03Finish
         ElseIf DirectCast(sender, Button).Name = btnImportSika.Name Then
             If Not ContextSecurityHelper.MayUseSavedSikas() Then Return
             Res = New frmEntriesFromStoredSikas(Me.CliqWizardContext.AnlagenNr)
-            Res.ShowDialog()
+            Using Res
+                Res.ShowDialog()
 
-            If Res.DialogResult <> DialogResult.OK Then Return
-            sika = Res.Sicherungskarte
+                If Res.DialogResult <> DialogResult.OK Then Return
+                sika = Res.Sicherungskarte
+            End Using
         End If
 
         ' Only a valid card whose installation number has at most 8 characters is accepted; any
