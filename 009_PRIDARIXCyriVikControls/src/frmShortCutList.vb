@@ -41,11 +41,13 @@ Public Class frmShortCutList
                         Return
                     End If
 
-                    ' Rename copies the article string to the entry under the new name, then
-                    ' removes the old entry.
-                    CyriVikConfig.Current.UserConfiguration.ArticleShortCutSection(shortcut).StoredArticleString = selectedItem.StoredArticleString
+                    ' Rename removes the old entry, then copies the article string to the entry
+                    ' under the new name.
+                    Dim articleString As String = selectedItem.StoredArticleString
 
                     CyriVikConfig.Current.UserConfiguration.ArticleShortCutSection.Remove(selectedItem)
+
+                    CyriVikConfig.Current.UserConfiguration.ArticleShortCutSection(shortcut).StoredArticleString = articleString
             End Select
             dataBinding()
 
