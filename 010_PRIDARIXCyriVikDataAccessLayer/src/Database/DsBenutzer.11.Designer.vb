@@ -307,8 +307,10 @@ Partial Public Class DsBenutzer
             For Each berechtigung As String In Me.GetBenutzer_BerechtigungRows().Select(Function(br As Benutzer_BerechtigungRow) br.BerechtigungsID).Where(Function(s As String) s.Contains("orderfrom"))
                 Dim position As Integer = berechtigung.IndexOf("orderfrom")
                 Dim herstellerID As Integer = Global.System.Convert.ToInt32(berechtigung.Substring(0, position))
-                Dim hersteller As String = berechtigung.Substring(position + 9)
-                Dim land As String = hersteller.Substring(hersteller.IndexOf(".") + 1)
+                Dim herstellerUndLand As String = berechtigung.Substring(position + 9)
+                Dim punkt As Integer = herstellerUndLand.IndexOf(".")
+                Dim hersteller As String = If(punkt >= 0, herstellerUndLand.Substring(0, punkt), herstellerUndLand)
+                Dim land As String = If(punkt >= 0, herstellerUndLand.Substring(punkt + 1), String.Empty)
                 Dim row As Global.System.Data.DataRow = dtHersteller.NewRow()
                 row("ID") = herstellerID
                 row("Hersteller") = hersteller
