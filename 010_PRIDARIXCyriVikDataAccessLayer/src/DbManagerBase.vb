@@ -187,9 +187,9 @@ Public MustInherit Class DbManagerBase
 
             commandCollection = CreateCommandCollection(tableMapperResult)
 
-            ' The language parameter and its value are set only when the collection is first
-            ' built. Later calls return the cached collection unchanged, whatever flag they
-            ' pass.
+            ' The language parameter and its value are set here when the collection is first
+            ' built. Later calls reuse the cached update, insert and delete commands and get
+            ' their own SelectCommand, with the language parameter only when the flag asks.
             If addLanguageIdParameter Then
                 AddLanguageParameter(commandCollection.SelectCommand)
             End If
@@ -201,6 +201,12 @@ Public MustInherit Class DbManagerBase
             AddParameterForPrimaryKeyColumns(table, commandCollection.DeleteCommand)
 
             CommandCache.Instance.SetCommandCollection(table.TableName, commandCollection)
+        ElseIf (commandCollection.SelectCommand IsNot Nothing) Then
+            Dim selectCommand As DbCommand = createCommand(commandCollection.SelectCommand.CommandText)
+            If addLanguageIdParameter Then
+                AddLanguageParameter(selectCommand)
+            End If
+            commandCollection = New CommandCollection(selectCommand, commandCollection.UpdateCommand, commandCollection.InsertCommand, commandCollection.DeleteCommand)
         End If
 
         Return commandCollection
@@ -233,10 +239,11 @@ Public MustInherit Class DbManagerBase
 
             CommandCache.Instance.SetCommandCollection(name, commandCollection)
         ElseIf (commandCollection.SelectCommand IsNot Nothing) Then
-            ' The cached collection and its SelectCommand are shared by every caller for this
-            ' table. This call overwrites the @ID value left by the previous one, and that
-            ' value stays until the next call sets another.
-            commandCollection.SelectCommand.Parameters("@ID").Value = auftragsKopfId
+            ' The cached collection is shared by every caller for this table, so each call
+            ' gets its own SelectCommand holding its own @ID value.
+            Dim selectCommand As DbCommand = createCommand(commandCollection.SelectCommand.CommandText)
+            Database.AddInParameter(selectCommand, "@ID", DbType.Guid, auftragsKopfId)
+            commandCollection = New CommandCollection(selectCommand, commandCollection.UpdateCommand, commandCollection.InsertCommand, commandCollection.DeleteCommand)
         End If
 
         Return commandCollection
@@ -477,6 +484,7 @@ Public MustInherit Class DbManagerBase
         ' Exactly 20,000 gives 2.4999… and stays 2.
         SafeLoops = SQlStats.Count / 10000 + 0.4999999999999            ' Anzahl loops errechnen ... falls mal mehr als 10.000 Sätze
 
+        Try
         For I As Integer = 0 To SafeLoops - 1                           ' Update in Gruppen von maximal 10.000 DB-Aktionen durchführen
 
             Dim SQlString As String = ""
@@ -497,6 +505,14 @@ Public MustInherit Class DbManagerBase
             ' the sum of the counts reported by every batch.
             IntCount = IntCount + cmd.ExecuteNonQuery                   ' Command ausführen
         Next
+        Catch
+            cmd.CommandText = "IF @@TRANCOUNT > 0 ROLLBACK TRANSACTION"
+            Try
+                cmd.ExecuteNonQuery()
+            Catch
+            End Try
+            Throw
+        End Try
 
         Return IntCount
     End Function
