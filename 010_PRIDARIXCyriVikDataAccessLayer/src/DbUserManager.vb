@@ -462,7 +462,7 @@ Public Class DbUserManager
             ' exception. The connection is closed in every case.
             trans.Commit()
         Catch ex As Exception
-            trans.Rollback()
+            If Not trans Is Nothing Then trans.Rollback()
             Throw
         Finally
             If Not connection Is Nothing Then connection.Close()
@@ -532,7 +532,7 @@ Public Class DbUserManager
         Next
 
         For Each kundennummer As DsBenutzer.KundennummernRow In source.Kundennummern
-            If target.Kundennummern.Any(
+            If Not target.Kundennummern.Any(
                 Function(kr As DsBenutzer.KundennummernRow) _
                    kr.BerechtigungID = kundennummer.BerechtigungID) AndAlso Not (
                 target.Kundennummern.Any(

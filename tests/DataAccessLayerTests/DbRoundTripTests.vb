@@ -1,5 +1,6 @@
 Imports PRIDARIX.CyriVik.Common
 Imports PRIDARIX.CyriVik.DataAccessLayer
+Imports PRIDARIX.CyriVik.DataAccessLayer.Database
 Imports PRIDARIX.CyriVik.Install
 Imports Xunit
 
@@ -114,6 +115,23 @@ Public Class DbRoundTripTests
         Dim list As DsAuftrag = _db.OrderManager.GetOrderList(New PRIDARIX.CyriVik.Common.TransferObjects.OrderFilter())
         Assert.NotNull(list)
         Assert.Contains(list.AuftragsKopf, Function(k) k.ID = kopf.ID)
+    End Sub
+
+    ' Database backup import (ImportDatabaseWorker): merging the backup's users carries over the
+    ' customer numbers of permissions that the target has none for, and keeps the target's own.
+    <Fact>
+    Public Sub AMergeCarriesOverTheCustomerNumbersOfPermissionsTheTargetHasNone()
+        Dim target As New DsBenutzer(), source As New DsBenutzer()
+        Dim firm As DsBenutzer.FirmierungenRow = target.Firmierungen.NewFirmierungenRow()
+        firm.ID = Guid.NewGuid() : firm.Firmenname1 = "Firm" : firm.KundeBekannt = True
+        target.Firmierungen.AddFirmierungenRow(firm)
+        target.Kundennummern.Rows.Add(firm.ID, "00orderfromPRIDARIX.DE", "4711")
+        source.Kundennummern.Rows.Add(Guid.NewGuid(), "00orderfromPRIDARIX.DE", "4712")
+        source.Kundennummern.Rows.Add(Guid.NewGuid(), "04orderfromMIVIRO.NL", "4713")
+
+        _db.UserManager.Merge(source, target)
+
+        Assert.Equal({"4711", "4713"}, target.Kundennummern.Select(Function(k) k.KundenNr).ToArray())
     End Sub
 
 End Class
