@@ -377,7 +377,7 @@ Public Class frmNewOrder
     Private Sub LoadSplsSilent()
         Control.CheckForIllegalCrossThreadCalls = False
         Dim dtStart As DateTime = DateTime.Now
-        If Not InvokeOnUi(Sub()
+        If Not Me.TryInvoke(Sub()
                               lblWaitingForLockchart.Visible = True
                               prbWaitingForLockchart.Visible = True
                               prbWaitingForLockchart.Minimum = 0
@@ -387,7 +387,7 @@ Public Class frmNewOrder
         End If
         Dim lwRequestCycle As Integer = 0
         While DateDiff(DateInterval.Minute, dtStart, DateTime.Now) < 2
-            If Not InvokeOnUi(Sub()
+            If Not Me.TryInvoke(Sub()
                                   prbWaitingForLockchart.Value = Math.Min(prbWaitingForLockchart.Value + 1, prbWaitingForLockchart.Maximum)
                               End Sub) Then
                 Return
@@ -414,7 +414,7 @@ Public Class frmNewOrder
                         If lwAnlagen IsNot Nothing Then
                             lwAnlage = lwAnlagen.FirstOrDefault(Function(a) a IsNot Nothing AndAlso a.Anlage IsNot Nothing AndAlso a.Anlage.AnlagenNr = lwAnlnr)
                         End If
-                        InvokeOnUi(Sub()
+                        Me.TryInvoke(Sub()
                                        lblWaitingForLockchart.Text = Properties.Resources.ResultAction_LockchartFound
                                        prbWaitingForLockchart.Value = prbWaitingForLockchart.Maximum
                                        cbxDocuOnly.Enabled = (lwAnlage IsNot Nothing AndAlso lwAnlage.Anlage.IsSVA)
@@ -427,24 +427,12 @@ Public Class frmNewOrder
 
         End While
         ' Reached on timeout. The bar is filled whether or not a plan was found.
-        InvokeOnUi(Sub()
+        Me.TryInvoke(Sub()
                        lblWaitingForLockchart.Text = Properties.Resources.ResultAction_LockchartNotFound
                        prbWaitingForLockchart.Value = prbWaitingForLockchart.Maximum
                    End Sub)
 
     End Sub
-
-    Private Function InvokeOnUi(action As Action) As Boolean
-        If IsDisposed OrElse Disposing Then Return False
-        Try
-            Invoke(action)
-            Return True
-        Catch ex As ObjectDisposedException
-            Return False
-        Catch ex As InvalidOperationException
-            Return False
-        End Try
-    End Function
 
     Private Sub SetHelpContext()
         HelpProvider1.HelpNamespace = CyriVikPath.CyriVikHelpFile

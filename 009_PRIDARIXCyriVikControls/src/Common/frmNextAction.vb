@@ -325,7 +325,7 @@ Public Class frmNextAction
 
         Dim cyc As Integer = 0
         While (DateDiff(DateInterval.Minute, startCheck, DateTime.Now) < 2) AndAlso Not _pollStopped AndAlso Not IsDisposed
-            RunOnUi(Sub() prbWaitingForLockchart.Value += 1)
+            Me.TryInvoke(Sub() prbWaitingForLockchart.Value += 1)
             cyc += 1
             Thread.Sleep(1000)
             ' The installation's plans are fetched every 10 passes, which is about every ten
@@ -343,7 +343,7 @@ Public Class frmNextAction
                                 Function(a) String.IsNullOrEmpty(a.AuftragsKopf(0).Hinweis) AndAlso
                                             a.Anlage IsNot Nothing AndAlso a.Anlage.AnlagenNr = Anlagennummer)
 
-                    If (foundSpl IsNot Nothing) AndAlso Not _pollStopped AndAlso RunOnUi(
+                    If (foundSpl IsNot Nothing) AndAlso Not _pollStopped AndAlso Me.TryInvoke(
                         Sub()
                             'Load succeeded, Schliessungsplan is loaded now, start handling of the case's current step
                             Me.Spl = foundSpl
@@ -364,25 +364,13 @@ Public Class frmNextAction
             End If
         End While
         'Load failed or timed out
-        RunOnUi(
+        Me.TryInvoke(
             Sub()
                 lblWaitingForLockchart.Text = Localisation.Properties.Resources.ResultAction_LockchartNotFound
                 prbWaitingForLockchart.Value = prbWaitingForLockchart.Maximum
                 btnOpenLockchart.Enabled = False
             End Sub)
     End Sub
-
-    Private Function RunOnUi(action As Action) As Boolean
-        If IsDisposed OrElse Not IsHandleCreated Then Return False
-        Try
-            Invoke(action)
-            Return True
-        Catch ex As ObjectDisposedException
-            Return False
-        Catch ex As InvalidOperationException
-            Return False
-        End Try
-    End Function
 
     Private Sub frmNextAction_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         _pollStopped = True
