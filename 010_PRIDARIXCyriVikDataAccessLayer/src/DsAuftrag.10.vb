@@ -520,14 +520,15 @@ Partial Public Class DsAuftrag
 
         ''' <summary>
         ''' Only for Installation and SplitInstallation orders. It searches from 0 upward for the
-        ''' first number whose text equals no AnlagenSystem with its leading zeros removed, then
+        ''' first number whose text equals no AnlagenSystem with its leading zeros removed (an
+        ''' AnlagenSystem made only of zeros counts as 0), then
         ''' returns it through the ByRef parameter. For other order types it returns False and
         ''' leaves installationNumber unchanged.
         ''' </summary>
         Public Function IsInstallationNumberAvailable(ByRef installationNumber As String) As Boolean
             If Me.AuftragsArt = AuftragsArt.Installation OrElse AuftragsArt = AuftragsArt.SplitInstallation Then
                 For i = 0 To Integer.MaxValue
-                    If Not Me.GetAuftragsKopf_AnlagenKopfRows.Any(Function(ak) ak.AnlagenKopfRow.AnlagenSystem.TrimStart("0"c) = i.ToString) Then
+                    If Not Me.GetAuftragsKopf_AnlagenKopfRows.Any(Function(ak) ak.AnlagenKopfRow.AnlagenSystem.TrimStart("0"c) = i.ToString OrElse (i = 0 AndAlso ak.AnlagenKopfRow.AnlagenSystem <> String.Empty AndAlso ak.AnlagenKopfRow.AnlagenSystem.TrimStart("0"c) = String.Empty)) Then
                         installationNumber = i.ToString
                         Return True
                     End If
