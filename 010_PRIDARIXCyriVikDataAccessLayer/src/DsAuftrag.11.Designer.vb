@@ -33,7 +33,7 @@ Partial Public Class DsAuftrag
         Public Function Merge(ByVal masterRow As AuftragsKopfRow, ByVal mergeMerkmale As Boolean) As Boolean
             Dim changed As Boolean = False
             For Each col As Global.System.Data.DataColumn In MyDataSet.AuftragsKopf.Columns
-                If Not {MyDataSet.AuftragsKopf.IDColumn.ColumnName, MyDataSet.AuftragsKopf.BearbeiterAdressenIDColumn.ColumnName, MyDataSet.AuftragsKopf.ALAAdressenIDColumn.ColumnName, MyDataSet.AuftragsKopf.RechnungsAdressenIDColumn.ColumnName, MyDataSet.AuftragsKopf.FuerKundeAdressenIDColumn.ColumnName, MyDataSet.AuftragsKopf.ChangeUserColumn.ColumnName, MyDataSet.AuftragsKopf.CreateUserColumn.ColumnName}.Contains(col.ColumnName) AndAlso Not masterRow.HasEqualContent(Me, col.ColumnName) Then
+                If Not {MyDataSet.AuftragsKopf.IDColumn.ColumnName, MyDataSet.AuftragsKopf.BearbeiterAdressenIDColumn.ColumnName, MyDataSet.AuftragsKopf.AbsenderAdressenIDColumn.ColumnName, MyDataSet.AuftragsKopf.ALAAdressenIDColumn.ColumnName, MyDataSet.AuftragsKopf.RechnungsAdressenIDColumn.ColumnName, MyDataSet.AuftragsKopf.FuerKundeAdressenIDColumn.ColumnName, MyDataSet.AuftragsKopf.ChangeUserColumn.ColumnName, MyDataSet.AuftragsKopf.CreateUserColumn.ColumnName}.Contains(col.ColumnName) AndAlso Not masterRow.HasEqualContent(Me, col.ColumnName) Then
                     changed = True
                     Me(col) = If(IsDBNull(masterRow(col.ColumnName)), DBNull.Value, masterRow(col.ColumnName))
                 End If
