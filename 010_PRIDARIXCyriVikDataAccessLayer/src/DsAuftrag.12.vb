@@ -75,7 +75,7 @@ Partial Public Class DsAuftrag
         Public Function GetSchliessungenForSchliessungsArtVerwendung(ByVal verwendung As SchliessungsArtVerwendung, ByVal anlagenKopfId As Nullable(Of Guid), Optional ByVal nurNeueSchl As Boolean = False) As DataView
             Dim Filter As String
             Filter = GetSchliessungenForSchliessungsArtVerwendungExpression(verwendung, anlagenKopfId)
-            If nurNeueSchl Then
+            If nurNeueSchl AndAlso Not String.IsNullOrEmpty(Filter) Then
                 Filter &= (" AND NOT " & Me.AuftragskennzeichenIDColumn.ColumnName & " = '" & "B" & "'")
             End If
             If String.IsNullOrEmpty(Filter) Then
@@ -237,9 +237,9 @@ Partial Public Class DsAuftrag
                 End If
             Next
 
-            ' Remove throws ArgumentException when this column does not exist, so the technical
-            ' values must contain TYP CYL_5 or ZYL_5 with Merkmal "Name".
-            dt.Columns.Remove("ZYL_5:Name")
+            ' The column exists only when the technical values contain TYP CYL_5 or ZYL_5 with
+            ' Merkmal "Name", and is removed only then.
+            If dt.Columns.Contains("ZYL_5:Name") Then dt.Columns.Remove("ZYL_5:Name")
 
             Return dt
 
@@ -488,6 +488,8 @@ Partial Public Class DsAuftrag
                 If row IsNot Nothing Then ' ist da was ?
                     row.SPos = CType(gapSPos, Int32) 'die Schlißung mit der #SPos der Lücke versehen ( dadurch sind die Schlüssel nicht mehr in der Reihenfolge, die Schlüßel werden aber beim Schlüsseldruck umgeordnet)
                     count += 1 ' eine Lücke mehr geschlossen
+                Else
+                    Exit While
                 End If
 
                 gaps = GetSPosGaps() ' nochmal alle Lücken prüfen ( gilt zwar nicht für Gruppenschließungen, aber die #SPos von GS-Schließungen sind eindeutig und schon gefixed )

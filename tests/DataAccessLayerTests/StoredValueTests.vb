@@ -133,4 +133,19 @@ Public Class StoredValueTests
         Assert.Equal("SVA=J,OF=MP,", order.AnlagenKopf(0).AnlagenkopfMerkmale)
     End Sub
 
+    ' Order items > Edit > Renumber SPos (job 22) on a plan whose highest SPos is a key of key set B, as the Excel
+    ' import brings it (issue 117): the renumbering comes to an end instead of hanging the program.
+    <Fact>
+    Public Sub RenumberingSPosEndsWhenTheHighestSPosCarriesAKeySet()
+        Dim order As DsAuftrag = _db.OrderManager.GetNewOrder()
+        Dim kopf = order.AuftragsKopf.AddNewAuftragsKopfRow(AuftragsArt.Neuanlage, order.AuftragsStatus(0).ID)
+        Dim anlage = order.AnlagenKopf.AddNewAnlagenKopfRow("4711")
+        For Each spos As Integer In {1, 3, 6}
+            Dim closure = order.Schliessungen.AddNewSchliessungenRow(anlage.ID, spos, If(spos = 6, "B", Nothing), Nothing, If(spos = 6, "E", "Z"), "N")
+            order.Positionen.AddNewPositionenRow(kopf.ID, "N").SchliessungenID = closure.ID
+        Next
+
+        Assert.True(Threading.Tasks.Task.Run(Function() order.Schliessungen.CloseSPosGaps()).Wait(10000))
+    End Sub
+
 End Class
