@@ -49,7 +49,7 @@ Partial Class DsAuftrag
 				Throw New UserInformationException(Properties.Resources.Matrix_ClosureClosesIClosure)
 			End If
 
-			If (key.AuftragskennzeichenID = "B") AndAlso ([lock].AuftragskennzeichenID = "B") Then
+			If Not key.IsAuftragskennzeichenIDNull AndAlso Not [lock].IsAuftragskennzeichenIDNull AndAlso (key.AuftragskennzeichenID = "B") AndAlso ([lock].AuftragskennzeichenID = "B") Then
 				Throw New UserInformationException(Properties.Resources.Matrix_NoNewClosure)
 			End If
 
@@ -154,7 +154,7 @@ Partial Class DsAuftrag
 				Return False
 			End If
 			'''' gets the group of the current lock
-			Dim lock = Me.MyDataSet.Schliessungen.FindByID(ySchlId).GetEGruppenRows.First
+			Dim lock = Me.MyDataSet.Schliessungen.FindByID(ySchlId).GetEGruppenRows.FirstOrDefault
 			If lock Is Nothing Then
 				Return False
 			End If
