@@ -463,7 +463,7 @@ Partial Public Class DsAuftrag
 
             ' "X" functions that reached the copy through the two loops above are removed, so the
             ' copy does not inherit them.
-            For Each iRow In MyDataSet.Funktionen.Where(Function(fkt) fkt.SchliessungsArtID = "X" AndAlso (fkt.XSchlID = newRow.ID OrElse fkt.YSchlID = newRow.ID)).ToList()
+            For Each iRow In MyDataSet.Funktionen.Where(Function(fkt) fkt.IsValid AndAlso fkt.SchliessungsArtID = "X" AndAlso (fkt.XSchlID = newRow.ID OrElse fkt.YSchlID = newRow.ID)).ToList()
                 iRow.Delete()
             Next
 

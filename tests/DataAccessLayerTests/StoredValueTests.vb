@@ -148,4 +148,25 @@ Public Class StoredValueTests
         Assert.True(Threading.Tasks.Task.Run(Function() order.Schliessungen.CloseSPosGaps()).Wait(10000))
     End Sub
 
+    ' Edit > Cylinder group new (Verso) and paste with the next free SPos copy a closure with its functions (issue
+    ' 117): a function deleted earlier in the loaded order is passed over, and the copy inherits no X function.
+    <Fact>
+    Public Sub AClosureIsCopiedWithItsFunctionsAfterAnotherFunctionWasDeleted()
+        Dim order As DsAuftrag = _db.OrderManager.GetNewOrder()
+        order.AuftragsKopf.AddNewAuftragsKopfRow(AuftragsArt.Neuanlage, order.AuftragsStatus(0).ID)
+        Dim anlage = order.AnlagenKopf.AddNewAnlagenKopfRow("4711")
+        Dim key = order.Schliessungen.AddNewSchliessungenRow(anlage.ID, 1, Nothing, Nothing, "GS", "N")
+        Dim lock = order.Schliessungen.AddNewSchliessungenRow(anlage.ID, 2, Nothing, Nothing, "Z", "N")
+        Dim other = order.Schliessungen.AddNewSchliessungenRow(anlage.ID, 3, Nothing, Nothing, "Z", "N")
+        order.Funktionen.AddNewFunktionenRow(key.ID, lock.ID, "X")
+        order.Funktionen.AddNewFunktionenRow(lock.ID, lock.ID, "Z")
+        order.Funktionen.AddNewFunktionenRow(other.ID, other.ID, "Z")
+        order.AcceptChanges()
+        order.Funktionen.GetFunktionenRow(other.ID, other.ID).Delete()
+
+        Dim copy = lock.CopyWithMechFunctions()
+
+        Assert.Equal({"Z"}, order.Funktionen.Where(Function(f) f.IsValid AndAlso (f.XSchlID = copy.ID OrElse f.YSchlID = copy.ID)).Select(Function(f) f.SchliessungsArtID).Distinct().ToArray())
+    End Sub
+
 End Class
