@@ -276,6 +276,7 @@ Partial Public Class DsAuftrag
         End Function
         
         Public Function RemoveUnconnectedAdresses() As Integer
+            Dim removedCount As Integer = 0
             For Each adresse As AuftragsAdressenRow In Me.Where(Function(adr) adr.IsValid()).ToList()
                 If MyDataSet.Kopf.IsBearbeiterAdressenIDNull() OrElse Not (adresse.ID = MyDataSet.Kopf.BearbeiterAdressenID) Then
                     If MyDataSet.Kopf.IsRechnungsAdressenIDNull() OrElse Not (adresse.ID = MyDataSet.Kopf.RechnungsAdressenID) Then
@@ -284,6 +285,7 @@ Partial Public Class DsAuftrag
                                 If MyDataSet.Kopf.IsFuerKundeAdressenIDNull() OrElse Not (adresse.ID = MyDataSet.Kopf.FuerKundeAdressenID) Then
                                     If Not MyDataSet.Positionen.Any(Function(p) p.IsValid() AndAlso Not p.IsAdressenIDNull() AndAlso p.AdressenID = adresse.ID) AndAlso Not MyDataSet.AnlagenKopf.Any(Function(anlage) anlage.IsValid() AndAlso Not anlage.IsAdressenIDNull() AndAlso anlage.AdressenID = adresse.ID) Then
                                         adresse.Delete()
+                                        removedCount += 1
                                     End If
                                 End If
                             End If
@@ -291,6 +293,7 @@ Partial Public Class DsAuftrag
                     End If
                 End If
             Next
+            Return removedCount
         End Function
     End Class
     
