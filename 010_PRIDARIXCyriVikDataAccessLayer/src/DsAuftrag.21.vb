@@ -215,7 +215,7 @@ Partial Public Class DsAuftrag
                 Dim xGruppenID As Guid = Me.ESchliessungenRowByFK_ESchliessungen_XESchliessungenID.EGruppenRow.ID
                 Return Me.MyDataSet.EFunktionen.XGroupYschlDic(xGruppenID).ContainsKey(Me.YESchliessungenID) _
                     AndAlso Me.MyDataSet.EFunktionen.XGroupYschlDic(xGruppenID)(Me.YESchliessungenID) _
-                        .Any(Function(ef) ef.SchliesstAussen = Me.SchliesstAussen AndAlso ef.SchliesstInnen = Me.SchliesstInnen)
+                        .Any(Function(ef) ef.IsValid AndAlso ef.SchliesstAussen = Me.SchliesstAussen AndAlso ef.SchliesstInnen = Me.SchliesstInnen)
             ElseIf funktionHatGruppe And Not isEGruppenPseudoPos And myDataSetHasCylinderGroups Then
                 Dim ancestor As ESchliessungenRow = Me.ESchliessungenRowByFK_ESchliessungen_YESchliessungenID
                 If ancestor.IsEGruppenIDNull Then
@@ -237,11 +237,11 @@ Partial Public Class DsAuftrag
             ElseIf Not funktionHatGruppe And Not isEGruppenPseudoPos Then
                 Dim keyGroupFunctionIntern As EFunktionenRow = keyGroupFunction
                 If IsNothing(keyGroupFunctionIntern) Then
-                    ' Fallback when the caller passes no group function: the first function on the
+                    ' Fallback when the caller passes no group function: the first valid function on the
                     ' same Y-Schliessung whose XEGruppenID is the group of this function's
                     ' X-Schliessung.
                     keyGroupFunctionIntern = Me.MyDataSet.EFunktionen.YeSchliessungenLookup(Me.YESchliessungenID) _
-                        .FirstOrDefault(Function(ef) Not ef.IsXEGruppenIDNull AndAlso ef.XEGruppenID = Me.ESchliessungenRowByFK_ESchliessungen_XESchliessungenID.EGruppenID)
+                        .FirstOrDefault(Function(ef) ef.IsValid AndAlso Not ef.IsXEGruppenIDNull AndAlso ef.XEGruppenID = Me.ESchliessungenRowByFK_ESchliessungen_XESchliessungenID.EGruppenID)
                 End If
                 If Not keyGroupFunctionIntern Is Nothing Then
                     ' Identical flags are redundant, and locking a side that the group function
