@@ -163,10 +163,10 @@ Partial Public Class DsAuftrag
         
         Public Function AddNewSikaStringsRow(ByVal auftragsKopfId As Guid, ByVal sikaString As String, ByVal checkIfExists As Boolean) As SikaStringsRow
             If String.IsNullOrEmpty(sikaString) Then
-                Throw New ArgumentNullException(sikaString)
+                Throw New ArgumentNullException(NameOf(sikaString))
             End If
             If checkIfExists Then
-                Dim existingRows As IEnumerable(Of SikaStringsRow) = Me.Where(Function(s) s.AuftragsKopfID = auftragsKopfId AndAlso s.SiKaString = sikaString)
+                Dim existingRows As IEnumerable(Of SikaStringsRow) = Me.Where(Function(s) s.RowState <> Global.System.Data.DataRowState.Deleted AndAlso s.AuftragsKopfID = auftragsKopfId AndAlso s.SiKaString = sikaString)
                 If existingRows.Any() Then
                     Return existingRows.First()
                 End If
