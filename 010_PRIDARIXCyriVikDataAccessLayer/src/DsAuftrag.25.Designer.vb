@@ -225,6 +225,8 @@ Partial Public Class DsAuftrag
                     
                     'CASE 1: NEW FUNKTION IS NONE (SO DO NOTHING)
                 Else
+                    'On a pseudo position the key's functions on the group's cylinders were removed above
+                    Return eLock.IsEGruppenPseudoPosition
                     
                 End If
                 
@@ -366,15 +368,15 @@ Partial Public Class DsAuftrag
                     DeleteRows(Me.Where(Function(ef) _
                                     ef.IsValid _
                                     AndAlso Not ef.IsXESchlissungenIDNull _
-                                        AndAlso ((ef.XESchlissungenID = curEKeyId) _
-                                    AndAlso (ef.YESchliessungenID = eKey.ID))).ToArray)
+                                        AndAlso ((ef.XESchlissungenID = eKey.ID) _
+                                    AndAlso (ef.YESchliessungenID = curEKeyId))).ToArray)
                 End If
                 If Not IsNothing(eGrp) Then
                     DeleteRows(Me.Where(Function(ef) _
                                     ef.IsValid _
                                     AndAlso Not ef.IsXEGruppenIDNull _
                                         AndAlso ((ef.XEGruppenID = eGrp.ID) _
-                                    AndAlso (ef.YESchliessungenID = eLock.ID))).ToArray)
+                                    AndAlso (ef.YESchliessungenID = curEKeyId))).ToArray)
                 End If
             Next
             Return True

@@ -23,4 +23,25 @@ Public Class CylinderGroupTests
         Assert.Equal({1, 2}, {first.AuftragsPositionNr, second.AuftragsPositionNr})
     End Sub
 
+    <Fact>
+    Public Sub SettingAKeyOrKeyGroupFunctionOnACylinderGroupRemovesTheirOwnFunctionsOnTheGroupsCylinders()
+        Dim ds As New DsAuftrag() With {.EnforceConstraints = False}
+        ds.AuftragsKopf.AddNewAuftragsKopfRow(AuftragsArt.Neuanlage, "n")
+        Dim closure = ds.Schliessungen.AddNewSchliessungenRow(ds.AnlagenKopf.AddNewAnlagenKopfRow().ID, "N")
+        Dim key = ds.ESchliessungen.AddNewESchliessungenRow(closure, Nothing, ESchliessungsArt.Key, ECylinderType.None, Nothing)
+        Dim cylinder = ds.ESchliessungen.AddNewESchliessungenRow(closure, Nothing, ESchliessungsArt.Cylinder, ECylinderType.E, Nothing)
+        Dim keyGroup = ds.AddNewEGruppenRow(closure, Nothing)
+        Dim cylinderGroup = ds.AddNewEGruppenRow(closure, Nothing)
+        key.EGruppenID = keyGroup.ID
+        cylinder.EGruppenID = cylinderGroup.ID
+        Dim groupLock = cylinderGroup.PseudoPostionForCylinderGroup.ESchliessungenRow
+        ds.EFunktionen.AddNewEFunctionRow(key, cylinder, EFunction.Inside)
+        ds.EFunktionen.AddNewEFunctionRow(keyGroup, cylinder, EFunction.Inside)
+
+        ds.EFunktionen.SetElectronicFunction(key, groupLock, EFunction.Outside)
+        ds.EFunktionen.SetElectronicFunction(keyGroup, groupLock, EFunction.Outside)
+
+        Assert.DoesNotContain(ds.EFunktionen, Function(ef) ef.IsValid() AndAlso ef.YESchliessungenID = cylinder.ID)
+    End Sub
+
 End Class
