@@ -249,7 +249,7 @@ Partial Public Class DsAuftrag
 
                 ' Web-hosted and electronic positions are never counted as mechanical web-hosting,
                 ' so the two properties never both return True.
-                If Me.IsWebHostingPosition() Then Return False
+                If Me.IsWebHostingPosition(anlTyp) Then Return False
 
                 If IsCylinderGroupPseudoposition Then Return False
 
