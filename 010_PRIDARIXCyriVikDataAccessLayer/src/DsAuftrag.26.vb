@@ -247,7 +247,9 @@ Partial Public Class DsAuftrag
                                 If Me.PositionenArt = 0 Then
                                     Return CStr(Me.ESchliessungenRow.ESPos)
                                 End If
-                                Return String.Format("{0}.{1}", Me.ESchliessungenRow.EGruppenRow.PositionNr, Me.ESchliessungenRow.ESPos)
+                                If Me.ESchliessungenRow.EGruppenRow IsNot Nothing Then
+                                    Return String.Format("{0}.{1}", Me.ESchliessungenRow.EGruppenRow.PositionNr, Me.ESchliessungenRow.ESPos)
+                                End If
                             End If
                         End If
                     Case AnlagenTyp.VersoCliq
