@@ -69,7 +69,7 @@ Partial Public Class DsAuftrag
             Do While list.ContainsValue(startnummer + pos)
                 pos += 1
             Loop
-            tempSPos.Add(posRow.SchliessungenRow.ID, posRow.SchliessungenRow.SPos)
+            tempSPos.Add(posRow.SchliessungenRow.ID, If(posRow.SchliessungenRow.IsSPosNull, 0, posRow.SchliessungenRow.SPos))
             posRow.SchliessungenRow.SPos = startnummer + pos
             pos += 1
         Next
@@ -235,7 +235,7 @@ Partial Public Class DsAuftrag
         Next
         ' Returning here skips the quantity and article checks, so their messages are not added.
         If Not result Then
-            fehlermeldung = fehlermeldung.Trim(ControlChars.Cr)
+            fehlermeldung = fehlermeldung.Trim(ControlChars.Cr, ControlChars.Lf)
             Return result
         End If
 
@@ -250,13 +250,13 @@ Partial Public Class DsAuftrag
             End If
         Next
         If Not result Then
-            fehlermeldung = fehlermeldung.Trim(ControlChars.Cr)
+            fehlermeldung = fehlermeldung.Trim(ControlChars.Cr, ControlChars.Lf)
             Return result
         Else
             If Not Me.CheckTurboArticle(fehlermeldung) Then
                 result = False
             End If
-            fehlermeldung = fehlermeldung.Trim(ControlChars.Cr)
+            fehlermeldung = fehlermeldung.Trim(ControlChars.Cr, ControlChars.Lf)
             Return result
         End If
     End Function

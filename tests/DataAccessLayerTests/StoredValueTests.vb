@@ -169,4 +169,19 @@ Public Class StoredValueTests
         Assert.Equal({"Z"}, order.Funktionen.Where(Function(f) f.IsValid AndAlso (f.XSchlID = copy.ID OrElse f.YSchlID = copy.ID)).Select(Function(f) f.SchliessungsArtID).Distinct().ToArray())
     End Sub
 
+    ' Order items > Edit > New start SPos on a new installation whose closures have no SPos yet: they are numbered too.
+    <Fact>
+    Public Sub ANewStartSPosAlsoNumbersClosuresThatHaveNoSPosYet()
+        Dim order As DsAuftrag = _db.OrderManager.GetNewOrder()
+        Dim kopf = order.AuftragsKopf.AddNewAuftragsKopfRow(AuftragsArt.Neuanlage, order.AuftragsStatus(0).ID)
+        Dim anlage = order.AnlagenKopf.AddNewAnlagenKopfRow("4711")
+        For i As Integer = 1 To 2
+            order.Positionen.AddNewPositionenRow(kopf.ID, "N").SchliessungenID = order.Schliessungen.AddNewSchliessungenRow(anlage.ID, "N").ID
+        Next
+
+        order.SetNewStartSPos(5)
+
+        Assert.Equal({5, 6}, order.Positionen.Select(Function(p) p.SchliessungenRow.SPos).ToArray())
+    End Sub
+
 End Class
