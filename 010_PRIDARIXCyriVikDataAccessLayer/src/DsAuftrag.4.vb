@@ -27,8 +27,8 @@ Partial Public Class DsAuftrag
         If eFunctions.Length = 0 Then
             If newFunction <> EFunction.NotSet Then
                 Me.EFunktionen.AddNewEFunctionRow(eKey, eLock, newFunction)
+                functionChanged = True
             End If
-            functionChanged = True
         Else
             'get existing function
             Dim existingFunction As EFunktionenRow = eFunctions(0)
@@ -247,9 +247,8 @@ Partial Public Class DsAuftrag
 
         Dim results As New List(Of EFunktionenRow)
 
-        ' A key closure with electronic keys but no electronic groups, or the reverse, also yields
-        ' an empty result.
-        If eKeys.Length = 0 OrElse eGroups.Length = 0 OrElse eLocks.Length = 0 Then
+        ' A key closure with electronic groups but no electronic keys also yields an empty result.
+        If eKeys.Length = 0 OrElse eLocks.Length = 0 Then
             Return results.ToArray()
         End If
 
