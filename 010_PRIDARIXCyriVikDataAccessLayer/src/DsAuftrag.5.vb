@@ -214,9 +214,12 @@ Partial Public Class DsAuftrag
 
         ' Every lock number is cleared so that the numbers are calculated again.
         For Each d As SchliessungenRow In Schliessungen.Rows
-            d.SetSchliessungsNrNull()
+            If d.RowState <> Global.System.Data.DataRowState.Deleted Then
+                d.SetSchliessungsNrNull()
+            End If
         Next
 
+        Return True
     End Function
 
 #End Region
