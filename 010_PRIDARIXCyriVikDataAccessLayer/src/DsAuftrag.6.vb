@@ -162,7 +162,7 @@ Partial Public Class DsAuftrag
             Return False
         End If
 
-        Dim gruppen = (From p In pp Where p.IsValid AndAlso Not IsNothing(p.CylinderGroup) Select p.CylinderGroup)
+        Dim gruppen = (From p In pp Where p.IsValid AndAlso Not IsNothing(p.CylinderGroup) Select p.CylinderGroup).Distinct
 
         '' Die Positionen der Liste dürfen höchstens einer Kopfgruppe angehören
         If gruppen.Count > 1 Then
