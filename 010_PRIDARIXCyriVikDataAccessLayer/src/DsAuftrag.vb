@@ -508,12 +508,12 @@ Partial Public Class DsAuftrag
 
         'Sonderfunktion: die funnktion wird aufgerufen, wenn die Daten von einer bestehenden Maske zur Umsteuerung oder IAU in eine leere Maske kopiert werden
         'außerdem werden für die Umsteuerung alle Sonderattribute gelöscht
-        Me.Merkmale.DeleteMerkmalForAuftragskopf(Me.AuftragsKopf(0), "OS")
-        Me.Merkmale.DeleteMerkmalForAuftragskopf(Me.AuftragsKopf(0), "CLRVersion")
-        Me.Merkmale.DeleteMerkmalForAuftragskopf(Me.AuftragsKopf(0), "ProgramVersion")
+        targetDs.Merkmale.DeleteMerkmalForAuftragskopf(destAK, "OS")
+        targetDs.Merkmale.DeleteMerkmalForAuftragskopf(destAK, "CLRVersion")
+        targetDs.Merkmale.DeleteMerkmalForAuftragskopf(destAK, "ProgramVersion")
 
-        Me.Merkmale.DeleteMerkmalForAuftragskopf(Me.AuftragsKopf(0), "AuftrArt")
-        Me.Merkmale.DeleteMerkmalForAuftragskopf(Me.AuftragsKopf(0), "DateLieferDoku")
+        targetDs.Merkmale.DeleteMerkmalForAuftragskopf(destAK, "AuftrArt")
+        targetDs.Merkmale.DeleteMerkmalForAuftragskopf(destAK, "DateLieferDoku")
 
         ' Setting EnforceConstraints back to True checks every constraint at once and throws
         ' ConstraintException if any copied row still points at a parent the target lacks. When a
