@@ -258,7 +258,7 @@ Public Module OrderComparer
                         ' its Y-Schliessung ID must equal the ID of the row that matches this
                         ' function's Y-Schliessung by index. Y-Schliessungen are searched
                         ' across the whole second order.
-                        Dim y2FktRow As DsAuftrag.FunktionenRow = SchliessungRowOrder2.GetFunktionenRowsByFK_Schliessungen_FunktionenXSchlId.FirstOrDefault(Function(fktRow2) fktRow2.YSchlID = yFktRow.ID)
+                        Dim y2FktRow As DsAuftrag.FunktionenRow = SchliessungRowOrder2.GetFunktionenRowsByFK_Schliessungen_FunktionenXSchlId.FirstOrDefault(Function(fktRow2) yFktRow IsNot Nothing AndAlso fktRow2.YSchlID = yFktRow.ID)
 
                         ' If no such function exists, y2FktRow is Nothing and CompareRows
                         ' reports a missing row.
@@ -288,7 +288,7 @@ Public Module OrderComparer
                                 Dim y2EsRow As DsAuftrag.ESchliessungenRow = GetAccordingRow(IndexEschliessung, eFRowOrder1.ESchliessungenRowByFK_ESchliessungen_YESchliessungenID, egRowOrder2.GetESchliessungenRows)
                                 ' If no EFunktion with that Y ID exists, the result is Nothing
                                 ' and a missing row is reported.
-                                Dim eFRowOrder2 As DsAuftrag.EFunktionenRow = egRowOrder2.GetEFunktionenRows.FirstOrDefault(Function(efktRow) efktRow.YESchliessungenID = y2EsRow.ID)
+                                Dim eFRowOrder2 As DsAuftrag.EFunktionenRow = egRowOrder2.GetEFunktionenRows.FirstOrDefault(Function(efktRow) y2EsRow IsNot Nothing AndAlso efktRow.YESchliessungenID = y2EsRow.ID)
 
                                 diffList.AddRange(CompareRows(eFRowOrder1, eFRowOrder2))
                             Next
@@ -318,7 +318,7 @@ Public Module OrderComparer
                                 ' ESchliessungen of the matched Schliessung, not of an
                                 ' EGruppe.
                                 Dim y2EsRow As DsAuftrag.ESchliessungenRow = GetAccordingRow(IndexEschliessung, eFRowOrder1.ESchliessungenRowByFK_ESchliessungen_YESchliessungenID, SchliessungRowOrder2.GetESchliessungenRows)
-                                Dim eFRowOrder2 As DsAuftrag.EFunktionenRow = EsRowOrder2.GetEFunktionenRowsByFK_ESchliessungen_XESchliessungenID.FirstOrDefault(Function(efktRow) efktRow.YESchliessungenID = y2EsRow.ID)
+                                Dim eFRowOrder2 As DsAuftrag.EFunktionenRow = EsRowOrder2.GetEFunktionenRowsByFK_ESchliessungen_XESchliessungenID.FirstOrDefault(Function(efktRow) y2EsRow IsNot Nothing AndAlso efktRow.YESchliessungenID = y2EsRow.ID)
 
                                 diffList.AddRange(CompareRows(eFRowOrder1, eFRowOrder2))
                             Next
