@@ -307,8 +307,11 @@ Public Class dsFileInfo
                             End If
                         End If
                     Case ".config" 'Get version from main exe
-                        Dim exeFile As String = path & "\" & "CyriVik2.exe"
-                        drow.FileVersion = FileVersionInfo.GetVersionInfo(exeFile).FileVersion.ToString
+                        Try
+                            Dim exeFile As String = path & "\" & "CyriVik2.exe"
+                            drow.FileVersion = FileVersionInfo.GetVersionInfo(exeFile).FileVersion.ToString
+                        Catch ex As Exception
+                        End Try
                 End Select
 
                 Me.dtFileInfo.AdddtFileInfoRow(drow)
