@@ -1253,7 +1253,8 @@ Public Class dsOrderTracking
                     Return (Me.Freigabe <> Me._axMinDate) _
                                 AndAlso (Me.Freigabe < Date.Now)
                 Else
-                    Return Me.Bemerkung.Equals("Produktion")
+                    Return (Me.IsBemerkungNull = false) _
+                                AndAlso Me.Bemerkung.Equals("Produktion")
                 End If
             End Get
         End Property
