@@ -408,7 +408,7 @@ Public Class CyriVikContext
                     ElseIf loadThread.IsAlive Then
                         ' Waits at most 300000 ms (5 minutes) for the background load before
                         ' giving up with an exception.
-                        If Not _asyncLoadArticleDatabaseThread.Join(300000) Then
+                        If Not loadThread.Join(300000) Then
                             Throw New InvalidOperationException("dsArtikel cannot be loaded. Timeout occured.")
                         End If
                     End If
@@ -444,13 +444,13 @@ Public Class CyriVikContext
         Dim tdi As DirectoryInfo = CyriVikPath.TaldetraCatalogDirectory
         Dim isFileReadProcessStarted = False
 
-        ' Each call overwrites the flag. The fallbacks below depend on the result of the last file
-        ' read, not on any file having started.
+        ' Each file is read, and the flag stays set once any read has started. The fallbacks
+        ' below run only when no file started a read.
         For Each fi As FileInfo In tdi.GetFiles("*.zip")
-            isFileReadProcessStarted = ItemCatalog.ReadFileAsync(fi, CurrentLanguage, _dsArticles)
+            isFileReadProcessStarted = ItemCatalog.ReadFileAsync(fi, CurrentLanguage, _dsArticles) OrElse isFileReadProcessStarted
         Next fi
         For Each fi As FileInfo In tdi.GetFiles("*.xml")
-            isFileReadProcessStarted = ItemCatalog.ReadFileAsync(fi, CurrentLanguage, _dsArticles)
+            isFileReadProcessStarted = ItemCatalog.ReadFileAsync(fi, CurrentLanguage, _dsArticles) OrElse isFileReadProcessStarted
         Next fi
 
         If isFileReadProcessStarted = False Then
@@ -460,7 +460,7 @@ Public Class CyriVikContext
         ' started a read.
         If isFileReadProcessStarted = False Then
             For Each fi As FileInfo In CyriVikPath.CyriVikResourcePath.GetFiles("Catalog*.zip", SearchOption.AllDirectories)
-                isFileReadProcessStarted = ItemCatalog.ReadFileAsync(fi, CurrentLanguage, _dsArticles)
+                isFileReadProcessStarted = ItemCatalog.ReadFileAsync(fi, CurrentLanguage, _dsArticles) OrElse isFileReadProcessStarted
             Next
         End If
         Return isFileReadProcessStarted
