@@ -123,9 +123,7 @@ Public Class CyriVikConnectionString : Implements IComparable(Of CyriVikConnecti
   Public Property IntegratedSecurity() As Boolean
     Get
       ' The value "SSPI", in any case, counts, and so does a Boolean true value such as "true".
-      Dim value As String = GetStringSecure(INTEGRATED_SECURITY)
-      Dim b As Boolean = False
-      Return ValidationHelper.StringsAreEqual(value, "SSPI") OrElse (Boolean.TryParse(value, b) AndAlso b)
+      Return ValidationHelper.StringsAreEqual(GetStringSecure(INTEGRATED_SECURITY), "SSPI") OrElse GetBoolSecure(INTEGRATED_SECURITY, False)
     End Get
     Set(ByVal newValue As Boolean)
       If newValue Then

@@ -101,6 +101,13 @@ Public Class WordAndPhraseCollection
         End If
     End Function
 
+    ''' <summary>
+    ''' Doubles quotes for SQL, and braces because the built part is later used as a format string.
+    ''' </summary>
+    Private Shared Function EscapeText(text As String) As String
+        Return text.Replace("'", "''").Replace("{", "{{").Replace("}", "}}")
+    End Function
+
     Public Overrides Function GetSqlCondition(
                 columnNames() As String, method As MatchValueMethod, transactSQL As Boolean) As String
         If columnNames Is Nothing OrElse columnNames.Length = 0 OrElse Count = 0 Then
@@ -119,15 +126,15 @@ Public Class WordAndPhraseCollection
                 ' we only do exact checks and no contains check for quoted values
                 ' and we check "IN" only of all entries
                 sInOperatorBuilder.AppendFormat(
-                    "', '{0}", stopword.Substring(1, stopword.Length - 2).Replace("'", "''").Replace("{", "{{").Replace("}", "}}"))
+                    "', '{0}", EscapeText(stopword.Substring(1, stopword.Length - 2)))
             ElseIf bContains Then
                 ' search for each expression when using contains method
                 sPartBuilder.AppendFormat(
-                    "{0}{{0}} LIKE '%{1}%' OR {{0}} = '{1}'", phrasePrefix, stopword.Replace("'", "''").Replace("{", "{{").Replace("}", "}}"))
+                    "{0}{{0}} LIKE '%{1}%' OR {{0}} = '{1}'", phrasePrefix, EscapeText(stopword))
                 phrasePrefix = " OR "
             Else
                 ' for words without phrases
-                sInOperatorBuilder.AppendFormat("', '{0}", stopword.Replace("'", "''").Replace("{", "{{").Replace("}", "}}"))
+                sInOperatorBuilder.AppendFormat("', '{0}", EscapeText(stopword))
             End If
         Next
 

@@ -88,12 +88,8 @@ Namespace Klassen
 
         Public Sub New(fileInfo As FileInfo)
             If File.Exists(fileInfo.FullName) Then
-                Try
-                    VorlagenName = fileInfo.FullName
-                    _ds.ReadXml(fileInfo.FullName)
-                Catch ex As Exception
-                    Throw
-                End Try
+                VorlagenName = fileInfo.FullName
+                _ds.ReadXml(fileInfo.FullName)
 
             End If
         End Sub

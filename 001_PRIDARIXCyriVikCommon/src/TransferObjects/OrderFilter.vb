@@ -329,7 +329,7 @@ Namespace TransferObjects
     End Operator
 
     Public Shared Operator <>(ByVal lhs As OrderFilter, ByVal rhs As OrderFilter) As Boolean
-      Return If(lhs Is Nothing, rhs IsNot Nothing, Not lhs.Equals(rhs))
+      Return Not (lhs = rhs)
     End Operator
 
     Public Function Clone() As Object Implements ICloneable.Clone

@@ -83,14 +83,7 @@ Namespace Configuration.Runtime
         ''' <returns>Default value is True not known Attributes are per default C i instead of D</returns>
         ''' <remarks></remarks>
         Protected Overrides Function CloneAttribute(ByVal attributeName As String, ByVal attribute As Object) As Object
-            Dim tempobj As Object = attribute
-            Select Case attributeName
-                Case KEY_STORED_ARTICLE_STRING
-                    tempobj = attribute
-                    Return tempobj
-                Case Else
-                    Return tempobj
-            End Select
+            Return attribute
         End Function
 #End Region
 

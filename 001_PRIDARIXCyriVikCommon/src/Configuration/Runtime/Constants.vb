@@ -36,7 +36,7 @@ Namespace Configuration.Runtime
                                     map(elem.NodeName) = childType
                                 End If
                             Next
-                            System.Threading.Thread.VolatileWrite(_nodeNameDictionary, map)
+                            _nodeNameDictionary = map
                         End If
                     End SyncLock
                 End If
