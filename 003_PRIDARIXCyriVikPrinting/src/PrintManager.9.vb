@@ -283,20 +283,7 @@ Partial Public Class PrintManager
     Public Function SaveRtfAsPdf(text As String, dateiName As String, _
                         Optional ByVal headLine As String = "", _
                         Optional ByRef ftxt As String = "") As Boolean
-        Try
-            Dim doc As PdfDocument = PrintRtf(Nothing, text, headLine)
-
-            Try
-                doc.Save(dateiName)
-            Finally
-                doc.Close(True)
-            End Try
-
-            Return File.Exists(dateiName)
-        Catch ex As Exception
-            ftxt = String.Format("{0}{1}{2}", ex.Message, vbCrLf, ex.StackTrace)
-            Return False
-        End Try
+        Return SaveRtfAsPdf(New List(Of String) From {text}, dateiName, headLine, ftxt)
     End Function
 
     Public Function SaveAktionsProtokollAsPdf(protokoll As List(Of String), dateiName As String, _

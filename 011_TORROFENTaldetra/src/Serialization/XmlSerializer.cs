@@ -303,7 +303,7 @@ namespace TORROFEN.Taldetra.Serialization
         }
 
         // Add and check, Tier 3
-        if (!AddReferenceCheckedObjects<IMKS_Levels>(importedObjects, importedObjects.Concat(targetCollection.GetAll()).Distinct().ToList(), targetCollection, progressProvider, progressArgs))
+        if (!AddReferenceCheckedObjects<IMKS_Levels>(importedObjects, importedObjects.Concat(targetCollection.GetAll()).ToList(), targetCollection, progressProvider, progressArgs))
         {
           return;
         }
