@@ -189,11 +189,7 @@ Public Class InfoManager
     ''' <remarks>The data version number is incremented if update scripts have been applied to the database.</remarks>
     Public Function GetDataVersion() As Integer
         ' Any error is passed on to the caller, so it is not mistaken for a stored version of 0.
-        Try
-            Return _dbManager.GetDataVersion
-        Catch
-            Throw
-        End Try
+        Return _dbManager.GetDataVersion
     End Function
 
     Public Function GetDbUserInstallState(ByVal databaseName As String, ByVal userName As String) As DataTable

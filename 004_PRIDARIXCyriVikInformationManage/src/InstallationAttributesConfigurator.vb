@@ -430,12 +430,10 @@ Public Class InstallationAttributesConfigurator
         For Each row As DsArtikel.AnlagenMerkmaleRow In _articles.AnlagenMerkmale.Select(whereCondition)
 
             ' The same value listed twice for one attribute is kept only once.
-            If toReturn.ContainsKey(row.Merkmal) Then
-                toReturn.Item(row.Merkmal)(row.Wert) = Nothing ' not really used other than checking the wert/auspraegung
-            Else
+            If Not toReturn.ContainsKey(row.Merkmal) Then
                 toReturn.Add(row.Merkmal, New SortedDictionary(Of String, String)())
-                toReturn.Item(row.Merkmal).Add(row.Wert, Nothing) ' not really used other than checking the wert/auspraegung
             End If
+            toReturn.Item(row.Merkmal)(row.Wert) = Nothing ' not really used other than checking the wert/auspraegung
         Next
 
         Return toReturn

@@ -379,8 +379,8 @@ Partial Public Class OrderManager : Inherits ManagerBase
                 Else
                     If (anlagenType = AnlagenTyp.IF20_Zusatzschloss) Then
                         Dim referenceString = String.Empty
-                        If (Not referenceRow.IsSchliessungenIDNull) AndAlso (Not referenceRow.SchliessungenRow.IsSchliessungsNrNull) Then
-                            referenceString = referenceRow.SchliessungenRow.SchliessungsNr
+                        If (Not referenceRow.IsSchliessungenIDNull) Then
+                            referenceString = referenceRow.SchliessungenRow.GetSchliessungsNr()
                         End If
                         SetUniqueVersoMarking(currentRow, referenceString.CountForward)
                     Else

@@ -218,15 +218,7 @@ Public Class AXexport
         Dim work As String = SourceString.Replace(vbCrLf, vbLf)
 
         For i As Integer = 0 To 31
-            Dim control As String = Char.ConvertFromUtf32(i)
-            Dim go As Boolean = True
-            While go
-                If work.IndexOf(control, StringComparison.Ordinal) > -1 Then
-                    work = work.Remove(work.IndexOf(control, StringComparison.Ordinal), 1)
-                Else
-                    go = False
-                End If
-            End While
+            work = work.Replace(Char.ConvertFromUtf32(i), String.Empty)
         Next
 
         Return work

@@ -492,11 +492,7 @@ Partial Public Class ExcelManager
                 trennzeichen = "-"c
             End If
             ' A failing read is passed on to the caller.
-            Try
-                drNew(c) = GetZeilenZelleWert(worksheet, vorlageninfo.VorlagenWert(colName), colIndex, trennzeichen)
-            Catch ex As Exception
-                Throw
-            End Try
+            drNew(c) = GetZeilenZelleWert(worksheet, vorlageninfo.VorlagenWert(colName), colIndex, trennzeichen)
 
             ' Spaces are removed from SSPos before the emptiness test, so a cell of only
             ' spaces counts as empty.

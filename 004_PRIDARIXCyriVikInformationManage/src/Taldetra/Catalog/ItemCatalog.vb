@@ -161,7 +161,7 @@ Public Class ItemCatalog
             Dim results = (From r In Me._readResults Where r.Exception IsNot Nothing Select r.Exception).ToList()
 
             If clearResults Then Me._readResults.Clear()
-            Return New List(Of Exception)(results)
+            Return results
         End SyncLock
     End Function
 
