@@ -305,10 +305,7 @@ Partial Public Class MainView_Orders
         ' hence the count check inside.
         ' The count is read on the UI thread; if the grid can no longer be reached, no row is checked.
         Dim rowCount As Int32 = 0
-        Try
-            rowCount = CInt(dgvOrders.Invoke(New Func(Of Int32)(Function() dgvOrders.Rows.Count)))
-        Catch exception As Exception
-        End Try
+        dgvOrders.TryInvoke(Sub() rowCount = dgvOrders.Rows.Count)
         For i As Int32 = 0 To rowCount - 1
             Try
                 If cancelToken.IsCancellationRequested Then

@@ -113,17 +113,12 @@ Partial Public Class ctlZylExpressWizard_03_Finish
             If Not ApplicationContext.ContextSecurityHelper.MayUseSavedSikas Then
                 GoTo Leave_From_Method
             End If
-            Dim frmSicherungsDaten As frmEntriesFromStoredSikas = New frmEntriesFromStoredSikas(_lastInstallation.AnlagenNr)
-
-            frmSicherungsDaten.ShowDialog()
-            If frmSicherungsDaten.DialogResult = DialogResult.OK Then
+            Using frmSicherungsDaten As New frmEntriesFromStoredSikas(_lastInstallation.AnlagenNr)
+                frmSicherungsDaten.ShowDialog()
+                If frmSicherungsDaten.DialogResult <> DialogResult.OK Then GoTo Leave_From_Method
                 'Uebernimm Daten aus vorhandener Sicherung
                 newSika = frmSicherungsDaten.Sicherungskarte
-                frmSicherungsDaten.Dispose()
-            Else
-                frmSicherungsDaten.Dispose()
-                GoTo Leave_From_Method
-            End If
+            End Using
 
         End If
 

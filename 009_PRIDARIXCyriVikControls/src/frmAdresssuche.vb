@@ -213,9 +213,9 @@ Public Class frmAdresssuche
             Dim plan As DsAuftrag = InfoManager.OrderManager.GetLockinPlansForInstallNr(Anlage)
 
             ' A lock chart counts as present only if at least one order header is not an empty
-            ' lock chart.
-            _schliessplanvorhanden = Not IsNothing(plan) AndAlso
-                                     plan.AuftragsKopf.Any(Function(a) Not a.IsEmptyLockchart)
+            ' lock chart; the first such header is the one opened.
+            _schliessplanauftragskopf = If(IsNothing(plan), Nothing, plan.AuftragsKopf.FirstOrDefault(Function(a) Not a.IsEmptyLockchart))
+            _schliessplanvorhanden = _schliessplanauftragskopf IsNot Nothing
             btnCreateExtension.Enabled = _schliessplanvorhanden
             ' The short-circuit on _schliessplanvorhanden keeps plan from being read when it is
             ' Nothing.
@@ -226,11 +226,8 @@ Public Class frmAdresssuche
 
             If _schliessplanvorhanden Then
                 btnOpenLockchart.Text = Resources.ResultAction_OpenLockchart
-                ' This takes the first header row that is not an empty lock chart.
-                _schliessplanauftragskopf = plan.AuftragsKopf.First(Function(a) Not a.IsEmptyLockchart)
             Else
                 btnOpenLockchart.Text = Resources.ResultAction_RequestLockchart
-                _schliessplanauftragskopf = Nothing
             End If
         End If
 

@@ -92,20 +92,6 @@ Public Class frmExcelVorlagen
 
 
     End Sub
-    ''' <summary>
-    ''' These fields are also handled by UpdateZeile, and both handlers set BackColor on the same
-    ''' event. Both apply the same row rule.
-    ''' </summary>
-    Private Sub UpdateIntegerFeld(sender As Object, e As EventArgs) Handles txtErsteZeile.TextChanged, txtSArtikel.TextChanged, txtSBez.TextChanged, txtSSPos.TextChanged, txtSobez.TextChanged, txtAnz.TextChanged
-        Dim ctr As Control = sender
-        If CheckZeile(ctr.Text) AndAlso CheckLeer(ctr) Then
-            ctr.BackColor = Color.White
-        Else
-            ctr.BackColor = Color.OrangeRed
-        End If
-
-
-    End Sub
 
 #End Region
 
@@ -337,18 +323,6 @@ Public Class frmExcelVorlagen
         End If
         Return wert.Split("+"c).All(Function(str) rgZeile.IsMatch(str))
     End Function
-    Private Function CheckIntegerfeld(wert As String) As Boolean
-        If wert = "" Then Return False
-        ' Accepts 0 to 99, with no more than two digits.
-        Dim rgInt As New Regex("^[0-9]{1,2}$")
-
-        If rgInt.IsMatch(wert) Then
-            Return True
-        Else
-            Return False
-        End If
-    End Function
-
     Public Function IsSplitfeld(Wert As String) As Boolean
         ' True only for exactly one "-" followed by two characters, the second numeric. For "G-/0"
         ' the part after the dash is "/0", and "0" is numeric.

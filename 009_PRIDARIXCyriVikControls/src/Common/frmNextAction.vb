@@ -390,7 +390,7 @@ Public Class frmNextAction
                                                          .Name = $"SplInfo_{i}"}
                     ' The first info line is the header and uses the 12 point bold font.
                     If i = 0 Then lbl.Font = _headerFont
-                    AddControl(lbl)
+                    Controls.Add(lbl)
                     ' Labels stack downward from the default location with 1 pixel between them.
                     point = New Point(point.X, point.Y + lbl.Height + 1)
                 Next
@@ -401,15 +401,6 @@ Public Class frmNextAction
             End If
 
             AdjustControls()
-        End If
-    End Sub
-
-    Private Sub AddControl(control As Control)
-        If InvokeRequired Then
-            ' Spl can be set from the polling thread, so labels are added on the UI thread.
-            Invoke(Sub() AddControl(control))
-        Else
-            Controls.Add(control)
         End If
     End Sub
 

@@ -102,19 +102,14 @@ Namespace ProgressBarDlg
                     _infoManager.OrderManager.UpdateStoredSikas(_infoManager.OrderManager.GetStoredSikas(False))
                 End If
 
-                ' The temporary part files are deleted after the archive is created. If
-                ' compression throws, the Catch deletes them and passes the error on.
+                ' The temporary part files are deleted after the archive is created, and also
+                ' when compression throws, before the error is passed on.
                 Try
                     Compression.ExportFilesZipFile(_destFile, allFiles.ToArray())
-
+                Finally
                     For Each f In allFiles
                         f.Delete()
                     Next
-                Catch
-                    For Each f In allFiles
-                        f.Delete()
-                    Next
-                    Throw
                 End Try
             End If
         End Sub
