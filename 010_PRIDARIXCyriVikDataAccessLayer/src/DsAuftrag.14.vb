@@ -49,7 +49,7 @@ Partial Class DsAuftrag
 				Throw New UserInformationException(Properties.Resources.Matrix_ClosureClosesIClosure)
 			End If
 
-			If Not key.IsAuftragskennzeichenIDNull AndAlso Not [lock].IsAuftragskennzeichenIDNull AndAlso (key.AuftragskennzeichenID = "B") AndAlso ([lock].AuftragskennzeichenID = "B") Then
+			If key.IsExisting AndAlso [lock].IsExisting Then
 				Throw New UserInformationException(Properties.Resources.Matrix_NoNewClosure)
 			End If
 

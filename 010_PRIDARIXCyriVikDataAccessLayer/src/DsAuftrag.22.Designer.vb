@@ -166,7 +166,7 @@ Partial Public Class DsAuftrag
                 Throw New ArgumentNullException(NameOf(sikaString))
             End If
             If checkIfExists Then
-                Dim existingRows As IEnumerable(Of SikaStringsRow) = Me.Where(Function(s) s.RowState <> Global.System.Data.DataRowState.Deleted AndAlso s.AuftragsKopfID = auftragsKopfId AndAlso s.SiKaString = sikaString)
+                Dim existingRows As IEnumerable(Of SikaStringsRow) = Me.Where(Function(s) s.IsValid AndAlso s.AuftragsKopfID = auftragsKopfId AndAlso s.SiKaString = sikaString)
                 If existingRows.Any() Then
                     Return existingRows.First()
                 End If

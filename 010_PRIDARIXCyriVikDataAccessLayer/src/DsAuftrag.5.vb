@@ -214,9 +214,7 @@ Partial Public Class DsAuftrag
 
         ' Every lock number is cleared so that the numbers are calculated again.
         For Each d As SchliessungenRow In Schliessungen.Rows
-            If d.RowState <> Global.System.Data.DataRowState.Deleted Then
-                d.SetSchliessungsNrNull()
-            End If
+            If d.IsValid Then d.SetSchliessungsNrNull()
         Next
 
         Return True
