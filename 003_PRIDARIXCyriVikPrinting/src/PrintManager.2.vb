@@ -282,7 +282,6 @@ Partial Public Class PrintManager
   End Function
   ''' <summary>
   ''' Erstellt und Druck die Errorlist
-  ''' IKONC-180
   ''' </summary>
   ''' <param name="errorlist"></param>
   Public Sub PrintErrorList(errorlist As List(Of String))

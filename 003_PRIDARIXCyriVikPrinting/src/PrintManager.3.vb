@@ -180,7 +180,6 @@ Partial Public Class PrintManager
             ' that read them. This needs _currentPositionView and its filter to be set.
             _twTable = Order.Schliessungen.GetTechnicalValuesForPrint(_currentPositionView.Filter.SPos, _currentPositionView.Filter.ClosureNr)
 
-            '//MATRIX-808
             _grundKerben = Order.Anlage.Grundkerben
             _grundWelle = Order.Anlage.GrundWelle
             _grundSAT = Order.Anlage.GrundSAT
@@ -196,7 +195,6 @@ Partial Public Class PrintManager
 
             _twTable = Order.Schliessungen.GetTechnicalValuesForPrint(_currentPositionView.Filter.SPos, _currentPositionView.Filter.ClosureNr)
 
-            '//MATRIX-808
             _grundKerben = Order.Anlage.Grundkerben
             _grundWelle = Order.Anlage.GrundWelle
             _grundSAT = Order.Anlage.GrundSAT
