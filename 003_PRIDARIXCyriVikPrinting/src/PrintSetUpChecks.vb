@@ -6,7 +6,7 @@ Partial Public Module PrintSetUp
     ''' <remarks>Draws are excluded, as for the other lists.</remarks>
     Private Function IsPositionListToPrint(ByVal order As DsAuftrag, ByVal tech As Technologie) As Boolean
         If tech = Technologie.Drawn Then Return False
-        Return order.Positionen.Any(Function(r As DsAuftrag.PositionenRow) r.IsValid AndAlso r.PositionenArt = 0)
+        Return order.Positionen.Any(Function(r As DsAuftrag.PositionenRow) r.IsValid AndAlso r.PositionenArt = PositionenArt.Lieferposition)
     End Function
 
     ''' <summary>
