@@ -34,7 +34,7 @@ Partial Public Class PrintManager
 
             ' Columns past the end of _eSchliessungsArray end the row instead of drawing empty
             ' cells.
-            If CBool(k < _eSchliessungsArray.Count) = False Then
+            If (k < _eSchliessungsArray.Count) = False Then
                 Exit For
             End If
 
@@ -265,13 +265,13 @@ Partial Public Class PrintManager
         For k As Integer = startColumn To (startColumn + anzColumns - 1)
             ' Column k+1 of FunktionsTabelle holds the closing ID as its name. The bound k < Count
             ' − 2 means the last table column is never read as a key.
-            If CBool(k < FunktionsTabelle.Columns.Count - 2) = False Then Exit For
+            If (k < FunktionsTabelle.Columns.Count - 2) = False Then Exit For
 
             Dim row As DsAuftrag.SchliessungenRow = Order.Schliessungen.FindByID(New Guid(FunktionsTabelle.Columns(k + 1).ColumnName))
 
             ' Closings without SPos take no column: X only advances inside this block, so later
             ' keys shift left.
-            If CBool(row.IsSPosNull()) = False Then
+            If row.IsSPosNull() = False Then
                 Dim fullSPos As String = row.SposKennzeichen & CStr(row.SPos)
                 DrawStringRotate(doc, curPos, fullSPos, _fontNormalKlein, Syncfusion.Pdf.Graphics.PdfBrushes.Black, 270)
                 fullSPos = String.Empty
@@ -281,7 +281,7 @@ Partial Public Class PrintManager
                 curPos.Y = curPos.Y - 20.0F '(2 Zeilen + etwas Abstand)
 
                 If (row.SchliessungsArtID = "Z") Or (row.SchliessungsArtID = "M") Then
-                    If CBool(row.IsSchliessungsNrNull) = False Then
+                    If row.IsSchliessungsNrNull = False Then
                         fullSPos = row.SchliessungsNr
                     End If
                 Else
@@ -319,7 +319,7 @@ Partial Public Class PrintManager
         Dim curPos As PointF = New PointF(startPosition.X + 6.5, startPosition.Y + 80 / 6)
 
         For k As Integer = startColumn To (startColumn + anzColumns - 1)
-            If CBool(k < _eSchliessungsArray.Count) = False Then Exit For
+            If (k < _eSchliessungsArray.Count) = False Then Exit For
             Dim txt1 As String = String.Empty
             Dim txt2 As String = String.Empty
             Dim txt3 As String = String.Empty
