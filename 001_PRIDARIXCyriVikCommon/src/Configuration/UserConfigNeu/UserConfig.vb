@@ -906,7 +906,7 @@ Public Class UserConfig
     End Get
     Set
       ' Stored as the member name, for example "Weekly", not as its number.
-      ValuePairSection("CatalogUpdateFrequency").SetValue(CType([Value], Frequency).ToString("g"), Frequency.Weekly)
+      ValuePairSection("CatalogUpdateFrequency").SetValue([Value].ToString("g"), Frequency.Weekly)
     End Set
   End Property
 
