@@ -163,7 +163,7 @@ Namespace FunctionsMatrix
             'Hier passierert folgendes: Es gibt keine einzige Zelle, wo ein E-Key gesetzt werden könnte.
             'Dies ist dann so, wenn die E-SYMGRP mit den dazu gehörenden VK-Keys (von jeder VK-Spalte ein Key = Anzahl gelektete Tumbler in der E-SYMGRP) 
             'die selber Grösse haben wie die Anzahl gelektete Tumbler. In diesem Fall ist dann auch kein VK-Key mehr vorhanden (welcher als Free markiert werden müsste)
-            'Wenn also eine VK-Key als Free markiert ist, kann ein E-Key gesetzt werden. Dies ist der Anwendungsfall im Bild 1 der Beilage des Tickts #2583
+            'Wenn also eine VK-Key als Free markiert ist, kann ein E-Key gesetzt werden. Dies ist der Anwendungsfall im Bild 1
             'Bei Bild2 kann die E-Gruppe nicht als Free markiert werden, da es keine free markierung gibt (ergänzter-Key)
             'Es kann also auch kein E-Key gesetzt werden.
             Return MatrixFunction.None
