@@ -357,7 +357,7 @@ Partial Public Class OrderManager
             Dim func As DsAuftrag.FunktionenRow = existingFunctions(i)
             If func.SchliessungsArtID <> "X" Then
                 'Elektronische Funktionen löschen
-                DeleteRows(DirectCast(schliessung.MyDataSet, DsAuftrag).GetElectronicFunctions(func.SchliessungenRowByFK_Schliessungen_FunktionenXSchlId, schliessung))
+                DeleteRows(schliessung.MyDataSet.GetElectronicFunctions(func.SchliessungenRowByFK_Schliessungen_FunktionenXSchlId, schliessung))
                 'Mechanische Funktionen löschen
                 func.Delete()
             End If

@@ -434,7 +434,7 @@ Namespace FunctionsMatrix
             For i As Integer = 0 To lastItem
                 Dim position As DsAuftrag.PositionenRow = CType(view(i).Row, DsAuftrag.PositionenRow)
                 If Not position.IsSchliessungenIDNull AndAlso Not position.IsESchliessungenIDNull Then
-                    Dim kolID = CType(position.ESchliessungenID, Guid)
+                    Dim kolID = position.ESchliessungenID
                     If eKeyFunctions.ContainsKey(kolID) Then
                         Me.EFunctions(i) = eKeyFunctions(kolID)
                     End If
