@@ -362,7 +362,7 @@ Partial Public Class OrderManager
                 Case 1
                     ' The electronic keys of a view holding them are left to GetMassDetermination,
                     ' which adds each of them once ("separate details for epositions").
-                    If posi.PositionenArt = 2 AndAlso Not posi.IsProgrammierSchluessel Then Continue For
+                    If posi.PositionenArt = PositionenArt.ESchlüssel AndAlso Not posi.IsProgrammierSchluessel Then Continue For
                     AddMassDeterminationRowType2(dsMass, details, posi, sumLock, sumKey)
             End Select
 
