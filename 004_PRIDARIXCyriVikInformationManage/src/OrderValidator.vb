@@ -799,7 +799,7 @@ Partial Public Class OrderValidator
 			' defined cylinder type.
 			If desOrderVariant = ECylinderType.Undefined And curPosCyltype = ECylinderType.Undefined Then Return
 
-			'Jira CLXMH-863: Sperrfunktion an Dienstleistugnen dürfen nicht geprüft werden
+			'Sperrfunktion an Dienstleistugnen dürfen nicht geprüft werden
 			If Not pos.IsCylinderGroupPseudoposition Then
 				If Not desOrderVariant = curPosCyltype Then
 
@@ -1006,7 +1006,7 @@ Partial Public Class OrderValidator
 	Private Shared Sub CheckSposAllOver(order As dsAuftrag, maxusedspos As Integer, i As Integer, s As dsAuftrag.SchliessungenRow, ByRef retval As CheckResult.ResultCollection)
 		If (order.AnlagenTyp And AnlagenTyp.HatEinzelAnlagenStruktur) = AnlagenTyp.HatEinzelAnlagenStruktur AndAlso order.Kopf.AuftragsArt = AuftragsArt.Bestellung Then
 			If Not s.IsSPosNull AndAlso s.SPos < maxusedspos Then
-				'auf den letzten Spos CLXS-165
+				'auf den letzten Spos
 				Dim shouldSpos = s.SPos - 1
 
 				' Below the last used SPos, each closure is expected at index SPos - 1.
@@ -1045,7 +1045,7 @@ Partial Public Class OrderValidator
 	End Sub
 
 	''' <summary>
-	''' Funktionen ohne Funktion, CLXS-156
+	''' Funktionen ohne Funktion
 	''' Auftragskennzeichen N,U
 	''' </summary>
 	''' <remarks></remarks>
