@@ -116,8 +116,7 @@ namespace PRIDARIX.CyriVik.AdvancedControls
 
             var titleWidth = string.IsNullOrEmpty(Text) ? 0 : TextRenderer.MeasureText(e.Graphics, Text, Font).Width + NotificationGap;
             var noteArea = new Rectangle(area.Left + titleWidth, area.Top, Math.Max(0, area.Width - titleWidth), area.Height);
-            var color = BlendOnBackground(ForeColor, _notificationAlpha);
-            TextRenderer.DrawText(e.Graphics, _notificationText, Font, noteArea, color, flags);
+            TextRenderer.DrawText(e.Graphics, _notificationText, Font, noteArea, BlendOnBackground(ForeColor, _notificationAlpha), flags);
         }
 
         /// <summary>
