@@ -377,7 +377,6 @@ Public Class ConfiguratorObject
         ' A failed validation does not block the transfer. The user may continue, and only No
         ' aborts.
         If Not _configurator.ValidateConfiguration(errormessage) Then
-            'Adjusted according to issue #241
             errormessage += Environment.NewLine + Environment.NewLine + PRIDARIX.CyriVik.Localisation.Properties.Resources.Continue_anyway
             If Common.ExceptionHandler.ShowQuestion(errormessage, PRIDARIX.CyriVik.Localisation.Properties.Resources.ArticleConfiguration_ValidationFailed, MessageBoxButtons.YesNo, Nothing, "") = Windows.Forms.DialogResult.No Then
                 Exit Sub

@@ -151,7 +151,7 @@ Public Class DBInstall_06_Finish
                 Return False
             End Try
         ElseIf InstallContext.IsUserAdmin AndAlso InstallContext.LastException Is Nothing AndAlso String.IsNullOrEmpty(ApplicationContext.CyriVikConfig.Current.ApplicationConfiguration.OnlineConnectionString) Then
-            ' Ticket #2990: If not only the db but also the user was created (e.g. in the case of local computer)
+            ' If not only the db but also the user was created (e.g. in the case of local computer)
             ' then make sure the connection string from the new database is saved as OnlineConnectionString
             ' Otherwise, the Online Synchronization will get lost. In other words the empty OnlineConnectionString 
             ' leads to the creation of a new OnlineGuid every time a change is commited...

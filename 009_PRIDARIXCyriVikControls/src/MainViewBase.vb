@@ -464,7 +464,7 @@ Public Class MainViewBase
             End If
             Dim printingOrder As DsAuftrag = order
 
-            'Drucken fix 72454: Man muss Dokumentation only AB Druck nicht bestätigen
+            'Drucken: Man muss Dokumentation only AB Druck nicht bestätigen
             'ODER, damit das dort auch Funktioniert, wenn man diese Funktion für einen ROtring, OHne Technische Werte, ausführt
             If CType(printView, PrintTasks).HasFlag(CyriVik.Printing.PrintManager.PrintTasks.Auftragsbestätigung) Then
                 ' Order confirmations are only allowed for documentation-only orders. Any
@@ -582,7 +582,7 @@ Public Class MainViewBase
 
     Protected Sub SetMaxLengthForAllDataColumns(ByVal dg As DataGridView)
 
-        ' TFS 1804: Das DataGridView kann auch Nothing übergeben bekommen (z.B. CatalogControl)
+        ' Das DataGridView kann auch Nothing übergeben bekommen (z.B. CatalogControl)
         If dg Is Nothing OrElse IsNothing(dg.DataSource) Then Exit Sub
 
         ' Only DataTable and DataView sources give column lengths. Any other data source
@@ -598,7 +598,7 @@ Public Class MainViewBase
         For i As Integer = 0 To dg.ColumnCount - 1
             Dim col As DataGridViewTextBoxColumn = TryCast(dg.Columns.Item(i), DataGridViewTextBoxColumn)
 
-            ' #6204: Artikelnummer wird separat durch Gnetfehlermeldung geprüft
+            ' Artikelnummer wird separat durch Gnetfehlermeldung geprüft
             If dt IsNot Nothing AndAlso col IsNot Nothing AndAlso Not String.IsNullOrEmpty(col.DataPropertyName) AndAlso col.DataPropertyName <> "ArtikelNr" Then
                 If dt.Columns.Contains(col.DataPropertyName) Then
                     Dim dc As DataColumn = dt.Columns.Item(col.DataPropertyName)

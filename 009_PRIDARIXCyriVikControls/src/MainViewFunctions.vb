@@ -339,9 +339,7 @@ Public Class MainViewFunctions
             CyriVikContext.CurrentOrder.EFunktionen.DeleteAllRedundantEFunctions()
         End If
 
-        '16385
         Me.FirstDisplayedScrollingRowIndex = CyriVikContext.FirstDisplayedScrollingRowIndex
-        '16385 bis
         _matrixBody.MatrixPainter.IsReadOnly = Not CyriVikContext.IsCurrentOrderWriteable
         dgOrderPositions.ReadOnly = Not CyriVikContext.IsCurrentOrderWriteable
 
@@ -391,10 +389,8 @@ Public Class MainViewFunctions
             If Me.dgOrderPositions.DataSource IsNot Nothing Then EndEdit()
         End If
 
-        '16385
         'Anzeige im Datagraid sichern
         CyriVikContext.FirstDisplayedScrollingRowIndex = Me.FirstDisplayedScrollingRowIndex
-        '16385 bis
         Return MyBase.DeactivateControl()
 
     End Function
@@ -424,7 +420,7 @@ Public Class MainViewFunctions
             tsbAddGroupKey.ToolTipText = DirectCast(IIf((Me.matrix.SystemType And CyriVik.Common.AnlagenTyp.VVN_LIKE) = CyriVik.Common.AnlagenTyp.VVN_LIKE,
                                                    Properties.Resources.GroupKey_AddNew,
                                                    Properties.Resources.GroupKey_AddNewNonPridarix), String)
-            ' Bug 35892: Daten immer neu laden. Sonst bleiben Änderungen an fremden Text-Objekten unberücksichtigt.
+            ' Daten immer neu laden. Sonst bleiben Änderungen an fremden Text-Objekten unberücksichtigt.
             DataBindInternalWithReinitialize(CyriVikContext.IsCurrentOrderElectronic)
         End If
 
@@ -808,7 +804,7 @@ Public Class MainViewFunctions
                 If _dataGridHelper IsNot Nothing Then
                     _dataGridHelper.HandleEvents(sender)
                 End If
-                ' Bug 29115: Anzeige update erforderlich
+                ' Anzeige update erforderlich
                 DataBind()
             Case Else
                 If _dataGridHelper IsNot Nothing Then
@@ -846,12 +842,10 @@ Public Class MainViewFunctions
         ' Only vertical grid scrolling is mirrored to the matrix. Horizontal matrix scrolling is
         ' driven from OnMatrixScrollChanged.
         If e.ScrollOrientation <> ScrollOrientation.HorizontalScroll Then
-            '16385
             _matrixBody.FirstDisplayedScrollingRowIndex = e.NewValue
             If Not IsNothing(_dataGridHelper) Then
                 _dataGridHelper.ValidateAllItemPositions(dgOrderPositions)
             End If
-            '16385 bis
         End If
     End Sub
 #End Region
@@ -1013,7 +1007,6 @@ Public Class MainViewFunctions
         End If
 
         'Scroll the Datagrid
-        '16385
         Dim firstScrollIndex As Integer = e.NewValue \ _matrixPaint.RasterSize
 
         ' The matrix body scrolls in pixels and the grid scrolls in rows. The pixel offset is
@@ -1021,7 +1014,6 @@ Public Class MainViewFunctions
         ' RasterSize 20 shows row 12 first. The grid and the matrix stay aligned only while
         ' RasterSize equals the grid row height.
         SetFirstDisplayedScrollingRowIndexForDataGrid(firstScrollIndex)
-        '16385 bis
     End Sub
 
     Private Shared Sub OnSelectedRowChanged(ByVal sender As Object, ByVal e As IndexChangedEventArgs)

@@ -130,7 +130,6 @@ Public Class MainView_MassDetermination
         CreateDataTable()
         ShowStatusBarText()
 
-        ' 02.12.2010 BugTracker 1508
         Call PositionFilterBroker.RefreshFilterAppearance(CyriVikContext.CurrentAuftragsKopfRow, True)
 
         ' With no current order, the MZ filter button and its label keep their previous
@@ -224,7 +223,6 @@ Public Class MainView_MassDetermination
             CyriVikContext.CurrentPositionView.SetPositionNoFilter(pList)
             CyriVikContext.OnSwitchToView(MainViewBase.View.PositionSummary)
         Else
-            ' 29.11.2010 BugTracker 3251
             Dim args As New PRIDARIX.CyriVik.Controls.Events.ParentFormMethodInvokerEventArgs(PRIDARIX.CyriVik.Controls.Events.ParentFormMethodInvokerEventArgs.Method.CheckOrder)
             OnMethodInvoked(Me, args)
         End If
@@ -297,10 +295,9 @@ Public Class MainView_MassDetermination
         ' Inactive views are not rebuilt here. RefreshView rebuilds them on the next
         ' ActivateControl.
         If IsActive Then
-            ' Bugster #4900: Einzelne Kippverschlüsse werden doppelt angezeigt // REBUILD in Massermittlung
+            ' Einzelne Kippverschlüsse werden doppelt angezeigt // REBUILD in Massermittlung
             CreateDataTable()
             ShowStatusBarText()
-            ' 02.12.2010 BugTracker 1508
             Call PositionFilterBroker.RefreshFilterAppearance(CyriVikContext.CurrentAuftragsKopfRow, True)
             SetToolTipTexts()
         End If

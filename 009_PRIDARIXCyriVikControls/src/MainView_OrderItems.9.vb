@@ -307,7 +307,6 @@ Partial Public Class MainView_OrderItems
                         Dim ca As ClosureAccessCollection = CType(view.DataSource, ClosureAccessCollection)
                         Dim itvhc As ITreeViewHandlerCollection = CType(dgvElectronicKeys.DataSource, ITreeViewHandlerCollection)
 
-                        'ticket 3145
                         If colEK_AltMarking.Visible Or colEK_SobezS.Visible Then
                             'Check all Warnings only once 
                             _duplicateAltMarkings = CyriVikContext.CurrentOrder.Positionen.GetDuplicateAltMarkings(ESchliessungsArt.Schluessel, SystemType)
@@ -351,7 +350,7 @@ Partial Public Class MainView_OrderItems
         SetCellColor(rowIndex, colEK_Features.Index, tmpErrorMesssage)
         SetCellColor(rowIndex, colEK_Description.Index, tmpErrorMesssage)
 
-        'ticket 4732: exclusion criteria to mark eMarking set 
+        'exclusion criteria to mark eMarking set 
         If posrow.IsIndividualMarkingIsNeeded(SystemType) AndAlso posrow.IndividualMarking(SystemType) = String.Empty Then
             SetCellColor(rowIndex, colEK_Marking.Index, Resources.CheckOrder_eMarkingNotSet_Schl)
         End If
@@ -375,7 +374,6 @@ Partial Public Class MainView_OrderItems
             SetCellColor(rowIndex, colEK_Description.Index, Resources.Validation_StringContainsSpecialCharacters, CheckResult.ErrorType.Warning)
         End If
 
-        'ticket 3145
         If posrow.AltMarking(SystemType) <> String.Empty AndAlso _duplicateAltMarkings.Contains(posrow.AltMarking(SystemType)) Then
             SetCellColor(rowIndex, _dgvEKeysIndexSobezOrAltMarking, Resources.CheckOrder_AltMarkingNotDistinct_Key)
         End If

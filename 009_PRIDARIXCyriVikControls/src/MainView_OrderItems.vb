@@ -88,7 +88,7 @@ Partial Public Class MainView_OrderItems
 
     Private _isReadOnly As Boolean
 
-    '#11311: Vermeide das wiederholte Suchen von Spalten durch eine Klassenvariable
+    'Vermeide das wiederholte Suchen von Spalten durch eine Klassenvariable
     Private _dgvItemsIndexSnrOrCliqMarking As Integer
 
     ''' <summary>

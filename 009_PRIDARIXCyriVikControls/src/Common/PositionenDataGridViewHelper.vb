@@ -1603,8 +1603,8 @@ Namespace Common
                                         _dgvItemsIndexDescription1,
                                         _dgvItemsIndexDescription2,
                                         _dgvItemsIndexSnrOrCliqMarking}.Contains(columnIndex) Then
-                                        '#4856: don't copy the above row for the z row if the column is not available for cg rows. 
-                                        '#4856: Instead copy the first existing sika row
+                                        'Don't copy the above row for the z row if the column is not available for cg rows. 
+                                        'Instead copy the first existing sika row
                                         aboveRowPos = GetNextHigherCylinderPosition(selectedRowIndex)
                                         If IsNothing(aboveRowPos) Then Return
                                     End If
