@@ -618,7 +618,7 @@ Public Class DataGridTreeView
                 If task = "movedown" Then
                     offset = 1
                 End If
-                Dim eGroupRowToSwitch As DsAuftrag.EGruppenRow = selectedRow.EGroupRow.MyDataSet.EGruppen.FindKeyGroupByPositionNr(CInt(selectedRow.EGroupRow.PositionNr) + offset)
+                Dim eGroupRowToSwitch As DsAuftrag.EGruppenRow = selectedRow.EGroupRow.MyDataSet.EGruppen.FindKeyGroupByPositionNr(selectedRow.EGroupRow.PositionNr + offset)
                 ' If no group has the neighbouring position number, as at either end, nothing
                 ' changes.
                 If Not IsNothing(eGroupRowToSwitch) Then

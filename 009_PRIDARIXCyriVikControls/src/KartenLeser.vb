@@ -130,7 +130,7 @@ Public Class KartenLeser
 
                 ' Both values are Environment.TickCount milliseconds. For example, first key
                 ' at 10000 and key 51 at 11200 gives 1200, which is within the 2500 window.
-                diff = CInt(_lastPress - _firstPress)
+                diff = _lastPress - _firstPress
                 If diff <= ZeitFenster Then
                     'gültig
                     _isValid = True

@@ -1082,7 +1082,7 @@ Public Class MainViewFunctions
         Select Case e.ListChangedType
             Case System.ComponentModel.ListChangedType.ItemAdded
 
-                column = CType(CType(dataView(e.NewIndex), System.Data.DataRowView).Row, SchliessungenRow)
+                column = CType(dataView(e.NewIndex).Row, SchliessungenRow)
                 _matrixPaint.InsertColumn(column, e.NewIndex)
                 _matrixBody.RecalculateSize()
                 OnActivation(False)

@@ -274,7 +274,7 @@ Partial Public Class MainView_OrderItems
             ' Miscellaneous orders show it only when the head reports
             ' ContainsPlanPositionsAbrufe or ContainsFunktionWie. All other order types never
             ' show it.
-            If OrderType = AuftragsArt.Free_Products AndAlso CType(DsOrder.AnlagenTyp, AnlagenTyp) <> AnlagenTyp.iKSE Then
+            If OrderType = AuftragsArt.Free_Products AndAlso DsOrder.AnlagenTyp <> AnlagenTyp.iKSE Then
                 Return True
             ElseIf OrderType = AuftragsArt.Miscellaneous Then
                 If DsOrder.Kopf.ContainsPlanPositionsAbrufe OrElse DsOrder.Kopf.ContainsFunktionWie Then

@@ -202,8 +202,8 @@ Partial Public Class MainView_OrderItems
 
         ' Mks and Stock can be picked only for StandAlone orders, but Mks is checked in every
         ' case, together with SelectedItemTypes MasterKey.
-        ctlConfigTotal.rbMks.Enabled = CType(_curOrder.AuftragsArt, Enums.AuftragsArt) = Enums.AuftragsArt.StandAlone
-        ctlConfigTotal.rbStock.Enabled = CType(_curOrder.AuftragsArt, Enums.AuftragsArt) = Enums.AuftragsArt.StandAlone
+        ctlConfigTotal.rbMks.Enabled = _curOrder.AuftragsArt = Enums.AuftragsArt.StandAlone
+        ctlConfigTotal.rbStock.Enabled = _curOrder.AuftragsArt = Enums.AuftragsArt.StandAlone
         ctlConfigTotal.rbMks.Checked = True
         ctlConfigTotal.SelectedItemTypes = ItemType.MasterKey
         ctlConfigTotal.AllowedItemTypes = ItemType.MasterKey Or ItemType.GroupingKey Or ItemType.ElectronicKey Or ItemType.ComplaintExtension Or ItemType.EndProduct
@@ -246,7 +246,7 @@ Partial Public Class MainView_OrderItems
 
         ' An empty DataMember binds the AnlagenKopf table itself.
         BsCurInstallation = New BindingSource(DsOrder.AnlagenKopf, String.Empty)
-        ctlInstallation.OrderType = CType(_curOrder.AuftragsArt, AuftragsArt)
+        ctlInstallation.OrderType = _curOrder.AuftragsArt
         ctlInstallation.Visible = False
 
         InitializeBindings()

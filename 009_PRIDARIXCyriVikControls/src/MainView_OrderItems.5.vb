@@ -422,7 +422,7 @@ Partial Public Class MainView_OrderItems
                                 ' CheckIllegalFeatures are left out. filled is set only when
                                 ' an article number was copied, and it controls the info
                                 ' message.
-                                If CBool(completions.First.ArtikelNr <> String.Empty) Then
+                                If completions.First.ArtikelNr <> String.Empty Then
                                     eclosure.PositionRow.ArtikelNr = completions.First.ArtikelNr
                                     filled = True
                                     For Each fs In completions.First.ArtikelMerkmale()

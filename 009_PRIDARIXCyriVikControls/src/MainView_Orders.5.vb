@@ -327,7 +327,7 @@ Partial Public Class MainView_Orders
                 End If
 
             Case tsbFilterDone.Name
-                _currentOrderFilter.HideDone = CBool(tsbFilterDone.Checked)
+                _currentOrderFilter.HideDone = tsbFilterDone.Checked
                 ' An unchecked button is stored as Nothing, not False.
                 If Not _currentOrderFilter.HideDone.Value Then
                     _currentOrderFilter.HideDone = Nothing

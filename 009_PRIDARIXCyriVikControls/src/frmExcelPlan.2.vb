@@ -246,9 +246,9 @@ Partial Public Class frmExcelPlan
         If GS Then
             ' The maximum is taken numerically, not from the text sort, so "10" beats "9". Every
             ' value must be numeric after the prefix, or CInt throws.
-            Return CInt((werte.Max(Function(s) CInt(s.Substring(1)))))
+            Return werte.Max(Function(s) CInt(s.Substring(1)))
         Else
-            Return CInt((werte.Max(Function(s) CInt(s))))
+            Return werte.Max(Function(s) CInt(s))
         End If
 
     End Function

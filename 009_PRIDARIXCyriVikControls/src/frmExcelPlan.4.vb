@@ -44,7 +44,7 @@ Partial Public Class frmExcelPlan
                         If GS Then
                             row(colname) = "A" + li.ToString
                         Else
-                            row(colname) = CInt(li)
+                            row(colname) = li
                         End If
                         li += 1
                     End If

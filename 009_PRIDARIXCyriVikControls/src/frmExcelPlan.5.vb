@@ -538,7 +538,7 @@ Partial Public Class frmExcelPlan
         For Each cell As DataGridViewCell In SelectedView.SelectedCells
             ' Row indexes of SelectedView are looked up in dgvLPos's DataView, so both must show
             ' the same rows in the same order.
-            Dim r = CType(CType(dgvLPos.DataSource, DataView)(cell.RowIndex), DataRowView).Row
+            Dim r = CType(dgvLPos.DataSource, DataView)(cell.RowIndex).Row
 
             ' Returns Nothing when two cells share a row or span more than one column, so callers
             ' must check for Nothing. An empty selection gives an empty dictionary.

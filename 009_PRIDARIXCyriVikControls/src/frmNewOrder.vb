@@ -145,7 +145,7 @@ Public Class frmNewOrder
         ctlInstallation.Initialize(Order.AnlagenKopf(0), Order.Kopf IsNot Nothing AndAlso Order.Kopf.CliqGo)
 
         chkBxPreset.Visible = OrderType = AuftragsArt.NewPlantLocking
-        chkBxPreset.Checked = CBool(CyriVikConfig.UserConfiguration.StartWithLastNewInstallationConfig)
+        chkBxPreset.Checked = CyriVikConfig.UserConfiguration.StartWithLastNewInstallationConfig
         ' SplFound and LoadSplsSilent recompute this later from the loaded installation.
         cbxDocuOnly.Enabled = (OrderType = AuftragsArt.NewPlantLocking OrElse (OrderType = AuftragsArt.PlantExtension AndAlso Order.Anlage IsNot Nothing AndAlso Order.Anlage.IsSVA))
 
