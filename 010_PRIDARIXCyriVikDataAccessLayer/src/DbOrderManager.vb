@@ -1244,7 +1244,7 @@ Public Class DbOrderManager
                                              ByVal auftragsKopfId As Guid)
         Dim trans As DbTransaction = Nothing
         Try
-            'change transaction Isolation-Level Bug 2912
+            'change transaction Isolation-Level
             trans = con.BeginTransaction(IsolationLevel.ReadUncommitted)
 
             Dim tmpcmd As New SqlClient.SqlCommand("")

@@ -44,7 +44,7 @@ Partial Public Class DsAuftrag
                 Pos.SetPRIDARIXAuftragsNrNull()
                 Pos.AuftragskennzeichenID = "A"
 
-                'SA-688 - for electronic locks new lock structure
+                'for electronic locks new lock structure
                 If Me.AnlagenTyp = Common.AnlagenTyp.EE AndAlso Pos.SchliessungenRow IsNot Nothing Then
                     Pos.SchliessungenRow.AuftragskennzeichenID = "N"
                 End If
@@ -138,7 +138,6 @@ Partial Public Class DsAuftrag
             End If
         Next
 
-        ' SA-911
         'Schliessungen count, ohne externe Schließungen, die wegen EPS zu internen werden
         Dim sdtAllInternal As SchliessungenRow() = (From s As SchliessungenRow In Schliessungen Where s.IsValid AndAlso s.SchliessungsArtID = "I").ToArray()
 

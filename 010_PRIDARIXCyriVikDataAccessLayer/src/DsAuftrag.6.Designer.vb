@@ -536,7 +536,7 @@ Partial Public Class DsAuftrag
             Dim row As DsAuftrag.AnlagenKopfRow = anlagenKopfTable.NewAnlagenKopfRow()
             row.ItemArray = ItemArray
             
-            ' SCC-1582: Change row-ID to avoid conflict
+            ' Change row-ID to avoid conflict
             row.ID = Guid.NewGuid()
             Return row
         End Function
