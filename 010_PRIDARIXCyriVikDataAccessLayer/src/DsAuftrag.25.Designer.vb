@@ -363,20 +363,20 @@ Partial Public Class DsAuftrag
                         AndAlso (Not (es.ID = eLock.ID)) _
                         AndAlso Not es.IsEGruppenIDNull _
                         AndAlso (es.EGruppenID = eLock.EGruppenRow.ID))
-                Dim curEKeyId As Guid = eLockClosure.ID
+                Dim curELockId As Guid = eLockClosure.ID
                 If Not IsNothing(eKey) Then
                     DeleteRows(Me.Where(Function(ef) _
                                     ef.IsValid _
                                     AndAlso Not ef.IsXESchlissungenIDNull _
                                         AndAlso ((ef.XESchlissungenID = eKey.ID) _
-                                    AndAlso (ef.YESchliessungenID = curEKeyId))).ToArray)
+                                    AndAlso (ef.YESchliessungenID = curELockId))).ToArray)
                 End If
                 If Not IsNothing(eGrp) Then
                     DeleteRows(Me.Where(Function(ef) _
                                     ef.IsValid _
                                     AndAlso Not ef.IsXEGruppenIDNull _
                                         AndAlso ((ef.XEGruppenID = eGrp.ID) _
-                                    AndAlso (ef.YESchliessungenID = curEKeyId))).ToArray)
+                                    AndAlso (ef.YESchliessungenID = curELockId))).ToArray)
                 End If
             Next
             Return True
