@@ -475,10 +475,10 @@ Partial Public Class DsAuftrag
             Dim gaps As List(Of String) = GetSPosGaps() ' gibt es Lücken?
             While gaps.Count > 0
 
-                Dim gapSPos As String = gaps(0).ToString ' nimm die erste Lücke
+                Dim gapSPos As String = gaps(0) ' nimm die erste Lücke
                 ' GetSPosGaps already returns ascending numbers, so this keeps the smallest gap.
                 For i As Integer = 0 To gaps.Count - 1 ' nach der kleinsten Lücke suchen
-                    If CType(gaps(i), Integer) < CType(gapSPos, Integer) Then gapSPos = gaps(i).ToString
+                    If CType(gaps(i), Integer) < CType(gapSPos, Integer) Then gapSPos = gaps(i)
                 Next
 
                 ' The closure with the highest number moves into the smallest gap. Example: 1, 4,

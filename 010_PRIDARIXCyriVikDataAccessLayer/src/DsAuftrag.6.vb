@@ -17,7 +17,7 @@ Partial Public Class DsAuftrag
             Return (From es In Me.ESchliessungen
                     Where es.IsValid AndAlso Not es.IsSobezNull AndAlso es.ESchliessungsArt = 3
                     Order By es.Sobez
-                    Select Sobez = es.Sobez.ToString).Distinct
+                    Select es.Sobez).Distinct
         ElseIf (Not Me.Anlage Is Nothing AndAlso AnlagenTyp = Common.AnlagenTyp.VdsZylinder) Then
             ' These markings come out in SPos order, not sorted by number.
             Return (From s In Me.Schliessungen
@@ -51,7 +51,7 @@ Partial Public Class DsAuftrag
             Return (From es In Me.ESchliessungen
                     Where es.IsValid AndAlso Not es.IsSobezNull AndAlso es.ESchliessungsArt = 3 And es.SchliessungenID = GroupID
                     Order By es.ESPos
-                    Select Sobez = es.Sobez.ToString).Distinct
+                    Select es.Sobez).Distinct
         ElseIf AnlagenTyp = Common.AnlagenTyp.VdsZylinder Then
             ' Every ID selected here equals GroupID. The result can hold only the SchliessungsNr
             ' of that Schliessung, and only when it has an E-Schliessung of type 3.
