@@ -2,7 +2,7 @@ Imports PRIDARIX.CyriVik.Common.TransferObjects
 Imports Xunit
 
 ''' <summary>
-''' The search contexts of the Orders list's filter strip (job 18): its context box lists each context
+''' The search contexts of the Orders list's filter strip: its context box lists each context
 ''' under the name the context's ToString gives, and the context chosen there is found again by that name.
 ''' </summary>
 Public Class SearchContextTests

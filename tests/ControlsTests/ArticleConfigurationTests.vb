@@ -5,7 +5,7 @@ Imports PRIDARIX.CyriVik.DataAccessLayer
 Imports PRIDARIX.CyriVik.InformationManager
 Imports Xunit
 
-' The article configurator of the order items (job 22): choosing an article shows its attributes
+' The article configurator of the order items: choosing an article shows its attributes
 ' as lines of the configurator's attribute panel, each with its name.
 Public Class ArticleConfigurationTests
     Implements IClassFixture(Of ConfiguredInformationManager)

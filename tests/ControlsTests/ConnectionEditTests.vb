@@ -7,7 +7,7 @@ Imports Xunit
 Partial Public Class DatabaseWizardTests
 
     ''' <summary>
-    ''' Job 54, Options > Database > Edit: an expert connection with a SQL login to a server given
+    ''' Options > Database > Edit: an expert connection with a SQL login to a server given
     ''' with its port opens as the expert string it is, and renamed it keeps its login.
     ''' </summary>
     <Fact>

@@ -9,7 +9,7 @@ Imports PRIDARIX.CyriVik.DataAccessLayer
 Imports PRIDARIX.CyriVik.InformationManager
 Imports Xunit
 
-' The Excel import wizard's import step with a customer template (issue 96): the file read through the
+' The Excel import wizard's import step with a customer template: the file read through the
 ' template opens the plan editor, whose check and "Matrix-Auftrag anlegen" make the order.
 Public Class ExcelImportWizardTests
     Implements IClassFixture(Of ConfiguredInformationManager)
@@ -87,13 +87,13 @@ Public Class ExcelImportWizardTests
             IO.File.Delete(templateFile)
         End Try
 
-        ' An extension of the plan's installation: each door and the master key's line (the file's count, issue 101) on its closure of the plan, the master key opening both.
+        ' An extension of the plan's installation: each door and the master key's line (the file's count) on its closure of the plan, the master key opening both.
         Assert.True(created)
         Assert.Equal(AuftragsArt.Erweiterung, order.Kopf.AuftragsArt)
         Assert.Equal({"Master 00ZA03", "Front door 00ZA01", "Cellar 00ZA02"}, order.Positionen.OrderBy(Function(p) p.AuftragsPositionNr).Select(Function(p) p.Bezeichnung1 & " " & p.SchliessungenRow.SchliessungsNr).ToArray())
         Dim master = order.Schliessungen.Single(Function(s) s.SchliessungsNr = "00ZA03")
         Assert.Equal({"A1", "HS"}, {master.FullSPos, master.SchliessungsArtID})
-        ' The plan's master key takes the file's count as its key count (issue 112).
+        ' The plan's master key takes the file's count as its key count.
         Assert.Equal(1, master.SLA)
         Assert.Equal({"00ZA01", "00ZA02"}, order.Funktionen.Where(Function(f) f.XSchlID = master.ID AndAlso f.SchliessungsArtID = "X").Select(Function(f) order.Schliessungen.FindByID(f.YSchlID).SchliessungsNr).OrderBy(Function(n) n).ToArray())
     End Sub

@@ -10,8 +10,8 @@ Imports PRIDARIX.CyriVik.InformationManager.Taldetra.Catalog
 Imports Xunit
 
 ' An order of the new-installation express wizard, whose closures have no closure number: its
-' Excel export read back by the Excel import wizard (jobs 34 and 32), and as a locking plan in the
-' cylinder express wizard (job 45).
+' Excel export read back by the Excel import wizard, and as a locking plan in the
+' cylinder express wizard.
 Public Class ExpressOrderClosuresTests
     Implements IClassFixture(Of ConfiguredInformationManager)
 
@@ -100,7 +100,7 @@ Public Class ExpressOrderClosuresTests
         End Using
     End Sub
 
-    ' The cylinder express wizard on the fetched plan of an SK6 SW express installation (issue 69): Plus takes the
+    ' The cylinder express wizard on the fetched plan of an SK6 SW express installation: Plus takes the
     ' plan's half cylinder, chosen from the closure's articles, as an article of the catalogue, without asking.
     <Fact>
     Public Sub ThePositionStepTakesThePlansCylinderArticleWithoutAsking()

@@ -10,7 +10,7 @@ Imports Xunit
 Partial Public Class DatabaseWizardTests
 
     ''' <summary>
-    ''' Jobs 48 and 53: a firm the database wizard makes in a country of its list (Australia) shows
+    ''' A firm the database wizard makes in a country of its list (Australia) shows
     ''' that country on Options' Firm tab, which then takes the firm's data without a new pick.
     ''' </summary>
     <Fact>

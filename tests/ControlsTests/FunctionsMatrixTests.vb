@@ -1,4 +1,4 @@
-' The functions matrix on screen (job 25): toggling a function repaints the body and the column's header.
+' The functions matrix on screen: toggling a function repaints the body and the column's header.
 Public Class FunctionsMatrixTests
 
     <Xunit.Fact>

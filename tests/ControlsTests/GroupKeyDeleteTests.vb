@@ -1,4 +1,4 @@
-' Order items > Delete item on a group-key row (issue 39): while the deleted row is removed, Mono's grid
+' Order items > Delete item on a group-key row: while the deleted row is removed, Mono's grid
 ' moves the current cell onto the next row and asks for its values when that row's position has already
 ' left the list (its bound item is Nothing); the view's CellValueNeeded ended the program there.
 Partial Public Class OrderItemsViewTests
@@ -26,7 +26,7 @@ Partial Public Class OrderItemsViewTests
         End Using
     End Sub
 
-    ' The Closure type ID cell of a group key (issue 65): its list and the check's closure types were never
+    ' The Closure type ID cell of a group key: its list and the check's closure types were never
     ' filled, so its editor stood blank, its check failed and Mono's grid did not leave the cell.
     <Xunit.Fact>
     Public Sub AGroupKeysClosureTypeChosenInItsCellIsTakenAndTheCellLeft()
@@ -62,7 +62,7 @@ Partial Public Class OrderItemsViewTests
     End Sub
 
     ' Delete item on the last group key, Delete key on the last electronic key and Delete group on the
-    ' last group (issue 42): Mono's grid kept the cell of the removed last row as its current cell, and
+    ' last group: Mono's grid kept the cell of the removed last row as its current cell, and
     ' the next click into the grid ended the program (ArgumentOutOfRangeException in OnCellLeave).
     <Xunit.Fact>
     Public Sub AClickIntoAKeyGridAfterItsLastRowWasDeletedGoesOn()
@@ -100,9 +100,9 @@ Partial Public Class OrderItemsViewTests
         End Using
     End Sub
 
-    ' Delete key on a saved key, then Add multiple new keys on its group (issue 106): the group's positions were read
+    ' Delete key on a saved key, then Add multiple new keys on its group: the group's positions were read
     ' with the deleted key's position, which a saved order keeps in its table as Deleted, and reading its values ended
-    ' the program (DeletedRowInaccessibleException). The new key takes the article of the group's other key (issue 44).
+    ' the program (DeletedRowInaccessibleException). The new key takes the article of the group's other key.
     <Xunit.Fact>
     Public Sub AddMultipleNewKeysAfterASavedKeyOfTheGroupWasDeletedGivesTheNewKeyTheGroupsArticle()
         Dim order = NewInstallationOrder()
@@ -140,7 +140,7 @@ Partial Public Class OrderItemsViewTests
         Return grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CType(CType(r.DataBoundItem, DataRowView).Row, PRIDARIX.CyriVik.DataAccessLayer.DsAuftrag.PositionenRow).SchliessungenRow.Bezeichnung)
     End Function
 
-    ' The names of the group-key grid (issue 42): Mono's grid ended the edit of a Name cell under the row
+    ' The names of the group-key grid: Mono's grid ended the edit of a Name cell under the row
     ' index it was opened on after Add multiple masterkeys or Delete item had put another key there, so a
     ' key's name was blanked or took the name of another key.
     <Xunit.Fact>
@@ -165,7 +165,7 @@ Partial Public Class OrderItemsViewTests
         End Using
     End Sub
 
-    ' Add group key a second time (issue 74): Mono's grid, following the new key to its place, began the
+    ' Add group key a second time: Mono's grid, following the new key to its place, began the
     ' edit of its name before the key had one, and the empty editor was written over the name.
     <Xunit.Fact>
     Public Sub ASecondGroupKeyAddedKeepsItsNameWhenItsCellIsLeft()
@@ -184,7 +184,7 @@ Partial Public Class OrderItemsViewTests
         End Using
     End Sub
 
-    ' Add group key in the Functions view after Order items was shown (issue 80): the save began the edit of
+    ' Add group key in the Functions view after Order items was shown: the save began the edit of
     ' the new key's name in the Order items view behind, empty while that view had no order, and Order items
     ' shown again wrote the empty editor over the name.
     <Xunit.Fact>

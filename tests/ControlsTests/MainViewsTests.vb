@@ -128,7 +128,7 @@ Public Class OrderItemsViewTests
         End Using
     End Sub
 
-    ' Issue 75: the key search of the filter strip (Marking + Start search key) leaves the line of the key it
+    ' The key search of the filter strip (Marking + Start search key) leaves the line of the key it
     ' finds in the key tree of an eCLIQ order, and Show all keys shows every line again.
     <Fact>
     Public Sub TheKeySearchShowsTheKeyItFindsAndShowAllKeysShowsAllAgain()
@@ -161,7 +161,7 @@ Public Class OrderItemsViewTests
         End Using
     End Sub
 
-    ' Issue 80: the order search by closure number into the keys of an eCLIQ plan, whose keys all hold the master
+    ' The order search by closure number into the keys of an eCLIQ plan, whose keys all hold the master
     ' key's number, puts the number into the key search once.
     <Fact>
     Public Sub TheOrderSearchByClosureNumberPutsTheNumberIntoTheKeySearchOnce()
@@ -181,7 +181,7 @@ Public Class OrderItemsViewTests
 
 End Class
 
-' The functions view as the main window joins it (job 25): activated on the current order, it binds
+' The functions view as the main window joins it: activated on the current order, it binds
 ' the order's closures and positions to its matrix and grid; toggling a cell of the matrix gives the
 ' key its function on the lock, and toggling it again takes the function away.
 Public Class FunctionsViewTests
@@ -244,7 +244,7 @@ Public Class FunctionsViewTests
         End Using
     End Sub
 
-    ' Send order closes the order and saves it on its worker thread (issues 85, 91): the view behind, still bound
+    ' Send order closes the order and saves it on its worker thread: the view behind, still bound
     ' to the closed order, rebound its matrix, grid, status text and search strip on the worker as the save reset
     ' the order's lists, and under Mono that window work off the window's thread ended the program while the
     ' window's thread painted (GDI+ InvalidParameter in Region.Exclude, or a native crash). The view lets go of the
@@ -274,7 +274,7 @@ Public Class FunctionsViewTests
         End Using
     End Sub
 
-    ' A Description 1 typed + Return in the first row of a saved order, then Save order (issue 88): under Mono the row the
+    ' A Description 1 typed + Return in the first row of a saved order, then Save order: under Mono the row the
     ' grid was bound on stays in its edit, the typed text was only its proposed value, the save found no change and the
     ' database kept the old text.
     <Fact>
@@ -295,7 +295,7 @@ Public Class FunctionsViewTests
         End Using
     End Sub
 
-    ' After Hide electronic (on, off) a Description 1 typed + Return, then another view (issue 97): the view was left with
+    ' After Hide electronic (on, off) a Description 1 typed + Return, then another view: the view was left with
     ' the row's edit open, the typed text only its proposed value, and a save from there found no change. Text still in
     ' an open editor when the view is left is dropped.
     <Fact>
@@ -358,7 +358,7 @@ Public Class FunctionsViewTests
 
 End Class
 
-' The order-head view as the main window joins it (job 21): activated on an order, its address
+' The order-head view as the main window joins it: activated on an order, its address
 ' controls work on the order's addresses.
 Public Class OrderHeadViewTests
     Implements IClassFixture(Of ConfiguredInformationManager)
@@ -400,7 +400,7 @@ Public Class OrderHeadViewTests
         End Using
     End Sub
 
-    ' Save order on the tool bar with the cursor still in the HBN box (issue 73): the click does not take the
+    ' Save order on the tool bar with the cursor still in the HBN box: the click does not take the
     ' focus, so the box is never validated; the save still takes what stands in it into the head row.
     <Fact>
     Public Sub SaveOrderTakesTheHbnStillBeingTyped()
@@ -419,7 +419,7 @@ Public Class OrderHeadViewTests
         End Using
     End Sub
 
-    ' The Return reason of a return announcement's head (issue 84) lists the reasons and shows the order's own; the
+    ' The Return reason of a return announcement's head lists the reasons and shows the order's own; the
     ' one picked is the order's, and the head of another order then shows that order's own (none) and writes none.
     <Fact>
     Public Sub TheReturnReasonListsTheReasonsShowsTheOrdersOwnAndTakesThePickedOne()

@@ -4,7 +4,7 @@ Imports PRIDARIX.CyriVik.Controls
 Imports PRIDARIX.CyriVik.DataAccessLayer
 Imports Xunit
 
-' The order items view as the main window joins it (jobs 22, 23), used on a writable order as a user
+' The order items view as the main window joins it, used on a writable order as a user
 ' does: typing into the grid, adding and pasting rows, configuring the row that is selected.
 Partial Public Class OrderItemsViewTests
 
@@ -47,13 +47,13 @@ Partial Public Class OrderItemsViewTests
             Assert.True(grid.EndEdit())
             Assert.Equal(3, order.Positionen.Single().AnzahlZ)
 
-            ' Show group keys ends the row's edit too (issue 74): Save and Close order end only the active grid's.
+            ' Show group keys ends the row's edit too: Save and Close order end only the active grid's.
             Command(view, "tsbShowGroupKeys")
             Assert.Equal(3, CInt(order.Positionen.Single()(order.Positionen.AnzahlZColumn, DataRowVersion.Current)))
         End Using
     End Sub
 
-    ' A quantity typed + Return, then Add blank next SPos (issue 80): the row's edit stayed open under the
+    ' A quantity typed + Return, then Add blank next SPos: the row's edit stayed open under the
     ' add, and the first Save of a new order wrote the old quantity.
     <Fact>
     Public Sub AQuantityTypedBeforeAddBlankNextSPosIsThePositionsOwn()
@@ -70,7 +70,7 @@ Partial Public Class OrderItemsViewTests
         End Using
     End Sub
 
-    ' The same before Add blank next SPos copy functions (issue 83): its add ran under the row's open edit
+    ' The same before Add blank next SPos copy functions: its add ran under the row's open edit
     ' ("Value cannot be null. Parameter name: key", a row without installation and closure), and where it
     ' added, the row stood on the source's SP pos, not the next one.
     <Fact>
@@ -93,7 +93,7 @@ Partial Public Class OrderItemsViewTests
         End Using
     End Sub
 
-    ' A quantity typed into the second row without Return, then Filter from selection (issue 83): the filter's
+    ' A quantity typed into the second row without Return, then Filter from selection: the filter's
     ' rebind committed the open editor against the rows being rebound, with two message boxes, and lost it.
     <Fact>
     Public Sub AQuantityTypedBeforeFilterFromSelectionIsThePositionsOwn()
@@ -116,7 +116,7 @@ Partial Public Class OrderItemsViewTests
         End Using
     End Sub
 
-    ' Count forward on a blank SP pos cell (issue 74): the cell's editor, opened empty, was committed after
+    ' Count forward on a blank SP pos cell: the cell's editor, opened empty, was committed after
     ' the count and refused with two message boxes.
     <Fact>
     Public Sub CountForwardOnABlankSPosCellGivesTheNextSPosWithoutAMessage()
@@ -206,7 +206,7 @@ Partial Public Class OrderItemsViewTests
     End Sub
 
     ' A row's SP pos cell clicked (its editor opens) and Escape, then Copy to memory and Paste items > Copy next
-    ' SPos, and so again with Copy same SPos (issue 88): the paste added while the grid held that cell, and Mono's
+    ' SPos, and so again with Copy same SPos: the paste added while the grid held that cell, and Mono's
     ' grid, building its rows anew, checked its text against the row then at its place, the new row without
     ' installation ("The installation is missing.").
     <Fact>
@@ -266,7 +266,7 @@ Partial Public Class OrderItemsViewTests
         End Using
     End Sub
 
-    ' Issue 66: an eCLIQ installation is an electronic system, whose reorder shows the closure number a key
+    ' An eCLIQ installation is an electronic system, whose reorder shows the closure number a key
     ' number is typed into; a mechanical installation's reorder does not.
     <Fact>
     Public Sub AnECliqReorderShowsTheClosureNumberAndAMechanicalOneDoesNot()
@@ -280,7 +280,7 @@ Partial Public Class OrderItemsViewTests
         Next
     End Sub
 
-    ' Issue 66: a key number of the installation's plan that the reorder does not hold, typed into a position's
+    ' A key number of the installation's plan that the reorder does not hold, typed into a position's
     ' Closure no. (the handled closure-info column of every stored kind, MKS_ADVANCED), gives the position that
     ' closure, copied into the reorder. A master key's asks "Convert this closure to a group key?"; Yes takes the
     ' row out of the grid while its cell is checked: Mono's grid checked the text again against the next row
@@ -300,7 +300,7 @@ Partial Public Class OrderItemsViewTests
         End Using
     End Sub
 
-    ' Issue 66: a key number held in another installation's plan, typed into a reorder's Closure no., is refused
+    ' A key number held in another installation's plan, typed into a reorder's Closure no., is refused
     ' with the view's installation-mismatch message (the handler's InstallationMissmatch).
     <Fact>
     Public Sub AKeyNumberOfAnotherInstallationsPlanTypedIntoAReorderGetsTheMismatchMessage()
@@ -343,7 +343,7 @@ Partial Public Class OrderItemsViewTests
         grid.EndEdit()
     End Sub
 
-    ' An SP pos typed and Return, then Add blank and Add blank next SPos (issue 64): Mono's grid checked the
+    ' An SP pos typed and Return, then Add blank and Add blank next SPos: Mono's grid checked the
     ' SP pos cell again against the new row the add put at its place ("The installation is missing.") and
     ' kept a cell of the old rows; the next click into the grid ended the program.
     <Fact>
@@ -366,7 +366,7 @@ Partial Public Class OrderItemsViewTests
         End Using
     End Sub
 
-    ' Article no., Length a, Length b and Surface typed + Return, then the Qty key emptied + Return (issue 95): the
+    ' Article no., Length a, Length b and Surface typed + Return, then the Qty key emptied + Return: the
     ' grid writes these cells in its CellParsing handler, which Mono's grid never raised, so the typed text was lost
     ' and an empty quantity was "not valid" instead of 0.
     <Fact>
@@ -392,7 +392,7 @@ Partial Public Class OrderItemsViewTests
         End Using
     End Sub
 
-    ' A row's Article no. cell entered and left without typing, by a click into another cell and by Tab (issue 111):
+    ' A row's Article no. cell entered and left without typing, by a click into another cell and by Tab:
     ' Mono's grid commits every edit that ends, and its unchanged text "DZ" went to the CellParsing handler, which set
     ' the bare article and dropped the position's lengths and surface.
     <Fact>
@@ -416,7 +416,7 @@ Partial Public Class OrderItemsViewTests
     End Sub
 
     ' The E closure cell of the second of three DZ rows without SP pos left by Return with no closure kind picked, and
-    ' the third's by a click into another row (issue 107): Mono's grid commits the blank text, the items grid's
+    ' the third's by a click into another row: Mono's grid commits the blank text, the items grid's
     ' CellParsing handler refuses it by an exception, and handed on from the grid's DataError it ended the program.
     ' It is the grid's data error, as on .NET: its two dialogs each time, the error dialog with the handler's own message,
     ' the edit ends, the rows keep their kind.
@@ -475,7 +475,7 @@ Partial Public Class OrderItemsViewTests
         End Using
     End Sub
 
-    ' Issue 102: View > Columns > Column delivery brackets showed no column on an order without brackets, so none
+    ' View > Columns > Column delivery brackets showed no column on an order without brackets, so none
     ' could be typed; ticked, the column shows and takes a bracket, ticked off on an order without brackets it goes.
     <Fact>
     Public Sub ColumnDeliveryBracketsShowsTheColumnABracketIsTypedInto()

@@ -7,7 +7,7 @@ Imports PRIDARIX.CyriVik.DataAccessLayer
 Imports PRIDARIX.CyriVik.InformationManager
 Imports Xunit
 
-' The functions and closures views (jobs 25 and 26) on an order of a mechanical installation, the kind the
+' The functions and closures views on an order of a mechanical installation, the kind the
 ' program gives an installation without electronics: what they offer by the kinds of system they test for.
 Public Class SystemTypeTests
     Implements IClassFixture(Of ConfiguredInformationManager)
@@ -98,7 +98,7 @@ Public Class SystemTypeTests
         End Using
     End Sub
 
-    ' A colour and features typed into the master key's row + Return (issue 95): the view writes both in its
+    ' A colour and features typed into the master key's row + Return: the view writes both in its
     ' CellParsing handler, which Mono's grid never raised, so the cells went empty again and nothing was stored.
     <Fact>
     Public Sub AColourAndFeaturesTypedIntoTheClosuresViewAreTheClosuresOwn()
@@ -119,7 +119,7 @@ Public Class SystemTypeTests
     End Sub
 
     ' Delete of the non-group-key closures of a reorder, as a user who may see PRIDARIX internals has it
-    ' (issue 105): after the deletion the view closed the group keys' gaps, which CloseGSGaps refuses with a
+    ': after the deletion the view closed the group keys' gaps, which CloseGSGaps refuses with a
     ' CyriVikException for every kind that may get no new closures, and the program ended.
     <Fact>
     Public Sub DeleteInTheClosuresViewOfAReorderTakesTheUnusedClosureAndKeepsTheUsedOnes()

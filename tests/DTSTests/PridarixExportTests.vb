@@ -6,7 +6,7 @@ Imports PRIDARIX.CyriVik.InformationManager
 Imports PRIDARIX.CyriVik.Localisation.Properties
 Imports Xunit
 
-' The PRIDARIX menu's factory export (.ikn, job 40) and CIP export (job 43), each through the DTS
+' The PRIDARIX menu's factory export (.ikn) and CIP export, each through the DTS
 ' call the main window's menu item makes.
 Public Class PridarixExportTests
     Implements IClassFixture(Of OrderDatabase)

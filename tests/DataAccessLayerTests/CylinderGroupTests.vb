@@ -2,7 +2,7 @@ Imports PRIDARIX.CyriVik.Common.Enums
 Imports PRIDARIX.CyriVik.DataAccessLayer
 Imports Xunit
 
-' Edit > Cylinder group new of the order items (job 23) asks the order for groups before the
+' Edit > Cylinder group new of the order items asks the order for groups before the
 ' selected position: an installation without electronics takes none.
 Public Class CylinderGroupTests
 

@@ -98,7 +98,7 @@ Public Class DbRoundTripTests
         Assert.Equal(3, _db.OrderManager.GetStoredSikas(False).StoredSikas.Count(Function(r) r.Anlagennummer = "DAL-1"))
     End Sub
 
-    ' Next steps > Contact (issue 36): the installation's contact row the order manager writes must not
+    ' Next steps > Contact: the installation's contact row the order manager writes must not
     ' keep the order list from loading.
     <Fact>
     Public Sub AnInstallationWithAnAssignedContactIsListedByTheOrderList()

@@ -1,7 +1,7 @@
 Imports PRIDARIX.CyriVik.DataAccessLayer
 Imports Xunit
 
-' Functions matrix (job 25): toggling off a key's function on a lock also deletes the electronic functions
+' Functions matrix: toggling off a key's function on a lock also deletes the electronic functions
 ' the order finds between the two closures.
 Public Class ElectronicFunctionLookupTests
 

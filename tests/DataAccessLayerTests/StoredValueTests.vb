@@ -5,8 +5,8 @@ Imports Xunit
 
 ''' <summary>
 ''' Jobs of the order logic under the names of search contexts and order kinds, on orders of the database: the
-''' order list under a search context of the Orders view's filter strip (job 18), and Order items > Edit >
-''' Renumber SPos (job 22), where the items view has the order's closures close their SPos gaps.
+''' order list under a search context of the Orders view's filter strip, and Order items > Edit >
+''' Renumber SPos, where the items view has the order's closures close their SPos gaps.
 ''' </summary>
 Public Class StoredValueTests
     Implements IClassFixture(Of InstalledDatabase)
@@ -50,7 +50,7 @@ Public Class StoredValueTests
         Assert.Equal({1, 2, 3}, order.Schliessungen.Select(Function(s) s.SPos).OrderBy(Function(s) s).ToArray())
     End Sub
 
-    ' Order items > Edit > New start SPos on an extension (issue 55): the plan's numbered closures keep their SPos.
+    ' Order items > Edit > New start SPos on an extension: the plan's numbered closures keep their SPos.
     <Fact>
     Public Sub ANewStartSPosOfAnExtensionRenumbersOnlyItsNewClosures()
         Dim order As DsAuftrag = _db.OrderManager.GetNewOrder()
@@ -69,7 +69,7 @@ Public Class StoredValueTests
         Assert.Equal({1, 2, 3, 4}, order.Positionen.Select(Function(p) p.SchliessungenRow.SPos).ToArray())
     End Sub
 
-    ' Orders context menu > Planned items fetch (issue 45): the plan's planned items become a reorder of call-offs.
+    ' Orders context menu > Planned items fetch: the plan's planned items become a reorder of call-offs.
     <Fact>
     Public Sub ThePlannedItemsOfALockingPlanBecomeAReorderTheDatabaseTakes()
         Dim plan As DsAuftrag = _db.OrderManager.GetNewOrder()
@@ -92,7 +92,7 @@ Public Class StoredValueTests
         Assert.Equal("A", saved.Positionen.Single().AuftragskennzeichenID)
     End Sub
 
-    ' File > Export > Order export Excel and the printed views of technical values (issue 67): a fetched
+    ' File > Export > Order export Excel and the printed views of technical values: a fetched
     ' plan's values, one column for each TYP/Merkmal, in the order the code sorts them.
     <Fact>
     Public Sub TheTechnicalValuesOfALockingPlanAreReadForPrintAndExport()
@@ -117,7 +117,7 @@ Public Class StoredValueTests
     End Sub
 
     ' File > Export > Order export Excel writes an installation's special design, File > Import > Order import Excel
-    ' gives that text to the new order's installation (issue 76).
+    ' gives that text to the new order's installation.
     <Fact>
     Public Sub TheSpecialDesignAnInstallationWritesIsReadBack()
         Dim plan As DsAuftrag = _db.OrderManager.GetNewOrder()
@@ -133,8 +133,8 @@ Public Class StoredValueTests
         Assert.Equal("SVA=J,OF=MP,", order.AnlagenKopf(0).AnlagenkopfMerkmale)
     End Sub
 
-    ' Order items > Edit > Renumber SPos (job 22) on a plan whose highest SPos is a key of key set B, as the Excel
-    ' import brings it (issue 117): the renumbering comes to an end instead of hanging the program.
+    ' Order items > Edit > Renumber SPos on a plan whose highest SPos is a key of key set B, as the Excel
+    ' import brings it: the renumbering comes to an end instead of hanging the program.
     <Fact>
     Public Sub RenumberingSPosEndsWhenTheHighestSPosCarriesAKeySet()
         Dim order As DsAuftrag = _db.OrderManager.GetNewOrder()

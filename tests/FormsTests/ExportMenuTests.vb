@@ -1,4 +1,4 @@
-''' <summary>File > Export of the main window (job 37) for the order selected in the Orders view or open.</summary>
+''' <summary>File > Export of the main window for the order selected in the Orders view or open.</summary>
 Partial Public Class MainWindowTests
 
     <Fact>

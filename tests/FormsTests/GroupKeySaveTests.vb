@@ -1,7 +1,7 @@
 ''' <summary>
-''' Order items > group keys of a new order, saved for the first time on the main tool bar (issue 52). The
-''' editor of the key's Closure type ID cell, opened on entering the cell, stands open (until issue 65 its
-''' check failed and it could not be ended); the save takes the new positions and the grid rebuilds its rows, and Mono's grid, which does not leave
+''' Order items > group keys of a new order, saved for the first time on the main tool bar. The
+''' editor of the key's Closure type ID cell, opened on entering the cell, stands open (its
+''' check once failed and it could not be ended); the save takes the new positions and the grid rebuilds its rows, and Mono's grid, which does not leave
 ''' a cell whose editor stands open, kept the cell of the removed row as its current cell: the next click
 ''' into the grid, Send order or Close order ended the program (ArgumentOutOfRangeException in OnCellLeave).
 ''' </summary>

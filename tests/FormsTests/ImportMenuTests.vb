@@ -1,4 +1,4 @@
-''' <summary>File > Import of the main window: the Excel import templates' editor (issue 108).</summary>
+''' <summary>File > Import of the main window: the Excel import templates' editor.</summary>
 Partial Public Class MainWindowTests
 
     <Fact>

@@ -1,5 +1,5 @@
 ''' <summary>
-''' File > Import > Order import KWD (job 33): the wizard hands the file to KwdManager.Import with a
+''' File > Import > Order import KWD: the wizard hands the file to KwdManager.Import with a
 ''' new order of the information manager, for the logged-in user.
 ''' </summary>
 Public Class KwdImportTests
@@ -143,7 +143,7 @@ Public Class KwdImportTests
     <Fact>
     Public Sub TheKwdExportOfAServiceInstallationImportsAsAServiceInstallationOfItsType()
         Assert.True(CyriVikContext.Current.LoginUser(LoggedInUserFixture.Login, LoggedInUserFixture.Password))
-        ' File > Export > KWD writes a service installation's type as "Service Anlage - H", which the import reads back (issue 76).
+        ' File > Export > KWD writes a service installation's type as "Service Anlage - H", which the import reads back.
         Dim plan As DsAuftrag = InfoManager.Current.OrderManager.GetOrderByAuftragsKopfIdWithoutLocking(_fixture.OrderId)
         plan.AuftragsKopf(0).AuftragsArt = AuftragsArt.Spl
         plan.AnlagenKopf(0).AnlagenNr = "H3760001"

@@ -64,7 +64,7 @@ Public Class LoggedInUserFixture
 End Class
 
 ''' <summary>
-''' The main window as start-up opens it (job 5), File > New order (job 9), File > Duplicate order (job 11), deleting from the Orders toolbar (job 12), the order check (job 16), the authentication state (job 56) and user management (job 52) of its Tools menu, Help > Team viewer (job 58), the Closures view's Reorder keys (issue 56),
+''' The main window as start-up opens it, File > New order, File > Duplicate order, deleting from the Orders toolbar, the order check, the authentication state and user management of its Tools menu, Help > Team viewer, the Closures view's Reorder keys,
 ''' driven through frmMain's own menu and its controller.
 ''' </summary>
 Public Class MainWindowTests

@@ -1,7 +1,7 @@
 Imports PRIDARIX.CyriVik.Controls.ProgressBarDlg
 
 ''' <summary>
-''' Orders context menu > Move orders (job 19): ProgressBarDialog.MoveOrders copies the chosen orders
+''' Orders context menu > Move orders: ProgressBarDialog.MoveOrders copies the chosen orders
 ''' of the logged-in user into a second database of the SQL Server stand-in and deletes them from the
 ''' first one.
 ''' </summary>

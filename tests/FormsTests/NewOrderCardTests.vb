@@ -1,5 +1,5 @@
 ''' <summary>
-''' New order > Locking installation extension > Read from card with the card of an installation of its own (issue 60),
+''' New order > Locking installation extension > Read from card with the card of an installation of its own,
 ''' the dialog made as the controller's New order makes it: the installation takes the card's unit, and the dialog sends
 ''' the installation's data request to the order portal and waits for its locking plan.
 ''' </summary>

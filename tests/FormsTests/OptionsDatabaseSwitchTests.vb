@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports PRIDARIX.CyriVik.Common.Configuration.AppConfig
 
 ''' <summary>
-''' Job 54, Tools > Options > Database in the running program: a connection activated there (the
+''' Tools > Options > Database in the running program: a connection activated there (the
 ''' main window's switch handler asks, the user answers Yes) is saved with the options and the
 ''' restart is left to the main window, which ends this program as the other path does. The user
 ''' folder is a temporary one; the machine-wide AppConfig.config is put back afterwards.

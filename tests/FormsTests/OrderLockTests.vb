@@ -1,5 +1,5 @@
 ''' <summary>
-''' An order another client holds (its lock row in AuftragsSperren) opens read-only (issue 59): the main
+''' An order another client holds (its lock row in AuftragsSperren) opens read-only: the main
 ''' window's CurrentOrderChanged takes the order's writeability from ContextSecurityHelper.MayChangeOrder,
 ''' which asked only for the edit right; Save order is not offered for it. Tools > Unlock orders lets it go; then it opens writeable.
 ''' </summary>

@@ -1,6 +1,6 @@
 ''' <summary>
-''' The PRIDARIX menu of a user with the internal right: Import AE file (job 41) and the hand-off to
-''' Vertriebsmatrix.exe (job 39), driven through frmMain's own menu.
+''' The PRIDARIX menu of a user with the internal right: Import AE file and the hand-off to
+''' Vertriebsmatrix.exe, driven through frmMain's own menu.
 ''' </summary>
 Public Class PridarixMenuTests
     Implements IClassFixture(Of LoggedInUserFixture)

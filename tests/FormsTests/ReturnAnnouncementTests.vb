@@ -1,5 +1,5 @@
 ''' <summary>
-''' Order items > New order from items > Create return announcement (job 24) on a locking plan whose
+''' Order items > New order from items > Create return announcement on a locking plan whose
 ''' installation has an object address, built as MainFormController.NewOrderFromDeliveryItems
 ''' builds it.
 ''' </summary>

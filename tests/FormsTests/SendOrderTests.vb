@@ -1,5 +1,5 @@
 ''' <summary>
-''' Send order on the main tool bar (issue 43) with a quantity typed into Order items and not saved: the
+''' Send order on the main tool bar with a quantity typed into Order items and not saved: the
 ''' view closes the order, and the send's worker saves and sends it. The Order items grids, still bound
 ''' to the closed order's positions, moved their current cell on that thread when the save took the
 ''' changes, and Mono's X11 froze the program.
@@ -35,7 +35,7 @@ Partial Public Class MainWindowTests
     End Sub
 
     ''' <summary>
-    ''' Send order with Compress on send (issue 100): an order whose first row is a cylinder with an E closure, then a row
+    ''' Send order with Compress on send: an order whose first row is a cylinder with an E closure, then a row
     ''' without an E closure. The compress step took every position for one whose closure was deleted: it deleted
     ''' the cylinder, and the row without an E closure ended the step, so the rest was saved and sent.
     ''' </summary>

@@ -1,7 +1,7 @@
 Imports System.Data.SqlClient
 
 ''' <summary>
-''' The program's start-up (job 2): the connection check that decides between the options dialog
+''' The program's start-up: the connection check that decides between the options dialog
 ''' (no database reached) and the login.
 ''' </summary>
 Public Class StartupTests

@@ -1,6 +1,6 @@
 ''' <summary>
-''' Orders the program makes and looks for under the names of its order kinds and search contexts (jobs 18,
-''' 20, 24 and 49), saved and searched as it does it: each name stands for a value the database holds.
+''' Orders the program makes and looks for under the names of its order kinds and search contexts,
+''' saved and searched as it does it: each name stands for a value the database holds.
 ''' </summary>
 Public Class StoredValueTests
     Implements IClassFixture(Of LoggedInUserFixture)
@@ -69,7 +69,7 @@ Public Class StoredValueTests
     Public Sub TheCliqGoOrderOfAPlanWithTechnicalValuesIsASavedReorderOfItsItems()
         Dim saved = SaveLockingPlan("E9100011", "55ZA01")
         ' Next steps > Order parts on the fetched plan of an E9 installation, whose closure has its technical values:
-        ' the order MainFormController.NewOrderECliq2CliqGo makes of the plan's summary (issue 61).
+        ' the order MainFormController.NewOrderECliq2CliqGo makes of the plan's summary.
         Dim plan = InfoManager.Current.OrderManager.GetOrderByAuftragsKopfIdWithoutLocking(saved.Kopf.ID)
         plan.TechnischenWerte.AddNewTechnischeWerteRow(plan.Schliessungen.Single().ID, "KEY_5", "Name", "P1")
         Dim copy = OrderManager.Copy(plan, CopyMode.HeaderAdressContact)

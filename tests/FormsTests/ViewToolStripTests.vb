@@ -1,6 +1,6 @@
 ''' <summary>
 ''' The views' own tool strip items, which the main window's controller moves into its tool bar when a view
-''' is shown (jobs 18 to 28), as start-up shows the Orders view.
+''' is shown, as start-up shows the Orders view.
 ''' </summary>
 Public Class ViewToolStripTests
     Implements IClassFixture(Of LoggedInUserFixture)

@@ -51,7 +51,7 @@ Public Class SPosTests
         Assert.Equal({1, 2, 3, 4}, ds.Schliessungen.Select(Function(c) c.SPos).OrderBy(Function(n) n).ToArray())
     End Sub
 
-    ' Issue 55: the reorder's kind is the one whose positions take the plan's closures by key number.
+    ' The reorder's kind is the one whose positions take the plan's closures by key number.
     <Fact>
     Public Sub AKeyNumberTypedIntoAReorderPositionGivesItThatClosureOfThePlan()
         Dim ds = ReorderWithTwoClosures()
@@ -65,7 +65,7 @@ Public Class SPosTests
         Assert.Same(closure, pos.SchliessungenRow)
     End Sub
 
-    ' Issue 55: the order items view's SP pos. cell passes a plain SPos number.
+    ' The order items view's SP pos. cell passes a plain SPos number.
     <Fact>
     Public Sub AnSPosTypedIntoANewInstallationPositionGivesItTheClosureOfThatSPos()
         Dim ds = ReorderWithTwoClosures()
@@ -79,7 +79,7 @@ Public Class SPosTests
         Assert.Equal(3, pos.SchliessungenRow.SPos)
     End Sub
 
-    ' Issue 55: on an extension an SPos that is not in the plan gives the position a new closure.
+    ' On an extension an SPos that is not in the plan gives the position a new closure.
     <Fact>
     Public Sub AnSPosNotInThePlanTypedIntoAnExtensionPositionGivesItANewClosure()
         Dim ds = ReorderWithTwoClosures()
@@ -91,7 +91,7 @@ Public Class SPosTests
         Assert.Equal(3, ds.Schliessungen.Count)
     End Sub
 
-    ' Issue 55: reorders take closure numbers only; an SPos typed there gets the handler's message.
+    ' Reorders take closure numbers only; an SPos typed there gets the handler's message.
     <Fact>
     Public Sub AnSPosTypedIntoAReorderPositionIsRefusedWithTheReorderMessage()
         Dim ds = ReorderWithTwoClosures()

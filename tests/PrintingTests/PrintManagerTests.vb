@@ -22,7 +22,7 @@ Public Class ConfiguredInfoManager
 
 End Class
 
-' Printing (job 29): PrintManager lays an order out as PDF pages and writes the file to the print folder.
+' Printing: PrintManager lays an order out as PDF pages and writes the file to the print folder.
 Public Class PrintManagerTests
     Implements IClassFixture(Of ConfiguredInfoManager)
 

@@ -1,7 +1,7 @@
 Partial Public Class SendOrderTests
 
     ''' <summary>
-    ''' Jobs 52 and 56: a user with three rights (Tools > User management) fetches the order states;
+    ''' A user with three rights (Tools > User management) fetches the order states;
     ''' the answer of the order portal takes no right away from the company, so the administrator
     ''' keeps all of his and the firm's customer number (Options > Firm) stays.
     ''' </summary>
