@@ -350,7 +350,7 @@ Partial Public Class ExcelManager
                                                                                  ds.Merkmale.AuspraegungColumn)
                 newRow.SetMerkmalUnique(merkmal, auspraegung)
 
-                ' #9732 check on elektroniktype: if first matrix line does not contain li (only contains b or e), the footer for the
+                ' Check on elektroniktype: if first matrix line does not contain li (only contains b or e), the footer for the
                 ' lieferpositionen is also missing (emark) -> now generated in if block via setElektronictype
                 If merkmal = "V" And
                    (auspraegung.Contains("E") Or auspraegung.Contains("B") Or auspraegung.Contains("G")) And

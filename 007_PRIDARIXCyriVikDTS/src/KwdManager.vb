@@ -787,7 +787,7 @@ Public Class KwdManager
             ' Group-key closures need both an installation and a closure. All lines of the
             ' group become a single key position.
             If col.SPos.IsGroupKeyClosure Then
-                If anlRow Is Nothing Then '2013-01-30, #10660 Überprüfung Zuordnung Anlagennummer in  KWD verbessert
+                If anlRow Is Nothing Then '2013-01-30, Überprüfung Zuordnung Anlagennummer in  KWD verbessert
                     Throw New UserErrorException(String.Format(Resources.Validation_InstallationNotFound, col.InstallationNumber))
                 End If
                 If schl Is Nothing Then
@@ -953,7 +953,7 @@ Public Class KwdManager
     ''' </summary>
     Private Sub AddElectronicKey(schl As DsAuftrag.SchliessungenRow, keyLine As GenericFileLine)
         'Die Mehrfacheinträge der C-Schlüssel dürfen nicht als Mehrfacheinzgaben importiert werden.
-        '#155 Änderung für Änderungsauftrag 2
+        'Änderung für Änderungsauftrag 2
         Dim article As String = keyLine(18)
         Dim elPos As String = keyLine(21)
         Dim sobez As String = keyLine(19)
@@ -1125,7 +1125,7 @@ Public Class KwdManager
             Dim art As ArticleParseResult = Nothing
             Dim article As String = keyLine(18)
             'Wenn Elektronik bestellt, wird die Schlüssel-Zeile wahrscheinlich von der KWD-Datei ignoriert.
-            'Fehler in herstellerneutraler KWD-Datei: zu lange Artikelnummer #5501
+            'Fehler in herstellerneutraler KWD-Datei: zu lange Artikelnummer
             If Not String.IsNullOrEmpty(article) AndAlso ArticleConfigurator.ParseArticleString(Me.Articles, article, art, False) Then
                 Me.AddArticle(keyLine, art, posRow, schliessung, Nothing, True)
             End If
@@ -1260,7 +1260,7 @@ Public Class KwdManager
         ' "SVA" and IsSVA is cleared, so a repeated export does not convert again. MakeLSatz
         ' then writes "Service Anlage - " plus EBP, which the import recognises by its
         ' "SERVICE" text.
-        If auftrag.AnlagenKopf(0).IsSVA Then 'IDEA 3153: Service Anlage
+        If auftrag.AnlagenKopf(0).IsSVA Then 'Service Anlage
             auftrag.AnlagenKopf(0).EBP = auftrag.AnlagenKopf(0).AnlagenArt
             auftrag.AnlagenKopf(0).AnlagenArt = "SVA"
             auftrag.AnlagenKopf(0).IsSVA = False
