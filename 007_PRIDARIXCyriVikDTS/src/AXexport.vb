@@ -54,7 +54,7 @@ Public Class AXexport
         Dim dtinfo As DateTimeFormatInfo = New CultureInfo("de-DE", False).DateTimeFormat
         Dim dstfile As String = String.Empty
         Try
-            Dim AnlagenID As String = CStr(order.AnlagenKopf(0).AnlagenNr).ToUpper
+            Dim AnlagenID As String = order.AnlagenKopf(0).AnlagenNr.ToUpper
             'Schreiben von Anlagendaten verboten 
             If AnlagenID = "11655" Then
                 fehlertext = String.Format("Anlage {0} für Anlagendaten gesperrt. (zu groß).", AnlagenID)
@@ -77,7 +77,7 @@ Public Class AXexport
             Dim Siegellack As String = String.Empty
             Try
                 ' A missing row or any read error leaves the seal text empty.
-                Siegellack = CStr(order.SikaStrings(0).SiKaString).ToUpper
+                Siegellack = order.SikaStrings(0).SiKaString.ToUpper
             Catch
             End Try
             ' Seal text of one character is dropped, and longer text is cut to 68 characters.

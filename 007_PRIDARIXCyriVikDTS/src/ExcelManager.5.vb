@@ -159,7 +159,7 @@ Partial Public Class ExcelManager
 
             ' Integer percent of columns read, e.g. start 5, index 9, number 10 gives 5 * 100
             ' \ 10 = 50.
-            OnStatusChanged(CInt((index - MatrixStartColumnIndex + 1) * 100) \ number, actualStep, numberOfSteps)
+            OnStatusChanged((index - MatrixStartColumnIndex + 1) * 100 \ number, actualStep, numberOfSteps)
         Next
 
         ' create columns
@@ -237,7 +237,7 @@ Partial Public Class ExcelManager
             actualColumn += 1
             ' columnsCount cannot be zero here, because the loop runs only when the dictionary
             ' holds entries.
-            OnStatusChanged(CInt(actualColumn * 100) \ columnsCount, actualStep, numberOfSteps)
+            OnStatusChanged(actualColumn * 100 \ columnsCount, actualStep, numberOfSteps)
         Next
 
         Return columnIds

@@ -1159,7 +1159,7 @@ Public Class KwdManager
                                 If Not String.IsNullOrEmpty(eSpos) Then
 
                                     If isCylinder Then
-                                        Dim [type] As ECylinderType = CType(ECylinderTypeConverter.ConvertFrom(value), ECylinderType)
+                                        Dim [type] As ECylinderType = ECylinderTypeConverter.ConvertFrom(value)
                                         Me.InfoManager.OrderManager.SetElektronicType(pos, [type], Nothing)
                                     End If
 
