@@ -1196,11 +1196,11 @@ Public Class FactoryExport
             ' For Elektronik every exported cylinder that has an e-key is paired with key number
             ' 1. Pairs already written from the functions above are not repeated.
             If _technologie = Common.AnlagenTyp.Elektronik Then
-                Dim MECCylNo As String = GetFixedLenghtString("1", "0"c, 6, FillOrientation.Right)
+                Dim MecKeyNo As String = GetFixedLenghtString("1", "0"c, 6, FillOrientation.Right)
                 For Each drZyl In dsOrder.Positionen.Where(Function(p) p.IsValid)
                     If dicMecCyl.ContainsKey(drZyl.ID) AndAlso Not drZyl.IsESchliessungenIDNull Then
-                        Dim MecCylipointed As String = GetFixedLenghtString(dicMecCyl(drZyl.ID).ToString, "0"c, 6, FillOrientation.Right)
-                        Dim idCombination As String = String.Format("{0}({1})", MECCylNo, MecCylipointed)
+                        Dim MecCylNo As String = GetFixedLenghtString(dicMecCyl(drZyl.ID).ToString, "0"c, 6, FillOrientation.Right)
+                        Dim idCombination As String = String.Format("{0}({1})", MecKeyNo, MecCylNo)
                         If Not dicXMech.ContainsKey(idCombination) Then
                             dicXMech.Add(idCombination, cntXMECH.ToString)
                             '' XMech Record muss angelegt werden

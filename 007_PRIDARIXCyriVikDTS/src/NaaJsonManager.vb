@@ -19,7 +19,7 @@ Public Class NaaJsonManager
 
         If String.IsNullOrEmpty(dateiname) Then Throw New ArgumentException("No file name given.", NameOf(dateiname))
 
-        Dim soutchanertObj As String = String.Empty
+        Dim jsonText As String = String.Empty
 
         Using reader As StreamReader = New StreamReader(dateiname, Encoding.UTF8)
 
@@ -27,13 +27,13 @@ Public Class NaaJsonManager
 
                 ' ReadLine drops line breaks and the lines are joined with no separator. Valid
                 ' JSON has no raw line breaks inside strings, so the joined text still parses.
-                soutchanertObj += reader.ReadLine()
+                jsonText += reader.ReadLine()
 
             End While
 
         End Using
 
-        Return Import(soutchanertObj)
+        Return Import(jsonText)
 
     End Function
 
