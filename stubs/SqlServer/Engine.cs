@@ -71,7 +71,7 @@ CREATE VIEW IF NOT EXISTS sql_logins AS SELECT * FROM server_principals;");
         cmd.ExecuteNonQuery();
     }
 
-    public static int Exec2(SqliteConnection c, string sql, params (string, object)[] ps)
+    public static int ExecRowsAffected(SqliteConnection c, string sql, params (string, object)[] ps)
     {
         using var cmd = c.CreateCommand();
         cmd.CommandText = sql;

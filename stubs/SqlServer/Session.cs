@@ -737,7 +737,7 @@ CREATE TEMP VIEW IF NOT EXISTS tables AS SELECT name, id AS object_id, name AS T
                 foreach (var o in dp.Objects)
                 {
                     string name = Translator.ObjectName(o);
-                    int n = Engine.Exec2(_conn, "DELETE FROM main.__procs WHERE name = @n", ("@n", name));
+                    int n = Engine.ExecRowsAffected(_conn, "DELETE FROM main.__procs WHERE name = @n", ("@n", name));
                     if (n == 0 && !dp.IsIfExists) throw new TsqlException(3701, $"Cannot drop the procedure '{name}', because it does not exist or you do not have permission.");
                 }
                 return Flow.Next;
