@@ -13,13 +13,13 @@ public sealed class Engine
     /// <summary>Per database, its open transaction (SQLite lets one connection write); locked while used.</summary>
     public readonly Dictionary<string, Writer> Writers = new(StringComparer.OrdinalIgnoreCase);
     static int _spid = 50;
-    /// <summary>The sa password the SQL Server Express setup (stubs/SqlExpressSetup) was given for this instance; taken at the next login.</summary>
-    readonly string _setupSaPassword;
+    /// <summary>The file with the sa password the SQL Server Express setup (stubs/SqlExpressSetup) was given for this instance; taken at the next login.</summary>
+    readonly string _setupSaPasswordFile;
 
     public Engine(string dir, string saPassword, string instance)
     {
         Dir = dir;
-        _setupSaPassword = Path.Combine(dir, instance.ToUpperInvariant() + ".sapwd");
+        _setupSaPasswordFile = Path.Combine(dir, instance.ToUpperInvariant() + ".sapwd");
         Directory.CreateDirectory(dir);
         using var c = OpenFile("master", null);
         Exec(c, @"CREATE TABLE IF NOT EXISTS sysdatabases(name NVARCHAR(128) COLLATE CI PRIMARY KEY, dbid INT, crdate DATETIME TEXT, filename NVARCHAR(260));
@@ -93,7 +93,7 @@ CREATE VIEW IF NOT EXISTS sql_logins AS SELECT * FROM server_principals;");
         bool sysadmin;
         using (var c = OpenFile("master", null))
         {
-            if (File.Exists(_setupSaPassword)) { Exec(c, "UPDATE syslogins SET password = @p WHERE name = 'sa'", ("@p", File.ReadAllText(_setupSaPassword))); File.Delete(_setupSaPassword); }
+            if (File.Exists(_setupSaPasswordFile)) { Exec(c, "UPDATE syslogins SET password = @p WHERE name = 'sa'", ("@p", File.ReadAllText(_setupSaPasswordFile))); File.Delete(_setupSaPasswordFile); }
             using var cmd = c.CreateCommand();
             cmd.CommandText = "SELECT name, password, dbname, sysadmin FROM syslogins WHERE name = @n AND denylogin = 0";
             cmd.Parameters.AddWithValue("@n", user ?? "");
