@@ -230,8 +230,8 @@ Partial Public Class OrderItemsViewTests
         End Using
     End Sub
 
-    ' A row's article copied onto a blank row on the next SP pos, by Copy above article and by Copy above row (issue
-    ' 92): the copy hands on the source's cylinder type. A mechanical one (M or MM) the order logic took for an
+    ' A row's article copied onto a blank row on the next SP pos, by Copy above article and by Copy above row: the
+    ' copy hands on the source's cylinder type. A mechanical one (M or MM) the order logic took for an
     ' electronic one and gave the row E closures; an electronic one (E/M, as the configurator sets it) came as an E
     ' closure without a type.
     <Fact>

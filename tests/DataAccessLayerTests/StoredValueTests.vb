@@ -148,8 +148,8 @@ Public Class StoredValueTests
         Assert.True(Threading.Tasks.Task.Run(Function() order.Schliessungen.CloseSPosGaps()).Wait(10000))
     End Sub
 
-    ' Edit > Cylinder group new (Verso) and paste with the next free SPos copy a closure with its functions (issue
-    ' 117): a function deleted earlier in the loaded order is passed over, and the copy inherits no X function.
+    ' Edit > Cylinder group new (Verso) and paste with the next free SPos copy a closure with its functions: a
+    ' function deleted earlier in the loaded order is passed over, and the copy inherits no X function.
     <Fact>
     Public Sub AClosureIsCopiedWithItsFunctionsAfterAnotherFunctionWasDeleted()
         Dim order As DsAuftrag = _db.OrderManager.GetNewOrder()
