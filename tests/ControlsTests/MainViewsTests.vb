@@ -90,8 +90,7 @@ Public Class OrderItemsViewTests
 
     <Fact>
     Public Sub AGroupKeyAddedToTheKeysOfTheOrderIsAPositionOfTheGroupKeyGridAndALineOfTheKeyTree()
-        Dim order = NewInstallationOrder()
-        CyriVikContext.Current.CurrentOrder = order
+        CyriVikContext.Current.CurrentOrder = NewInstallationOrder()
         Using form As New Form() With {.Size = New Drawing.Size(1400, 900)}, view As New MainView_OrderItems() With {.Dock = DockStyle.Fill, .ToolStripLabel = New ToolStripStatusLabel()}
             view.LoadControl()
             form.Controls.Add(view)

@@ -59,8 +59,7 @@ Public Class PositionSearchTests
 
     <Fact>
     Public Sub SearchTextFiltersThePositionsInTheChosenContextAndShowAllLiftsIt()
-        Dim order = Positions()
-        Dim view As New PositionView(order.Positionen)
+        Dim view As New PositionView(Positions().Positionen)
         Using form As New Form(), strip As New FilterStrip()
             form.Controls.Add(strip)
             Dim showAll = Item(strip, "tsbShowAll", New ToolStripButton())

@@ -93,8 +93,7 @@ Public Class ExportImportTests
             ' C records carry the key profile (KEY_5) and the levels (KEY_4).
             Assert.StartsWith("C4711    Z1      P2             03", lines.First(Function(l) l.StartsWith("C4711    Z1")))
             ' One V record holds both functions of the master key, then eight empty slots.
-            Dim v = lines.Single(Function(l) l.StartsWith("V"))
-            Assert.Equal("V4711    A000100001A000100002" & String.Concat(Enumerable.Repeat("0000000000", 8)), v)
+            Assert.Equal("V4711    A000100001A000100002" & String.Concat(Enumerable.Repeat("0000000000", 8)), lines.Single(Function(l) l.StartsWith("V")))
             ' L records in the order of their order dates: page and line, closure number, order number
             ' and date, counts and the article with its features.
             Dim l3 = lines.Where(Function(l) l.StartsWith("L")).ToArray()

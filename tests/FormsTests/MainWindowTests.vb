@@ -157,8 +157,7 @@ Public Class MainWindowTests
             ' The order opened as a double-click opens it, then Tools > Check order.
             orders.LoadOrder(_fixture.OrderId)
             Assert.Equal(_fixture.OrderId, CyriVikContext.Current.CurrentAuftragsId.Value)
-            Dim checkOrder As ToolStripItem = MenuItem(main.MainMenuStrip.Items, "tmiCheckOrder")
-            checkOrder.PerformClick()
+            MenuItem(main.MainMenuStrip.Items, "tmiCheckOrder").PerformClick()
             Dim check As frmCheckOrder = frmCheckOrder.Instance
             Assert.NotNull(check)
             Dim findings As ListBox = DirectCast(check.Controls.Find("lstErrors", True)(0), ListBox)
