@@ -96,10 +96,10 @@ Public Class ExportImportTests
             Assert.Equal("V4711    A000100001A000100002" & String.Concat(Enumerable.Repeat("0000000000", 8)), lines.Single(Function(l) l.StartsWith("V")))
             ' L records in the order of their order dates: page and line, closure number, order number
             ' and date, counts and the article with its features.
-            Dim l3 = lines.Where(Function(l) l.StartsWith("L")).ToArray()
-            Assert.Equal({"GS1", "Z1", "Z2"}, l3.Select(Function(l) l.Substring(19, 8).Trim()).ToArray())
-            Assert.StartsWith("L4711    A000010300Z2       70003     20240303", l3(2))
-            Assert.Contains("000001000001  Z200,L=30/35 ", l3(2))
+            Dim lRecords = lines.Where(Function(l) l.StartsWith("L")).ToArray()
+            Assert.Equal({"GS1", "Z1", "Z2"}, lRecords.Select(Function(l) l.Substring(19, 8).Trim()).ToArray())
+            Assert.StartsWith("L4711    A000010300Z2       70003     20240303", lRecords(2))
+            Assert.Contains("000001000001  Z200,L=30/35 ", lRecords(2))
         Finally
             IO.File.Delete(file)
         End Try
