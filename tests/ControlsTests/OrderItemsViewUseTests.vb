@@ -239,8 +239,8 @@ Partial Public Class OrderItemsViewTests
         Dim order = NewInstallationOrder()
         Dim source = order.Positionen.Single()
         source.ArtikelNr = "DZ"
-        Dim orders = PRIDARIX.CyriVik.InformationManager.InfoManager.Current.OrderManager
-        orders.ChangeSPosToNextFree(order, source, Nothing)
+        Dim manager = PRIDARIX.CyriVik.InformationManager.InfoManager.Current.OrderManager
+        manager.ChangeSPosToNextFree(order, source, Nothing)
         Using form As New Form(), view = ShownView(order, form)
             Dim grid = Part(Of DataGridView)(view, "dgvItems")
             Dim copied = Function(copy As String)
@@ -261,7 +261,7 @@ Partial Public Class OrderItemsViewTests
             Assert.Equal(0, order.ESchliessungen.Count)
 
             ' The last row, above the next one added, made E/M.
-            orders.SetElektronicType(last, ECylinderType.EM, Nothing)
+            manager.SetElektronicType(last, ECylinderType.EM, Nothing)
             Assert.Equal(ECylinderType.EM, copied("tmiCopyAboveArticle").ECylinderType)
         End Using
     End Sub
