@@ -60,11 +60,11 @@ Public Class OrderDatabase
             order.TechnischenWerte.AddTechnischenWerteRow(Guid.NewGuid(), closure, "KEY_4", "1", CStr(nr + 1))
             order.TechnischenWerte.AddTechnischenWerteRow(Guid.NewGuid(), closure, "KEY_5", "Name", "P" & nr)
         Next
-        pos0(order).SetMerkmalUnique("L", "30/35")
+        LastPosition(order).SetMerkmalUnique("L", "30/35")
         Return order
     End Function
 
-    Private Shared Function pos0(order As DsAuftrag) As DsAuftrag.PositionenRow
+    Private Shared Function LastPosition(order As DsAuftrag) As DsAuftrag.PositionenRow
         Return order.Positionen.OrderBy(Function(p) p.AuftragsPositionNr).Last()
     End Function
 
