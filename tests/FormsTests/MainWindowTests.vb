@@ -409,8 +409,7 @@ Public Class MainWindowTests
             field("txtMail").Text = "clerk@example.org"
             field("txtPhone").Text = "0456"
             field("txtSurname").Text = "Clerk"
-            Dim viewOrders As CheckBox = field("pnRights").Controls.OfType(Of CheckBox).Single(Function(c) "ViewOrders".Equals(c.Tag))
-            viewOrders.Checked = True
+            field("pnRights").Controls.OfType(Of CheckBox).Single(Function(c) "ViewOrders".Equals(c.Tag)).Checked = True
             DirectCast(field("btnSave"), Button).PerformClick()
             users.Dispose()
         End Using
