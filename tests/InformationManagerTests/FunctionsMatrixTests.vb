@@ -29,9 +29,9 @@ Public Class FunctionsMatrixTests
     End Function
 
     Private Shared Function Closes(ds As DsAuftrag, key As Integer, lock As Integer) As Boolean
-        Dim k = ds.Schliessungen.GetSchliessungBySPos(key.ToString)
-        Dim l = ds.Schliessungen.GetSchliessungBySPos(lock.ToString)
-        Return ds.Funktionen.Any(Function(f) f.IsValid AndAlso f.XSchlID = k.ID AndAlso f.YSchlID = l.ID)
+        Dim keyClosure = ds.Schliessungen.GetSchliessungBySPos(key.ToString)
+        Dim lockClosure = ds.Schliessungen.GetSchliessungBySPos(lock.ToString)
+        Return ds.Funktionen.Any(Function(f) f.IsValid AndAlso f.XSchlID = keyClosure.ID AndAlso f.YSchlID = lockClosure.ID)
     End Function
 
     <Fact>
