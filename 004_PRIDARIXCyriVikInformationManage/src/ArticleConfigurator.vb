@@ -1429,6 +1429,11 @@ endfunction:
     Return TranslateArticle(artikelstring, GetPlatformByAnlagenKopf(sourceAnlagenKopf), GetPlatformByAnlagenKopf(destAnlagenKopf), baseArticleOnly)
   End Function
 
+  Public Shared Function TranslateArticle(artikelstring As String, sourcePlatform As Platform) As String
+    ' A stored shortcut is kept for the fallback platform, from which its readers translate it (source Nothing).
+    Return TranslateArticle(artikelstring, sourcePlatform, Nothing, False)
+  End Function
+
 	''' <summary>
 	''' Übersetzt einen Artikel von einer Plattform auf eine andere.
 	''' </summary>
@@ -1436,11 +1441,6 @@ endfunction:
 	''' <param name="sourcePlatform"></param>
 	''' <param name="destPlatform"></param>
 	''' <returns></returns>
-  Public Shared Function TranslateArticle(artikelstring As String, sourcePlatform As Platform) As String
-    ' A stored shortcut is kept for the fallback platform, from which its readers translate it (source Nothing).
-    Return TranslateArticle(artikelstring, sourcePlatform, Nothing, False)
-  End Function
-
   Public Shared Function TranslateArticle(artikelstring As String,
                                           sourcePlatform As Platform,
                                           destPlatform As Platform,
