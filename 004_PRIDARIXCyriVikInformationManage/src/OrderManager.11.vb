@@ -23,8 +23,8 @@ Partial Public Class OrderManager
         Dim dsOrder As DsAuftrag = DirectCast(positionenView.Table.DataSet, DsAuftrag)
 
         ' Type flags are read only when the order has exactly one installation header;
-        ' otherwise the type stays 0.
-        Dim anlageTyp As AnlagenTyp = CType(0, AnlagenTyp)
+        ' otherwise the type stays Unbekannt.
+        Dim anlageTyp As AnlagenTyp = AnlagenTyp.Unbekannt
         If (dsOrder.AnlagenKopf.Rows.Count = 1) Then
             anlageTyp = dsOrder.AnlagenKopf(0).AnlagenTyp
         End If

@@ -194,7 +194,7 @@ Partial Public Class OrderValidator
 		Dim art As Taldetra.Catalog.Item = Nothing
 		Dim plf As Platform
 
-		Dim _artBu As ArtikelBu = CType(0, ArtikelBu)
+		Dim _artBu As ArtikelBu = ArtikelBu.Unbekannt
 		' The article business unit comes from the reference position when it is a defined
 		' enum value. Otherwise, for installation-based rows, it is derived from the order
 		' type, the first order header and the first installation header. In all other cases

@@ -272,17 +272,17 @@ Namespace FunctionsMatrix
             'Die Anzeige bei der CylinderGroup wird mit beim einleeren einer Zelle nicht beachtet.
             'Und es wird versucht, die Funktion der Cylindergroup zu löschen, was in der Datenbank nicht eindeutig ist
             'da ein ESYMGRP mehrere CYLGRP haben kann.
-            If (func = CType(4, EFunction) And GrGr_Func = CType(4, EFunction)) Then Exit Sub
+            If (func = EFunction.NotSet And GrGr_Func = EFunction.NotSet) Then Exit Sub
 
             ' When the own value is 4, the cylinder-group value is shown. When the own value is
             ' None and the group value is not 4, only the outline is drawn. When both are set and
             ' differ, the key-header brush marks the deviation.
-            If func = CType(4, EFunction) Then
+            If func = EFunction.NotSet Then
                 func = GrGr_Func
-            ElseIf (func = EFunction.None And GrGr_Func <> CType(4, EFunction)) Then
+            ElseIf (func = EFunction.None And GrGr_Func <> EFunction.NotSet) Then
                 g.DrawRectangle(cellPenActive, rect.X, rect.Y, rect.Width, rect.Height)
                 Exit Sub
-            ElseIf (func <> CType(4, EFunction) And GrGr_Func <> CType(4, EFunction) AndAlso func <> GrGr_Func) Then
+            ElseIf (func <> EFunction.NotSet And GrGr_Func <> EFunction.NotSet AndAlso func <> GrGr_Func) Then
                 eSymGrpColor = eKeyHeaderColor
             End If
 
@@ -442,7 +442,7 @@ Namespace FunctionsMatrix
                 ' The pseudo-position's function is carried to later rows, so the order of
                 ' Header.Rows matters. Cylinder-group rows before the pseudo-position get value 4
                 ' masked with their cylinder type.
-                Dim eGruppeEFunc As EFunction = CType(4, EFunction)
+                Dim eGruppeEFunc As EFunction = EFunction.NotSet
                 For i As Integer = 0 To Holine
                     Dim Pos As DsAuftrag.PositionenRow = CType(Header(i).Row, DsAuftrag.PositionenRow)
 
@@ -551,8 +551,8 @@ Namespace FunctionsMatrix
             For i = 0 To EFunctions.Length - 1
                 ' Value 4 is the fill that PaintCell skips and that RefreshFunctions starts the
                 ' group value from.
-                EFunctions(i) = CType(4, EFunction)
-                CylinderGroupEFunctions(i) = CType(4, EFunction)
+                EFunctions(i) = EFunction.NotSet
+                CylinderGroupEFunctions(i) = EFunction.NotSet
             Next
         End Sub
 #End Region
