@@ -417,7 +417,7 @@ Public Module BasicHelper
 
         myArray.AddRange(bufferString.Split(New Char() {","c}))
         For Each item As String In myArray
-            If returnString.IndexOf(item & ",", StringComparison.Ordinal) <= -1 Then returnString &=
+            If Array.IndexOf(returnString.Split(","c), item) <= -1 Then returnString &=
                 item & ","
         Next
 
@@ -587,7 +587,7 @@ Public Module BasicHelper
     ''' <param name="auspr">Merkmalsausprägung, z.B.: DIN_links</param>
     Public Function CheckIllegalFeatures(featureName As String, auspr As String) As Boolean
         Return IllegalFeatureAndValues.Any(Function(s)
-                                                Return s.Key = featureName AndAlso s.Value.Length = 0 OrElse s.Value.Contains(auspr)
+                                                Return s.Key = featureName AndAlso (s.Value.Length = 0 OrElse s.Value.Contains(auspr))
                                             End Function)
     End Function
 
