@@ -121,140 +121,143 @@ namespace TORROFEN.Taldetra
         private static Dictionary<string, Type> nonMksTypesByTag;
         private static void ReadInterfaces()
         {
-            // This runs once. interfaceInfo is only assigned after its map is fully built, so null
-            // means the scan has not run yet.
-            if (interfaceInfo != null)
+            lock (lockObject)
             {
-                return;
-            }
-
-            var tmpInterfaceInfo = new Dictionary<Type, InterfaceInfo>();
-            var tmpConverters = new Dictionary<Type, IMKSValueConverter>();
-
-            var tmpNonMksTypesByTag = new Dictionary<string, Type>();
-            var refClassesByMajorVersion = new Dictionary<int, Type>();
-
-            // Only this assembly is scanned for interfaces, converters and reference checks. Other
-            // assemblies only add entity types, through ReadAssembly.
-            var types = Assembly.GetAssembly(typeof(Metadata)).GetTypes();
-            foreach (var type in types)
-            {
-                // Classes nested in References are keyed by the version in their name, so "MksV3"
-                // gives 3. Any other name gives 0.
-                if (type.IsNested && type.ReflectedType == typeof(References))
+                // This runs once. nonMksTypesByTag is only assigned after every map is fully built,
+                // so null means the scan has not run yet.
+                if (nonMksTypesByTag != null)
                 {
-                    refClassesByMajorVersion[GetMajorVersion(type.Name)] = type;
+                    return;
                 }
-            }
 
+                var tmpInterfaceInfo = new Dictionary<Type, InterfaceInfo>();
+                var tmpConverters = new Dictionary<Type, IMKSValueConverter>();
 
-            foreach (var type in types)
-            {
-                // Types that are not Taldetra entity interfaces are only checked for being a
-                // concrete, non-generic value converter.
-                if (type.IsInterface == false
-                    || type == typeof(IMKS_Object)
-                    || type == typeof(ITaldetraObject)
-                    || typeof(ITaldetraObject).IsAssignableFrom(type) == false)
+                var tmpNonMksTypesByTag = new Dictionary<string, Type>();
+                var refClassesByMajorVersion = new Dictionary<int, Type>();
+
+                // Only this assembly is scanned for interfaces, converters and reference checks. Other
+                // assemblies only add entity types, through ReadAssembly.
+                var types = Assembly.GetAssembly(typeof(Metadata)).GetTypes();
+                foreach (var type in types)
                 {
-                    if (typeof(IMKSValueConverter).IsAssignableFrom(type)
-                        && type.IsClass == true
-                        && type.IsGenericType == false)
+                    // Classes nested in References are keyed by the version in their name, so "MksV3"
+                    // gives 3. Any other name gives 0.
+                    if (type.IsNested && type.ReflectedType == typeof(References))
                     {
-                        // Each converter found here needs a public parameterless constructor, or
-                        // Activator throws and the whole scan stops.
-                        var valueConverter = (IMKSValueConverter)Activator.CreateInstance(type);
-                        tmpConverters[type] = valueConverter;
+                        refClassesByMajorVersion[GetMajorVersion(type.Name)] = type;
+                    }
+                }
+
+
+                foreach (var type in types)
+                {
+                    // Types that are not Taldetra entity interfaces are only checked for being a
+                    // concrete, non-generic value converter.
+                    if (type.IsInterface == false
+                        || type == typeof(IMKS_Object)
+                        || type == typeof(ITaldetraObject)
+                        || typeof(ITaldetraObject).IsAssignableFrom(type) == false)
+                    {
+                        if (typeof(IMKSValueConverter).IsAssignableFrom(type)
+                            && type.IsClass == true
+                            && type.IsGenericType == false)
+                        {
+                            // Each converter found here needs a public parameterless constructor, or
+                            // Activator throws and the whole scan stops.
+                            var valueConverter = (IMKSValueConverter)Activator.CreateInstance(type);
+                            tmpConverters[type] = valueConverter;
+                        }
+
+                        continue;
                     }
 
-                    continue;
-                }
-
-                // Only interfaces in the base Interfaces namespace or a versioned MksV namespace
-                // are catalogued.
-                if (type.Namespace != "TORROFEN.Taldetra.Interfaces" && !type.Namespace.StartsWith("TORROFEN.Taldetra.Interfaces.MksV"))
-                {
-                    continue;
-                }
-
-                // The version comes from the last namespace segment, so "...Interfaces.MksV2"
-                // gives 2 and "...Interfaces" gives 0.
-                var majorVersion = GetMajorVersion(type);
-
-                var typeInfo = new InterfaceInfo
-                {
-                    TagName = type.Name.Substring(1),
-                    MajorVersion = majorVersion,
-                    ReferenceCheck = majorVersion == 0
-                        ? null
-                        : refClassesByMajorVersion[majorVersion].GetMethod("CheckReferences", new[] { typeof(IList<ITaldetraObject>), type }),
-                };
-
-                foreach (var prop in type.GetProperties())
-                {
-                    var info = (TaldetraSerializeAttribute)prop.GetCustomAttributes(typeof (TaldetraSerializeAttribute), false).FirstOrDefault();
-                    if (info == null)
+                    // Only interfaces in the base Interfaces namespace or a versioned MksV namespace
+                    // are catalogued.
+                    if (type.Namespace != "TORROFEN.Taldetra.Interfaces" && !type.Namespace.StartsWith("TORROFEN.Taldetra.Interfaces.MksV"))
                     {
                         continue;
                     }
 
-                    var xmlInfo = new InterfacePropertyInfo
+                    // The version comes from the last namespace segment, so "...Interfaces.MksV2"
+                    // gives 2 and "...Interfaces" gives 0.
+                    var majorVersion = GetMajorVersion(type);
+
+                    var typeInfo = new InterfaceInfo
                     {
-                        PropertyInfo = prop,
-                        TagName = string.IsNullOrEmpty(info.TagName) ? prop.Name : info.TagName,
-                        Type = prop.PropertyType,
+                        TagName = type.Name.Substring(1),
+                        MajorVersion = majorVersion,
+                        ReferenceCheck = majorVersion == 0
+                            ? null
+                            : refClassesByMajorVersion[majorVersion].GetMethod("CheckReferences", new[] { typeof(IList<ITaldetraObject>), type }),
                     };
 
-                    if (info.ConverterType != null)
+                    foreach (var prop in type.GetProperties())
                     {
-                        xmlInfo.Converter = (IMKSValueConverter)Activator.CreateInstance(info.ConverterType);
-                        // With a converter, the stored Type is the converter's target type, so the
-                        // nullability check below follows that type rather than the declared
-                        // property type.
-                        xmlInfo.Type = xmlInfo.Converter.GetTargetType();
+                        var info = (TaldetraSerializeAttribute)prop.GetCustomAttributes(typeof (TaldetraSerializeAttribute), false).FirstOrDefault();
+                        if (info == null)
+                        {
+                            continue;
+                        }
+
+                        var xmlInfo = new InterfacePropertyInfo
+                        {
+                            PropertyInfo = prop,
+                            TagName = string.IsNullOrEmpty(info.TagName) ? prop.Name : info.TagName,
+                            Type = prop.PropertyType,
+                        };
+
+                        if (info.ConverterType != null)
+                        {
+                            xmlInfo.Converter = (IMKSValueConverter)Activator.CreateInstance(info.ConverterType);
+                            // With a converter, the stored Type is the converter's target type, so the
+                            // nullability check below follows that type rather than the declared
+                            // property type.
+                            xmlInfo.Type = xmlInfo.Converter.GetTargetType();
+                        }
+
+                        // Strings, other reference types and Nullable<T> count as nullable.
+                        xmlInfo.PropertyIsNullable = xmlInfo.Type == typeof (string) || !xmlInfo.Type.IsValueType || xmlInfo.Type.Name.StartsWith("Nullable`");
+
+                        typeInfo.Properties.Add(xmlInfo);
                     }
 
-                    // Strings, other reference types and Nullable<T> count as nullable.
-                    xmlInfo.PropertyIsNullable = xmlInfo.Type == typeof (string) || !xmlInfo.Type.IsValueType || xmlInfo.Type.Name.StartsWith("Nullable`");
+                    // Interfaces with no serialised properties are left out. Types that implement only
+                    // those interfaces get no entry in the catalogue.
+                    if (typeInfo.Properties.Count <= 0)
+                    {
+                        continue;
+                    }
 
-                    typeInfo.Properties.Add(xmlInfo);
+                    tmpInterfaceInfo.Add(type, typeInfo);
                 }
 
-                // Interfaces with no serialised properties are left out. Types that implement only
-                // those interfaces get no entry in the catalogue.
-                if (typeInfo.Properties.Count <= 0)
+                // Both maps must be assigned before the loop below, because GetTaldetraInterface and
+                // GetTagName read interfaceInfo.
+                interfaceInfo = tmpInterfaceInfo;
+                converter = tmpConverters;
+
+                foreach (var type in types.Where(t => t.Namespace == "TORROFEN.Taldetra.Data" && typeof(ITaldetraObject).IsAssignableFrom(t)))
                 {
-                    continue;
+                    var mksInterface = GetTaldetraInterface(type);
+                    if (mksInterface == null)
+                    {
+                        continue;
+                    }
+
+                    entityTypes[type] = new TypeInfo
+                    {
+                        TaldetraInterface = mksInterface,
+                        TargetType = type
+                    };
+
+                    // This holds the fallback tag map for the Data namespace. If two types share a
+                    // tag, the later one replaces the earlier.
+                    tmpNonMksTypesByTag[GetTagName(mksInterface)] = type;
                 }
 
-                tmpInterfaceInfo.Add(type, typeInfo);
+                nonMksTypesByTag = tmpNonMksTypesByTag;
             }
-
-            // Both maps must be assigned before the loop below, because GetTaldetraInterface and
-            // GetTagName read interfaceInfo.
-            interfaceInfo = tmpInterfaceInfo;
-            converter = tmpConverters;
-
-            foreach (var type in types.Where(t => t.Namespace == "TORROFEN.Taldetra.Data" && typeof(ITaldetraObject).IsAssignableFrom(t)))
-            {
-                var mksInterface = GetTaldetraInterface(type);
-                if (mksInterface == null)
-                {
-                    continue;
-                }
-
-                entityTypes[type] = new TypeInfo
-                {
-                    TaldetraInterface = mksInterface,
-                    TargetType = type
-                };
-
-                // This holds the fallback tag map for the Data namespace. If two types share a
-                // tag, the later one replaces the earlier.
-                tmpNonMksTypesByTag[GetTagName(mksInterface)] = type;
-            }
-
-            nonMksTypesByTag = tmpNonMksTypesByTag;
         }
 
         private static int GetMajorVersion(Type t)
@@ -392,14 +395,17 @@ namespace TORROFEN.Taldetra
         {
             ReadInterfaces();
 
-            if (!converter.ContainsKey(typeof(TConverter)))
+            lock (lockObject)
             {
-                // A converter not found by the scan, such as a generic one, is created on first
-                // request and then reused.
-                converter[typeof(TConverter)] = Activator.CreateInstance<TConverter>();
-            }
+                if (!converter.ContainsKey(typeof(TConverter)))
+                {
+                    // A converter not found by the scan, such as a generic one, is created on first
+                    // request and then reused.
+                    converter[typeof(TConverter)] = Activator.CreateInstance<TConverter>();
+                }
 
-            return (TConverter)converter[typeof(TConverter)];
+                return (TConverter)converter[typeof(TConverter)];
+            }
         }
 
         private static Type GetTaldetraInterface(Type taldetraType)
