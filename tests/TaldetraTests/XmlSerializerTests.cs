@@ -129,6 +129,22 @@ namespace TaldetraTests
         }
 
         [Fact]
+        public void AFileDeclaredAsUpperCaseUtf8IsWrittenAgainAndReadsTheSame()
+        {
+            var text = XmlSerializer.Serialize(NewOrder()).ToString().Replace("encoding=\"utf-8\"", "encoding=\"UTF-8\"");
+            TaldetraXDocument loaded;
+            using (var stream = new MemoryStream(new System.Text.UTF8Encoding(false).GetBytes(text)))
+            {
+                loaded = XmlSerializer.Read(stream);
+            }
+            var target = new TaldetraObjectCollection();
+
+            XmlSerializer.Deserialize(WriteAndRead(loaded), target);
+
+            Assert.Equal(13, target.GetAll().Count());
+        }
+
+        [Fact]
         public void ObjectsWhoseReferencesAreMissingAreLeftOut()
         {
             var source = NewOrder();

@@ -156,7 +156,7 @@ namespace TORROFEN.Taldetra.Serialization
             return
                 Encoding.GetEncodings()
                     .Select(e => e.GetEncoding())
-                    .FirstOrDefault(e => e.HeaderName == encHeader);
+                    .FirstOrDefault(e => string.Equals(e.HeaderName, encHeader, StringComparison.OrdinalIgnoreCase));
         }
 
         /// <summary>
