@@ -145,6 +145,23 @@ namespace TaldetraTests
         }
 
         [Fact]
+        public void AnEncodingSetOnOneDocumentLeavesTheNextExportInUtf8()
+        {
+            var first = XmlSerializer.Serialize(NewOrder());
+            first.Encoding = System.Text.Encoding.Unicode;
+            var next = XmlSerializer.Serialize(NewOrder());
+
+            using (var stream = new MemoryStream())
+            {
+                next.WriteTo(stream);
+                var bytes = stream.ToArray();
+
+                Assert.Equal(new byte[] { 0xEF, 0xBB, 0xBF }, bytes.Take(3).ToArray());
+                Assert.StartsWith("<?xml version=\"1.0\" encoding=\"utf-8\"?>", System.Text.Encoding.UTF8.GetString(bytes, 3, bytes.Length - 3));
+            }
+        }
+
+        [Fact]
         public void ObjectsWhoseReferencesAreMissingAreLeftOut()
         {
             var source = NewOrder();

@@ -20,7 +20,7 @@ namespace TORROFEN.Taldetra.Serialization
         private static readonly XDeclaration defaultDeclaration = new XDeclaration("1.0", Encoding.UTF8.HeaderName, null);
 
         public TaldetraXDocument()
-            : base(defaultDeclaration, XElement.Parse("<MKS_Root xmlns:xsi=\"http://www.w3.org/2001/XMLSchema-instance\"></MKS_Root>"))
+            : base(new XDeclaration(defaultDeclaration), XElement.Parse("<MKS_Root xmlns:xsi=\"http://www.w3.org/2001/XMLSchema-instance\"></MKS_Root>"))
         {
         }
 
@@ -61,11 +61,11 @@ namespace TORROFEN.Taldetra.Serialization
             }
             set
             {
-                // Falls back to the shared static declaration, so changing its encoding here also
-                // changes the default used by every other instance.
+                // Falls back to a copy of the default declaration, so changing its encoding here
+                // leaves the default used by every other instance as it is.
                 if (Declaration == null)
                 {
-                    Declaration = defaultDeclaration;
+                    Declaration = new XDeclaration(defaultDeclaration);
                 }
 
                 Declaration.Encoding = value.HeaderName;
