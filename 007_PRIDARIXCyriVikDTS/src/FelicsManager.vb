@@ -432,7 +432,7 @@ Public Class FelicsManager
           If Not s2.IsSposKennzeichenNull AndAlso s2.SposKennzeichen <> "" Then
             s2len = s2.SposKennzeichen.Length
           End If
-          If s1.FullSPos.Length > 5 OrElse s2.FullSPos.Length > 5 Then Return Nothing
+          If s1.FullSPos.Length > 5 OrElse s2.FullSPos.Length > 5 Then Throw New UnknownFormatException(Properties.Resources.Error_DataNotComplete)
           ' A function between two different lockings gets two five-character halves, each the
           ' position marker followed by SPos in the remaining width. For example, marker "A" with
           ' SPos 12 gives "A0012".

@@ -106,6 +106,16 @@ Public Class ExportImportTests
     End Sub
 
     <Fact>
+    Public Sub AWinExportOfAPlanWithASixDigitCylinderSPosIsRefusedAsIncomplete()
+        Dim order = _database.SmallLockingPlan()
+        ' The cellar numbered 100000: its function with the master key (A1) has no room in a V record's halves.
+        order.Schliessungen.Single(Function(s) s.SchliessungsNr = "Z2").SPos = 100000
+        Dim file = TempFile(".win")
+        Assert.Throws(Of Exceptions.UnknownFormatException)(Sub() FelicsManager.ExportFelixKomplett(order, file))
+        Assert.False(IO.File.Exists(file))
+    End Sub
+
+    <Fact>
     Public Sub AKwdExportWritesTheRecordsOfTheKwdFormat()
         InfoManager.Configure(_database.ConnectionString, 1)
         Dim order = _database.SmallLockingPlan()
