@@ -1299,6 +1299,7 @@ Public Class DbOrderManager
             If (con IsNot Nothing) Then
                 con.Close()
             End If
+            Throw
         End Try
     End Sub
 

@@ -24,9 +24,11 @@ Public Class DbRoundTripTests
     Implements IClassFixture(Of InstalledDatabase)
 
     Private ReadOnly _db As DbManager
+    Private ReadOnly _connectionString As String
 
     Public Sub New(database As InstalledDatabase)
         _db = New DbManager(database.ConnectionString, 1)
+        _connectionString = database.ConnectionString
     End Sub
 
     <Fact>
@@ -64,6 +66,19 @@ Public Class DbRoundTripTests
         Assert.Equal("Q-42", loaded.Kopf.AuftragsDaten("AngebotsNummer"))
         Assert.Equal("First position", loaded.Positionen.Single().Bezeichnung1)
         Assert.Equal(1, loaded.Positionen.Single().AuftragsPositionNr)
+    End Sub
+
+    ' Open an order whose connection was lost: the load fails instead of giving back a part of the order.
+    <Fact>
+    Public Sub LoadingAnOrderOnALostConnectionFails()
+        Dim order As DsAuftrag = _db.OrderManager.GetNewOrder()
+        Dim kopf = order.AuftragsKopf.AddNewAuftragsKopfRow(PRIDARIX.CyriVik.Common.Enums.AuftragsArt.Nachbestellung, order.AuftragsStatus(0).ID)
+        Assert.True(_db.OrderManager.UpdateOrderNeu(order, "test", Nothing, Nothing))
+        Dim lost As New System.Data.SqlClient.SqlConnection(_connectionString)
+
+        Dim loaded As DsAuftrag = _db.OrderManager.GetNewOrder()
+        Assert.ThrowsAny(Of Exception)(Sub() _db.OrderManager.LoadOrderByAuftragsKopfId_neu(lost, loaded, kopf.ID))
+        Assert.False(loaded.FullyLoaded)
     End Sub
 
     <Fact>
