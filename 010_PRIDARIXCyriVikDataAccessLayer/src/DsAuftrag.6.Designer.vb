@@ -416,7 +416,7 @@ Partial Public Class DsAuftrag
                     ' Controll- und Universalschlüssel aber nicht.
                     ' Wir müssen die Controll- und Universalschlüssel aus den S-Positionen dynamisch ins Merkmal übertragen.
                     Dim markedSVak As New SortedDictionary(Of String, String)
-                    For Each versoMarking As MerkmaleRow In MyDataSet.Merkmale.Where(Function(m) m.IsValid AndAlso Not m.IsAnlagenKopfIdNull AndAlso m.Merkmal = "_VersoSchluesselMarking")
+                    For Each versoMarking As MerkmaleRow In MyDataSet.Merkmale.Where(Function(m) m.IsValid AndAlso Not m.IsAnlagenKopfIdNull AndAlso m.AnlagenKopfId = ID AndAlso m.Merkmal = "_VersoSchluesselMarking")
                         markedSVak.Add(versoMarking.Auspraegung, String.Empty)
                     Next
             

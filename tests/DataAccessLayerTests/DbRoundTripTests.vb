@@ -94,6 +94,24 @@ Public Class DbRoundTripTests
         Assert.Single(copy.Positionen)
     End Sub
 
+    ' A Verso order of two installations copied into a new one: the copied installation's key marking is
+    ' its own although the other installation holds the same marking.
+    <Fact>
+    Public Sub AVersoOrderCopiedIntoANewOneKeepsTheKeyMarkingsOfItsOwnInstallation()
+        Dim order As DsAuftrag = _db.OrderManager.GetNewOrder()
+        Dim kopf = order.AuftragsKopf.AddNewAuftragsKopfRow(PRIDARIX.CyriVik.Common.Enums.AuftragsArt.Neuanlage, order.AuftragsStatus(0).ID)
+        Dim anlage = order.AnlagenKopf.AddNewAnlagenKopfRow("V4711")
+        order.Merkmale.AddMerkmal(order.AnlagenKopf.AddNewAnlagenKopfRow("V4712"), "_VersoSchluesselMarking", "A")
+        Dim pos = order.Positionen.AddNewPositionenRow(kopf.ID, "N", PositionenArt.Gruppenschluessel)
+        pos.SchliessungenID = order.Schliessungen.AddNewSchliessungenRow(anlage.ID, 1, Nothing, Nothing, "GS", "N").ID
+        pos.SobezS = "S1"
+        pos.SobezZ = "A"
+
+        Dim copy As DsAuftrag = order.CopyToNewOrder()
+
+        Assert.Equal({"A"}, copy.Merkmale.Where(Function(m) m.Merkmal = "_VersoSchluesselMarking").Select(Function(m) m.Auspraegung).ToArray())
+    End Sub
+
     <Fact>
     Public Sub StoredSikasAreSavedTogetherAndOnlyUnusedOnesAreOfferedAgain()
         Dim ds As dsStoredSikas = _db.OrderManager.GetStoredSikas(False)
