@@ -1495,7 +1495,7 @@ Public Class DbOrderManager
         ' WICHTIG Reihenfolge der Löschstatements ist relevant
         Dim sqlstats As List(Of String) = GETSQLCommandsDelete(auftragsKopfId)
         Dim result As Integer = 0
-        If sqlstats Is Nothing Then Return result
+        If sqlstats Is Nothing Then Return 2
 
         Using con As New SqlClient.SqlConnection(Database.ConnectionString)
             'Connection Open 
