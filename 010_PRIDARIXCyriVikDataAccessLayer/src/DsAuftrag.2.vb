@@ -363,6 +363,7 @@ Partial Public Class DsAuftrag
     End Function
 
     Public Sub SetVersoSchluesselMarking(row As DataRow, columnName As String, anlagenKopfRow As AnlagenKopfRow, marking As String)
+        If marking IsNot Nothing Then marking = marking.Trim()
         Dim newMarking As String = marking
         ' A marking that is not unique leaves the row and Merkmale unchanged, with no exception;
         ' the Verso type check below is reached only after the check passes.
