@@ -16,8 +16,8 @@ Partial Public Class OrderManager
 
     ''' <summary>
     ''' Only a certificate with policy errors reaches the handler, which gets the certificate and
-    ''' whether the current thread is a background thread; the connection is rejected when the
-    ''' handler sets Cancel.
+    ''' whether the current thread is a background thread; the connection is rejected unless a
+    ''' handler clears Cancel.
     ''' </summary>
     Public Function ValidateServerCertificate(sender As Object, certificate As System.Security.Cryptography.X509Certificates.X509Certificate, chain As System.Security.Cryptography.X509Certificates.X509Chain, sslPolicyErrors As System.Net.Security.SslPolicyErrors) As Boolean
 
@@ -26,6 +26,7 @@ Partial Public Class OrderManager
         End If
 
         Dim args As New ShowCertEventArgs(certificate, Threading.Thread.CurrentThread.IsBackground)
+        args.Cancel = True
 
         OnConfirmCertificate(sender, args)
 

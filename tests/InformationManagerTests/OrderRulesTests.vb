@@ -68,4 +68,15 @@ Public Class OrderRulesTests
         Assert.False(OrderManager.IsSiKaOrderCompliant(New Sika("H3100001  GH SK6       12325        01022024T1        ABC"), ds.Kopf, message))
     End Sub
 
+    <Fact>
+    Public Sub AServerCertificateWithErrorsIsRefusedWhenNoOneConfirmsIt()
+        InfoManager.Configure("Data Source=127.0.0.1;Initial Catalog=CyriVik2;User ID=none;Password=none", 1)
+        Dim manager = InfoManager.Current.OrderManager
+
+        ' The order-service calls set this check for every HTTPS call; without a window that asks the
+        ' user, a certificate issued for another host is not taken.
+        Assert.False(manager.ValidateServerCertificate(Nothing, Nothing, Nothing, Net.Security.SslPolicyErrors.RemoteCertificateNameMismatch))
+        Assert.True(manager.ValidateServerCertificate(Nothing, Nothing, Nothing, Net.Security.SslPolicyErrors.None))
+    End Sub
+
 End Class
