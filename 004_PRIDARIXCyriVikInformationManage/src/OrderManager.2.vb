@@ -127,8 +127,8 @@ Partial Public Class OrderManager
               ' so this lookup always finds it.
               newESchliessung.SchliessungenID = translationSchliessung.Item(schliessung.ID)
               ' This maps the position's own E-Schliessung to the step-function copy, so other
-              ' positions sharing it reuse the copy.
-              translationESchliessung.Add(eschliessung.ID, newESchliessung.ID)
+              ' positions sharing it reuse the copy; with several step functions the last one is kept.
+              translationESchliessung.Item(eschliessung.ID) = newESchliessung.ID
 
               'note: we can find alalitic sense to copy this in mechanical order, but its nonsense to copy a group or a config as part of this.
               If espr.IsEGruppenIDNull Then

@@ -36,4 +36,32 @@ Public Class CopyTests
         Assert.Equal(DataRowState.Unchanged, chosen.RowState)
     End Sub
 
+    <Fact>
+    Public Sub APositionOfAPlanTakesItsClosureWithEveryStepFunctionIntoTheNewOrder()
+        Dim plan As New DsAuftrag() With {.EnforceConstraints = False}
+        plan.AuftragsKopf.AddNewAuftragsKopfRow(AuftragsArt.Schliessplan, "n")
+        Dim anlage = plan.AnlagenKopf.AddNewAnlagenKopfRow("H3200001")
+        Dim closure = plan.Schliessungen.AddNewSchliessungenRow(anlage.ID, 1, Nothing, Nothing, "HS", "N")
+        ' The closure's electronic key has two step functions (locking levels 1 and 2).
+        Dim stepFunctions = {1, 2}.Select(Function(level)
+                                              Dim stepFunction = plan.ESchliessungen.AddNewESchliessungenRow(closure, "", ESchliessungsArt.Key, ECylinderType.None, "")
+                                              stepFunction.SLA = level
+                                              Return stepFunction
+                                          End Function).ToList()
+        Dim position = plan.Positionen.AddNewPositionenRow(plan.Kopf.ID, "N")
+        position.AnlagenKopfId = anlage.ID
+        position.SchliessungenID = closure.ID
+        position.ESchliessungenID = stepFunctions(0).ID
+
+        Dim newOrder As New DsAuftrag() With {.EnforceConstraints = False}
+        newOrder.AuftragsKopf.AddNewAuftragsKopfRow(AuftragsArt.Nacharbeit, "n")
+        Dim rows As New SortedList(Of Guid, DsAuftrag.PositionenRow) From {{position.ID, position}}
+        Dim copy = OrderManager.CreateNewOrderFromSpl(plan, newOrder, rows, Nothing, Nothing)
+
+        Dim newClosure = copy.Schliessungen.Single()
+        Assert.NotEqual(closure.ID, newClosure.ID)
+        Assert.Equal({1, 2}, copy.ESchliessungen.Where(Function(e) e.SchliessungenID = newClosure.ID).Select(Function(e) CInt(e.SLA)).OrderBy(Function(l) l))
+        Assert.Contains(copy.ESchliessungen, Function(e) e.ID = copy.Positionen.Single().ESchliessungenID)
+    End Sub
+
 End Class
