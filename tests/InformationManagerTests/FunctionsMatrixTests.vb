@@ -92,4 +92,26 @@ Public Class FunctionsMatrixTests
         Assert.False(Closes(ds, 1, 2) OrElse Closes(ds, 2, 1))
     End Sub
 
+    <Fact>
+    Public Sub ALockColumnMarksTheRowOfItsKeyAndNotItsOwnRow()
+        Dim ds = OrderWithClosures(2)
+        Dim first = ds.Schliessungen.GetSchliessungBySPos("1")
+        Dim second = ds.Schliessungen.GetSchliessungBySPos("2")
+        For Each closure In {first, second}
+            Dim pos = ds.Positionen.AddNewPositionenRow(ds.Kopf.ID, "N")
+            pos.SchliessungenID = closure.ID
+        Next
+
+        Dim matrix As New FunctionsMatrix.MatrixView(InfoManager.Current, Drawing.Brushes.Black, Drawing.Brushes.Gray, False)
+        matrix.DataBind(New DataView(ds.Schliessungen), New DataView(ds.Positionen), False)
+        Dim lockColumn = matrix.FindRootColumn(second)
+        Dim rowOfFirst = 0
+
+        ' Closure 1 opens closure 2: the lock column of 2 shows the function's kind in the row of 1 only.
+        Assert.False(lockColumn.ProcessCellClick(rowOfFirst).IsEmpty)
+        Assert.True(Closes(ds, 1, 2))
+        Dim kind = ds.Funktionen.Single(Function(f) f.IsValid).SchliessungsArtID
+        Assert.Equal({kind.Chars(0), Nothing}, lockColumn.GetMechanicalFunctions())
+    End Sub
+
 End Class

@@ -693,7 +693,7 @@ Namespace FunctionsMatrix
           If row.IsSchliessungenIDNull Then Continue For
           Dim rowId As Guid = row.SchliessungenID
           ' A cell is marked only if a function links this column's row to that position's row;
-          ' the column's own row is always marked.
+          ' the column's own row is always marked in key mode, in lock mode only by a function.
           If Not (dc.ContainsKey(rowId) OrElse mingKeyId = rowId) Then Continue For 'diese Position hat mit mir keine Funktion
 
           If keyFunctions Then
@@ -705,6 +705,7 @@ Namespace FunctionsMatrix
               sFunctionChar = CType(dc.Item(rowId).Chars(0), Char)
             Catch ex As Exception
               Debugger.Break()
+              Continue For
             End Try
           End If
           collection(m) = sFunctionChar
