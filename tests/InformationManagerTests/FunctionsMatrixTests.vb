@@ -114,4 +114,31 @@ Public Class FunctionsMatrixTests
         Assert.Equal({kind.Chars(0), Nothing}, lockColumn.GetMechanicalFunctions())
     End Sub
 
+    <Fact>
+    Public Sub TheElectronicKeyCountOfAClosureStaysWhenItsKeyIsRefreshed()
+        Dim ds = OrderWithClosures(1)
+        Dim closure = ds.Schliessungen.GetSchliessungBySPos("1")
+        Dim group = ds.AddNewEGruppenRow(closure, "Staff")
+        Dim key = ds.ESchliessungen.AddNewESchliessungenRow(closure, "", ESchliessungsArt.Key, ECylinderType.None, "Key 1")
+        key.EGruppenID = group.ID
+        ' The electronic key is ordered by a position of its own.
+        Dim pos = ds.Positionen.AddNewPositionenRow(ds.Kopf.ID, "N")
+        pos.SchliessungenID = closure.ID
+        pos.ESchliessungenID = key.ID
+
+        Dim matrix As New FunctionsMatrix.MatrixView(InfoManager.Current, Drawing.Brushes.Black, Drawing.Brushes.Gray, False)
+        matrix.DataBind(New DataView(ds.Schliessungen), New DataView(ds.Positionen), True)
+        Dim column = matrix.FindRootColumn(closure)
+        Dim keyColumn = column.ChildColumns.Single().ChildColumns.Single()
+        Assert.Equal(1, column.KeyCountElektronik)
+
+        ' A function set or a cell click on the key's column refreshes that column alone.
+        keyColumn.RefreshData()
+        keyColumn.RefreshData()
+        Assert.Equal(1, column.KeyCountElektronik)
+        ' Refreshing the closure's column counts its keys anew.
+        column.RefreshData()
+        Assert.Equal(1, column.KeyCountElektronik)
+    End Sub
+
 End Class

@@ -369,6 +369,7 @@ Namespace FunctionsMatrix
         End Function
 
         Public Overrides Sub RefreshData()
+            Dim countedSla As Integer = Me.SLA
             reinitialize()
             Dim schliessungenRow As DsAuftrag.ESchliessungenRow = CType(Me.ColumnDataRow, DsAuftrag.ESchliessungenRow)
 
@@ -394,8 +395,9 @@ Namespace FunctionsMatrix
                 Me.SLA = CInt(IIf(schliessungenRow.ESchluesselAuftragsPosition Is Nothing, 0, 1))
                 If Not schliessungenRow.IsBezeichnungNull Then Me.Description = schliessungenRow.Bezeichnung
                 ' Only rows with ESchliessungsArt 2 add this key's SLA (0 or 1) to the root's
-                ' electronic key count.
-                If schliessungenRow.ESchliessungsArt = 2 Then Me.RootColumn.KeyCountElektronik += Me.SLA
+                ' electronic key count. Outside the root's own recount, the SLA counted before is
+                ' taken back first.
+                If schliessungenRow.ESchliessungsArt = 2 Then Me.RootColumn.KeyCountElektronik += Me.SLA - If(Me.RootColumn.RecountingKeys, 0, countedSla)
 
                 Me.Id = schliessungenRow.ID
                 Me.RefreshFunctions()

@@ -19,6 +19,8 @@ Namespace FunctionsMatrix
 
     ' property wird nur für E-Systeme benötigt'
     Public KeyCountElektronik As Integer = 0
+    ' True while RefreshData has the children count their electronic keys anew from zero.
+    Friend RecountingKeys As Boolean = False
     Public SchliessungsArt As String = String.Empty
     Public SchliessungsArtVerwendung As SchliessungsArtVerwendung = Nothing
 
@@ -551,7 +553,9 @@ Namespace FunctionsMatrix
 
       ' Children are rebuilt before the functions are refreshed, and SLA is read lazily after
       ' _isGroupKey and the children are current.
+      RecountingKeys = True
       refreshColumnHierarchie()
+      RecountingKeys = False
       RefreshFunctions()
     End Sub
 
