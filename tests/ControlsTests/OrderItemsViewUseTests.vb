@@ -53,6 +53,34 @@ Partial Public Class OrderItemsViewTests
         End Using
     End Sub
 
+    ' A quantity typed + Return: the position check that follows the edit marks the row's cells (the
+    ' missing article) on the window's thread; it ran on a thread of its own for every edit, beside the window's.
+    <Fact>
+    Public Sub TheCheckAfterATypedQuantityMarksTheRowOnTheWindowsThread()
+        Dim order = NewInstallationOrder()
+        Using form As New Form(), view = ShownView(order, form)
+            Dim grid = Part(Of DataGridView)(view, "dgvItems")
+            Dim article = grid.Rows(0).Cells(Part(Of DataGridViewColumn)(view, "colDI_ArtikelNr").Index)
+            ' The check looks at the rows on screen only.
+            grid.Refresh()
+            Application.DoEvents()
+            Dim onWorker As New Concurrent.ConcurrentQueue(Of Boolean)
+            AddHandler grid.CellStyleChanged, Sub() onWorker.Enqueue(grid.InvokeRequired)
+            AddHandler grid.CellStyleContentChanged, Sub() onWorker.Enqueue(grid.InvokeRequired)
+            ClickCell(grid, Part(Of DataGridViewColumn)(view, "colDI_AnzZylinder").Index, 0)
+            grid.EditingControl.Text = "3"
+            PressKey(grid, Keys.Enter)
+
+            Dim waited = Diagnostics.Stopwatch.StartNew()
+            While (onWorker.Count < 2 OrElse article.Style.BackColor <> PRIDARIX.CyriVik.Common.PositionLineColors.Errorbackgroundcolor) AndAlso waited.ElapsedMilliseconds < 5000
+                Application.DoEvents()
+            End While
+
+            Assert.Equal(PRIDARIX.CyriVik.Common.PositionLineColors.Errorbackgroundcolor, article.Style.BackColor)
+            Assert.DoesNotContain(True, onWorker)
+        End Using
+    End Sub
+
     ' A quantity typed + Return, then Add blank next SPos: the row's edit stayed open under the
     ' add, and the first Save of a new order wrote the old quantity.
     <Fact>

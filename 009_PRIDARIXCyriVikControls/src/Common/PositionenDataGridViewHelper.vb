@@ -227,7 +227,7 @@ Namespace Common
 #Region "Helper"
 
         ''' <summary>
-        ''' A new array is built on every read. Only edits in these columns start the background
+        ''' A new array is built on every read. Only edits in these columns start the queued
         ''' position check.
         ''' </summary>
         Private ReadOnly Property ValidationColumns As IEnumerable(Of Integer)
@@ -1210,11 +1210,10 @@ Namespace Common
                 If e.ColumnIndex = altMarkingCol Then
                     _duplicateAltMarkings = Nothing
                 End If
-                ' A new thread is started for every validated cell, so the grid event returns
-                ' before the position check finishes. The called method catches and discards any
-                ' exception inside that thread.
-                Dim task As New Threading.Thread(Sub() ValidateItemPosition(sender, e))
-                task.Start()
+                ' The position check is queued on the grid's thread for every validated cell, so
+                ' the grid event returns before the check runs. The called method catches and
+                ' discards any exception of the check.
+                _dgvItems.BeginInvoke(New Action(Sub() ValidateItemPosition(sender, e)))
             End If
         End Sub
 
@@ -1235,8 +1234,8 @@ Namespace Common
 
         Private Sub ValidateItemPosition(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
             Try
-                ' The row and order state is read again here because this runs later on another
-                ' thread, and the grid may have changed in the meantime.
+                ' The row and order state is read again here because this runs later, after the
+                ' grid event, and the grid may have changed in the meantime.
                 If CurOrder Is Nothing OrElse _
                    CurOrderIsReadOnly OrElse _
                    _isValidating OrElse _
