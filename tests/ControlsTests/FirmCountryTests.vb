@@ -1,3 +1,4 @@
+Imports System.Reflection
 Imports PRIDARIX.CyriVik.Common
 Imports PRIDARIX.CyriVik.Common.Logging.Helper
 Imports PRIDARIX.CyriVik.Controls.UserData
@@ -51,6 +52,34 @@ Partial Public Class DatabaseWizardTests
             tab.Init(user, user.Benutzer(0))
             Assert.Equal(user.Laender.Single(Function(l) l.ID = "AUS").Bezeichnung, tab.Controls.Find("cboCountry", True)(0).Text, ignoreCase:=True)
             Assert.True(tab.PersistChanges())
+        End Using
+    End Sub
+
+    ' A firm name longer than the address takes (50 characters), typed on the firm page of a user
+    ' without a firm, as the wizard shows it: the box stops at that length and the firm is saved.
+    <Fact>
+    Public Sub AFirmNameTypedLongerThanTheAddressTakesStopsAtItsLengthAndIsSaved()
+        Dim users As New DsBenutzer()
+        DbUserManager.FillLeanderWithDefaultValues(users.Laender)
+        Dim admin = users.AddNewBenutzer("Wizard")
+        Using form As New Form(), page As New FirmData()
+            form.Controls.Add(page)
+            form.Show()
+            page.Init(users, admin)
+            page.Controls.Find("txtCustomerId", True)(0).Text = "4711"
+            Dim firmName = page.Controls.Find("txtFirmName1", True)(0)
+            Dim wndProc = GetType(Control).GetMethod("WndProc", BindingFlags.Instance Or BindingFlags.NonPublic)
+            For Each typed In New String("F"c, 60)
+                wndProc.Invoke(firmName, {Message.Create(firmName.Handle, &H102, New IntPtr(AscW(typed)), IntPtr.Zero)})
+            Next
+            For Each field In {"txtStreet", "txtZip", "txtCity"}
+                page.Controls.Find(field, True)(0).Text = "Firm " & field
+            Next
+            page.Controls.Find("txtMail", True)(0).Text = "firm@example.com"
+            page.Controls.Find("cboCountry", True)(0).Text = "Australia"
+
+            Assert.True(page.PersistChanges())
+            Assert.Equal(New String("F"c, 50), admin.FilialenRow.AdressenRowByAdressen_FilialAdresse.Firmenname1)
         End Using
     End Sub
 

@@ -71,7 +71,8 @@ Friend Class AdressData
         ' country from being picked silently.
         cboCountry.SelectedItem = Nothing
 
-        ' The MaxLength limits from the dataset are applied only when an existing row is given.
+        ' The fields are filled only when an existing row is given; the MaxLength limits from the
+        ' dataset apply to a new address too.
         If _adresse IsNot Nothing Then
             GetValue(adresseRow, txtFirmName1, _ds.Adressen.Firmenname1Column.Ordinal)
             GetValue(adresseRow, txtFirmName2, _ds.Adressen.Firmenname2Column.Ordinal)
@@ -86,21 +87,21 @@ Friend Class AdressData
             ' Matches the Laender Id against the address's Land short code, ignoring case. If that
             ' code is null, no country is selected.
             cboCountry.SelectedItem = list.Find(Function(c As CountryItem) adresseRow.LandRow.IsKurzbezeichnungNull = False AndAlso c.Id.Equals(adresseRow.LandRow.Kurzbezeichnung, StringComparison.OrdinalIgnoreCase))
-
-            txtFirmName1.MaxLength = _ds.Adressen.Firmenname1Column.MaxLength
-            txtFirmName2.MaxLength = _ds.Adressen.Firmenname2Column.MaxLength
-            txtFirmName3.MaxLength = _ds.Adressen.Firmenname3Column.MaxLength
-            txtStreet.MaxLength = _ds.Adressen.StrasseColumn.MaxLength
-            txtZip.MaxLength = _ds.Adressen.PLZColumn.MaxLength
-            txtCity.MaxLength = _ds.Adressen.OrtColumn.MaxLength
-            txtPhone.MaxLength = _ds.Adressen.TelColumn.MaxLength
-            txtFax.MaxLength = _ds.Adressen.FaxColumn.MaxLength
-            txtMail.MaxLength = _ds.Adressen.MailColumn.MaxLength
-            txtWeb.MaxLength = _ds.Adressen.WebColumn.MaxLength
-            ' The combo limit comes from Land.Bezeichnung because a new Land row is named from the
-            ' selected item.
-            cboCountry.MaxLength = _ds.Land.BezeichnungColumn.MaxLength
         End If
+
+        txtFirmName1.MaxLength = _ds.Adressen.Firmenname1Column.MaxLength
+        txtFirmName2.MaxLength = _ds.Adressen.Firmenname2Column.MaxLength
+        txtFirmName3.MaxLength = _ds.Adressen.Firmenname3Column.MaxLength
+        txtStreet.MaxLength = _ds.Adressen.StrasseColumn.MaxLength
+        txtZip.MaxLength = _ds.Adressen.PLZColumn.MaxLength
+        txtCity.MaxLength = _ds.Adressen.OrtColumn.MaxLength
+        txtPhone.MaxLength = _ds.Adressen.TelColumn.MaxLength
+        txtFax.MaxLength = _ds.Adressen.FaxColumn.MaxLength
+        txtMail.MaxLength = _ds.Adressen.MailColumn.MaxLength
+        txtWeb.MaxLength = _ds.Adressen.WebColumn.MaxLength
+        ' The combo limit comes from Land.Bezeichnung because a new Land row is named from the
+        ' selected item.
+        cboCountry.MaxLength = _ds.Land.BezeichnungColumn.MaxLength
 
     End Sub
 
