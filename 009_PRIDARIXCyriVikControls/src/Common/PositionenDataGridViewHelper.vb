@@ -1869,8 +1869,8 @@ Namespace Common
                                         If Not DsAuftrag.PositionenDataTable.MoveBlockOfPositions(posTarget, fromIndex1, toIndex2, sortedRows, True) Then
                                             Return
                                         End If
+                                        SelectBlockOfRows(fromIndex1 - 1, toIndex2 - 1, _dgvItems)
                                     End If
-                                    SelectBlockOfRows(fromIndex1 - 1, toIndex2 - 1, _dgvItems)
                                 Else
                                     toIndex = toIndex2 + 1
                                     If toIndex < _dgvItems.Rows.Count Then
@@ -1878,8 +1878,8 @@ Namespace Common
                                         If Not DsAuftrag.PositionenDataTable.MoveBlockOfPositions(posTarget, fromIndex1, toIndex2, sortedRows, False) Then
                                             Return
                                         End If
+                                        SelectBlockOfRows(fromIndex1 + 1, toIndex2 + 1, _dgvItems)
                                     End If
-                                    SelectBlockOfRows(fromIndex1 + 1, toIndex2 + 1, _dgvItems)
                                 End If
                             End If
 
