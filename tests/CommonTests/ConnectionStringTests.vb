@@ -42,7 +42,12 @@ Public Class ConnectionStringTests
         Dim config As New AppConfig(file)
         Dim list = config.ConnectionStringSection
 
-        list.Add("Office", CyriVikConnectionString.GetCustomConnection("Data Source=srv;Initial Catalog=A;Integrated Security=True", False))
+        Dim office = list.Add("Office", CyriVikConnectionString.GetCustomConnection("Data Source=srv;Initial Catalog=B;Integrated Security=True", False))
+        ' A new target for an entry is announced like a new entry or name.
+        Dim updates = 0
+        AddHandler list.ConStringUpdated, Sub(sender, e) updates += 1
+        list.SetCyriVikConnectionString(office, CyriVikConnectionString.GetCustomConnection("Data Source=srv;Initial Catalog=A;Integrated Security=True", False))
+        Assert.Equal(1, updates)
         Assert.Throws(Of UserErrorException)(
             Sub() list.Add("Office", CyriVikConnectionString.GetCustomConnection("Data Source=srv;Initial Catalog=B;Integrated Security=True", False)))
         Dim ex = Assert.Throws(Of UserErrorException)(

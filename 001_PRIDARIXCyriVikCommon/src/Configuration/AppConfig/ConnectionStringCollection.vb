@@ -179,6 +179,7 @@ Public Class ConnectionStringCollection
 
         con.CyriVikConnectionString = conString
         con.IsUserDefined = Not conString.AddMissingValues
+        OnConStringUpdated()
     End Sub
 
     ''' <summary>
