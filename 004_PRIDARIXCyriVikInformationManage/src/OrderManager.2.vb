@@ -86,10 +86,10 @@ Partial Public Class OrderManager
 
       'Schlagworte in Bezeichnungen checken.
       If BasicHelper.CheckForKeyWords(position.Bezeichnung1) Then
-        position.SetBezeichnung1Null()
+        newPosition.SetBezeichnung1Null()
       End If
       If BasicHelper.CheckForKeyWords(position.Bezeichnung2) Then
-        position.SetBezeichnung2Null()
+        newPosition.SetBezeichnung2Null()
       End If
 
       'Neue Schliessung anlegen oder aus Übersetzungstabelle holen.

@@ -64,4 +64,25 @@ Public Class CopyTests
         Assert.Contains(copy.ESchliessungen, Function(e) e.ID = copy.Positionen.Single().ESchliessungenID)
     End Sub
 
+    <Fact>
+    Public Sub ADescriptionWithAKeywordIsDroppedFromTheCopyAndKeptInThePlan()
+        Dim plan As New DsAuftrag() With {.EnforceConstraints = False}
+        plan.AuftragsKopf.AddNewAuftragsKopfRow(AuftragsArt.Schliessplan, "n")
+        Dim anlage = plan.AnlagenKopf.AddNewAnlagenKopfRow("H3200001")
+        Dim position = plan.Positionen.AddNewPositionenRow(plan.Kopf.ID, "N")
+        position.AnlagenKopfId = anlage.ID
+        position.Bezeichnung1 = "Ersatz Eingang"
+        position.Bezeichnung2 = "Keller"
+
+        Dim newOrder As New DsAuftrag() With {.EnforceConstraints = False}
+        newOrder.AuftragsKopf.AddNewAuftragsKopfRow(AuftragsArt.Nacharbeit, "n")
+        Dim rows As New SortedList(Of Guid, DsAuftrag.PositionenRow) From {{position.ID, position}}
+        Dim copy = OrderManager.CreateNewOrderFromSpl(plan, newOrder, rows, Nothing, Nothing)
+
+        Dim newPosition = copy.Positionen.Single()
+        Assert.True(newPosition.IsBezeichnung1Null())
+        Assert.Equal("Keller", newPosition.Bezeichnung2)
+        Assert.Equal("Ersatz Eingang", position.Bezeichnung1)
+    End Sub
+
 End Class
