@@ -16,8 +16,8 @@ Public Class PositionFilter
     ''' </summary>
     Private Const ParentFilterString As String = "(Parent(FK_Schliessungen_Positionen).{0} IN ({1}))"
     ''' <summary>
-    ''' {2} is inserted as is, so callers must double single quotes first; the text may appear in
-    ''' either description column.
+    ''' {2} is inserted as is, so callers must bracket LIKE wildcards and double single quotes first;
+    ''' the text may appear in either description column.
     ''' </summary>
     Private Const DescriptionFilterString As String = "({0} LIKE '%{2}%' OR {1} LIKE '%{2}%')"
     Private Const AndConnector As String = " AND "
@@ -166,9 +166,10 @@ Public Class PositionFilter
                 result.Append(AndConnector)
             End If
 
-            ' Doubling single quotes keeps a quote in the description from ending the string
-            ' literal.
-            result.AppendFormat(DescriptionFilterString, _referenceDataSet.Positionen.Bezeichnung1Column.ColumnName, _referenceDataSet.Positionen.Bezeichnung2Column.ColumnName, Me.Description.Replace("'", "''"))
+            ' Brackets, asterisks and percent signs are wrapped in brackets so that LIKE treats
+            ' them as literal text, and doubling single quotes keeps a quote in the description
+            ' from ending the string literal.
+            result.AppendFormat(DescriptionFilterString, _referenceDataSet.Positionen.Bezeichnung1Column.ColumnName, _referenceDataSet.Positionen.Bezeichnung2Column.ColumnName, RegularExpressions.Regex.Replace(Me.Description, "[\[\]\*%]", "[$0]").Replace("'", "''"))
         End If
 
 
