@@ -102,4 +102,10 @@ Public Class ExcelImportTests
         Assert.Equal(5, errors.Count)
     End Sub
 
+    <Fact>
+    Public Sub AColumnNameOfOtherThanCapitalLettersGivesNoColumn()
+        ' The template dialog takes column names of capital letters only; others give the failure value -1.
+        Assert.Equal({0, 26, -1, -1, -1}, {"A", "AA", "c", "A1", "B-"}.Select(AddressOf ExcelImport.ImportHelper.GetColumnIndex).ToArray())
+    End Sub
+
 End Class

@@ -9,8 +9,8 @@ Public Class ImportHelper
 
     ''' <summary>
     ''' Reads the letters as base 26 with A=1, then subtracts 1 for a zero-based index. Example: "A"
-    ''' gives 0 and "AA" gives 1*26 + 1 - 1 = 26. An empty string gives -1. Nothing makes GetBytes
-    ''' throw, and the catch also returns -1.
+    ''' gives 0 and "AA" gives 1*26 + 1 - 1 = 26. An empty string, or a character other than A-Z,
+    ''' gives -1. Nothing makes GetBytes throw, and the catch also returns -1.
     ''' </summary>
     Public Shared Function GetColumnIndex(columnName As String) As Integer
         Dim retVal As Integer = -1
@@ -19,6 +19,7 @@ Public Class ImportHelper
             Dim exponent As Integer = 1
             For digit As Integer = ascii.Length - 1 To 0 Step -1
                 Dim letter As Integer = ascii(digit) - 64
+                If letter < 1 OrElse letter > 26 Then Return -1
                 retVal += letter * exponent
                 exponent *= 26
             Next
