@@ -164,7 +164,9 @@ Public Class FelicsManager
     ASatz = "A"
     ASatz += TextNormLaenge(Anlagennummer, 8) ' 30-37
     ASatz += "00" ' 38-39 Bestellnummer
-    ASatz += auftrag.AnlagenKopf(0).AnlagenDatum.ToString("yyyyMMdd") ' 40-47 Anlagendatum
+    Dim datum = ""
+    If Not auftrag.AnlagenKopf(0).IsAnlagenDatumNull() Then datum = auftrag.AnlagenKopf(0).AnlagenDatum.ToString("yyyyMMdd")
+    ASatz += TextNormLaenge(datum, 8) ' 40-47 Anlagendatum
     ASatz += "D" ' 48 Zulassung
     ASatz += TextNormLaenge(auftrag.AnlagenKopf(0).AnlagenArt, 3) ' 50-52
     ASatz += TextNormLaenge(auftrag.AnlagenKopf(0).AnlagenSystem, 3) ' 53-55

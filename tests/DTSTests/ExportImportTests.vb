@@ -20,6 +20,17 @@ Public Class ExportImportTests
         Return Path.Combine(Path.GetTempPath(), "dts-" & Guid.NewGuid().ToString("N") & extension)
     End Function
 
+    ''' <summary>The lines of the Felics .win file of the order.</summary>
+    Private Shared Function WinExportLines(order As DsAuftrag) As String()
+        Dim file = TempFile(".win")
+        Try
+            FelicsManager.ExportFelixKomplett(order, file)
+            Return IO.File.ReadAllLines(file, Text.Encoding.GetEncoding(1252))
+        Finally
+            IO.File.Delete(file)
+        End Try
+    End Function
+
     ''' <summary>The small locking plan as a locking plan (Spl) of a master key system on the platform.</summary>
     Private Function SamPlan(system As String, profile As String) As DsAuftrag
         InfoManager.Configure(_database.ConnectionString, 1)
@@ -113,6 +124,14 @@ Public Class ExportImportTests
         Dim file = TempFile(".win")
         Assert.Throws(Of Exceptions.UnknownFormatException)(Sub() FelicsManager.ExportFelixKomplett(order, file))
         Assert.False(IO.File.Exists(file))
+    End Sub
+
+    <Fact>
+    Public Sub AWinExportOfAPlantWithoutADateLeavesTheDateBlank()
+        Dim order = _database.SmallLockingPlan()
+        order.Anlage.SetAnlagenDatumNull()
+
+        Assert.StartsWith("A4711    00" & New String(" "c, 8) & "D", WinExportLines(order)(2))
     End Sub
 
     <Fact>
