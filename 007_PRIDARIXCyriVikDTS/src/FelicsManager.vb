@@ -381,7 +381,11 @@ Public Class FelicsManager
     Next
 
     For Each cyl In Cyls
-      Merkmale += TextNormLaenge(cyl.Wert, 4)
+      Dim s = ""
+      If Not cyl.IsWertNull Then
+        s = cyl.Wert
+      End If
+      Merkmale += TextNormLaenge(s, 4)
     Next
     LevelString = TextNormLaenge(LevelString, 16)
     ' MDZ and Bitmasken are always written as blanks.

@@ -135,6 +135,17 @@ Public Class ExportImportTests
     End Sub
 
     <Fact>
+    Public Sub AWinExportWritesACylinderValueWithoutAValueAsBlanks()
+        Dim order = _database.SmallLockingPlan()
+        Dim front = order.Schliessungen.Single(Function(s) s.SchliessungsNr = "Z1")
+        order.TechnischenWerte.AddTechnischenWerteRow(Guid.NewGuid(), front, "CYL_4", "1", "AB")
+        order.TechnischenWerte.AddTechnischenWerteRow(Guid.NewGuid(), front, "CYL_4", "2", Nothing)
+
+        ' The CYL_4 values follow the 16 characters of the levels, four characters each.
+        Assert.Equal("AB" & New String(" "c, 30), WinExportLines(order).First(Function(l) l.StartsWith("C4711    Z1")).Substring(48, 32))
+    End Sub
+
+    <Fact>
     Public Sub AKwdExportWritesTheRecordsOfTheKwdFormat()
         InfoManager.Configure(_database.ConnectionString, 1)
         Dim order = _database.SmallLockingPlan()
