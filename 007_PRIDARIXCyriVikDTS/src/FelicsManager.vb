@@ -494,12 +494,13 @@ Public Class FelicsManager
     LSatz += TextNormLaenge(Schliessungsnummer, 8)
     LSatz += TextNormLaenge("", 1)
     TextNormLaenge(0, 10)
+    Dim a = ""
     If Not Lpos.IsPRIDARIXAuftragsNrNull Then
-      Dim a = Lpos.PRIDARIXAuftragsNr.ToString
+      a = Lpos.PRIDARIXAuftragsNr.ToString
     End If
 
 
-    LSatz += TextNormLaenge(Lpos.PRIDARIXAuftragsNr.ToString.Trim, 10)
+    LSatz += TextNormLaenge(a.Trim, 10)
     Dim datum = ""
     If Not Lpos.IsPRIDARIXAuftragsDatumNull Then datum = Lpos.PRIDARIXAuftragsDatum.ToString("yyyyMMdd")
 

@@ -146,6 +146,14 @@ Public Class ExportImportTests
     End Sub
 
     <Fact>
+    Public Sub AWinExportOfADatedPositionWithoutAnOrderNumberLeavesTheNumberBlank()
+        Dim order = _database.SmallLockingPlan()
+        order.Positionen.Single(Function(p) p.Bezeichnung1 = "Cellar").SetPRIDARIXAuftragsNrNull()
+
+        Assert.StartsWith("L4711    A000010300Z2       " & New String(" "c, 10) & "20240303", WinExportLines(order).Last(Function(l) l.StartsWith("L")))
+    End Sub
+
+    <Fact>
     Public Sub AKwdExportWritesTheRecordsOfTheKwdFormat()
         InfoManager.Configure(_database.ConnectionString, 1)
         Dim order = _database.SmallLockingPlan()
