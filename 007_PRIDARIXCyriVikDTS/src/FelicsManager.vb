@@ -469,11 +469,14 @@ Public Class FelicsManager
 
 
     ' SeiteZeile is one side letter followed by "page/line". Parts that are missing or non-numeric
-    ' become 0, so "A12/3" gives "A" + "00012" + "03". An empty SeiteZeile throws on Substring.
-    Dim SeitenBuchstabe = Lpos.SeiteZeile.Substring(0, 1)
+    ' become 0, so "A12/3" gives "A" + "00012" + "03". An empty SeiteZeile gives " " + "00000" + "00".
+    Dim SeiteZeile = ""
+    If Not Lpos.IsSeiteZeileNull Then SeiteZeile = Lpos.SeiteZeile
+    Dim SeitenBuchstabe = TextNormLaenge(SeiteZeile, 1)
     Dim Seite As Integer = 0
     Dim Zeile As Integer = 0
-    Dim ZeileDoppelt As String = Lpos.SeiteZeile.Substring(1)
+    Dim ZeileDoppelt As String = ""
+    If SeiteZeile <> "" Then ZeileDoppelt = SeiteZeile.Substring(1)
     If ZeileDoppelt.Split("/"c).Length = 2 Then
       If IsNumeric(ZeileDoppelt.Split("/"c)(0)) Then
         Seite = CInt(ZeileDoppelt.Split("/"c)(0))

@@ -154,6 +154,17 @@ Public Class ExportImportTests
     End Sub
 
     <Fact>
+    Public Sub AWinExportOfADatedPositionWithoutPageAndLineWritesThemAsZeros()
+        Dim order = _database.SmallLockingPlan()
+        order.Positionen.Single(Function(p) p.Bezeichnung1 = "Front door").SeiteZeile = ""
+        order.Positionen.Single(Function(p) p.Bezeichnung1 = "Cellar").SetSeiteZeileNull()
+
+        Dim lRecords = WinExportLines(order).Where(Function(l) l.StartsWith("L")).ToArray()
+        Assert.StartsWith("L4711     000000000Z1       70002     20240302", lRecords(1))
+        Assert.StartsWith("L4711     000000000Z2       70003     20240303", lRecords(2))
+    End Sub
+
+    <Fact>
     Public Sub AKwdExportWritesTheRecordsOfTheKwdFormat()
         InfoManager.Configure(_database.ConnectionString, 1)
         Dim order = _database.SmallLockingPlan()
