@@ -81,6 +81,36 @@ Partial Public Class OrderItemsViewTests
         End Using
     End Sub
 
+    ' A quantity the check refuses ("abc", its message answered) and taken back by Escape, then a
+    ' surface typed into the same row: the refusal stayed the result of every cell without a check
+    ' of its own, so the surface was refused too and its cell kept the caret.
+    <Fact>
+    Public Sub ASurfaceTypedAfterARefusedQuantityIsThePositionsOwn()
+        Dim order = NewInstallationOrder()
+        Dim position = order.Positionen.Single()
+        _answered = 0
+        Using form As New Form(), view = ShownView(order, form), answer As New Timer() With {.Interval = 100}
+            AddHandler answer.Tick, AddressOf AnswerAndCount
+            answer.Start()
+            Dim grid = Part(Of DataGridView)(view, "dgvItems")
+            For Each typed In {({"colDI_ArtikelNr", "DZ,L=35/30,OF=MS"}), ({"colDI_AnzZylinder", "abc"})}
+                ClickCell(grid, Part(Of DataGridViewColumn)(view, typed(0)).Index, 0)
+                grid.EditingControl.Text = typed(1)
+                PressKey(grid, Keys.Enter)
+            Next
+            Assert.Equal(1, _answered)
+            PressKey(grid, Keys.Escape)
+
+            ClickCell(grid, Part(Of DataGridViewColumn)(view, "colDI_Oberflaeche").Index, 0)
+            grid.EditingControl.Text = "NI"
+            PressKey(grid, Keys.Enter)
+
+            Assert.False(grid.IsCurrentCellInEditMode)
+            Assert.Equal("NI", position.GetMerkmalsWertByMerkmal("OF"))
+            Assert.Equal(1, _answered)
+        End Using
+    End Sub
+
     ' A quantity typed + Return, then Add blank next SPos: the row's edit stayed open under the
     ' add, and the first Save of a new order wrote the old quantity.
     <Fact>

@@ -885,14 +885,16 @@ Namespace Common
 
                     Case _dgvItemsIndexAuftragsDatum
                         _curCellHasError = ValidateAuftragsDatumColoumn(underlyingPositionenRow, newValue)
+
+                    Case Else
+                        _curCellHasError = False
                 End Select
             Catch ex As Exception
                 Throw
             Finally
                 ' A cell that passed its check is still reported as failed when the grid's current
                 ' row is no longer this cell's row, for example after a dialog moved the
-                ' selection. Columns not handled in the Select keep the previous _curCellHasError
-                ' value.
+                ' selection. Columns not handled in the Select have no check of their own and pass.
                 If Not _curCellHasError AndAlso cell.DataGridView IsNot Nothing Then
                     If cell.DataGridView.CurrentRow.Index < 0 OrElse cell.OwningRow.DataBoundItem IsNot cell.DataGridView.CurrentRow.DataBoundItem Then
                         _curCellHasError = True
