@@ -112,6 +112,21 @@ Public Class DbRoundTripTests
         Assert.Equal({"A"}, copy.Merkmale.Where(Function(m) m.Merkmal = "_VersoSchluesselMarking").Select(Function(m) m.Auspraegung).ToArray())
     End Sub
 
+    ' An order with electronic closures unloaded from its data set: no table of the order keeps a row.
+    <Fact>
+    Public Sub ClearingAnOrderWithElectronicClosuresEmptiesItsTables()
+        Dim order As DsAuftrag = _db.OrderManager.GetNewOrder()
+        order.AuftragsKopf.AddNewAuftragsKopfRow(PRIDARIX.CyriVik.Common.Enums.AuftragsArt.Neuanlage, order.AuftragsStatus(0).ID)
+        Dim closure = order.Schliessungen.AddNewSchliessungenRow(order.AnlagenKopf.AddNewAnlagenKopfRow("E4711").ID, "N")
+        Dim group = order.AddNewEGruppenRow(closure, Nothing)
+        order.ESchliessungen.AddNewESchliessungenRow(closure, Nothing, ESchliessungsArt.Cylinder, ECylinderType.E, Nothing).EGruppenID = group.ID
+
+        _db.OrderManager.ClearOrderData(order)
+
+        Assert.Empty(order.ESchliessungen)
+        Assert.Empty(order.Schliessungen)
+    End Sub
+
     <Fact>
     Public Sub StoredSikasAreSavedTogetherAndOnlyUnusedOnesAreOfferedAgain()
         Dim ds As dsStoredSikas = _db.OrderManager.GetStoredSikas(False)
