@@ -1165,6 +1165,13 @@ Public Class DbOrderManager
                         joinStr &= String.Format("{0} IS NOT NULL", m_dsAuftrag.Merkmale.ESchliessungenIDColumn.ColumnName)
                     End If
 
+                    If joinStr.Length = 0 Then
+                        joinStr = String.Format("{0} IS NULL AND {1} IS NULL AND {2} IS NULL AND {3} IS NULL AND {4} IS NULL",
+                                                m_dsAuftrag.Merkmale.AnlagenKopfIdColumn.ColumnName, m_dsAuftrag.Merkmale.AuftragsPositionenIDColumn.ColumnName,
+                                                m_dsAuftrag.Merkmale.SchliessungenIDColumn.ColumnName, m_dsAuftrag.Merkmale.EGruppenIDColumn.ColumnName,
+                                                m_dsAuftrag.Merkmale.ESchliessungenIDColumn.ColumnName)
+                    End If
+
                     sqlstat_Merkmal &= String.Format(" AND ({0})", joinStr)
 
                 End If

@@ -127,6 +127,20 @@ Public Class DbRoundTripTests
         Assert.Empty(order.Schliessungen)
     End Sub
 
+    ' An order loaded with its header and characteristics alone brings the characteristics of the order itself.
+    <Fact>
+    Public Sub AnOrderLoadedWithItsCharacteristicsAloneBringsTheOrdersOwnCharacteristics()
+        Dim order As DsAuftrag = _db.OrderManager.GetNewOrder()
+        Dim kopf = order.AuftragsKopf.AddNewAuftragsKopfRow(PRIDARIX.CyriVik.Common.Enums.AuftragsArt.Neuanlage, order.AuftragsStatus(0).ID)
+        order.Merkmale.AddMerkmal(kopf.ID, "Colour", "Red")
+        order.Merkmale.AddMerkmal(order.AnlagenKopf.AddNewAnlagenKopfRow("M4711"), "Colour", "Blue")
+        Assert.True(_db.OrderManager.UpdateOrderNeu(order, "test", Nothing, Nothing))
+
+        Dim loaded As DsAuftrag = _db.OrderManager.GetOrder(DbOrderManager.TableLoad.Auftragskopf Or DbOrderManager.TableLoad.Merkmale, kopf.ID)
+
+        Assert.Equal({"Red"}, loaded.Merkmale.Select(Function(m) m.Auspraegung).ToArray())
+    End Sub
+
     <Fact>
     Public Sub StoredSikasAreSavedTogetherAndOnlyUnusedOnesAreOfferedAgain()
         Dim ds As dsStoredSikas = _db.OrderManager.GetStoredSikas(False)
