@@ -28,6 +28,16 @@ Public Class FunctionsMatrixTests
         Return ds
     End Function
 
+    ''' <summary>The functions matrix of the closures, each ordered by a position of its own.</summary>
+    Private Shared Function BoundMatrix(ds As DsAuftrag) As FunctionsMatrix.MatrixView
+        For Each closure In ds.Schliessungen
+            ds.Positionen.AddNewPositionenRow(ds.Kopf.ID, "N").SchliessungenID = closure.ID
+        Next
+        Dim matrix As New FunctionsMatrix.MatrixView(InfoManager.Current, Drawing.Brushes.Black, Drawing.Brushes.Gray, False)
+        matrix.DataBind(New DataView(ds.Schliessungen), New DataView(ds.Positionen), False)
+        Return matrix
+    End Function
+
     Private Shared Function Closes(ds As DsAuftrag, key As Integer, lock As Integer) As Boolean
         Dim keyClosure = ds.Schliessungen.GetSchliessungBySPos(key.ToString)
         Dim lockClosure = ds.Schliessungen.GetSchliessungBySPos(lock.ToString)
@@ -66,16 +76,9 @@ Public Class FunctionsMatrixTests
     Public Sub ClickingACellTogglesTheFunctionOfItsKeyAndLockUnlessTheMatrixIsReadOnly()
         Dim ds = OrderWithClosures(2)
         Dim first = ds.Schliessungen.GetSchliessungBySPos("1")
-        Dim second = ds.Schliessungen.GetSchliessungBySPos("2")
-        For Each closure In {first, second}
-            Dim pos = ds.Positionen.AddNewPositionenRow(ds.Kopf.ID, "N")
-            pos.SchliessungenID = closure.ID
-        Next
-
-        Dim matrix As New FunctionsMatrix.MatrixView(InfoManager.Current, Drawing.Brushes.Black, Drawing.Brushes.Gray, False)
+        Dim matrix = BoundMatrix(ds)
         Dim notes As New List(Of String)
         AddHandler matrix.Notification, Sub(sender, e) notes.Add(e.Notification)
-        matrix.DataBind(New DataView(ds.Schliessungen), New DataView(ds.Positionen), False)
         Dim column = matrix.FindRootColumn(first)
         Dim rowOfSecond = 1
 
@@ -95,15 +98,8 @@ Public Class FunctionsMatrixTests
     <Fact>
     Public Sub ALockColumnMarksTheRowOfItsKeyAndNotItsOwnRow()
         Dim ds = OrderWithClosures(2)
-        Dim first = ds.Schliessungen.GetSchliessungBySPos("1")
         Dim second = ds.Schliessungen.GetSchliessungBySPos("2")
-        For Each closure In {first, second}
-            Dim pos = ds.Positionen.AddNewPositionenRow(ds.Kopf.ID, "N")
-            pos.SchliessungenID = closure.ID
-        Next
-
-        Dim matrix As New FunctionsMatrix.MatrixView(InfoManager.Current, Drawing.Brushes.Black, Drawing.Brushes.Gray, False)
-        matrix.DataBind(New DataView(ds.Schliessungen), New DataView(ds.Positionen), False)
+        Dim matrix = BoundMatrix(ds)
         Dim lockColumn = matrix.FindRootColumn(second)
         Dim rowOfFirst = 0
 
